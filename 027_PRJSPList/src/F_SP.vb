@@ -596,7 +596,7 @@ Public Class F_SP
             Dim t As System.Guid = New System.Guid("00024500-0000-0000-C000-000000000046")
             ' Process snapshots are taken before and after this call, so EndProcess can find the
             ' Excel instance started here.
-            xlApp = CType(System.Activator.CreateInstance(Marshal.GetTypeFromCLSID(t)), Microsoft.Office.Interop.Excel.Application)
+            xlApp = CType(System.Activator.CreateInstance(GetType(Microsoft.Office.Interop.Excel.Application)), Microsoft.Office.Interop.Excel.Application)
 
             'Excel起動後のプロセスリスト取得
             xlProcIDsNew = GetProcessIdList()

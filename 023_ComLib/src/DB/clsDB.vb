@@ -23,6 +23,14 @@ Public Class clsDB
         破損
         アクセス権なし
         内部エラー
+        エラー
+        ログインNo誤り
+        年度誤り
+        別年度フォルダにコピー
+        年度ファイル不整合
+        空ファイル
+        古いバージョン
+        新しいバージョン
     End Enum
 
     ''' <summary>
@@ -102,7 +110,7 @@ Public Class clsDB
             ' BusyTimeout is in milliseconds, so 300000 waits up to five minutes on a database
             ' another connection holds before failing. Journal Mode=Off means no rollback journal
             ' file is written beside the database.
-            strConn = "data source=" & DBPass & ";Version=3;Journal Mode=Off;Synchronous=Off;Password=YOUR_DB_PASSWORD;BusyTimeout=300000"
+            strConn = "data source=" & DBPass & ";Version=3;Journal Mode=Off;Synchronous=Off;" & PasswordOption() & "BusyTimeout=300000"
             _CNSL = New SQLiteConnection(strConn)
             _CNSL.Open()
         Catch ex As Exception
@@ -138,7 +146,7 @@ Public Class clsDB
         If DBPass.StartsWith("\\") Then
             DBPass = "\\" & DBPass
         End If
-        strConn = "data source=" & DBPass & ";Version=3;Journal Mode=Off;Synchronous=Off;Password=YOUR_DB_PASSWORD;BusyTimeout=300000"
+        strConn = "data source=" & DBPass & ";Version=3;Journal Mode=Off;Synchronous=Off;" & PasswordOption() & "BusyTimeout=300000"
         _CNSL = New SQLiteConnection(strConn)
 
         Try
@@ -180,7 +188,7 @@ Public Class clsDB
             If DBPass.StartsWith("\\") Then
                 DBPass = "\\" & DBPass
             End If
-            strConn = "data source=" & DBPass & ";Version=3;Journal Mode=Off;Synchronous=Off;Password=YOUR_DB_PASSWORD;BusyTimeout=300000"
+            strConn = "data source=" & DBPass & ";Version=3;Journal Mode=Off;Synchronous=Off;" & PasswordOption() & "BusyTimeout=300000"
             _CNSL = New SQLiteConnection(strConn)
 
             Try
@@ -409,6 +417,48 @@ Public Class clsDB
 
         ''INSERT/UPDATE 実行数を返す
         Return intUpdCnt
+    End Function
+
+    ''' <summary>
+    ''' SELECT（値は SQL の @名前 へパラメータで渡す）。開いているトランザクションで読む。
+    ''' </summary>
+    Public Function Fill(ByVal sSql As String, ByVal prms As IDictionary(Of String, Object)) As DataTable
+        Using cm As SQLiteCommand = _CNSL.CreateCommand
+            cm.CommandText = sSql
+            cm.Transaction = _TransSL
+            For Each kv In prms
+                cm.Parameters.AddWithValue(kv.Key, kv.Value)
+            Next
+            Try
+                Using da As New SQLiteDataAdapter(cm)
+                    Dim dt As New DataTable
+                    da.Fill(dt)
+                    Return dt
+                End Using
+            Catch ex As Exception
+                outSqlError(sSql, ex.Message)
+                Throw
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' INSERT/UPDATE/DELETE（値は SQL の @名前 へパラメータで渡す）。更新件数を返す。
+    ''' </summary>
+    Public Function Execute(ByVal sSql As String, ByVal prms As IDictionary(Of String, Object)) As Integer
+        Using cm As SQLiteCommand = _CNSL.CreateCommand
+            cm.CommandText = sSql
+            cm.Transaction = _TransSL
+            For Each kv In prms
+                cm.Parameters.AddWithValue(kv.Key, kv.Value)
+            Next
+            Try
+                Return cm.ExecuteNonQuery()
+            Catch ex As Exception
+                outSqlError(sSql, ex.Message)
+                Throw
+            End Try
+        End Using
     End Function
 
     ''' <summary>
@@ -688,6 +738,20 @@ Public Class clsDB
     End Sub
 
     ''' <summary>
+    ''' データベースのパスワード（設定 DBPassword、無ければ空＝暗号化なし）
+    ''' </summary>
+    Private Shared Function DBPassword() As String
+        Return If(System.Configuration.ConfigurationManager.AppSettings("DBPassword"), String.Empty)
+    End Function
+
+    ''' <summary>
+    ''' 接続文字列のパスワード指定（パスワードが空なら付けない）
+    ''' </summary>
+    Private Shared Function PasswordOption() As String
+        Return If(DBPassword() = "", "", "Password=" & DBPassword() & ";")
+    End Function
+
+    ''' <summary>
     ''' DBのバージョン取得
     ''' </summary>
     ''' <returns>バージョン(String)</returns>
@@ -716,7 +780,7 @@ Public Class clsDB
         Try
             connection.ConnectionString = "Data Source=" & prmDBName & ";Version=3;Journal Mode=Off;Synchronous=Off;"
             connection.Open()
-            connection.ChangePassword("YOUR_DB_PASSWORD")
+            If DBPassword() <> "" Then connection.ChangePassword(DBPassword())
             connection.Close()
             connection.Dispose()
         Catch ex As Exception

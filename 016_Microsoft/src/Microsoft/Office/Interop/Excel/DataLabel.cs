@@ -12,7 +12,7 @@ namespace Microsoft.Office.Interop.Excel
     [Guid("000208B2-0000-0000-C000-000000000046")]
     [TypeIdentifier]
     [ComImport]
-    public interface DataLabel
+    public partial interface DataLabel
     {
         /// <summary>
         /// Setting Text replaces the label's content as a BSTR string.
