@@ -115,6 +115,13 @@ Public Module clsUtil
     End Function
 
     ''' <summary>
+    ''' 値を Integer にする。Nothing・空は 0（gfncEmptyCnvInt と同じ）。
+    ''' </summary>
+    Public Function gfncNullZeroInt(ByVal prmValue As Object) As Integer
+        Return gfncEmptyCnvInt(prmValue)
+    End Function
+
+    ''' <summary>
     ''' 入力値を Integer にする。空・数値でないものは Nothing（Integer? の項目は未設定になる）。
     ''' </summary>
     Public Function gfncNullDefInt(ByVal prmValue As Object) As Object

@@ -201,16 +201,26 @@ Namespace Global.MS
             Ｑ128_前年度児童名簿を配布ファイルを作成する = 1186
             Ｑ129_ファイルは既に作成されておりますが = 1187
             ﾌｧｲﾙ保存完了 = 1188
+            成功_書出し = 1189
+            失敗_ファイル作成 = 1190
+            失敗_コピー時年度間違い = 1191
+            失敗_単元名不確定 = 1192
+            問合せ_コピーで上書き = 1193
+            失敗_読込み対象がない = 1194
+            失敗_年度ひまわり = 1195
+            失敗_学年一致しない = 1196
+            問合せ_データ作成日 = 1197
+            MSG_INF_END_TENKI = 1198
         End Enum
 
         ''' <summary>ComShare.MS.clsMsg.ShowMessage と同じ。</summary>
-        Public Function ShowMessage(ByVal owner As IWin32Window, ByVal prmID As ComShare.MS.clsMsg.メッセージID, ByVal ParamArray args() As Object) As DialogResult
-            Return ComShare.MS.clsMsg.ShowMessage(owner, prmID, args)
+        Public Function ShowMessage(ByVal owner As IWin32Window, ByVal prmID As メッセージID, ByVal ParamArray args() As Object) As DialogResult
+            Return ComShare.MS.clsMsg.ShowMessage(owner, CType(CInt(prmID), ComShare.MS.clsMsg.メッセージID), args)
         End Function
 
         ''' <summary>ComShare.MS.clsMsg.ShowMessageEx と同じ。</summary>
-        Public Function ShowMessageEx(ByVal owner As IWin32Window, ByVal prmID As ComShare.MS.clsMsg.メッセージID, ByVal ParamArray args() As Object) As DialogResult
-            Return ComShare.MS.clsMsg.ShowMessageEx(owner, prmID, args)
+        Public Function ShowMessageEx(ByVal owner As IWin32Window, ByVal prmID As メッセージID, ByVal ParamArray args() As Object) As DialogResult
+            Return ComShare.MS.clsMsg.ShowMessageEx(owner, CType(CInt(prmID), ComShare.MS.clsMsg.メッセージID), args)
         End Function
 
     End Module

@@ -1,0 +1,224 @@
+Option Strict Off
+
+Namespace ComClass
+
+    ''' <summary>
+    ''' 学級（選んだ学級の児童とその記録）。
+    ''' </summary>
+    Public Class CL
+
+        ''' <summary>児童の並び順</summary>
+        Public Enum 児童並び順
+            ''' <summary>名簿番号の小さい順</summary>
+            名簿順
+            ''' <summary>名簿番号の大きい順</summary>
+            逆順
+        End Enum
+
+        ''' <summary>単元コンボの用途</summary>
+        Public Enum 単元コンボ区分
+            ''' <summary>表示用</summary>
+            _1表示
+            ''' <summary>得点入力用</summary>
+            得点
+        End Enum
+
+        Public Property DB As ComLib.DB.clsDB
+        Public Property SY As ComSys.SY
+        Public Property TC As ComTeacher.TC
+        Public Property TCN As ComTeacher.TCN
+        Public Property TeacherId As String = ""
+        Public Property ClassId As String = ""
+
+        Public Property D_CL_INFO As New CL_INFO
+        Public Property L_CL_INFO As New LIST_CL_INFO
+        Public Property L_JD_BASE As New LIST_JD_BASE
+        Public Property L_JD_INFO As New LIST_JD_INFO
+        Public Property L_JD_TEST As New LIST_JD_TEST
+        Public Property L_JD_TANGEN_KANTEN As New LIST_JD_TANGEN_KANTEN
+        Public Property L_JD_TOKUTEN_HOJO As New LIST_JD_TOKUTEN_HOJO
+        Public Property L_JD_TOKUTEN_MINI As New LIST_JD_TOKUTEN_MINI
+        Public Property L_JD_TOKUTEN_SYO As New LIST_JD_TOKUTEN_SYO
+        Public Property L_JD_GAKUTORE As New LIST_JD_GAKUTORE
+        Public Property L_JD_CRT As New LIST_JD_CRT
+        Public Property L_JD_HOJO_MEMO As New LIST_JD_HOJO_MEMO
+        Public Property L_JD_AYUMI_JIDO As New LIST_JD_AYUMI_JIDO
+        Public Property L_JD_AYUMI_HYOKA As New LIST_JD_AYUMI_HYOKA
+        Public Property L_JD_AYUMI_HYOTEI As New LIST_JD_AYUMI_HYOTEI
+        Public Property L_JD_AYUMI_SEIKATSU As New LIST_JD_AYUMI_SEIKATSU
+        Public Property L_JD_AYUMI_TOKUGAKU As New LIST_JD_AYUMI_TOKUGAKU
+        Public Property L_JD_SIDO_HYOKA As New LIST_JD_SIDO_HYOKA
+        Public Property L_JD_SIDO_HYOTEI As New LIST_JD_SIDO_HYOTEI
+        Public Property L_JD_SIDO_TOKUGAKU As New LIST_JD_SIDO_TOKUGAKU
+        Public Property L_JD_DOTOKU_HOJOBO As New LIST_JD_DOTOKU_HOJOBO
+        Public Property L_JD_DOTOKU_MEMO As New LIST_JD_DOTOKU_MEMO
+        Public Property L_JD_SYUSSEKI_M As New LIST_JD_SYUSSEKI_M
+        Public Property L_JD_SYUSSEKI_S As New LIST_JD_SYUSSEKI_S
+
+        ''' <summary>
+        ''' 先生の学級一覧だけを読む（学級は LoadData で読む）。
+        ''' </summary>
+        Public Sub New(ByVal DB As ComLib.DB.clsDB, ByVal SY As ComSys.SY, ByVal TC As ComTeacher.TC, ByVal TeacherId As String)
+            Me.DB = DB
+            Me.SY = SY
+            Me.TC = TC
+            Me.TeacherId = TeacherId
+            L_CL_INFO = New LIST_CL_INFO(DB, False, TeacherId)
+        End Sub
+
+        ''' <summary>
+        ''' 学級 ClassId を読み込む（ClassId が空なら学級一覧だけ）。
+        ''' </summary>
+        Public Sub New(ByVal DB As ComLib.DB.clsDB, ByVal SY As ComSys.SY, ByVal TC As ComTeacher.TC, ByVal TCN As ComTeacher.TCN,
+                       ByVal TeacherId As String, ByVal ClassId As String, ByVal MenuNo As ComShare.CS.clsCst.メニューNO)
+            Me.New(DB, SY, TC, TeacherId)
+            Me.TCN = TCN
+            If Not String.IsNullOrEmpty(ClassId) Then LoadData(TeacherId, ClassId, MenuNo)
+        End Sub
+
+        ''' <summary>
+        ''' 学級 ClassId の児童と記録をすべて読み直す（メニュー番号によらず全部）。
+        ''' </summary>
+        Public Sub LoadData(ByVal TeacherId As String, ByVal ClassId As String, Optional ByVal MenuNo As ComShare.CS.clsCst.メニューNO = Nothing)
+            Me.TeacherId = TeacherId
+            Me.ClassId = ClassId
+            L_CL_INFO = New LIST_CL_INFO(DB, False, TeacherId)
+            D_CL_INFO = L_CL_INFO.FindData(ClassId)
+            If String.IsNullOrEmpty(D_CL_INFO.ClassId) Then D_CL_INFO = New LIST_CL_INFO(DB, True).FindData(ClassId)
+            L_JD_BASE = New LIST_JD_BASE(DB, TC, ClassId)
+            L_JD_INFO = New LIST_JD_INFO(DB, ClassId)
+            L_JD_TEST = New LIST_JD_TEST(DB, Me, ClassId)
+            L_JD_TANGEN_KANTEN = New LIST_JD_TANGEN_KANTEN
+            L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(DB, Me, ClassId)
+            L_JD_TOKUTEN_MINI = New LIST_JD_TOKUTEN_MINI(DB, Me, ClassId)
+            L_JD_TOKUTEN_SYO = New LIST_JD_TOKUTEN_SYO(DB, ClassId)
+            L_JD_GAKUTORE = New LIST_JD_GAKUTORE(DB, ClassId)
+            L_JD_CRT = New LIST_JD_CRT(DB, ClassId)
+            L_JD_HOJO_MEMO = New LIST_JD_HOJO_MEMO(DB, ClassId)
+            L_JD_AYUMI_JIDO = New LIST_JD_AYUMI_JIDO(DB, ClassId)
+            L_JD_AYUMI_HYOKA = New LIST_JD_AYUMI_HYOKA(DB, ClassId)
+            L_JD_AYUMI_HYOTEI = New LIST_JD_AYUMI_HYOTEI(DB, ClassId)
+            L_JD_AYUMI_SEIKATSU = New LIST_JD_AYUMI_SEIKATSU(DB, ClassId)
+            L_JD_AYUMI_TOKUGAKU = New LIST_JD_AYUMI_TOKUGAKU(DB, ClassId)
+            L_JD_SIDO_HYOKA = New LIST_JD_SIDO_HYOKA(DB, ClassId)
+            L_JD_SIDO_HYOTEI = New LIST_JD_SIDO_HYOTEI(DB, ClassId)
+            L_JD_SIDO_TOKUGAKU = New LIST_JD_SIDO_TOKUGAKU(DB, ClassId)
+            L_JD_DOTOKU_HOJOBO = New LIST_JD_DOTOKU_HOJOBO(DB, ClassId)
+            L_JD_DOTOKU_MEMO = New LIST_JD_DOTOKU_MEMO(DB, ClassId)
+            L_JD_SYUSSEKI_M = New LIST_JD_SYUSSEKI_M(DB, ClassId)
+            L_JD_SYUSSEKI_S = New LIST_JD_SYUSSEKI_S(DB, ClassId)
+        End Sub
+
+        ''' <summary>
+        ''' ミニテストの得点を読み直して、評価の画面が最新のミニテストを使うようにする。
+        ''' </summary>
+        Public Sub MiniTestHanei()
+            If String.IsNullOrEmpty(ClassId) Then Exit Sub
+            L_JD_TOKUTEN_MINI = New LIST_JD_TOKUTEN_MINI(DB, Me, ClassId)
+        End Sub
+
+        ''' <summary>
+        ''' 学期・教科の単元を単元コンボに入れる（表示 TangenNm、値 TangenCd）。
+        ''' </summary>
+        Public Sub SetTangenCombo(Of TCombo As ComboBox)(ByRef cmb As TCombo, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal Kbn As 単元コンボ区分)
+            FillCombo(cmb, L_JD_TANGEN_KANTEN.TangensOf(Me, Gaki, SubjectCd))
+        End Sub
+
+        ''' <summary>
+        ''' 座席表の単元コンボ：教科の自作の単元だけを入れる。自作でない単元があれば blnHidden を True にする。
+        ''' </summary>
+        Public Sub SetZasekiTangenCombo(ByVal cmb As ComboBox, ByVal SubjectCd As Integer, ByRef blnHidden As Boolean)
+            Dim all = L_JD_TANGEN_KANTEN.TangensOf(Me, -1, SubjectCd)
+            Dim own = all.Where(Function(t) CInt(t.JisakuFlg) = 1).ToList
+            blnHidden = own.Count < all.Count
+            FillCombo(cmb, own)
+        End Sub
+
+        Private Shared Sub FillCombo(ByVal cmb As ComboBox, ByVal lst As List(Of Object))
+            Dim dt As New DataTable
+            dt.Columns.Add("TangenCd", GetType(String))
+            dt.Columns.Add("TangenNm", GetType(String))
+            For Each t In lst
+                dt.Rows.Add(CStr(t.TangenCd), CStr(t.TangenNm))
+            Next
+            cmb.DataSource = Nothing
+            cmb.DisplayMember = "TangenNm"
+            cmb.ValueMember = "TangenCd"
+            cmb.DataSource = dt
+        End Sub
+
+        ''' <summary>
+        ''' 国語：学期 Gaki・状態 Status の漢字・言葉の得点を「知識・技能」へ付け替える。
+        ''' </summary>
+        Public Sub KanjiKotobaToChigi(ByVal TCN As Object, ByVal Gaki As Integer, ByVal Status As Integer)
+            L_JD_TEST.KanjiKotobaToChigi(TCN, "", Gaki, KokugoCd, "", Status)
+        End Sub
+
+        ''' <summary>
+        ''' 国語：学期 Gaki の漢字・言葉の得点を消す（更新時に削除）。
+        ''' </summary>
+        Public Sub DeleteKanjiKotoba(ByVal TCN As Object, ByVal Gaki As Integer, ByVal Status As Integer)
+            L_JD_TEST.DeleteKanjiKotoba(Gaki, KokugoCd)
+        End Sub
+
+#Region "内部の参照"
+
+        Private ReadOnly Property KokugoCd As Integer
+            Get
+                Return CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語))
+            End Get
+        End Property
+
+        ''' <summary>先生の学期制の学期（学年 9 を除く）</summary>
+        Friend Function Gakis() As List(Of Integer)
+            Dim lst As New List(Of Integer)
+            If SY IsNot Nothing AndAlso TC IsNot Nothing Then
+                For Each g In SY.L_SY_GAKI.FindList(TC.D_TC_INFO.Gakisei)
+                    If CInt(g.Gaki) <> LIST_JD_TANGEN_KANTEN.C_学年 Then lst.Add(CInt(g.Gaki))
+                Next
+            End If
+            If lst.Count = 0 Then lst.AddRange({1, 2, 3})
+            Return lst
+        End Function
+
+        ''' <summary>観点名（blnRyaku なら略称）。99 は「合計」</summary>
+        Friend Function KantenName(ByVal SubjectCd As Integer, ByVal KantenCd As Integer, Optional ByVal blnRyaku As Boolean = False) As String
+            If KantenCd = LIST_JD_TANGEN_KANTEN.C_全観点 Then Return "合計"
+            If SY Is Nothing Then Return ""
+            Dim k = SY.L_SY_KANTEN.FindData(SubjectCd, KantenCd)
+            If k Is Nothing Then Return ""
+            Return If(blnRyaku, CStr(k.KantenRkNm), CStr(k.KantenNm))
+        End Function
+
+        ''' <summary>漢字・言葉の観点か（観点名に「漢字」「言葉」を含む）</summary>
+        Friend Function IsKanjiKotoba(ByVal SubjectCd As Integer, ByVal KantenCd As Integer) As Boolean
+            Dim n As String = KantenName(SubjectCd, KantenCd)
+            Return n.Contains("漢字") OrElse n.Contains("言葉")
+        End Function
+
+        ''' <summary>教科の観点のうち、名前に Part を含む最初の観点コード（無ければ -1）</summary>
+        Friend Function KantenByName(ByVal SubjectCd As Integer, ByVal Part As String) As Integer
+            For Each tg In L_JD_TANGEN_KANTEN.TangensOf(Me, -1, SubjectCd)
+                For Each k In L_JD_TANGEN_KANTEN.Kantens(tg, SubjectCd)
+                    If KantenName(SubjectCd, CInt(k.KantenCd)).Contains(Part) Then Return CInt(k.KantenCd)
+                Next
+            Next
+            Return -1
+        End Function
+
+        ''' <summary>単元（先生の設定）</summary>
+        Friend Function FindTangen(ByVal TCN As Object, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String) As Object
+            Return L_JD_TANGEN_KANTEN.TangensOf(Me, Gaki, SubjectCd).FirstOrDefault(Function(t) CStr(t.TangenCd) = TangenCd)
+        End Function
+
+        ''' <summary>単元の学期（見つからなければ 0）</summary>
+        Friend Function TangenGaki(ByVal TCN As Object, ByVal SubjectCd As Integer, ByVal TangenCd As String) As Integer
+            Dim t = FindTangen(TCN, -1, SubjectCd, TangenCd)
+            Return If(t Is Nothing, 0, CInt(t.Gaki))
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace

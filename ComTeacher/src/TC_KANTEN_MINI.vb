@@ -1,0 +1,61 @@
+''' <summary>
+''' ミニテストの単元の観点と配点（M_KANTEN_MINI の 1 行）
+''' </summary>
+Partial Public Class TC_KANTEN_MINI
+    Inherits TC_ROW
+    Public Property TeacherId As String
+    Public Property MiniKbn As Integer
+    Public Property TangenCd As String
+    Public Property Nyujun As Integer
+    Public Property KantenCd As Integer
+    Public Property Haiten As Integer
+
+    Friend Overrides ReadOnly Property TableName As String
+        Get
+            Return "M_KANTEN_MINI"
+        End Get
+    End Property
+
+    Friend Overrides ReadOnly Property KeyColumns As String()
+        Get
+            Return {"TeacherId", "MiniKbn", "TangenCd", "KantenCd"}
+        End Get
+    End Property
+End Class
+
+''' <summary>
+''' M_KANTEN_MINI の一覧
+''' </summary>
+Partial Public Class LIST_TC_KANTEN_MINI
+    Inherits LIST_TC_BASE(Of TC_KANTEN_MINI)
+
+    ''' <summary>
+    ''' TeacherId の行を読む（空文字・-1 は全件）
+    ''' </summary>
+    Public Sub New(ByVal DB As ComLib.DB.clsDB, ByVal TeacherId As String)
+        MyBase.New(DB)
+        LoadRows("TeacherId", TeacherId)
+    End Sub
+
+    ''' <summary>
+    ''' 条件に合う行（省略・空文字・-1 は条件なし）
+    ''' </summary>
+    Public Function FindList(Optional ByVal MiniKbn As Integer = -1, Optional ByVal TangenCd As String = Nothing, Optional ByVal KantenCd As Integer = -1) As List(Of TC_KANTEN_MINI)
+        Return Pick("MiniKbn", MiniKbn, "TangenCd", TangenCd, "KantenCd", KantenCd)
+    End Function
+
+    ''' <summary>
+    ''' キーの行。無いときは Nothing
+    ''' </summary>
+    Public Function FindData(ByVal MiniKbn As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As TC_KANTEN_MINI
+        Return FindFirst("MiniKbn", MiniKbn, "TangenCd", TangenCd, "KantenCd", KantenCd)
+    End Function
+
+    ''' <summary>
+    ''' 一覧を M_KANTEN_MINI へ書く（DelFlg = 1 は削除、ほかは更新し、無ければ追加）
+    ''' </summary>
+    Public Sub updateM_KANTEN_MINI(Optional ByVal DB As ComLib.DB.clsDB = Nothing)
+        SaveAll(DB)
+    End Sub
+
+End Class

@@ -1,0 +1,75 @@
+Imports ComShare.CS
+Imports ComShare.GL
+
+''' <summary>
+''' メニュー：先生・年度・学級を選び、画面をメニュー番号順に並べて開く
+''' </summary>
+Public Class F_Menu
+
+    ''' <summary>
+    ''' メニューに並べる画面（メニュー番号、題名、画面を作る処理）
+    ''' </summary>
+    Public Class 画面
+        Public ReadOnly MenuNo As Integer
+        Public ReadOnly Title As String
+        Public ReadOnly Create As Func(Of Form)
+
+        Public Sub New(ByVal prmMenuNo As Integer, ByVal prmTitle As String, ByVal prmCreate As Func(Of Form))
+            MenuNo = prmMenuNo
+            Title = prmTitle
+            Create = prmCreate
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' 画面の一覧（部品がビルドに入るたびにここへ加える）
+    ''' </summary>
+    Public Shared Function 画面一覧() As List(Of 画面)
+        Return New List(Of 画面)
+    End Function
+
+    Private Sub F_Menu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        numNendo.Value = clsGlobal.G_Nendo
+        cmbTeacher.Items.AddRange(ComDB.DBGlobal.G_SY.L_SY_LOGIN.LIST.ToArray())
+        For Each o As 画面 In 画面一覧().OrderBy(Function(s) s.MenuNo)
+            Dim item As New ListViewItem(New String() {o.MenuNo.ToString(), o.Title})
+            item.Tag = o
+            lvwMenu.Items.Add(item)
+        Next
+        If cmbTeacher.Items.Count > 0 Then cmbTeacher.SelectedIndex = 0
+    End Sub
+
+    Private Sub cmbTeacher_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTeacher.SelectedIndexChanged, numNendo.ValueChanged
+        Dim login = TryCast(cmbTeacher.SelectedItem, ComSys.SY_LOGIN)
+        If login Is Nothing Then Return
+        Start.SelectTeacher(login.TeacherId, CInt(numNendo.Value), Math.Max(login.Nen, 1), clsGlobal.G_Gaki)
+        cmbClass.Items.Clear()
+        For Each cls As ComTeacher.TC_CLASS In ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST
+            cmbClass.Items.Add(cls)
+        Next
+        If cmbClass.Items.Count > 0 Then cmbClass.SelectedIndex = 0
+    End Sub
+
+    Private Sub cmbClass_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbClass.SelectedIndexChanged
+        Dim cls = TryCast(cmbClass.SelectedItem, ComTeacher.TC_CLASS)
+        If cls IsNot Nothing Then Start.SelectClass(cls)
+    End Sub
+
+    Private Sub cmbClass_Format(sender As Object, e As ListControlConvertEventArgs) Handles cmbClass.Format
+        Dim cls = TryCast(e.ListItem, ComTeacher.TC_CLASS)
+        If cls IsNot Nothing Then e.Value = cls.Nen & "年" & cls.Kumi & "組"
+    End Sub
+
+    Private Sub btnOpen_Click(sender As Object, e As EventArgs) Handles btnOpen.Click, lvwMenu.ItemActivate
+        If lvwMenu.SelectedItems.Count = 0 Then Return
+        Dim o As 画面 = DirectCast(lvwMenu.SelectedItems(0).Tag, 画面)
+        Using frm As Form = o.Create()
+            frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+End Class
