@@ -23,7 +23,7 @@ Namespace ComZenkou
         ''' 管理データベース（GL.Path.P_ManagementPass）に接続して全表を読む（ファイルが無ければ空）。
         ''' </summary>
         Public Sub New()
-            Me.New(OpenManagement())
+            Me.New(Nothing)
         End Sub
 
         Private Shared Function OpenManagement() As ComLib.DB.clsDB
@@ -33,9 +33,10 @@ Namespace ComZenkou
         End Function
 
         ''' <summary>
-        ''' 管理データベース DB（接続済み）から全表を読む。
+        ''' 管理データベース DB（接続済み）から全表を読む。DB が接続されていなければ GL.Path.P_ManagementPass を開く。
         ''' </summary>
         Public Sub New(ByVal DB As ComLib.DB.clsDB)
+            If DB Is Nothing OrElse Not DB.IsConnected Then DB = OpenManagement()
             Me.DB = DB
             L_ZN_CLASS = New LIST_ZN_CLASS(DB)
             L_ZN_JIDO = New LIST_ZN_JIDO(DB)
@@ -64,7 +65,7 @@ Namespace ComZenkou
         Protected Sub New(ByVal DB As ComLib.DB.clsDB, ByVal prmTable As String, ByVal prmKeys As String(), ByVal prmColumns As String())
             MyBase.New(prmTable, prmKeys, prmColumns)
             Me.DB = DB
-            If DB IsNot Nothing AndAlso DB.IsConnected Then Load("0 = 0")
+            If DB IsNot Nothing AndAlso DB.IsConnected AndAlso DB.IsExist(prmTable) Then Load("0 = 0")
         End Sub
 
         Protected Sub Progress()
@@ -93,14 +94,15 @@ Namespace ComZenkou
             Return r
         End Function
 
-        ''' <summary>教科コード</summary>
+        ''' <summary>教科コード（先生の単元にある教科）</summary>
         Friend Shared Function Subjects(ByVal T As LIST_JD_TANGEN_KANTEN) As List(Of Integer)
             Dim r As New List(Of Integer)
-            If T.P_SY_SUBJECT IsNot Nothing Then
-                For Each s In T.P_SY_SUBJECT.LIST
+            If T.P_TC_TANGEN IsNot Nothing Then
+                For Each s In T.P_TC_TANGEN.LIST
                     If Not r.Contains(CInt(s.SubjectCd)) Then r.Add(CInt(s.SubjectCd))
                 Next
             End If
+            r.Sort()
             Return r
         End Function
 
