@@ -34,7 +34,7 @@ Public Class NenkanSuiiChart
                                             Not prmKanjiKotoba)
 
         Dim L_Kantenname As New List(Of String)
-        For Each Data In L_JD_SUII
+        For Each Data As JD_SUII In L_JD_SUII
             L_Kantenname.Add(Data.KantenNm)
         Next
         SetTitle(L_Kantenname.ToArray())
@@ -49,7 +49,7 @@ Public Class NenkanSuiiChart
 
         ' Each entry needs at least two TotatuRitu values. A third value is collected only when
         ' the entry has exactly three.
-        For Each Data In L_JD_SUII
+        For Each Data As JD_SUII In L_JD_SUII
             Totatsu.Add(Data.TotatuRitu(0))
             Totatsu2.Add(Data.TotatuRitu(1))
             If Data.TotatuRitu.Count = 3 Then

@@ -1876,7 +1876,7 @@ namespace JalvoRia.Xls
                             if (i < formulaList.Length)
                             {
                                 type = 0x00;
-                                operatorData[operatorCount] = formulaList[i].cd | 0x100000 | IsSign(form.type);
+                                operatorData[operatorCount] = (uint)formulaList[i].cd | 0x100000 | IsSign(form.type);
                                 commaData[operatorCount] = 0;
 
                                 // OFFSET (78), INDEX (29, written through ptgBool) and INDIRECT
@@ -1922,7 +1922,7 @@ namespace JalvoRia.Xls
                                 operatorCount++;
 
                                 form.data = null;
-                                form.type = formulaList[i].cd
+                                form.type = (uint)formulaList[i].cd
                                     | 0x200000
                                     | 0x100000
                                     | 0x10000000;

@@ -41,7 +41,7 @@ namespace JalvoRia.Xls
                         if (num6 != 0)
                         {
                             rule.formula = new string[2];
-                            rule.formula[1] = ParseFormula.FormulaToString((int) num, buffer2, buffer2.Length - num6, num6, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
+                            rule.formula[1] = ParseFormula.FormulaToString(num, buffer2, buffer2.Length - num6, num6, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
                         }
                         else
                         {
@@ -50,7 +50,7 @@ namespace JalvoRia.Xls
                         short num7 = XlsBitConverter.ToInt16(buffer2, 2);
                         if (num7 != 0)
                         {
-                            rule.formula[0] = ParseFormula.FormulaToString((int) num, buffer2, (buffer2.Length - num6) - num7, num7, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
+                            rule.formula[0] = ParseFormula.FormulaToString(num, buffer2, (buffer2.Length - num6) - num7, num7, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
                         }
                         short num9 = 0;
                         short num8 = XlsBitConverter.ToInt16(buffer2, 8);
@@ -1013,7 +1013,7 @@ namespace JalvoRia.Xls
             {
                 return -3;
             }
-            return this.xlsBookData.baseXlsStorage.sharedString.stringCount;
+            return (int)this.xlsBookData.baseXlsStorage.sharedString.stringCount;
         }
 
         internal int GetVarNameCount()

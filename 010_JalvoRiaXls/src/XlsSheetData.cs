@@ -166,22 +166,22 @@ namespace JalvoRia.Xls
 		internal void CopyTo(ref XlsSheetData destination)
 		{
 			if( destination==null ) return;
-			destination.init.Copy(this.init);
-			destination.init2.Copy(this.init2);
-			destination.colWidth.Copy(this.colWidth,true);
-			destination.mergeCell.Copy(this.mergeCell);
-			destination.pageBreakV.Copy(this.pageBreakV);
-			destination.pageBreakH.Copy(this.pageBreakH);
-			destination.row1.Copy(this.row1);
-			destination.row2.Copy(this.row2);
-			destination.data.Copy(this.data,true);
+			destination.init.Copy(this.init,false,false);
+			destination.init2.Copy(this.init2,false,false);
+			destination.colWidth.Copy(this.colWidth,true,false);
+			destination.mergeCell.Copy(this.mergeCell,false,false);
+			destination.pageBreakV.Copy(this.pageBreakV,false,false);
+			destination.pageBreakH.Copy(this.pageBreakH,false,false);
+			destination.row1.Copy(this.row1,false,false);
+			destination.row2.Copy(this.row2,false,false);
+			destination.data.Copy(this.data,true,false);
 			this.rowHeight.CopyTo(ref destination.rowHeight);
-			destination.chart.Copy(this.chart,true);
-			destination.comment.Copy(this.comment,true);
-			destination.sort.Copy(this.sort);
-			destination.end.Copy(this.end);
-			destination.dv.Copy(this.dv);
-			destination.printerEnv3c.Copy(this.printerEnv3c);
+			destination.chart.Copy(this.chart,true,false);
+			destination.comment.Copy(this.comment,true,false);
+			destination.sort.Copy(this.sort,false,false);
+			destination.end.Copy(this.end,false,false);
+			destination.dv.Copy(this.dv,false,false);
+			destination.printerEnv3c.Copy(this.printerEnv3c,false,false);
 
 			// リストデータの置き換え
 			destination.currentX		=this.currentX;
@@ -524,7 +524,7 @@ namespace JalvoRia.Xls
 							SetColWidth(sx,ex,width,info);
 							if( info.grbit==3 )
 							{
-								if( IsBitOn((int)(this.GCW.grbitGCW),sx)!=0 )
+								if( IsBitOn(this.GCW.grbitGCW,sx)!=0 )
 								{
 									info.coldx=0;
 									info.Update();
@@ -541,7 +541,7 @@ namespace JalvoRia.Xls
 								SetColWidth(sx,ex,width,info);
 								if( info.grbit==3 )
 								{
-									if( IsBitOn((int)(this.GCW.grbitGCW),sx)!=0 )
+									if( IsBitOn(this.GCW.grbitGCW,sx)!=0 )
 									{
 										info.coldx=0;
 										info.Update();
@@ -565,7 +565,7 @@ namespace JalvoRia.Xls
 								SetColWidth(sx,ex,width,inb);
 								if( inb.grbit==1 )
 								{
-									if( IsBitOn((int)(this.GCW.grbitGCW),sx)!=0 )
+									if( IsBitOn(this.GCW.grbitGCW,sx)!=0 )
 										inb.coldx=0;
 								}
 							}
@@ -593,7 +593,7 @@ namespace JalvoRia.Xls
 								SetColWidth(sx,ex,width,inb);
 								if( inb.grbit==1 )
 								{
-									if( IsBitOn((int)(this.GCW.grbitGCW),sx)!=0 )
+									if( IsBitOn(this.GCW.grbitGCW,sx)!=0 )
 										inb.coldx=0;
 								}
 							}

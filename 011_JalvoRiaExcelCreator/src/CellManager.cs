@@ -99,7 +99,7 @@ namespace JalvoRia.ExcelCreator
 					// their children.
 					case 2:
 					{
-						Cell xlsCell;
+						Xls.Cell xlsCell;
 						switch (cellInfo.CellType)
 						{
 							case CellType.RowCol:
@@ -218,7 +218,7 @@ namespace JalvoRia.ExcelCreator
 		/// Values come from the first table by default. A dotted DisplayMember is retried as a
 		/// two-part column name, or as "table.column" on the named table.
 		/// </summary>
-		private void SetCellValue(DataSet dataSet, CellInfo cellInfo, Cell cell, int index, int breakPoint, ref int maxIndex)
+		private void SetCellValue(DataSet dataSet, CellInfo cellInfo, Xls.Cell cell, int index, int breakPoint, ref int maxIndex)
 		{
 			if (cellInfo.CellValue.DisplayMember.Length != 0 && cellInfo.CellValue.DataType != DataType.Comment && dataSet != null && dataSet.Tables.Count != 0)
 			{
@@ -338,7 +338,7 @@ namespace JalvoRia.ExcelCreator
 			}
 		}
 
-		private void SetCellAttr(Cell cell, CellInfo cellInfo)
+		private void SetCellAttr(Xls.Cell cell, CellInfo cellInfo)
 		{
 			if (cellInfo.Format.Length != 0)
 			{

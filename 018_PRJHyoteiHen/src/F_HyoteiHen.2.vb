@@ -3,7 +3,7 @@ Option Explicit On
 Imports System.Drawing
 
 Partial Public Class F_HyoteiHen
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
 #Region "コントロール"
 

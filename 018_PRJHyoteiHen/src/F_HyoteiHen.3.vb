@@ -10,7 +10,7 @@ Imports ComTeacher
 Imports FarPoint.Win.Spread.Model
 
 Partial Public Class F_HyoteiHen
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
 #Region "定数定義"
 #End Region

@@ -96,6 +96,39 @@ namespace PRJ_Tel
             mMouseDownPoint = Point.Empty;
         }
 
+        /// <summary>
+        /// 一覧でボタンを押した位置を覚える(次の MouseMove でドラッグを始める)
+        /// </summary>
+        private void lstJido_MouseDown(object sender, MouseEventArgs e)
+        {
+            if (e.Button == MouseButtons.Left)
+                mMouseDownPoint = new Point(e.X, e.Y);
+        }
+
+        /// <summary>
+        /// 枠から一覧へドロップされた児童を一覧へ戻す(btnUndoSel_Click と同じ)
+        /// </summary>
+        private void lstJido_DragDrop(object sender, DragEventArgs e)
+        {
+            try
+            {
+                var lbl = mlblSeitoDragControl;
+                mlblSeitoDragControl = null;
+                mlstSeitoDragControl = null;
+                // 一覧から一覧へのドロップと空の枠は何もしない
+                if (lbl is null || string.IsNullOrEmpty(lbl.Text))
+                    return;
+                if (!string.IsNullOrEmpty(lbl.ItemTxt))
+                    lstJido.lstAddRow(lbl.ItemVal, lbl.ItemTxt);
+                lbl.Text = "";
+                lbl.BackColor = Color.White;
+            }
+            catch (Exception ex)
+            {
+                clsTel.subSystemError(ex, this);
+            }
+        }
+
         private void lstJido_MouseMove(object sender, MouseEventArgs e)
         {
             // A drag starts on the first move after a button press and sends the selected list
@@ -255,6 +288,15 @@ namespace PRJ_Tel
                 control.DoDragDrop(control.Text, DragDropEffects.Copy);
                 mMouseDownPoint = Point.Empty;
             }
+        }
+
+        /// <summary>
+        /// 枠でボタンを押した位置を覚える(次の MouseMove でドラッグを始める)
+        /// </summary>
+        private void lblSeitoName_MouseDown(object sender, MouseEventArgs e)
+        {
+            if (e.Button == MouseButtons.Left)
+                mMouseDownPoint = new Point(e.X, e.Y);
         }
 
         private void lblSeitoName_MouseUp(object sender, MouseEventArgs e)

@@ -212,7 +212,7 @@ Partial Public Class F_JidouFamily
             strIconFileExtention = IO.Path.GetExtension(strImagePass)
 
             '画像出力先ファイル名生成
-            strDestinationFilePath = clsGlobal.G_Nendo.ToString & "_" & D_CL_INFO.Nen.ToString & "_" & D_CL_INFO.Kumi & "_" & prmJD_BASE.MeiboNo.ToString.PadLeft(2, "0"c)
+            strDestinationFilePath = clsGlobal.G_Nendo.ToString & "_" & C_CL.D_CL_INFO.Nen.ToString & "_" & C_CL.D_CL_INFO.Kumi & "_" & prmJD_BASE.MeiboNo.ToString.PadLeft(2, "0"c)
             ' A GIF source only gets the .png extension on its name; the Save call below is given
             ' no format.
             If strIconFileExtention.ToLower = ".gif" Then

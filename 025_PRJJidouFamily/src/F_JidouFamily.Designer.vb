@@ -21,7 +21,7 @@ Partial Class F_JidouFamily
         Me.tsmCopy = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmPaste = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmClear = New System.Windows.Forms.ToolStripMenuItem()
-        Me.XlsCreator = New JalvoRia.ExcelCreator.Xls.XlsCreator(Me.components)
+        Me.XlsCreator = New ComControl.ComExcel(Me.components)
         Me.Panel3 = New System.Windows.Forms.Panel()
         Me.txtSeitoNameF = New ComControl.ComEdit()
         Me.txtTensyutsuD = New ComControl.ComNumber()

@@ -1,6 +1,6 @@
 Option Explicit On
 Partial Public Class F_ClassHensei
-    Inherits ComControl.ComMelvoraFormC
+    Inherits ComControl.ComHimaFormC
 
 #Region "Form Constant"
 

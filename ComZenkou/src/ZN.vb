@@ -42,6 +42,7 @@ Namespace ComZenkou
             L_ZN_JIDO = New LIST_ZN_JIDO(DB)
             L_ZN_MANAGEMENT = New LIST_ZN_MANAGEMENT(DB)
             L_ZN_JIDO_SEISEKI = New LIST_ZN_JIDO_SEISEKI(DB)
+            L_ZN_JIDO_SEISEKI.P_ZN_JIDO = L_ZN_JIDO
             L_ZN_NEN_SEISEKI = New LIST_ZN_NEN_SEISEKI(DB)
             L_ZN_CLASS_TANGEN = New LIST_ZN_CLASS_TANGEN(DB)
             L_ZN_CLASS_KANTEN = New LIST_ZN_CLASS_KANTEN(DB)
@@ -275,6 +276,22 @@ Namespace ComZenkou
 
         Public Sub New(ByVal DB As ComLib.DB.clsDB)
             MyBase.New(DB, ZN_JIDO_SEISEKI.C_TABLE, ZN_JIDO_SEISEKI.C_KEYS, ZN_JIDO_SEISEKI.C_COLUMNS)
+        End Sub
+
+        ''' <summary>全校の児童（管理番号を引くため。ZN が入れる）</summary>
+        Public Property P_ZN_JIDO As LIST_ZN_JIDO
+
+        ''' <summary>
+        ''' 行を入れる。観点コードが無ければ親・子の観点コードから（親*10+子、親が無ければ子）、
+        ''' 管理番号が無ければ同じ年度・学年・組・名簿番号の児童のものを付ける（016 MakeupSeisekiSuii の行）。
+        ''' </summary>
+        Public Overrides Sub SetData(ByVal x As ZN_JIDO_SEISEKI)
+            If x.KantenCd = 0 Then x.KantenCd = If(x.PKantenCd > 0, x.PKantenCd * 10 + x.CKantenCd, x.CKantenCd)
+            If String.IsNullOrEmpty(x.ManagementNo) AndAlso P_ZN_JIDO IsNot Nothing Then
+                Dim j As ZN_JIDO = P_ZN_JIDO.LIST.FirstOrDefault(Function(z) z.Nendo = x.Nendo AndAlso z.Nen = x.Nen AndAlso z.Kumi = x.Kumi AndAlso z.MeiboNo = x.MeiboNo)
+                If j IsNot Nothing Then x.ManagementNo = j.ManagementNo
+            End If
+            MyBase.SetData(x)
         End Sub
 
         ''' <summary>

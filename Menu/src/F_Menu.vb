@@ -25,7 +25,11 @@ Public Class F_Menu
     ''' 画面の一覧（部品がビルドに入るたびにここへ加える）
     ''' </summary>
     Public Shared Function 画面一覧() As List(Of 画面)
-        Return New List(Of 画面)
+        Return New List(Of 画面) From {
+            New 画面(clsCst.メニューNO.教務_4_電話連絡網, "電話連絡網", Function() New PRJ_Tel.F_TEL()),
+            New 画面(clsCst.メニューNO.成績推移シート_入学年度別, "成績推移シート【入学年度別】", Function() New PRJ_NyugakunenSeiseki.F_NyugakunenSeiseki()),
+            New 画面(clsCst.メニューNO._49_教科成績推移シート, "個人成績推移シート【教科別】", Function() New PRJ_SeisekiSuiiSheet.F_SeisekiSuiiSheet()),
+            Nothing}.Where(Function(x) x IsNot Nothing).ToList()
     End Function
 
     Private Sub F_Menu_Load(sender As Object, e As EventArgs) Handles MyBase.Load

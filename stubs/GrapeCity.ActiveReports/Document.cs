@@ -14,6 +14,8 @@ namespace GrapeCity.ActiveReports.Document
         public SectionDocument() { Pages = new Section.PagesCollection(); }
         public Section.PagesCollection Pages { get; }
         public string Name { get; set; }
+        /// <summary>Printer settings used by Print (orientation).</summary>
+        public Printer Printer { get; set; } = new Printer();
 
         /// <summary>Prints the pages through a PrintDocument (the print dialog is the viewer's).</summary>
         public void Print(PrinterSettings settings)
@@ -23,6 +25,7 @@ namespace GrapeCity.ActiveReports.Document
             using (var pd = new PrintDocument())
             {
                 if (settings != null) pd.PrinterSettings = settings;
+                pd.DefaultPageSettings.Landscape = Printer.Landscape;
                 pd.PrintPage += (s, e) =>
                 {
                     if (index < last) e.Graphics.DrawImage(Pages[index].Image, e.PageBounds);
@@ -34,6 +37,12 @@ namespace GrapeCity.ActiveReports.Document
         }
 
         public void Dispose() { foreach (var p in Pages) p.Dispose(); }
+    }
+
+    /// <summary>The document's printer settings (stand-in: orientation only).</summary>
+    public class Printer
+    {
+        public bool Landscape { get; set; }
     }
 }
 

@@ -62,7 +62,7 @@ namespace GrapeCity.ActiveReports
         /// <summary>Runs the report: events per section and row, pages into Document.Pages.</summary>
         public void Run(bool syncDocument)
         {
-            Document = new SectionDocument();
+            Document = new SectionDocument { Printer = Document.Printer };
             _pageNumber = 0;
             ReportStart?.Invoke(this, EventArgs.Empty);
             try

@@ -67,6 +67,16 @@ namespace JalvoRia.ExcelCreator
 		Memory, Internal, Function, DupOpen, NotSheet, SaveAbort, NotVariable, Version, SaveStream, SaveDelete, Create,
 		TempCreate, TempOpen, Stream, Protect, Mutex, MaxFileName, InvalidFileName, EmbedFile, Document,
 		ExcelCreatorNullCellInfo,
+		// 003/005/009/015 の名前（同じ意味の上の番号に合わせる）
+		Normal = NoError, CantOpenBook = CannotOpen, NoneHandle = FileHandle, NotOpenBook = NotOpen, NotSheetNo = SheetNo,
+		CantWriteBook = Write, BadActionn = Action, NotDataType = DataKind, INVALID_VALUE = ErrorValue, ClearStock = Clear,
+		ReservedStock = Copy, PasteStock = Paste, InsertStock = Insert, DelateStock = Delete, BadOutLength = Length,
+		BadCellFormat = Attr, BadFunctionParam = Param, NoneData = NoData, EndData = EndOfData, BadVarPoint = VarPoint,
+		BadBreakCount = BreakCount, BadMemory = InternalMemory, BadMemory2 = Memory, NoneMemory = Memory, ErrorInternal = Internal,
+		DoubleOpen = DupOpen, NonSheetMode = NotSheet, NonVariable = NotVariable, BadXlsVersion = Version, ErrorSaveStream = SaveStream,
+		ErrSaveFileDelete = SaveDelete, ClassCreate = Create, ClassTempCreate = TempCreate, ClassTempOpen = TempOpen,
+		ClassStream = Stream, ClassEmbedFile = EmbedFile, ClassDocument = Document,
+		CantChangeDataType = 100, NotDevPrint, NotForJoyDesigner, ClassLicense, E_USER_CANCEL, E_EXIT_APPLICATION,
 	}
 
 	public enum xlsVersion { ver97 = 0, ver2000, ver2002, ver2003, ver2007, ver2010, ver2013, ver2016 }

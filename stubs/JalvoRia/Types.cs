@@ -1,8 +1,12 @@
 // Stands in for the small public types of the JalvoRia.ExcelCreator component that XlsCreator names and no
 // folder holds: CellPosition/CellPositionCollection (sx, sy, ex, ey, CellString, VarName), the Error event's
-// delegate and args, CanvasImage, and the DataValidation/ConditionalFormatting/Hyperlink holders.
+// delegate and args, CanvasImage, and the DataValidation/ConditionalFormatting(Rule)/Formatting/Hyperlink holders.
 using System;
 using System.Collections.Generic;
+using System.Runtime.CompilerServices;
+
+// 010's BIFF engine (assembly JalvoRia.Xls) fills these holders' internal fields.
+[assembly: InternalsVisibleTo("JalvoRia.Xls")]
 
 namespace JalvoRia.ExcelCreator
 {
@@ -41,7 +45,7 @@ namespace JalvoRia.ExcelCreator
 	}
 
 	/// <summary>CloseBook の PDF 出力で使うキャンバス画像</summary>
-	internal class CanvasImage
+	public class CanvasImage
 	{
 		public int x, y, offsetX, offsetY, width, height, sheetNo;
 		public byte[] imageBinary;
@@ -49,6 +53,52 @@ namespace JalvoRia.ExcelCreator
 	}
 
 	public class DataValidation { }
-	public class ConditionalFormatting { }
-	public class Hyperlink { }
+
+	/// <summary>条件付き書式（対象範囲とルール）</summary>
+	public class ConditionalFormatting
+	{
+		internal CellPosition cellPosition;
+		internal List<ConditionalFormattingRule> cfRules = new List<ConditionalFormattingRule>();
+	}
+
+	/// <summary>条件付き書式の 1 ルール（CF レコードの ct/cp、数式、書式）</summary>
+	public class ConditionalFormattingRule
+	{
+		/// <summary>比較演算子（CF レコードの cp 値。文字列系は xlsx の演算子）</summary>
+		public enum Operator
+		{
+			xlcfBetween = 1, xlcfNotBetween, xlcfEqual, xlcfNotEqual, xlcfGreater, xlcfLess, xlcfGreaterEqual, xlcfLessEqual,
+			ContainsText, NotContainsText, StartsWith, EndsWith, EqualsText,
+		}
+		internal int type;
+		internal int _operator;
+		internal int priority;
+		internal int stopIfTrue;
+		internal string[] formula;
+		internal JalvoRia.Xls.Formatting dxf;
+		internal System.Drawing.Point[] fitPosition;
+	}
+
+	/// <summary>ハイパーリンク（セル範囲とリンク先）</summary>
+	public class Hyperlink
+	{
+		internal CellPosition cellPosition;
+		internal string hyperlink;
+	}
+}
+
+namespace JalvoRia.Xls
+{
+	// In the engine's namespace (010 creates it as "new Formatting()"), so that it does not hide
+	// System.Xml.Formatting from the Design files.
+	/// <summary>条件付き書式の差分書式（-1 = 指定なし）</summary>
+	public class Formatting
+	{
+		internal short ifmt = -1, fLocked = -1, fHidden = -1, fls = -1, icvFore = -1, icvBack = -1;
+		internal short dgTop = -1, dgBottom = -1, dgLeft = -1, dgRight = -1, dgDiag = -1;
+		internal short icvTop = -1, icvBottom = -1, icvLeft = -1, icvRight = -1, icvDiag = -1, grbitDiag = -1;
+		internal short alc = -1, alcV = -1, fWrap = -1, trot = -1, cIndent = -1;
+		internal int b = -1, i = -1, u = -1, strike = -1;
+		internal uint indexed = uint.MaxValue;
+	}
 }

@@ -251,7 +251,7 @@ namespace PRJ_SeisekiSuiiSheet
                                 // overall under child code 99. After that come the year totals,
                                 // stored under term 9. GetHyoka reads these same term and area
                                 // codes back.
-                                lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lcl_JidoRecord, lcl_SY_GAKI.Gaki, lcl_Subject, lcl_SY_KANTEN.KantenCd);
+                                lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(lcl_CL, lcl_JidoRecord, lcl_SY_GAKI.Gaki, lcl_Subject, lcl_SY_KANTEN.KantenCd);
                                 ZN_JIDO_SEISEKI lcl_ZN_JIDO_SEISEKI = new ZN_JIDO_SEISEKI();
                                 lcl_ZN_JIDO_SEISEKI.Nendo = clsGlobal.G_Nendo;
                                 lcl_ZN_JIDO_SEISEKI.Nen = lcl_JidoRecord.Nen;
@@ -267,7 +267,7 @@ namespace PRJ_SeisekiSuiiSheet
 
                                 C_ZN.L_ZN_JIDO_SEISEKI.SetData(lcl_ZN_JIDO_SEISEKI);
                             }
-                            lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lcl_JidoRecord, lcl_SY_GAKI.Gaki, lcl_Subject, 99);
+                            lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(lcl_CL, lcl_JidoRecord, lcl_SY_GAKI.Gaki, lcl_Subject, 99);
                             {
                                 ZN_JIDO_SEISEKI lcl_ZN_JIDO_SEISEKI = new ZN_JIDO_SEISEKI();
                                 lcl_ZN_JIDO_SEISEKI.Nendo = clsGlobal.G_Nendo;
@@ -287,7 +287,7 @@ namespace PRJ_SeisekiSuiiSheet
                         }
                         foreach (SY_KANTEN lcl_SY_KANTEN in lcl_objSY_KANTENs)
                         {
-                            lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lcl_JidoRecord, 9, lcl_Subject, lcl_SY_KANTEN.KantenCd);
+                            lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(lcl_CL, lcl_JidoRecord, 9, lcl_Subject, lcl_SY_KANTEN.KantenCd);
                             ZN_JIDO_SEISEKI lcl_ZN_JIDO_SEISEKI = new ZN_JIDO_SEISEKI();
                             lcl_ZN_JIDO_SEISEKI.Nendo = clsGlobal.G_Nendo;
                             lcl_ZN_JIDO_SEISEKI.Nen = lcl_JidoRecord.Nen;
@@ -303,7 +303,7 @@ namespace PRJ_SeisekiSuiiSheet
 
                             C_ZN.L_ZN_JIDO_SEISEKI.SetData(lcl_ZN_JIDO_SEISEKI);
                         }
-                        lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lcl_JidoRecord, 9, lcl_Subject, 99);
+                        lcl_JD_RESULT = lcl_CL.L_JD_TANGEN_KANTEN.PickupKanten(lcl_CL, lcl_JidoRecord, 9, lcl_Subject, 99);
                         {
                             ZN_JIDO_SEISEKI lcl_ZN_JIDO_SEISEKI = new ZN_JIDO_SEISEKI();
                             lcl_ZN_JIDO_SEISEKI.Nendo = clsGlobal.G_Nendo;
@@ -974,18 +974,18 @@ namespace PRJ_SeisekiSuiiSheet
                     }
                     // COM objects are released in each pass so Excel does not keep references to
                     // every chart until the process ends.
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsPoints);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSeriesColl);
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsChart);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(xlsPoints)) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsPoints);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(xlsSeriesColl)) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSeriesColl);
+                    if (System.Runtime.InteropServices.Marshal.IsComObject(xlsChart)) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsChart);
                 }
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet);
+                if (System.Runtime.InteropServices.Marshal.IsComObject(xlsSheet)) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet);
             }
 
             NewLateBinding.LateCall(xlsSheets[1], null, "Activate", new object[0], null, null, null, true);
             // The label positions are saved here, inside the update callback, before CloseBook
             // runs.
             xlsBook.Save();
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets);
+            if (System.Runtime.InteropServices.Marshal.IsComObject(xlsSheets)) System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets);
         }
         //被参照タイプの宣言
         private struct NENDO_NEN

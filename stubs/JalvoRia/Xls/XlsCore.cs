@@ -17,7 +17,7 @@ using NpoiBorder = NPOI.SS.UserModel.BorderStyle;
 
 namespace JalvoRia.ExcelCreator.Xls
 {
-	internal class XlsCore
+	public partial class XlsCore
 	{
 		private IWorkbook book;
 		private string openFileName = "";
@@ -986,5 +986,5 @@ namespace JalvoRia.ExcelCreator.Xls
 namespace JalvoRia.Xls
 {
 	/// <summary>Stands in for the engine's attribute selector (JalvoRia.Xls.AttrType) used by Cell.FormattedString.</summary>
-	internal enum AttrType { ATTR_FORMAT = 0, ATTR_FONT, ATTR_ALIGN, ATTR_BORDER, ATTR_PATTERN }
+	public enum AttrType { ATTR_FORMAT = 0, ATTR_FONT, ATTR_ALIGN, ATTR_BORDER, ATTR_PATTERN }
 }

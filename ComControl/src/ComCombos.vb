@@ -1,0 +1,326 @@
+Imports System.ComponentModel
+
+''' <summary>
+''' 入力コントロールのフォーカス遷移の種類(各入力コントロールの 遷移タイプ の値)
+''' </summary>
+Public Enum ComMoveType
+    Normal = 0
+    標準
+    なし
+    手動
+    Enter
+    ENTERのみ
+    リターンキー
+    DownEnter
+    Space
+    TAB
+    Tabと矢印キー
+    キー
+    モード1
+    次項目へ
+    移動_正
+End Enum
+
+''' <summary>
+''' 遷移タイプに従い Enter/Space/矢印で次のコントロールへ移る(入力コントロール共通)
+''' </summary>
+Friend Module ComMove
+    ''' <summary>キーで次へ移ったら True</summary>
+    Friend Function MoveByKey(ByVal ctl As Control, ByVal kind As ComMoveType, ByVal key As Keys, ByVal nextCtl As Control) As Boolean
+        Dim blnNext As Boolean
+        Select Case kind
+            Case ComMoveType.なし, ComMoveType.手動
+                Return False
+            Case ComMoveType.Space
+                blnNext = key = Keys.Space OrElse key = Keys.Enter
+            Case ComMoveType.Tabと矢印キー, ComMoveType.キー
+                blnNext = key = Keys.Enter OrElse key = Keys.Down OrElse key = Keys.Right
+            Case ComMoveType.DownEnter
+                blnNext = key = Keys.Enter OrElse key = Keys.Down
+            Case Else
+                blnNext = key = Keys.Enter
+        End Select
+        If Not blnNext Then Return False
+        If nextCtl IsNot Nothing AndAlso nextCtl.CanFocus Then
+            nextCtl.Focus()
+        ElseIf ctl.Parent IsNot Nothing Then
+            ctl.Parent.SelectNextControl(ctl, True, True, True, True)
+        End If
+        Return True
+    End Function
+End Module
+
+''' <summary>
+''' コンボボックス。CreateList で表を、項目の値は ValueMember(DataSource が無くても)で SelectedValue に返す。
+''' </summary>
+Public Class ComClassicComboBox
+    Inherits ComboBox
+
+    Public Enum 遷移タイプ
+        Normal = ComMoveType.Normal
+        標準 = ComMoveType.標準
+        なし = ComMoveType.なし
+        手動 = ComMoveType.手動
+        Enter = ComMoveType.Enter
+        ENTERのみ = ComMoveType.ENTERのみ
+        リターンキー = ComMoveType.リターンキー
+        Tabと矢印キー = ComMoveType.Tabと矢印キー
+    End Enum
+
+    ''' <summary>利用者の操作で選択が変わった(プログラムからの設定では起きない)</summary>
+    Public Event CustomSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
+
+    Private _ValueMember As String = String.Empty
+    Private _Setting As Integer = 0
+
+    ''' <summary>CreateList で先頭に空の行を入れる</summary>
+    Public Property FirstBrank As Boolean = True
+    Public Property MoveType As 遷移タイプ = 遷移タイプ.Normal
+
+    Public Sub New()
+        MyBase.New()
+        Me.DropDownStyle = ComboBoxStyle.DropDownList
+    End Sub
+
+    ''' <summary>
+    ''' 表を一覧にする(FirstBrank なら先頭に空の行)
+    ''' </summary>
+    Public Sub CreateList(ByVal dt As DataTable)
+        If FirstBrank Then
+            Dim dr As DataRow = dt.NewRow
+            dt.Rows.InsertAt(dr, 0)
+        End If
+        _Setting += 1
+        Try
+            Me.DataSource = dt
+        Finally
+            _Setting -= 1
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 一覧を項目オブジェクトで作る(表示は strDisplay、値は strValue のプロパティ)
+    ''' </summary>
+    Friend Sub SetList(ByVal list As IEnumerable, ByVal strDisplay As String, ByVal strValue As String, ByVal selected As Object)
+        _Setting += 1
+        Try
+            Me.DataSource = Nothing
+            Me.Items.Clear()
+            Me.DisplayMember = If(strDisplay, String.Empty)
+            _ValueMember = If(strValue, String.Empty)
+            For Each o As Object In list
+                Me.Items.Add(o)
+            Next
+            If selected IsNot Nothing Then Me.SelectedValue = selected
+            If Me.SelectedIndex < 0 AndAlso Me.Items.Count > 0 Then Me.SelectedIndex = 0
+        Finally
+            _Setting -= 1
+        End Try
+    End Sub
+
+    ''' <summary>項目の値</summary>
+    Friend Function ItemValue(ByVal item As Object) As Object
+        If item Is Nothing Then Return Nothing
+        If TypeOf item Is ComItem Then Return DirectCast(item, ComItem).Value
+        If TypeOf item Is DataRowView AndAlso Me.ValueMember <> String.Empty Then Return DirectCast(item, DataRowView)(Me.ValueMember)
+        If _ValueMember <> String.Empty Then Return CallByName(item, _ValueMember, CallType.Get)
+        Return item
+    End Function
+
+    ''' <summary>選択中の値(DataSource が無い時は項目の値)</summary>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Shadows Property SelectedValue As Object
+        Get
+            If Me.DataSource IsNot Nothing Then Return MyBase.SelectedValue
+            Return ItemValue(Me.SelectedItem)
+        End Get
+        Set(value As Object)
+            If Me.DataSource IsNot Nothing Then
+                MyBase.SelectedValue = value
+                Exit Property
+            End If
+            For i As Integer = 0 To Me.Items.Count - 1
+                If String.Equals(Convert.ToString(ItemValue(Me.Items(i))), Convert.ToString(value)) Then
+                    Me.SelectedIndex = i
+                    Exit Property
+                End If
+            Next
+            Me.SelectedIndex = -1
+        End Set
+    End Property
+
+    ''' <summary>選択中の値(文字)</summary>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Property Value As Object
+        Get
+            Return Me.SelectedValue
+        End Get
+        Set(value As Object)
+            If Me.Items.Count > 0 Then Me.SelectedValue = value
+        End Set
+    End Property
+
+    Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
+        MyBase.OnSelectedIndexChanged(e)
+        If _Setting = 0 AndAlso (Me.Focused OrElse Me.DroppedDown) Then RaiseEvent CustomSelectedIndexChanged(Me, e)
+    End Sub
+
+    Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+        MyBase.OnKeyDown(e)
+        If Not Me.DroppedDown AndAlso ComMove.MoveByKey(Me, CType(MoveType, ComMoveType), e.KeyCode, Nothing) Then e.Handled = True
+    End Sub
+End Class
+
+''' <summary>
+''' コンボの項目(値と表示)
+''' </summary>
+Public Class ComItem
+    Public Property Value As Object
+    Public Property Text As String
+    Public Sub New(ByVal v As Object, ByVal t As String)
+        Value = v
+        Text = t
+    End Sub
+    ''' <summary>組コンボの項目として</summary>
+    Public ReadOnly Property Kumi As Object
+        Get
+            Return Value
+        End Get
+    End Property
+    Public Overrides Function ToString() As String
+        Return Text
+    End Function
+End Class
+
+''' <summary>
+''' 枠線付きのコンボボックス(学期の一覧を作る Initialize)
+''' </summary>
+Public Class ComHimaCombobox
+    Inherits ComClassicComboBox
+
+    Public Property BorderColor As Color = Color.DarkOrange
+    Public Property BorderWidth As Integer = 1
+    Public Property Radius As Integer
+
+    ''' <summary>ドロップダウンに出す行数</summary>
+    Public Property DisplayItems As Integer
+        Get
+            Return Me.MaxDropDownItems
+        End Get
+        Set(value As Integer)
+            If value > 0 Then Me.MaxDropDownItems = value
+        End Set
+    End Property
+
+    Public Sub New()
+        MyBase.New()
+        Me.FirstBrank = False
+        Me.Font = New Font("メイリオ", 12.0!)
+    End Sub
+
+    ''' <summary>
+    ''' 学期制 intGakisei の学期の一覧(blnNenkan なら 学年(9) も)
+    ''' </summary>
+    Public Sub Initialize(ByVal sy As ComSys.SY, ByVal intGakisei As Integer, ByVal blnNenkan As Boolean)
+        Dim lst As New List(Of ComItem)
+        For Each g As ComSys.SY_GAKI In sy.L_SY_GAKI.FindList(intGakisei)
+            If blnNenkan OrElse g.Gaki <> 9 Then lst.Add(New ComItem(g.Gaki, g.NmGaki))
+        Next
+        If blnNenkan AndAlso Not lst.Any(Function(x) CInt(x.Value) = 9) Then lst.Add(New ComItem(9, "学年"))
+        SetList(lst, Nothing, Nothing, Nothing)
+    End Sub
+
+    ''' <summary>数値の一覧</summary>
+    Friend Sub SetItems(ByVal values As IEnumerable(Of Integer), ByVal toText As Func(Of Integer, String), ByVal selected As Integer)
+        SetList(values.Select(Function(v) New ComItem(v, toText(v))).ToList, Nothing, Nothing, selected)
+    End Sub
+End Class
+
+''' <summary>
+''' 年度・学年のコンボ(値は整数、無選択は -1)
+''' </summary>
+Public Class ComHimaNenCombo
+    Inherits ComHimaCombobox
+
+    ''' <summary>学年を足す(-1 は 全学年)</summary>
+    Public Sub AddNen(ByVal nen As Object)
+        Dim intNen As Integer = CInt(nen)
+        Me.Items.Add(New ComItem(intNen, If(intNen = -1, "全学年", intNen.ToString & "年")))
+    End Sub
+
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Shadows Property SelectedValue As Integer
+        Get
+            Dim v As Object = MyBase.SelectedValue
+            If v Is Nothing OrElse IsDBNull(v) OrElse Not IsNumeric(v) Then Return -1
+            Return CInt(v)
+        End Get
+        Set(value As Integer)
+            MyBase.SelectedValue = value
+        End Set
+    End Property
+End Class
+
+''' <summary>
+''' 組のコンボ(値は組)
+''' </summary>
+Public Class ComHimaKumiCombo
+    Inherits ComHimaCombobox
+
+    ''' <summary>組を足す(空は 全て)</summary>
+    Public Sub AddKumi(ByVal kumi As String)
+        Me.Items.Add(New ComItem(kumi, If(String.IsNullOrEmpty(kumi), "全て", kumi & "組")))
+    End Sub
+
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Shadows Property SelectedValue As String
+        Get
+            Return Convert.ToString(MyBase.SelectedValue)
+        End Get
+        Set(value As String)
+            MyBase.SelectedValue = value
+        End Set
+    End Property
+End Class
+
+''' <summary>
+''' 学級のコンボ(値は ClassId)
+''' </summary>
+Public Class ComHimaClassCombo
+    Inherits ComHimaCombobox
+
+    ''' <summary>組を足す(空は 全て)</summary>
+    Public Sub AddKumi(ByVal kumi As String)
+        Me.Items.Add(New ComItem(kumi, If(String.IsNullOrEmpty(kumi), "全て", kumi & "組")))
+    End Sub
+
+    ''' <summary>先生の受け持つ学級の一覧</summary>
+    Friend Sub SetClassItems(ByVal list As IEnumerable, ByVal strSelected As String)
+        Dim lst As New List(Of ComItem)
+        For Each c As Object In list
+            lst.Add(New ComItem(CStr(c.ClassId), String.Format("{0}年{1}組", c.Nen, c.Kumi)))
+        Next
+        SetList(lst, Nothing, Nothing, strSelected)
+    End Sub
+
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Shadows Property SelectedValue As String
+        Get
+            Return Convert.ToString(MyBase.SelectedValue)
+        End Get
+        Set(value As String)
+            MyBase.SelectedValue = value
+        End Set
+    End Property
+End Class
+
+''' <summary>
+''' 性別のコンボ(0:全て 1:男 2:女)
+''' </summary>
+Public Class ComHimaSexCombo
+    Inherits ComHimaCombobox
+
+    Public Overloads Sub Initialize()
+        SetList(New ComItem() {New ComItem(0, "全て"), New ComItem(1, "男"), New ComItem(2, "女")}, Nothing, Nothing, 0)
+    End Sub
+End Class

@@ -1,0 +1,107 @@
+Imports Xunit
+Imports ComControl
+Imports ComShare.GL
+
+''' <summary>ComControl：基底フォームのフックの順と取消、戻るボタン、児童リストの選択</summary>
+Public Class ComControlTests
+
+    ''' <summary>フックを呼ばれた順に記録する画面</summary>
+    Private Class LogForm
+        Inherits ComHimaFormC
+        Public ReadOnly Log As New List(Of String)
+        Public PreResult As Boolean = True
+        Public CloseResult As Boolean = True
+        Protected Overrides Sub ModuleInitialize()
+            Log.Add("ModuleInitialize")
+        End Sub
+        Protected Overrides Sub ProcSearch(Reason As 画面表示理由, ParamArray params() As Object)
+            Log.Add("ProcSearch:" & Reason.ToString)
+        End Sub
+        Protected Overrides Function OnPreSubjectChanged() As Boolean
+            Log.Add("PreSubject")
+            Return PreResult
+        End Function
+        Protected Overrides Sub OnPostSubjectChanged()
+            Log.Add("PostSubject:" & clsGlobal.G_SubjectCd)
+        End Sub
+        Protected Overrides Sub OnFinishSubjectChanged()
+            Log.Add("FinishSubject")
+        End Sub
+        Protected Overrides Function OnPreGakiChanged() As Boolean
+            Log.Add("PreGaki")
+            Return PreResult
+        End Function
+        Protected Overrides Sub OnPostGakiChanged()
+            Log.Add("PostGaki")
+        End Sub
+        Protected Overrides Function OnCloseButton() As Boolean
+            Log.Add("Close")
+            Return CloseResult
+        End Function
+    End Class
+
+    Private Shared Function OpenForm() As LogForm
+        clsGlobal.G_TeacherId = String.Empty
+        clsGlobal.G_SubjectCd = 1
+        clsGlobal.G_Gaki = 1
+        Dim f As New LogForm With {.教科コンボ使用 = False}
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub 表示でModuleInitializeの後に初期表示()
+        Using f = OpenForm()
+            Assert.Equal(New String() {"ModuleInitialize", "ProcSearch:初期表示"}, f.Log.ToArray)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 教科変更はPre_Post_ProcSearch_Finishの順()
+        Using f = OpenForm()
+            f.Log.Clear()
+            Assert.True(f.SelectSubject(3))
+            Assert.Equal(New String() {"PreSubject", "PostSubject:3", "ProcSearch:選択変更", "FinishSubject"}, f.Log.ToArray)
+            Assert.Equal(3, clsGlobal.G_SubjectCd)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OnPreがFalseなら学期も教科も変わらない()
+        Using f = OpenForm()
+            f.Log.Clear()
+            f.PreResult = False
+            Assert.False(f.SelectGaki(2))
+            Assert.False(f.SelectSubject(3))
+            Assert.Equal(New String() {"PreGaki", "PreSubject"}, f.Log.ToArray)
+            Assert.Equal(New Integer() {1, 1}, {clsGlobal.G_Gaki, clsGlobal.G_SubjectCd})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OnCloseButtonがFalseなら画面は閉じない()
+        Using f = OpenForm()
+            f.CloseResult = False
+            Dim click = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            click.Invoke(f.btnClose, {EventArgs.Empty})
+            Assert.True(f.Visible AndAlso Not f.IsDisposed)
+            f.CloseResult = True
+            click.Invoke(f.btnClose, {EventArgs.Empty})
+            Assert.False(f.Visible)
+            Assert.Equal(New String() {"Close", "Close"}, f.Log.Skip(2).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 児童リストの選択は児童IDを返す()
+        Using lst As New ComListJido
+            lst.lstAddRow("J02", " 2  佐藤")
+            lst.lstAddRow("J01", " 1  鈴木")
+            lst.SelectedIndex = 1
+            Assert.Equal(New Object() {"J02", 2, "佐藤"}, {lst.SelectedValue, lst.GetMeiboNo(1), lst.GetJidoNmOnly(1)})
+            lst.SelectedValue = "J01"
+            Assert.Equal(0, lst.SelectedIndex)
+        End Using
+    End Sub
+End Class
