@@ -12,7 +12,7 @@ rc=0
 for t in tests/VbTests/bin/Debug/VbTests.dll tests/CsTests/bin/Debug/CsTests.dll; do
   [ -f "$t" ] || continue
   n=$(basename "$t" .dll)
-  (cd "$(dirname "$t")" && timeout 1800 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$(basename "$t")" -noshadow -parallel none -xml "../../../results/$n.xml") || rc=1
+  (cd "$(dirname "$t")" && timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$(basename "$t")" -noshadow -parallel none -xml "../../../results/$n.xml") || rc=1
 done
 python3 - <<'PY'
 import glob, xml.etree.ElementTree as ET

@@ -406,9 +406,9 @@ Partial Class F_NyugakunenSeiseki
         Me.Panel52.Location = New System.Drawing.Point(0, 0)
         Me.Panel52.Name = "Panel52"
         Me.Panel52.Size = New System.Drawing.Size(1090, 26)
-        Me.Label682.Location = New System.Drawing.Point(0, 6)
+        Me.Label682.Location = New System.Drawing.Point(0, 3)
         Me.Label682.Name = "Label682"
-        Me.Label682.Size = New System.Drawing.Size(40, 16)
+        Me.Label682.Size = New System.Drawing.Size(40, 20)
         Me.Label682.Text = "表示"
         Me.RadioButton1.Checked = True
         Me.RadioButton1.Location = New System.Drawing.Point(44, 2)
@@ -420,29 +420,29 @@ Partial Class F_NyugakunenSeiseki
         Me.rdbHyouka.Name = "rdbHyouka"
         Me.rdbHyouka.Size = New System.Drawing.Size(150, 22)
         Me.rdbHyouka.Text = "評価（A・B・C）"
-        Me.Label55.Location = New System.Drawing.Point(700, 6)
+        Me.Label55.Location = New System.Drawing.Point(700, 3)
         Me.Label55.Name = "Label55"
-        Me.Label55.Size = New System.Drawing.Size(130, 16)
+        Me.Label55.Size = New System.Drawing.Size(130, 20)
         Me.Label55.Text = "グラフ（達成率）："
         Me.Label51.ForeColor = System.Drawing.Color.SkyBlue
-        Me.Label51.Location = New System.Drawing.Point(832, 6)
+        Me.Label51.Location = New System.Drawing.Point(832, 3)
         Me.Label51.Name = "Label51"
-        Me.Label51.Size = New System.Drawing.Size(60, 16)
+        Me.Label51.Size = New System.Drawing.Size(60, 20)
         Me.Label51.Text = "■１"
         Me.Label52.ForeColor = System.Drawing.Color.MediumSeaGreen
-        Me.Label52.Location = New System.Drawing.Point(894, 6)
+        Me.Label52.Location = New System.Drawing.Point(894, 3)
         Me.Label52.Name = "Label52"
-        Me.Label52.Size = New System.Drawing.Size(60, 16)
+        Me.Label52.Size = New System.Drawing.Size(60, 20)
         Me.Label52.Text = "■２"
         Me.Label53.ForeColor = System.Drawing.Color.Orange
-        Me.Label53.Location = New System.Drawing.Point(956, 6)
+        Me.Label53.Location = New System.Drawing.Point(956, 3)
         Me.Label53.Name = "Label53"
-        Me.Label53.Size = New System.Drawing.Size(60, 16)
+        Me.Label53.Size = New System.Drawing.Size(60, 20)
         Me.Label53.Text = "■３"
         Me.Label54.ForeColor = System.Drawing.Color.RoyalBlue
-        Me.Label54.Location = New System.Drawing.Point(1018, 6)
+        Me.Label54.Location = New System.Drawing.Point(1018, 3)
         Me.Label54.Name = "Label54"
-        Me.Label54.Size = New System.Drawing.Size(60, 16)
+        Me.Label54.Size = New System.Drawing.Size(60, 20)
         Me.Label54.Text = "■年"
         '
         'FpSpread1（行0 学年、行1 学期、行2～5 観点。列0 観点名、列2から学年ごとに4列：3学期と学年）
@@ -478,39 +478,39 @@ Partial Class F_NyugakunenSeiseki
         '
         '棒グラフの見出し
         '
-        Me.Label68.Location = New System.Drawing.Point(0, 158)
+        Me.Label68.Location = New System.Drawing.Point(0, 156)
         Me.Label68.Name = "Label68"
-        Me.Label68.Size = New System.Drawing.Size(96, 16)
+        Me.Label68.Size = New System.Drawing.Size(96, 20)
         Me.Label68.Text = "観点"
         Me.Label68.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label56.Location = New System.Drawing.Point(100, 158)
+        Me.Label56.Location = New System.Drawing.Point(100, 156)
         Me.Label56.Name = "Label56"
-        Me.Label56.Size = New System.Drawing.Size(160, 16)
+        Me.Label56.Size = New System.Drawing.Size(160, 20)
         Me.Label56.Text = "１年"
         Me.Label56.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label57.Location = New System.Drawing.Point(264, 158)
+        Me.Label57.Location = New System.Drawing.Point(264, 156)
         Me.Label57.Name = "Label57"
-        Me.Label57.Size = New System.Drawing.Size(160, 16)
+        Me.Label57.Size = New System.Drawing.Size(160, 20)
         Me.Label57.Text = "２年"
         Me.Label57.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label58.Location = New System.Drawing.Point(428, 158)
+        Me.Label58.Location = New System.Drawing.Point(428, 156)
         Me.Label58.Name = "Label58"
-        Me.Label58.Size = New System.Drawing.Size(160, 16)
+        Me.Label58.Size = New System.Drawing.Size(160, 20)
         Me.Label58.Text = "３年"
         Me.Label58.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label59.Location = New System.Drawing.Point(592, 158)
+        Me.Label59.Location = New System.Drawing.Point(592, 156)
         Me.Label59.Name = "Label59"
-        Me.Label59.Size = New System.Drawing.Size(160, 16)
+        Me.Label59.Size = New System.Drawing.Size(160, 20)
         Me.Label59.Text = "４年"
         Me.Label59.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label60.Location = New System.Drawing.Point(756, 158)
+        Me.Label60.Location = New System.Drawing.Point(756, 156)
         Me.Label60.Name = "Label60"
-        Me.Label60.Size = New System.Drawing.Size(160, 16)
+        Me.Label60.Size = New System.Drawing.Size(160, 20)
         Me.Label60.Text = "５年"
         Me.Label60.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.Label61.Location = New System.Drawing.Point(920, 158)
+        Me.Label61.Location = New System.Drawing.Point(920, 156)
         Me.Label61.Name = "Label61"
-        Me.Label61.Size = New System.Drawing.Size(160, 16)
+        Me.Label61.Size = New System.Drawing.Size(160, 20)
         Me.Label61.Text = "６年"
         Me.Label61.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
@@ -586,8 +586,6 @@ Partial Class F_NyugakunenSeiseki
         '
         'F_NyugakunenSeiseki
         '
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(1140, 690)
         Me.MenuNo = ComShare.CS.clsCst.メニューNO.成績推移シート_入学年度別
         Me.Name = "F_NyugakunenSeiseki"
@@ -633,8 +631,8 @@ Partial Class F_NyugakunenSeiseki
         For k As Integer = 0 To 3
             lblTotatsu(k).Name = "lblTotatsu" & g & n & intTerms(k)
             lblTotatsu(k).Font = New Font("ＭＳ ゴシック", 8.25!)
-            lblTotatsu(k).Location = New Point(2 + k * 39, 2)
-            lblTotatsu(k).Size = New Size(38, 14)
+            lblTotatsu(k).Location = New Point(2 + k * 39, 1)
+            lblTotatsu(k).Size = New Size(38, 17)
             lblTotatsu(k).TextAlign = ContentAlignment.BottomCenter
             lblTotatsu(k).Visible = False
             lblGraph(k).Name = "lblGraph" & g & n & intTerms(k)

@@ -437,7 +437,7 @@ Partial Public Class F_HyoteiHen
         C_CL.MiniTestHanei()
 
         '初期化メイン処理
-        Me.SetListJido(True)
+        Me.SetListJido(_JidoId <> "")
 
         '補助簿評価フラグ
         Dim vTFnc As TC_FNC = DBGlobal.G_TC.L_TC_FNC.FindData(clsGlobal.G_TeacherId, clsGlobal.G_Nen)
@@ -532,7 +532,7 @@ Partial Public Class F_HyoteiHen
                             If 4 <= Gaki AndAlso Gaki <= 8 Then Continue For
                             ' Saved ratings are looked up by PKantenCd. The test and record
                             ' figures below are looked up by KantenCd.
-                            Dim p_KantenHyoteiHen As JD_SIDO_HYOKA = C_CL.L_JD_SIDO_HYOKA.FindData(_JidoId, Gaki, Subject.SubjectCd, Kanten.PKantenCd)
+                            Dim p_KantenHyoteiHen As JD_SIDO_HYOKA = C_CL.L_JD_SIDO_HYOKA.FindData(_JidoId, Gaki, Subject.SubjectCd, clsUtil.GetPKanten(Kanten.KantenCd))
                             colID = -1
                             Select Case Gaki
                                 Case 1 : colID = Me.COL_Hyoka1
@@ -574,7 +574,7 @@ Partial Public Class F_HyoteiHen
                         End If
                         '観点評価　貼り付け後ここに表示される
                         Dim p_SHyoka As JD_SIDO_HYOKA
-                        p_SHyoka = C_CL.L_JD_SIDO_HYOKA.FindData(_JidoId, clsGlobal.G_Gaki, Subject.SubjectCd, Kanten.PKantenCd)
+                        p_SHyoka = C_CL.L_JD_SIDO_HYOKA.FindData(_JidoId, clsGlobal.G_Gaki, Subject.SubjectCd, clsUtil.GetPKanten(Kanten.KantenCd))
                         vSpread.ActiveSheet.Cells(RowIdx, Me.COL_Hyoka).Value = p_SHyoka.Hyoka
                     End If
 

@@ -120,6 +120,8 @@ namespace PRJ_Tel
                     return;
                 if (!string.IsNullOrEmpty(lbl.ItemTxt))
                     lstJido.lstAddRow(lbl.ItemVal, lbl.ItemTxt);
+                lbl.ItemVal = "";
+                lbl.ItemTxt = "";
                 lbl.Text = "";
                 lbl.BackColor = Color.White;
             }
@@ -136,8 +138,8 @@ namespace PRJ_Tel
             if (!mMouseDownPoint.IsEmpty)
             {
                 mlstSeitoDragControl = lstJido;
-                lstJido.DoDragDrop(lstJido.Text, DragDropEffects.Copy);
                 mMouseDownPoint = Point.Empty;
+                lstJido.DoDragDrop(lstJido.Text, DragDropEffects.Copy);
             }
         }
 
@@ -285,8 +287,8 @@ namespace PRJ_Tel
             {
                 var control = (clsTel.Label)sender;
                 mlblSeitoDragControl = control;
-                control.DoDragDrop(control.Text, DragDropEffects.Copy);
                 mMouseDownPoint = Point.Empty;
+                control.DoDragDrop(control.Text, DragDropEffects.Copy);
             }
         }
 

@@ -525,6 +525,17 @@ Partial Public Class F_Seat
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 児童一覧リストボックスのマウスダウン処理：左ボタンで押した位置を記録する（lstJidou_MouseMove がこの位置でドラッグを始める）
+    ''' </summary>
+    Private Sub lstJidou_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstJidou.MouseDown
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            mMouseDownPoint = e.Location
+        Else
+            mMouseDownPoint = Point.Empty
+        End If
+    End Sub
+
     '児童一覧リストボックスのマウスムーブ処理(メニューバー用の処理)
     Private Sub lstJidou_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lstJidou.MouseMove
         Try

@@ -5,6 +5,7 @@ Imports ComSys.clsMain
 Imports ComSys
 Imports ComShare.GL
 Imports ComShare
+Imports PRJ_Seat.Constants
 
 Partial Public Class F_Seat
     Inherits ComControl.ComHimaFormC
@@ -137,6 +138,17 @@ Partial Public Class F_Seat
 
     End Sub
 
+
+    ''' <summary>
+    ''' 座席のマウスダウン処理：左ボタンで押した位置を記録する（Tukue_MouseMove がこの位置で座席の児童のドラッグを始める）
+    ''' </summary>
+    Private Sub Tukue_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+        If e.Button = Windows.Forms.MouseButtons.Left Then
+            mMouseDownPointTukue = e.Location
+        Else
+            mMouseDownPointTukue = Point.Empty
+        End If
+    End Sub
 
     '自動デスク　自動置き場（list） Mouse move
     Private Sub Tukue_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
@@ -545,11 +557,11 @@ Partial Public Class F_Seat
                 End If
                 ' Sex "1" or "男" and "2" or "女" pick their icons. Any other value gets the generic
                 ' icon.
-                If JD_BASE.Sex = "1" OrElse JD_BASE.Sex = "男" Then
+                If JD_BASE.Sex = "1" OrElse CStr(JD_BASE.Sex) = "男" Then
                     ' New Bitmap copies the resource, so drawing text never alters the shared
                     ' image.
                     bmp = New Bitmap(My.Resources.男)
-                ElseIf JD_BASE.Sex = "2" OrElse JD_BASE.Sex = "女" Then
+                ElseIf JD_BASE.Sex = "2" OrElse CStr(JD_BASE.Sex) = "女" Then
                     bmp = New Bitmap(My.Resources.女)
                 Else
                     bmp = New Bitmap(My.Resources.性別)

@@ -532,9 +532,9 @@ Partial Public Class F_Seat
             Dim D_JD_BASE As ComClass.JD_BASE = C_CL.L_JD_BASE.FindData(strJidoID)
 
             '性別でアイコンを切り替える
-            If D_JD_BASE.Sex = "1" OrElse D_JD_BASE.Sex = "男" Then
+            If D_JD_BASE.Sex = "1" OrElse CStr(D_JD_BASE.Sex) = "男" Then
                 bmpIcon = New Bitmap(My.Resources.男)
-            ElseIf D_JD_BASE.Sex = "2" OrElse D_JD_BASE.Sex = "女" Then
+            ElseIf D_JD_BASE.Sex = "2" OrElse CStr(D_JD_BASE.Sex) = "女" Then
                 bmpIcon = New Bitmap(My.Resources.女)
             Else
                 bmpIcon = New Bitmap(My.Resources.性別)

@@ -210,8 +210,6 @@ namespace PRJ_Tokuten
         /// </summary>
         private void InitSpread(ComSpread.ComSpread spd, FarPoint.Win.Spread.SheetView sheet, string name, int left, int rows)
         {
-            spd.BeginInit();
-            sheet.BeginInit();
             spd.Name = name;
             spd.Location = new System.Drawing.Point(left, 54);
             spd.Size = new System.Drawing.Size(445, 500);
@@ -250,8 +248,6 @@ namespace PRJ_Tokuten
             spd.CustomKessekiSet += this.FpSpread_CustomKessekiSet;
             spd.PasteCheck += this.FpSpread_PasteCheck;
             spd.PasteItemExec += this.FpSpread_PasteItemExec;
-            sheet.EndInit();
-            spd.EndInit();
         }
 
         #endregion

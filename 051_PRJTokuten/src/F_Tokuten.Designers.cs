@@ -475,15 +475,15 @@ namespace PRJ_Tokuten
                                         var TaidoHyouka = FpSpreadObj.ActiveSheet.Cells[dataLp, col].Text;
                                         if (TaidoHyouka == "A")
                                         {
-                                            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(row, COL)).Attr.FontColor = ComShare.clsUtil.ExlColorChg(ComShare.CS.clsCst.Color_評価A);
+                                            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(row, COL)).Attr.FontColor = (JalvoRia.ExcelCreator.xlColor)ComShare.clsUtil.ExlColorChg(ComShare.CS.clsCst.Color_評価A);
                                         }
                                         else if (TaidoHyouka == "B")
                                         {
-                                            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(row, COL)).Attr.FontColor = ComShare.clsUtil.ExlColorChg(ComShare.CS.clsCst.Color_評価B);
+                                            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(row, COL)).Attr.FontColor = (JalvoRia.ExcelCreator.xlColor)ComShare.clsUtil.ExlColorChg(ComShare.CS.clsCst.Color_評価B);
                                         }
                                         else
                                         {
-                                            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(row, COL)).Attr.FontColor = ComShare.clsUtil.ExlColorChg(ComShare.CS.clsCst.Color_評価C);
+                                            XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(row, COL)).Attr.FontColor = (JalvoRia.ExcelCreator.xlColor)ComShare.clsUtil.ExlColorChg(ComShare.CS.clsCst.Color_評価C);
                                         }
                                     }
 

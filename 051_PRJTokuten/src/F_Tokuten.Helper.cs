@@ -261,7 +261,7 @@ namespace PRJ_Tokuten
             {
                 if (FpSpread1_Sheet1.Cells[ROW_Title1, col].Tag is TC_KANTEN) yield return col;
             }
-            if (FpSpread1_Sheet1.Columns[COL_Taido].Visible && _TC_HOJOBO != null) yield return COL_Taido;
+            if (_TC_HOJOBO != null && _TC_HOJOBO.UseTest == (int)CST_C.共通マスタ使用.使用) yield return COL_Taido;
         }
 
         /// <summary>
@@ -366,13 +366,14 @@ namespace PRJ_Tokuten
                     {
                         var kanten = lst[i];
                         var sy = ComDB.DBGlobal.G_SY.L_SY_KANTEN.FindData(GL.clsGlobal.G_SubjectCd, kanten.KantenCd);
-                        sheet.Cells[ROW_Title1, col].Value = sy == null ? kanten.KantenCd.ToString() : sy.KantenNm;
+                        sheet.Cells[ROW_Title1, col].Value = string.IsNullOrEmpty(sy.KantenNm) ? kanten.KantenCd.ToString() : sy.KantenNm;
                         sheet.Cells[ROW_Title1, col].Tag = kanten;
                         sheet.Cells[ROW_Title2, col].Value = kanten.Haiten;
                         haitenTotal += kanten.Haiten;
                         if (prmCell)
                         {
-                            spd.CustomCellSetTokuten(ROW_Title2 + 1, col, last, col, "ＭＳ ゴシック", 9F, FontStyle.Regular, false, true, kanten.Haiten, true, ComSpread.CustomTokutenCellType.得点メッセージタイプ.通常);
+                            spd.CustomCellSetTokuten(ROW_Title2 + 1, col, last, col, "ＭＳ ゴシック", 9F, FontStyle.Regular, true, false, kanten.Haiten, true, ComSpread.CustomTokutenCellType.得点メッセージタイプ.通常);
+                            UnlockCells(sheet, col, last);
                         }
                     }
                 }
@@ -383,12 +384,13 @@ namespace PRJ_Tokuten
                     if (saiyo != null && saiyo.NyuryokuKbn == 1)
                     {
                         sheet.Cells[ROW_Title2, COL_Taido].Value = saiyo.Manten;
-                        spd.CustomCellSetTokuten(ROW_Title2 + 1, COL_Taido, last, COL_Taido, "ＭＳ ゴシック", 9F, FontStyle.Regular, false, true, saiyo.Manten, true, ComSpread.CustomTokutenCellType.得点メッセージタイプ.通常);
+                        spd.CustomCellSetTokuten(ROW_Title2 + 1, COL_Taido, last, COL_Taido, "ＭＳ ゴシック", 9F, FontStyle.Regular, true, false, saiyo.Manten, false, ComSpread.CustomTokutenCellType.得点メッセージタイプ.通常);
                     }
                     else
                     {
-                        spd.CustomCellSetHyoka(ROW_Title2 + 1, COL_Taido, last, COL_Taido, "ＭＳ ゴシック", 9F, FontStyle.Regular, false, true, true, false);
+                        spd.CustomCellSetHyoka(ROW_Title2 + 1, COL_Taido, last, COL_Taido, "ＭＳ ゴシック", 9F, FontStyle.Regular, true, false, true, false);
                     }
+                    UnlockCells(sheet, COL_Taido, last);
                 }
             }
 
@@ -400,6 +402,13 @@ namespace PRJ_Tokuten
                 }
                 chkInputT.Enabled = blnTaido;
             }
+        }
+
+        /// <summary>児童の行の列 col を入力できるようにする</summary>
+        private static void UnlockCells(FarPoint.Win.Spread.SheetView sheet, int col, int last)
+        {
+            sheet.Cells[ROW_Title2 + 1, col, last, col].Locked = false;
+            sheet.Cells[ROW_Title2 + 1, col, last, col].TabStop = true;
         }
 
         /// <summary>

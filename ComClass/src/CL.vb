@@ -107,6 +107,12 @@ Namespace ComClass
             L_JD_DOTOKU_MEMO = New LIST_JD_DOTOKU_MEMO(DB, ClassId)
             L_JD_SYUSSEKI_M = New LIST_JD_SYUSSEKI_M(DB, ClassId)
             L_JD_SYUSSEKI_S = New LIST_JD_SYUSSEKI_S(DB, ClassId)
+            ' クラス別定期考査状況（学年の学級を並べる画面）は、先生の全学級の児童と得点・評価を読む
+            If MenuNo = ComShare.CS.clsCst.メニューNO.クラス別定期考査状況 Then
+                L_JD_BASE.SelectList(DB, L_CL_INFO.LIST.Select(Function(c) c.ClassId).ToList)
+                L_JD_TEST = New LIST_JD_TEST(DB, Me, "")
+                L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(DB, Me, "")
+            End If
         End Sub
 
         ''' <summary>

@@ -135,6 +135,8 @@ Namespace ComClass
         End Sub
 
         Public Function FindData(ByVal JidoId As String) As JD_BASE
+            ' 児童IDが空(児童のいない枠など)は空の行(空の ID は検索条件にならないため)
+            If String.IsNullOrEmpty(JidoId) Then Return New JD_BASE
             Return Find({"JidoId"}, JidoId)
         End Function
 
@@ -143,9 +145,9 @@ Namespace ComClass
             Return FindAll({"ClassIdJido"}, ClassId).OrderBy(Function(j) j.MeiboNo).ToList
         End Function
 
-        ''' <summary>座席 1～MaxIti に着いている児童（座席順）</summary>
+        ''' <summary>座席 1～MaxIti に着いている児童（座席順）。MaxIti が 0 なら座席に着いていない児童（名簿順）</summary>
         Public Function FindListZaseki(ByVal ClassId As String, ByVal MaxIti As Integer) As List(Of JD_BASE)
-            Return FindList(ClassId).Where(Function(j) j.ZasekiIti > 0 AndAlso j.ZasekiIti <= MaxIti).OrderBy(Function(j) j.ZasekiIti).ToList
+            Return FindList(ClassId).Where(Function(j) If(MaxIti = 0, j.ZasekiIti <= 0, j.ZasekiIti > 0 AndAlso j.ZasekiIti <= MaxIti)).OrderBy(Function(j) j.ZasekiIti).ToList
         End Function
 
         ''' <summary>座席 ZasekiIti の児童（いなければ空の行）</summary>

@@ -305,6 +305,17 @@ Namespace ComClass
             Return ClassAverage(_ClassId, Gaki, SubjectCd, "", KantenCd)
         End Function
 
+        ''' <summary>単元の観点（入力順 Nyujun・観点 KantenCd）の学級平均（TokutenAvg / TokutenAvgEx / TotatsuAvg）</summary>
+        Public Function TangenKantenClassAverage(ByVal CL As CL, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal Nyujun As Integer, ByVal KantenCd As Integer) As JD_RESULT
+            Use(CL)
+            Return ClassAverage(_ClassId, Gaki, SubjectCd, TangenCd, KantenCd)
+        End Function
+
+        ''' <summary>学期・教科・観点の学級平均（全単元。TokutenAvg と 学級全体の到達率 BaseTotatuRitu）</summary>
+        Public Function 観点別学級平均(ByVal CL As CL, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal KantenCd As Integer) As JD_RESULT
+            Return KantenClassAverage(CL, Gaki, SubjectCd, KantenCd, False)
+        End Function
+
         ''' <summary>教科の観点（単元の設定にある観点、コード順）</summary>
         Private Function SubjectKantens(ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal blnKanjiKotoba As Boolean, ByVal CL As CL) As List(Of Integer)
             Dim lst As New SortedSet(Of Integer)

@@ -51,6 +51,21 @@ Friend Module ComMove
 End Module
 
 ''' <summary>
+''' Mono で指定の書体(メイリオ・ＭＳ ゴシック等)が無く代替(DejaVu 等)された時、和文書体に替える
+''' (代替書体の行の高さでは、コンボの項目やボタンの日本語が描かれない)。Windows では何もしない
+''' </summary>
+Friend Module ComFont
+    Private ReadOnly 和文書体 As FontFamily = If(Type.GetType("Mono.Runtime") Is Nothing, Nothing, New Drawing.Text.InstalledFontCollection().Families.FirstOrDefault(Function(f) f.Name Like "*Sans CJK JP" OrElse f.Name Like "*Gothic*"))
+
+    ''' <summary>ctl の書体が代替されていれば和文書体に替えて True</summary>
+    Friend Function 和文に替える(ByVal ctl As Control) As Boolean
+        If 和文書体 Is Nothing OrElse ctl.Font.Name = ctl.Font.OriginalFontName OrElse ctl.Font.Name = 和文書体.Name Then Return False
+        ctl.Font = New Font(和文書体, ctl.Font.Size, ctl.Font.Style)
+        Return True
+    End Function
+End Module
+
+''' <summary>
 ''' コンボボックス。CreateList で表を、項目の値は ValueMember(DataSource が無くても)で SelectedValue に返す。
 ''' </summary>
 Public Class ComClassicComboBox
@@ -159,6 +174,10 @@ Public Class ComClassicComboBox
             If Me.Items.Count > 0 Then Me.SelectedValue = value
         End Set
     End Property
+
+    Protected Overrides Sub OnFontChanged(e As EventArgs)
+        If Not ComFont.和文に替える(Me) Then MyBase.OnFontChanged(e)
+    End Sub
 
     Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
         MyBase.OnSelectedIndexChanged(e)

@@ -186,8 +186,8 @@ Public Class ComHimaFormB
     ''' <summary>全校のデータ(全校管理)</summary>
     Public Property C_ZN As ComZenkou.ZN
 
-    ''' <summary>読込・コンボ設定中(イベントで処理しない)</summary>
-    Protected _LoadFlag As Boolean = False
+    ''' <summary>読込・コンボ設定中(イベントで処理しない)。作られてから OnLoad が終わるまでも立てておく(デザイナの Checked などで処理しない)</summary>
+    Protected _LoadFlag As Boolean = True
     ''' <summary>全校コンボで選んだ学級の学期制</summary>
     Protected _MyGakiSei As Integer = 0
     ''' <summary>画面の学年(全校管理なら学年コンボの値、でなければ G_Nen)</summary>
@@ -711,6 +711,32 @@ Public Class ComHimaFormB
     Private Sub btnSyoken_Click(sender As Object, e As EventArgs) Handles btnSyoken.Click
         OnSyokenButton()
     End Sub
+#End Region
+
+#Region "子コントロール"
+    ''' <summary>
+    ''' 画面デザイナーは基底の部品(pnlUndoRedo・cmbClass・btnTenkey など)をフォーム直下として並び順を付けるが、
+    ''' ここではパネルの中に置いているので、その部品はいる親の中で並び順を付ける
+    ''' </summary>
+    Protected Overrides Function CreateControlsInstance() As Control.ControlCollection
+        Return New ComControlCollection(Me)
+    End Function
+
+    Private Class ComControlCollection
+        Inherits Control.ControlCollection
+
+        Public Sub New(ByVal owner As Control)
+            MyBase.New(owner)
+        End Sub
+
+        Public Overrides Sub SetChildIndex(child As Control, newIndex As Integer)
+            If child IsNot Nothing AndAlso child.Parent IsNot Nothing AndAlso child.Parent IsNot Me.Owner Then
+                child.Parent.Controls.SetChildIndex(child, newIndex)
+            Else
+                MyBase.SetChildIndex(child, newIndex)
+            End If
+        End Sub
+    End Class
 #End Region
 
 End Class

@@ -253,6 +253,10 @@ End Class
 ''' </summary>
 Public Class ComButton
     Inherits Button
+
+    Protected Overrides Sub OnFontChanged(e As EventArgs)
+        If Not ComFont.和文に替える(Me) Then MyBase.OnFontChanged(e)
+    End Sub
 End Class
 
 ''' <summary>

@@ -129,7 +129,7 @@ Public Class ComTenkey
     End Sub
 
     ''' <summary>児童の並び順を変えて表示し直す</summary>
-    Public Sub RefreshEx(ByVal order As ComClass.CL.児童並び順)
+    Public Sub RefreshEx(Optional ByVal order As ComClass.CL.児童並び順 = ComClass.CL.児童並び順.名簿順)
         JidoOrder = order
         Refresh(Nothing, True)
     End Sub

@@ -602,6 +602,39 @@ Partial Public Class ComSpread
 #End Region
 
 #Region "編集"
+    ''' <summary>
+    ''' EditModePermanent（常に編集中）の時、セルの編集前のキーも編集コントロールのキーとして
+    ''' CustomEditingControlKeyDown に渡す（ロックしたセルを除く）。
+    ''' </summary>
+    Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+        If EditModePermanent AndAlso Not EditMode AndAlso ActiveSheet IsNot Nothing AndAlso ActiveSheet.RowCount > 0 AndAlso
+           Not ActiveSheet.ActiveCell.Locked Then
+            RaiseEvent CustomEditingControlKeyDown(Me, e)
+            If e.Handled OrElse e.SuppressKeyPress Then Return
+        End If
+        MyBase.OnKeyDown(e)
+    End Sub
+
+    ''' <summary>マウスでアクティブセルが移ったか</summary>
+    Private _ClickMoved As Boolean
+
+    Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+        Dim r As Integer = If(ActiveSheet Is Nothing, -1, ActiveSheet.ActiveRowIndex)
+        Dim c As Integer = If(ActiveSheet Is Nothing, -1, ActiveSheet.ActiveColumnIndex)
+        MyBase.OnMouseDown(e)
+        _ClickMoved = ActiveSheet IsNot Nothing AndAlso (r <> ActiveSheet.ActiveRowIndex OrElse c <> ActiveSheet.ActiveColumnIndex)
+    End Sub
+
+    ''' <summary>
+    ''' EditModePermanent の時、編集前のセルのクリックも CustomEditingControlClick に渡す。
+    ''' 別のセルへ移ったクリックでは EditCell を空にする（最初のクリックはセルの選択）。
+    ''' </summary>
+    Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+        MyBase.OnMouseClick(e)
+        If Not EditModePermanent OrElse EditMode OrElse ActiveSheet Is Nothing Then Return
+        If _ClickMoved Then EditCell = Nothing
+        RaiseEvent CustomEditingControlClick(Me, e)
+    End Sub
     Private Sub ComSpread_EditModeOn(ByVal sender As Object, ByVal e As EventArgs)
         Dim ed As Control = EditingControl
         If ed Is Nothing Then Return
@@ -722,6 +755,8 @@ Partial Public Class ComSpread
         End If
         Dim ct As BaseCellType = TryCast(cell.CellType, BaseCellType)
         SetCellByUser(intRow, intCol, If(ct IsNot Nothing, ct.Parse(strText), CObj(strText)))
+        ' 編集中のセルなら編集コントロールの文字も変える（編集の終わりに古い文字で戻さない）
+        If EditMode AndAlso ActiveSheet.ActiveRowIndex = intRow AndAlso ActiveSheet.ActiveColumnIndex = intCol Then EditingControl.Text = cell.Text
         Return True
     End Function
 

@@ -59,7 +59,17 @@ End Class
 ''' </summary>
 Public Class SY_KANTEN
     Public Property SubjectCd As Integer = -1
-    Public Property KantenCd As Integer = -1
+    Private _KantenCd As Integer = -1
+    ''' <summary>観点コード（入れていなければ PKantenCd・CKantenCd から：親*10+子、親が無ければ子。016 の「総合」(0, 99) は 99）</summary>
+    Public Property KantenCd As Integer
+        Get
+            If _KantenCd = -1 AndAlso (PKantenCd <> 0 OrElse CKantenCd <> 0) Then Return If(PKantenCd > 0, PKantenCd * 10 + CKantenCd, CKantenCd)
+            Return _KantenCd
+        End Get
+        Set(value As Integer)
+            _KantenCd = value
+        End Set
+    End Property
     Public Property KantenNm As String = String.Empty
     ''' <summary>略称</summary>
     Public Property KantenRkNm As String = String.Empty

@@ -207,6 +207,7 @@ Namespace ComZenkou
         End Sub
 
         Public Function FindData(ByVal Nendo As Integer, ByVal Nen As Integer, ByVal ManagementNo As String) As ZN_JIDO
+            If String.IsNullOrEmpty(ManagementNo) Then Return New ZN_JIDO '管理番号の無い児童（新しい児童）は無し
             Return Find({"Nendo", "Nen", "ManagementNo"}, Nendo, Nen, ManagementNo)
         End Function
 

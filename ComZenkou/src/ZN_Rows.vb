@@ -44,6 +44,10 @@ Partial Public Class ZN_JIDO
     Friend Shared ReadOnly C_TABLE As String = "D_JIDO"
     Friend Shared ReadOnly C_KEYS As String() = {"Nendo", "Nen", "ManagementNo"}
     Friend Shared ReadOnly C_COLUMNS As String() = {"Nendo", "Nen", "Kumi", "MeiboNo", "ManagementNo", "Name", "FName", "Sex", "Syuseki"}
+    ''' <summary>一覧の表示（出席番号(2桁)＋空白2つ＋氏名、ComListJido と同じ）</summary>
+    Public Overrides Function ToString() As String
+        Return MeiboNo.ToString.PadLeft(2, " "c) & Space(2) & Name
+    End Function
 End Class
 
 ''' <summary>

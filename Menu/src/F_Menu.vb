@@ -29,6 +29,13 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.教務_4_電話連絡網, "電話連絡網", Function() New PRJ_Tel.F_TEL()),
             New 画面(clsCst.メニューNO.成績推移シート_入学年度別, "成績推移シート【入学年度別】", Function() New PRJ_NyugakunenSeiseki.F_NyugakunenSeiseki()),
             New 画面(clsCst.メニューNO._49_教科成績推移シート, "個人成績推移シート【教科別】", Function() New PRJ_SeisekiSuiiSheet.F_SeisekiSuiiSheet()),
+            New 画面(clsCst.メニューNO.児童名簿, "家庭情報", Function() New PRJ_JidouFamily.F_JidouFamily()),
+            New 画面(clsCst.メニューNO.家庭情報_一覧, "家庭情報", Function() New PRJ_JidouFamily.F_JidouFamilyL()),
+            New 画面(clsCst.メニューNO.クラス別定期考査状況, "クラス別得点集計表", Function() New PRJ_TokutenClass.F_TOKUTENCLASS()),
+            New 画面(clsCst.メニューNO._2得点入力, "F_Tokuten", Function() New PRJ_Tokuten.F_Tokuten()),
+            New 画面(clsCst.メニューNO._2得点入力, "F_TokutenS", Function() New PRJ_TokutenS.F_TokutenS()),
+            New 画面(clsCst.メニューNO.教科毎の評価入力, "評価・評定の編集", Function() New PRJ_HyoteiHen.F_HyoteiHen()),
+            New 画面(clsCst.メニューNO.座席表, "座席表", Function() New PRJ_Seat.F_Seat()),
             Nothing}.Where(Function(x) x IsNot Nothing).ToList()
     End Function
 

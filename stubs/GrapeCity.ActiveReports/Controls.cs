@@ -183,6 +183,8 @@ namespace GrapeCity.ActiveReports.SectionReportModel
     {
         public SectionReport Report { get; set; }
         public bool CloseBorder { get; set; }
+        /// <summary>Grows to the report's content and moves the controls below it down (see Section.Layout).</summary>
+        public bool CanGrow { get; set; } = true;
 
         internal override void Render(SDGraphics g, PointF origin, SectionReport report)
         {

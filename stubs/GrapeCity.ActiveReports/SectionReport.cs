@@ -150,7 +150,7 @@ namespace GrapeCity.ActiveReports
             s.RaiseFormat();
             if (!s.Visible) return;
             NewPage np = s is Detail d ? d.NewPage : s is GroupHeader gh ? gh.NewPage : s is GroupFooter gf ? gf.NewPage : NewPage.None;
-            float h = s.Height * Page.Dpi;
+            float h = s.Layout() * Page.Dpi;
             if ((np == NewPage.Before || np == NewPage.BeforeAfter) && _y > TopOfBody() || _y + h > _bottom && _y > TopOfBody())
             {
                 EndPage();
@@ -209,10 +209,19 @@ namespace GrapeCity.ActiveReports
                 Bind(s);
                 s.RaiseFormat();
                 if (!s.Visible) return;
+                float h = s.Layout();
                 s.Render(g, new PointF(origin.X, y), this);
-                y += s.Height * Page.Dpi;
+                y += h * Page.Dpi;
             });
             ReportEnd?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>Height in inches this report takes when printed as a subreport (its printed sections over its rows).</summary>
+        internal float ContentHeight()
+        {
+            float h = 0;
+            Walk(s => { Bind(s); s.RaiseFormat(); if (s.Visible) h += s.Layout(); });
+            return h;
         }
 
         public void BeginInit() { }

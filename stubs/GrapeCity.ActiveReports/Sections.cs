@@ -6,6 +6,7 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
+using System.Linq;
 using SDGraphics = System.Drawing.Graphics;
 
 namespace GrapeCity.ActiveReports.SectionReportModel
@@ -36,12 +37,44 @@ namespace GrapeCity.ActiveReports.SectionReportModel
 
         internal void RaiseFormat() { Format?.Invoke(this, EventArgs.Empty); }
 
+        // Growth of each SubReport (CanGrow) to its report's content, and how far each control moves down (inches); set by Layout.
+        private readonly Dictionary<ARControl, float> _grow = new Dictionary<ARControl, float>(), _shift = new Dictionary<ARControl, float>();
+
+        /// <summary>
+        /// Height the section prints at (inches): a SubReport with CanGrow grows to its report's content and moves the
+        /// controls below it down by as much; with CanGrow the section grows with them. Call after Format, before Render.
+        /// </summary>
+        internal float Layout()
+        {
+            _grow.Clear(); _shift.Clear();
+            float bottom = Height;
+            foreach (ARControl c in Controls.FindAll(x => x.Visible).OrderBy(x => x.Top))
+            {
+                float by = 0;
+                foreach (var g in _grow) if (g.Key.Top + g.Key.Height <= c.Top + 0.001f) by = Math.Max(by, _shift[g.Key] + g.Value);
+                _shift[c] = by;
+                var sr = c as SubReport;
+                float grow = sr != null && sr.CanGrow && sr.Report != null ? Math.Max(0, sr.Report.ContentHeight() - c.Height) : 0;
+                if (grow > 0) _grow[c] = grow;
+                if (CanGrow) bottom = Math.Max(bottom, c.Top + by + c.Height + grow);
+            }
+            return bottom;
+        }
+
         /// <summary>Draws the section's visible controls with its top-left at origin (pixels).</summary>
         internal void Render(SDGraphics g, PointF origin, SectionReport report)
         {
             if (BackColor.A > 0)
                 using (var b = new SolidBrush(BackColor)) g.FillRectangle(b, origin.X, origin.Y, report.PrintWidth * Document.Section.Page.Dpi, Height * Document.Section.Page.Dpi);
-            foreach (ARControl c in Controls) if (c.Visible) c.Render(g, origin, report);
+            foreach (ARControl c in Controls)
+            {
+                if (!c.Visible) continue;
+                float by, grow;
+                _shift.TryGetValue(c, out by); _grow.TryGetValue(c, out grow);
+                c.Height += grow;
+                try { c.Render(g, new PointF(origin.X, origin.Y + by * Document.Section.Page.Dpi), report); }
+                finally { c.Height -= grow; }
+            }
         }
     }
 

@@ -57,6 +57,14 @@ namespace PRJ_SeisekiSuiiSheet
             }
         }
 
+        /// <summary>画面の拡大・縮小に合わせて棒の幅と最初の列の位置も変える</summary>
+        protected override void ScaleControl(SizeF factor, BoundsSpecified specified)
+        {
+            base.ScaleControl(factor, specified);
+            GraphWidth = (int)Math.Round(GraphWidth * factor.Width);
+            StartX = (int)Math.Round(StartX * factor.Width);
+        }
+
         /// <summary>列（学年・学期）の中心の x</summary>
         private float ColumnX(int row, int gaki)
         {
