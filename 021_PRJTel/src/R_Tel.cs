@@ -13,8 +13,8 @@ namespace PRJ_Tel
     public class R_Tel : SectionReport
     {
         private const float BOX_W = 1.25f;      // 枠の幅
-        private const float NAME_H = 0.2f;      // 名前の高さ
-        private const float TEL_LINE_H = 0.17f; // 電話番号1行の高さ
+        private const float NAME_H = 0.18f;     // 名前の高さ
+        private const float TEL_LINE_H = 0.15f; // 電話番号1行の高さ
         private const float X_LEAD = 0.5f;      // 枠02-06 の左
         private const float X_ROW = 2.3f;       // 12人の段の左
         private const float X_STEP = 1.4f;      // 12人の段の間隔
@@ -52,17 +52,17 @@ namespace PRJ_Tel
             Box("TeacherName", "TeacherTel", 7.2f, y, 2.5f, "担任");
 
             // 枠01 から枠02-06 へ
-            float yGroup = y + boxH + 0.2f;
-            float groupH = boxH * 2 + 0.05f + 0.1f;
+            float yGroup = y + boxH + 0.25f;
+            float groupH = boxH * 2 + 0.04f + 0.08f;
             float xTrunk = X_LEAD - 0.25f;
             Line(4.3f + BOX_W / 2, y + boxH, 4.3f + BOX_W / 2, yGroup - 0.1f);
             Line(xTrunk, yGroup - 0.1f, 4.3f + BOX_W / 2, yGroup - 0.1f);
-            Line(xTrunk, yGroup - 0.1f, xTrunk, yGroup + groupH * 4 + boxH + 0.025f);
+            Line(xTrunk, yGroup - 0.1f, xTrunk, yGroup + groupH * 4 + boxH + 0.02f);
 
             for (int g = 0; g < 5; g++)
             {
                 float top = yGroup + groupH * g;
-                float yMid = top + boxH + 0.025f;
+                float yMid = top + boxH + 0.02f;
                 string circle = "①②③④⑤".Substring(g, 1);
                 Caption(circle, xTrunk - 0.25f, yMid - 0.1f, 0.25f, 0.2f, "font-size: 9pt");
                 Line(xTrunk, yMid, X_LEAD, yMid);
@@ -70,10 +70,10 @@ namespace PRJ_Tel
                 // 枠02-06 ― 6人×2段(段の左端をつなぐ)
                 float xBracket = X_ROW - 0.15f;
                 Line(X_LEAD + BOX_W, yMid, xBracket, yMid);
-                Line(xBracket, top + boxH / 2, xBracket, top + boxH * 1.5f + 0.05f);
+                Line(xBracket, top + boxH / 2, xBracket, top + boxH * 1.5f + 0.04f);
                 for (int r = 0; r < 2; r++)
                 {
-                    float yRow = top + (boxH + 0.05f) * r;
+                    float yRow = top + (boxH + 0.04f) * r;
                     Line(xBracket, yRow + boxH / 2, X_ROW + X_STEP * 5, yRow + boxH / 2);
                     for (int c = 0; c < 6; c++)
                     {

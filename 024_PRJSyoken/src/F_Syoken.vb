@@ -1,6 +1,6 @@
 Option Explicit On
 
-Imports PRJ_Sido.SyokenPrintData
+Imports PRJ_Syoken.SyokenPrintData
 Imports ComShare.CS
 Imports ComShare.GL
 Imports ComDB.DBGlobal
@@ -476,7 +476,7 @@ Partial Public Class F_Syoken
 
             Try
                 '印刷データ作成
-                Dim prtData = New PRJ_Sido.SyokenPrintData()
+                Dim prtData = New PRJ_Syoken.SyokenPrintData()
 
                 prtData.C_TC = G_TC
                 prtData.C_CL = C_CL
@@ -589,7 +589,7 @@ Partial Public Class F_Syoken
     ''' <param name="objFrm">出力条件フォーム</param>
     ''' <remarks></remarks>
     Private Sub MakeExcelFileGaki(ByVal strExcelName As String, ByVal objFrm As F_Where)
-        Dim prtData = New PRJ_Sido.SyokenPrintData()
+        Dim prtData = New PRJ_Syoken.SyokenPrintData()
         prtData.C_TC = G_TC
         prtData.C_CL = C_CL
         prtData.Nen = G_Nen
@@ -701,7 +701,7 @@ Partial Public Class F_Syoken
     ''' <param name="objFrm">出力条件フォーム</param>
     ''' <remarks></remarks>
     Private Sub MakeExcelFileKojin(ByVal strExcelName As String, ByVal objFrm As F_Where)
-        Dim prtData = New PRJ_Sido.SyokenPrintData()
+        Dim prtData = New PRJ_Syoken.SyokenPrintData()
         prtData.C_TC = G_TC
         prtData.C_CL = C_CL
         prtData.Nen = G_Nen

@@ -687,7 +687,7 @@ Public Class F_SyokenL
         For Each r As JD_BASE In C_CL.L_JD_BASE.FindList(ComShare.GL.clsGlobal.G_ClassId)
           ' Column 4 is the hidden pupil ID of the active row.
           Dim jidoId As String = CType(sprBody_Sheet1.Cells(sprBody_Sheet1.ActiveRowIndex, 4).Value, String)
-          If f.Jido <> PRJ_Sido.F_PasteOption.児童 AndAlso r.JidoId <> jidoId Then
+          If f.Jido <> PRJ_Sido.F_PasteOption.児童.全児童 AndAlso r.JidoId <> jidoId Then
             Continue For '児童選択でない場合、選択児童のみ変換'
           End If
           Dim info As JD_INFO = C_CL.L_JD_INFO.FindData(clsGlobal.G_Gaki, r.JidoId)

@@ -81,7 +81,7 @@ Public Class F_GAKUSYU
     End Sub
 
     Private Sub lstJido_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstJido.SelectedIndexChanged
-
+        If Me._LoadFlag Then Exit Sub
         ProcSearch(ComHimaFormB.画面表示理由.児童変更)
 
     End Sub

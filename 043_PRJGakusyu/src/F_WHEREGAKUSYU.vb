@@ -523,8 +523,8 @@ Public Class F_WHEREGAKUSYU
 
         ' These values are saved without checks. An empty value saved here is skipped on the next
         ' load.
-        ptn.S12 = txtSyusekiF.Value
-        ptn.S13 = txtSyusekiT.Value
+        ptn.S12 = CStr(txtSyusekiF.Value)
+        ptn.S13 = CStr(txtSyusekiT.Value)
 
         If chkGakki1.Checked Then
             '学期(1)

@@ -379,7 +379,8 @@ namespace PRJ_Sido
         public enum Mode
         {
             Tutihyo,
-            Sido
+            Sido,
+            Syoken
         }
 
         #endregion
@@ -466,6 +467,11 @@ namespace PRJ_Sido
 
                 case Mode.Sido:
                     TitleString = "要録用語尾変換";
+
+                    break;
+
+                case Mode.Syoken:
+                    TitleString = "所見用語尾変換";
 
                     break;
 

@@ -18,6 +18,7 @@ namespace PRJ_Sido {
                 case F_EndWordChangedSettei.Mode.Tutihyo:
                     return new TuchiWordChangedDto();
                 case F_EndWordChangedSettei.Mode.Sido:
+                case F_EndWordChangedSettei.Mode.Syoken:
                     return new SidoWordChangedDto();
                 default:
                     throw new System.Exception("起動モードが正しくありません。");

@@ -120,6 +120,7 @@ namespace PRJ_Tokuten
             this.pnlCursor.Controls.Add(this.rdbCursor1);
             this.pnlCursor.Controls.Add(this.rdbCursor2);
             this.pnlCursor.Name = "pnlCursor";
+            this.pnlCursor.Location = new System.Drawing.Point(5, 0);
             this.pnlCursor.Size = new System.Drawing.Size(160, 80);
             this.rdbCursor1.Checked = true;
             this.rdbCursor1.Location = new System.Drawing.Point(12, 28);
@@ -138,6 +139,7 @@ namespace PRJ_Tokuten
             this.pnlGengo.Title = "国語";
             this.pnlGengo.Controls.Add(this.chkGengo);
             this.pnlGengo.Name = "pnlGengo";
+            this.pnlGengo.Location = new System.Drawing.Point(5, 90);
             this.pnlGengo.Size = new System.Drawing.Size(160, 56);
             this.chkGengo.Location = new System.Drawing.Point(12, 28);
             this.chkGengo.Name = "chkGengo";
@@ -150,6 +152,7 @@ namespace PRJ_Tokuten
             this.pnlTaido.Title = "態度";
             this.pnlTaido.Controls.Add(this.chkTaido);
             this.pnlTaido.Name = "pnlTaido";
+            this.pnlTaido.Location = new System.Drawing.Point(5, 156);
             this.pnlTaido.Size = new System.Drawing.Size(160, 56);
             this.chkTaido.Location = new System.Drawing.Point(12, 28);
             this.chkTaido.Name = "chkTaido";
@@ -161,13 +164,16 @@ namespace PRJ_Tokuten
             //
             this.btnSyosetsu.Caption = "小設問";
             this.btnSyosetsu.Name = "btnSyosetsu";
+            this.btnSyosetsu.Location = new System.Drawing.Point(5, 222);
             this.btnSyosetsu.Size = new System.Drawing.Size(160, 36);
             this.btnReadClicp.Caption = "CLIP取込み";
             this.btnReadClicp.Name = "btnReadClicp";
+            this.btnReadClicp.Location = new System.Drawing.Point(5, 268);
             this.btnReadClicp.Size = new System.Drawing.Size(160, 36);
             this.btnReadClicp.Click += this.btnReadClip_Click;
             this.btnDeziPoke.Caption = "デジポケ";
             this.btnDeziPoke.Name = "btnDeziPoke";
+            this.btnDeziPoke.Location = new System.Drawing.Point(5, 314);
             this.btnDeziPoke.Size = new System.Drawing.Size(160, 36);
             //
             // F_Tokuten
@@ -239,7 +245,7 @@ namespace PRJ_Tokuten
                 sheet.Rows[r].Height = 17F;
             }
             sheet.Columns[COL_MeiboNo].Width = 35F;
-            sheet.Columns[COL_JidoNm].Width = 140F;
+            sheet.Columns[COL_JidoNm].Width = 130F;
             sheet.Columns[COL_Ketsu].Visible = false;
             sheet.Columns[COL_JidoId].Visible = false;
             spd.LeaveCell += this.FpSpread_LeaveCell;

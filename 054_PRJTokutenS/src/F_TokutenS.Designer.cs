@@ -63,6 +63,7 @@ namespace PRJ_TokutenS
             //
             this.pnlDisp.Title = "表示";
             this.pnlDisp.Name = "pnlDisp";
+            this.pnlDisp.Location = new System.Drawing.Point(5, 0);
             this.pnlDisp.Size = new System.Drawing.Size(160, 80);
             this.pnlDisp.Controls.Add(this.rdbTangen);
             this.pnlDisp.Controls.Add(this.rdbKanten);
@@ -81,6 +82,7 @@ namespace PRJ_TokutenS
             //
             this.pnlCursor.Title = "カーソルの向き";
             this.pnlCursor.Name = "pnlCursor";
+            this.pnlCursor.Location = new System.Drawing.Point(5, 90);
             this.pnlCursor.Size = new System.Drawing.Size(160, 104);
             this.pnlCursor.Controls.Add(this.rdbCursor1);
             this.pnlCursor.Controls.Add(this.rdbCursor2);
@@ -106,6 +108,7 @@ namespace PRJ_TokutenS
             //
             this.pnlGengo.Title = "国語";
             this.pnlGengo.Name = "pnlGengo";
+            this.pnlGengo.Location = new System.Drawing.Point(5, 204);
             this.pnlGengo.Size = new System.Drawing.Size(160, 56);
             this.pnlGengo.Controls.Add(this.chkGengo);
             this.chkGengo.Location = new System.Drawing.Point(12, 28);
@@ -120,6 +123,7 @@ namespace PRJ_TokutenS
             this.MaximizeBox = false;
             this.Name = "F_TokutenS";
             this.Title = "得点入力";
+            this.印刷ボタン = ComControl.ComHimaFormB.印刷種類.なし;
             this.学期コンボ種類 = ComControl.ComHimaFormB.学期種類.通常;
             this.戻るボタン = ComControl.ComHimaFormB.クローズ種類.メニュー;
             this.pnlFill.ResumeLayout(false);

@@ -140,6 +140,7 @@ namespace PRJ_TokutenS
                 foreach (ColInfo info in _ColList)
                 {
                     TokutenCellSetInfo(_FpSpread, row, info);
+                    LockCell(row, info);
                     sheet.Cells[row, info.ColIndex].Value = GetTokuten(row, info);
                 }
             }
@@ -311,6 +312,19 @@ namespace PRJ_TokutenS
                         break;
                 }
             }
+        }
+
+        /// <summary>
+        /// 得点のセルの入力可否：転出児童と、進行状態が完了(Status 1)の単元の観点は入力不可。
+        /// (ComSpread の CustomCellSetTokuten/Hyoka は (TabStop, Locked) の順で受けるので、TokutenCellSetInfo の後で決め直す)
+        /// </summary>
+        private void LockCell(int row, ColInfo info)
+        {
+            if (info.ColType != ColInfo.Enum列種類.単元観点 && info.ColType != ColInfo.Enum列種類.態度) return;
+            var jd = (JD_BASE)_FpSpread.ActiveSheet.Cells[row, COL_MeiboNo].Tag;
+            bool blnLock = jd.TenFlg == 1 || (info.ColType == ColInfo.Enum列種類.単元観点 && info.TC_TANGEN.Status == 1);
+            _FpSpread.ActiveSheet.Cells[row, info.ColIndex].Locked = blnLock;
+            _FpSpread.ActiveSheet.Cells[row, info.ColIndex].TabStop = !blnLock;
         }
 
         private ColInfo NewCol(ColInfo.Enum列種類 type, TC_TANGEN tg, TC_KANTEN k)

@@ -226,7 +226,13 @@ End Class
 ''' 評価規準の文（FX_HYOKA）
 ''' </summary>
 Public Class LIST_FX_HYOKA
+    Implements IEnumerable
     Public Property LIST As List(Of FX_HYOKA)
+
+    ''' <summary>評価規準の行を順に返す（TC_HYOKA.GetKantenHyoka が既定の文を探す）</summary>
+    Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+        Return LIST.GetEnumerator()
+    End Function
 
     Public Sub New(ByVal DB As ComLib.DB.clsDB)
         LIST = LoadList(Of FX_HYOKA)(DB, "SELECT * FROM FX_HYOKA ORDER BY Nen, SubjectCd, KantenCd")

@@ -597,7 +597,7 @@ Partial Public Class LIST_TC_HYOKA
         If Not String.IsNullOrEmpty(h.HyokaKanten) Then Return h.HyokaKanten
         If FxHyoka IsNot Nothing Then
             For Each f As Object In FxHyoka
-                If CInt(f.SubjectCd) = SubjectCd AndAlso CInt(f.KantenCd) = KantenCd Then Return CStr(f.KantenNm)
+                If CInt(f.SubjectCd) = SubjectCd AndAlso CInt(f.KantenCd) = KantenCd AndAlso (TCN Is Nothing OrElse TCN.Nen < 0 OrElse CInt(f.Nen) = TCN.Nen) Then Return CStr(f.KantenNm)
             Next
         End If
         Return String.Empty

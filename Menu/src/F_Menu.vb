@@ -36,7 +36,31 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO._2得点入力, "F_TokutenS", Function() New PRJ_TokutenS.F_TokutenS()),
             New 画面(clsCst.メニューNO.教科毎の評価入力, "評価・評定の編集", Function() New PRJ_HyoteiHen.F_HyoteiHen()),
             New 画面(clsCst.メニューNO.座席表, "座席表", Function() New PRJ_Seat.F_Seat()),
+            New 画面(clsCst.メニューNO.所見用, "日常の記録", Function() New PRJ_Syoken.F_Syoken()),
+            New 画面(clsCst.メニューNO.所見用記録ノート_学期別, "日常の記録（所見用）", Function() New PRJ_Syoken.F_SyokenL()),
+            New 画面(clsCst.メニューNO.全校成績データ作成, "全校成績データの作成・更新", Function() New PRJ_DataCreate.F_DataCreate()),
+            New 画面(clsCst.メニューNO.全校成績データ作成, "前年度児童名簿書き出し", Function() New PRJ_ZennenJidoWrite.F_ListCreate()),
+            New 画面(clsCst.メニューNO.学習の記録, "学習の記録", Function() New PRJ_Gakusyu.F_GAKUSYU()),
+            New 画面(0, "個別パワーアッププリント", AddressOf 個別プリントを開く),
+            New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ()),
             Nothing}.Where(Function(x) x IsNot Nothing).ToList()
+    End Function
+
+    ''' <summary>
+    ''' 個別パワーアッププリントのインストール案内を開き、閉じたあとで Installed を読む（メニューの題名に結果を出す）
+    ''' </summary>
+    Public Shared Property 個別プリントInstalled As Boolean = False
+
+    Private Shared Function 個別プリントを開く() As Form
+        Dim frm As New PRJ_PowerupPrint.F_PowerupInstall()
+        AddHandler frm.FormClosed, Sub(sender, e)
+                                       個別プリントInstalled = frm.Installed
+                                       Dim menu = TryCast(frm.Owner, F_Menu)
+                                       If menu IsNot Nothing AndAlso menu.lvwMenu.SelectedItems.Count > 0 Then
+                                           menu.lvwMenu.SelectedItems(0).SubItems(1).Text = "個別パワーアッププリント" & If(frm.Installed, "（インストール済み）", "（未インストール）")
+                                       End If
+                                   End Sub
+        Return frm
     End Function
 
     Private Sub F_Menu_Load(sender As Object, e As EventArgs) Handles MyBase.Load

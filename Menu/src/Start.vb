@@ -37,6 +37,12 @@ Public Module Start
         For Each strDir As String In {Path.P_TemporaryPath, Path.P_ImagePass, Path.P_IconPass, Path.P_XmlPass}
             IO.Directory.CreateDirectory(strDir)
         Next
+        ' バージョンアップ（個別パワーアッププリント）の案内ページ：設定 VersionUpUrl、空ならデータフォルダの VersionUp.html
+        clsGlobal.G_VersionUpUrl = ConfigurationManager.AppSettings("VersionUpUrl")
+        If String.IsNullOrEmpty(clsGlobal.G_VersionUpUrl) Then
+            clsGlobal.G_VersionUpUrl = IO.Path.Combine(strFolder, "VersionUp.html")
+            If Not IO.File.Exists(clsGlobal.G_VersionUpUrl) Then IO.File.WriteAllText(clsGlobal.G_VersionUpUrl, "<html><body>個別パワーアッププリント</body></html>")
+        End If
     End Sub
 
     ''' <summary>

@@ -56,7 +56,7 @@ namespace GrapeCity.ActiveReports.SectionReportModel
                 var sr = c as SubReport;
                 float grow = sr != null && sr.CanGrow && sr.Report != null ? Math.Max(0, sr.Report.ContentHeight() - c.Height) : 0;
                 if (grow > 0) _grow[c] = grow;
-                if (CanGrow) bottom = Math.Max(bottom, c.Top + by + c.Height + grow);
+                if (CanGrow && by + grow > 0) bottom = Math.Max(bottom, c.Top + by + c.Height + grow);
             }
             return bottom;
         }
