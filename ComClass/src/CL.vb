@@ -73,7 +73,13 @@ Namespace ComClass
                        ByVal TeacherId As String, ByVal ClassId As String, ByVal MenuNo As ComShare.CS.clsCst.メニューNO)
             Me.New(DB, SY, TC, TeacherId)
             Me.TCN = TCN
-            If Not String.IsNullOrEmpty(ClassId) Then LoadData(TeacherId, ClassId, MenuNo)
+            If Not String.IsNullOrEmpty(ClassId) Then
+                LoadData(TeacherId, ClassId, MenuNo)
+            ElseIf MenuNo = ComShare.CS.clsCst.メニューNO.MY_設定 Then
+                ' 少人数クラスの設定：学年の全児童（本籍学級の行）と得点（達成率の集計用）
+                L_JD_BASE = New LIST_JD_BASE(DB)
+                L_JD_TEST = New LIST_JD_TEST(DB, Me, "")
+            End If
         End Sub
 
         ''' <summary>
@@ -113,6 +119,8 @@ Namespace ComClass
                 L_JD_TEST = New LIST_JD_TEST(DB, Me, "")
                 L_JD_TOKUTEN_HOJO = New LIST_JD_TOKUTEN_HOJO(DB, Me, "")
             End If
+            ' 少人数クラスの設定：児童は ClassId に少人数クラス、ClassIdJido に本籍学級を持つ
+            If MenuNo = ComShare.CS.clsCst.メニューNO.MY_設定 Then L_JD_BASE.少人数に読み替える(ClassId)
         End Sub
 
         ''' <summary>

@@ -110,6 +110,20 @@ Namespace ComClass
             Me.New()
             Me.DB = DB
             Read("C.ClassIdJido = @p0", ClassId)
+            ' 少人数クラスの設定で作った仮の学級（TmpClassId…）の児童は少人数クラスの持ち方
+            少人数 = ClassId Like "TmpClassId*"
+        End Sub
+
+        ''' <summary>少人数クラスの児童（ClassId に所属の少人数クラス、ClassIdJido に本籍学級。更新は ClassId の所属を書く）</summary>
+        Public Property 少人数 As Boolean = False
+
+        ''' <summary>読み込んだ学級 ClassId の児童を少人数クラスの持ち方にする</summary>
+        Public Sub 少人数に読み替える(ByVal ClassId As String)
+            少人数 = True
+            For Each o As JD_BASE In LIST
+                o.ClassIdJido = o.ClassId
+                o.ClassId = ClassId
+            Next
         End Sub
 
         ''' <summary>学級（複数）の児童</summary>
@@ -194,10 +208,10 @@ Namespace ComClass
         Public Sub updateD_JIDO_CLASS()
             For Each o As JD_BASE In LIST.ToArray
                 If o.DelFlg = 1 Then
-                    Exec(DB, "DELETE FROM D_JIDO_CLASS WHERE JidoId = @p0 AND ClassIdJido = @p1", o.JidoId, o.ClassIdJido)
+                    Exec(DB, "DELETE FROM D_JIDO_CLASS WHERE JidoId = @p0 AND ClassIdJido = @p1", o.JidoId, If(少人数, o.ClassId, o.ClassIdJido))
                     LIST.Remove(o)
                 ElseIf Not String.IsNullOrEmpty(o.JidoId) Then
-                    Exec(DB, InsertSql("D_JIDO_CLASS", JD_BASE.C_JIDO_CLASS), JD_BASE.C_JIDO_CLASS.Select(Function(c) CallByName(o, c, CallType.Get)).ToArray)
+                    Exec(DB, InsertSql("D_JIDO_CLASS", JD_BASE.C_JIDO_CLASS), JD_BASE.C_JIDO_CLASS.Select(Function(c) If(少人数 AndAlso c = "ClassIdJido", o.ClassId, CallByName(o, c, CallType.Get))).ToArray)
                     o.AddFlg = 0
                     o.ModFlg = 0
                 End If
@@ -277,7 +291,21 @@ Namespace ComClass
             Next
             If Data Is Nothing Then
                 Save()
+            ElseIf Data.DelFlg = 1 Then
+                ' 使わなくなった学級（少人数クラスの設定で外した組）は消す
+                Exec(DB, "DELETE FROM M_CLASS WHERE ClassId = @p0", Data.ClassId)
             Else
+                ' 少人数クラスの設定で作った仮の学級（TmpClassId…）には本当の学級IDを付ける
+                If Data.ClassId Like "TmpClassId*" Then
+                    If Data.Nendo = 0 Then Data.Nendo = ComShare.GL.clsGlobal.G_Nendo
+                    Dim strBase As String = "M" & Data.Nendo.ToString("0000") & Data.Nen.ToString("00") & Data.SubjectCd.ToString("00") & Data.ClassNo.ToString("00")
+                    Data.ClassId = strBase
+                    Dim n As Integer = 1
+                    Do While CInt(Fill(DB, "SELECT COUNT(*) FROM M_CLASS WHERE ClassId = @p0", Data.ClassId).Rows(0)(0)) > 0
+                        Data.ClassId = strBase & "_" & n.ToString
+                        n += 1
+                    Loop
+                End If
                 Exec(DB, LIST_JD_BASE.InsertSql(CL_INFO.C_TABLE, CL_INFO.C_COLUMNS), CL_INFO.C_COLUMNS.Select(Function(c) CallByName(Data, c, CallType.Get)).ToArray)
             End If
         End Sub

@@ -99,7 +99,7 @@ CREATE TABLE S_CLASS_SENKA (
     ClassNm  TEXT    NOT NULL,
     PRIMARY KEY (ClassKbn, RenNo)
 );
-INSERT INTO S_CLASS_SENKA VALUES (1,1,'1組'), (1,2,'2組'), (1,3,'3組'), (1,4,'4組'), (1,5,'5組'), (1,6,'6組'), (1,7,'7組'), (1,8,'8組');
+INSERT INTO S_CLASS_SENKA VALUES (3,1,'1組'), (3,2,'2組'), (3,3,'3組'), (3,4,'4組'), (3,5,'5組'), (3,6,'6組'), (3,7,'7組'), (3,8,'8組');
 
 -- ミニテストの準拠教科書（99=共通）と種類
 CREATE TABLE S_JUNKYO (
@@ -780,6 +780,16 @@ INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex, TenFlg) VALUES
  ('J2026000005', 2026, 'C2026040101', '小野 翔', 'おの しょう', 1, 0);
 INSERT INTO D_JIDO_CLASS (JidoId, ClassIdJido, MeiboNo, SyusekiNo, ZasekiIti)
  SELECT JidoId, ClassId, CAST(SUBSTR(JidoId, 6) AS INTEGER), CAST(SUBSTR(JidoId, 6) AS INTEGER), CAST(SUBSTR(JidoId, 6) AS INTEGER) FROM D_JIDO;
+-- 先生の単元（算数 4年 1学期）と採用
+INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES
+ ('T0001',4,1,3,'4030101','大きな数',0,0,0,1,'',0,100,1),
+ ('T0001',4,1,3,'4030102','折れ線グラフ',0,0,0,1,'',0,100,2);
+INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES
+ ('T0001',4,1,3,'4030101',1,11,50,50),('T0001',4,1,3,'4030101',2,12,50,50),
+ ('T0001',4,1,3,'4030102',1,11,60,60),('T0001',4,1,3,'4030102',2,12,40,40);
+INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES
+ ('T0001',4,3,'4030101',-1,1,'主体的に学習に取り組む態度',1,0,1);
+INSERT INTO M_SAIYO VALUES ('T0001',4,1,3,0,10,10,6,3,0,0,1.0,0,0.0,0,0,0,0);
 -- ==== END StarterData ====
 
 -- @DB FIX

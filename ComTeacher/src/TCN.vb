@@ -109,7 +109,7 @@ Public Class TCN
     ''' 先生のクラスをクラス番号の順にコンボに入れる（値 = ClassNo、表示 = 組）
     ''' </summary>
     Public Sub SetClassRenNoCombo(ByVal cmb As ComboBox)
-        ComTeacher.TC.SetCombo(cmb, TC.L_TC_CLASS.FindList(-1, -1, Nen).Where(Function(c) c.DelFlg <> 1).OrderBy(Function(c) c.ClassNo) _
+        ComTeacher.TC.SetCombo(cmb, TC.L_TC_CLASS.FindList(-1, ComShare.CS.clsCst.クラス区分.少人数クラス, Nen).Where(Function(c) c.DelFlg <> 1 AndAlso c.SubjectCd = ComShare.GL.clsGlobal.G_SubjectCd).OrderBy(Function(c) c.ClassNo) _
                            .Select(Function(c) New KeyValuePair(Of String, String)(c.ClassNo.ToString, c.Kumi)).ToList)
     End Sub
 

@@ -98,14 +98,16 @@ Namespace CS
         ''' <summary>クラス区分（DBの ClassKbn）</summary>
         Public Enum クラス区分
             クラス = 1
-            小学校 = 1
             会員 = 1
             INF = 1
             教科担任 = 2
             手動 = 2
             _2Zクラス = 2
             少人数クラス = 3
-            生活集団クラス = 4
+            ''' <summary>少人数クラスの設定で作る組（少人数クラス）</summary>
+            小学校 = 3
+            ''' <summary>少人数クラスの設定で児童を集める元の学級（ふつうの学級）</summary>
+            生活集団クラス = 1
             副担任 = 5
             副担 = 5
         End Enum
