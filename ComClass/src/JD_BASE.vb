@@ -292,11 +292,12 @@ Namespace ComClass
             If Data Is Nothing Then
                 Save()
             ElseIf Data.DelFlg = 1 Then
+                If String.IsNullOrEmpty(Data.ClassId) Then Exit Sub
                 ' 使わなくなった学級（少人数クラスの設定で外した組）は消す
                 Exec(DB, "DELETE FROM M_CLASS WHERE ClassId = @p0", Data.ClassId)
             Else
-                ' 少人数クラスの設定で作った仮の学級（TmpClassId…）には本当の学級IDを付ける
-                If Data.ClassId Like "TmpClassId*" Then
+                ' 学級IDの無い学級や少人数クラスの設定で作った仮の学級（TmpClassId…）には本当の学級IDを付ける
+                If String.IsNullOrEmpty(Data.ClassId) OrElse Data.ClassId Like "TmpClassId*" Then
                     If Data.Nendo = 0 Then Data.Nendo = ComShare.GL.clsGlobal.G_Nendo
                     Dim strBase As String = "M" & Data.Nendo.ToString("0000") & Data.Nen.ToString("00") & Data.SubjectCd.ToString("00") & Data.ClassNo.ToString("00")
                     Data.ClassId = strBase

@@ -176,7 +176,7 @@ namespace FarPoint.Win.Spread
         public void ClipboardCopy() { if (Owner != null) Owner.CopyToClipboard(); }
         public void AddSelection(int row, int column, int rowCount, int columnCount)
         {
-            if (SelectionPolicy == SelectionPolicy.Single || OperationMode == OperationMode.SingleSelect || OperationMode == OperationMode.RowMode) selections.Clear();
+            if ((SelectionPolicy == SelectionPolicy.Single && OperationMode != OperationMode.ExtendedSelect) || OperationMode == OperationMode.SingleSelect || OperationMode == OperationMode.RowMode) selections.Clear();
             selections.Add(new CellRange(row, column, rowCount, columnCount)); Changed();
         }
         public void RemoveSelection(int row, int column, int rowCount, int columnCount)
