@@ -44,10 +44,13 @@ Partial Public Class LIST_TC_HYOKA
     End Function
 
     ''' <summary>
-    ''' キーの行。無いときは TeacherId が空の新しい行（一覧には入れない）
+    ''' キーの行。無いときは TeacherId が空で KantenCd = -1 の新しい行（一覧には入れない）
     ''' </summary>
     Public Function FindData(ByVal SubjectCd As Integer, ByVal KantenCd As Integer) As TC_HYOKA
-        Return FindOrEmpty("SubjectCd", SubjectCd, "KantenCd", KantenCd)
+        Dim r As TC_HYOKA = FindOrEmpty("SubjectCd", SubjectCd, "KantenCd", KantenCd)
+        ' 無いときは KantenCd = -1（呼出元が「保存された行が無い」と見てキーを入れ SetData する）
+        If String.IsNullOrEmpty(r.TeacherId) Then r.KantenCd = -1
+        Return r
     End Function
 
     ''' <summary>

@@ -42,8 +42,8 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.全校成績データ作成, "前年度児童名簿書き出し", Function() New PRJ_ZennenJidoWrite.F_ListCreate()),
             New 画面(clsCst.メニューNO.学習の記録, "学習の記録", Function() New PRJ_Gakusyu.F_GAKUSYU()),
             New 画面(0, "個別パワーアッププリント", AddressOf 個別プリントを開く),
-            New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ()),
-            Nothing}.Where(Function(x) x IsNot Nothing).ToList()
+            New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ())
+        }
     End Function
 
     ''' <summary>
