@@ -320,7 +320,7 @@ Partial Class F_SINDANTATSUHEN
         Me.FpSpread1_Sheet1.Cells.Get(1, 0).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
         Me.FpSpread1_Sheet1.Cells.Get(1, 0).ImeMode = System.Windows.Forms.ImeMode.Disable
         Me.FpSpread1_Sheet1.Cells.Get(1, 0).Locked = True
-        Me.FpSpread1_Sheet1.Cells.Get(1, 0).ParseFormatInfo = CType(New System.Globalization.CultureInfo("ja-JP", False).NumberFormat.Clone, System.Globalization.IFormatProvider)
+        Me.FpSpread1_Sheet1.Cells.Get(1, 0).ParseFormatInfo = CType(New System.Globalization.CultureInfo("ja-JP", False).NumberFormat.Clone, System.IFormatProvider)
         CType(Me.FpSpread1_Sheet1.Cells.Get(1, 0).ParseFormatInfo, System.Globalization.NumberFormatInfo).NumberDecimalDigits = 0
         Me.FpSpread1_Sheet1.Cells.Get(1, 0).ParseFormatString = "n"
         Me.FpSpread1_Sheet1.Cells.Get(1, 0).TabStop = False

@@ -32,7 +32,7 @@ Public Class F_SINDANWHERE
         End Get
     End Property
 
-    Public ReadOnly Property SubjectPrint(ByVal intSubject As Integer) As Boolean
+    Default Public ReadOnly Property SubjectPrint(ByVal intSubject As Integer) As Boolean
         Get
             SubjectPrint = False
 

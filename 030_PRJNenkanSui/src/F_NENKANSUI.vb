@@ -536,7 +536,7 @@ Public Class F_NENKANSUI
     ''' Each sheet is protected with DrawingObjects True and Contents False. This locks the pictures
     ''' while the cells stay editable.
     ''' </summary>
-    Private Sub AdjustObject1(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object)
+    Private Sub AdjustObject1(ByVal xlsBook As Microsoft.Office.Interop.Excel.Workbook, ByVal AppParams() As Object) Handles XlsCreator1.UpdateWorkbook
 
         Dim xlsShts As Microsoft.Office.Interop.Excel.Sheets = Nothing
 
@@ -549,7 +549,7 @@ Public Class F_NENKANSUI
             xlsSht.Protect(DrawingObjects:=True, Contents:=False, Scenarios:=True)
             ' Each sheet reference is released in the loop, so no COM reference is left open when
             ' the book is saved.
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSht)
+            If System.Runtime.InteropServices.Marshal.IsComObject(xlsSht) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsSht)
         Next
 
         ' The first sheet is activated again before saving, so the book opens there.
@@ -560,7 +560,7 @@ Public Class F_NENKANSUI
 
         '「COM オブジェクトの参照数が解放後にカウントされる」よう明示的にカウントと解放処理を行う
         '（COMオブジェクトの参照が解放されていないとファイル保存時にエラーになる）
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsShts)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsShts) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsShts)
     End Sub
 #End Region
 

@@ -399,6 +399,7 @@ Public Class F_Crt
     ''' </summary>
     Private Sub SetJidoTokuten(ByVal FpSpread As ComSpread.ComSpread, ByVal intRow As Integer)
         Dim JD_BASE As ComClass.JD_BASE = CType(FpSpread.ActiveSheet.Cells(intRow, COL_MEIBONO).Tag, ComClass.JD_BASE)
+        If JD_BASE Is Nothing Then Exit Sub
         Dim intKetsu As Integer = 0
         For idx1 As Integer = 0 To 3
             Dim JD_CRT As ComClass.JD_CRT = CType(FpSpread.ActiveSheet.Cells(intRow, COL_HYOUKA1 + (idx1 * 2)).Tag, ComClass.JD_CRT)
@@ -703,13 +704,13 @@ Public Class F_Crt
         tk1.KantenCd = 1
         tk1.KantenNm = CStr(FpSpread1.ActiveSpread.ActiveSheet.Cells(0, COL_TOKUTEN1).Value)
         tk1.Col = COL_TOKUTEN1
-        tk2.KantenCd = 1
+        tk2.KantenCd = 2
         tk2.KantenNm = CStr(FpSpread1.ActiveSpread.ActiveSheet.Cells(0, COL_TOKUTEN2).Value)
         tk2.Col = COL_TOKUTEN2
-        tk3.KantenCd = 1
+        tk3.KantenCd = 3
         tk3.KantenNm = CStr(FpSpread1.ActiveSpread.ActiveSheet.Cells(0, COL_TOKUTEN3).Value)
         tk3.Col = COL_TOKUTEN3
-        tk4.KantenCd = 1
+        tk4.KantenCd = 4
         tk4.KantenNm = CStr(FpSpread1.ActiveSpread.ActiveSheet.Cells(0, COL_TOKUTEN4).Value)
         tk4.Col = COL_TOKUTEN4
         _ComTenkey.KantenInfo.Add(tk1)

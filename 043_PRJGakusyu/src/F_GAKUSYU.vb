@@ -345,7 +345,7 @@ Public Class F_GAKUSYU
             ' Viewpoints with code 5 or more never get a row. Every loop here filters on KantenCd
             ' < 5, so this count must stay in step with those filters. Example: codes 0, 1, 2, 3,
             ' 5 give 4 rows.
-            If kanten.KantenCd >= 5 Then
+            If kanten.PKantenCd <> 0 Then
                 KantenCount -= 1
             End If
 
@@ -401,7 +401,7 @@ Public Class F_GAKUSYU
             kantenList = G_SY.L_SY_KANTEN.FindList(intSubject)
 
             For Each kanten As SY_KANTEN In kantenList
-                If kanten.KantenCd < 5 Then
+                If kanten.PKantenCd = 0 Then
                     FpSpread1_Sheet1.Cells(currentRow, COL_KANTEN).Value = _
                     C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, intSubject, kanten.KantenCd, L_FX_HYOKA)
 
@@ -781,11 +781,11 @@ Public Class F_GAKUSYU
 
                 For Each kanten As SY_KANTEN In kantenList
 
-                    If kanten.KantenCd < 5 Then
+                    If kanten.PKantenCd = 0 Then
                         strHyoka = C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, SubjectCodeList(iSubjectPos), kanten.KantenCd, L_FX_HYOKA)
 
                         ' Report fields are named by code + 1, so codes 0–4 fill Kanten1–Kanten5.
-                        dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString) = strHyoka
+                        dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString) = strHyoka
 
                         ' Terms come from the SY_GAKI list for the current Gakisei rather than a
                         ' fixed 1–3.
@@ -804,11 +804,11 @@ Public Class F_GAKUSYU
                                         ' Example: code 2 with "B" in term 1 gives "Kanten3Deki1".
                                         ' Only terms 1–3 have columns, and a DataRow lookup by a
                                         ' missing column name throws.
-                                        dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString & "Yoku" & gaki.Gaki.ToString) = TEXT_HYOKA
+                                        dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Yoku" & gaki.Gaki.ToString) = TEXT_HYOKA
                                     Case "B"
-                                        dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString & "Deki" & gaki.Gaki.ToString) = TEXT_HYOKA
+                                        dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Deki" & gaki.Gaki.ToString) = TEXT_HYOKA
                                     Case "C"
-                                        dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString & "Mou" & gaki.Gaki.ToString) = TEXT_HYOKA
+                                        dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Mou" & gaki.Gaki.ToString) = TEXT_HYOKA
                                 End Select
                             End If
                         Next gaki
@@ -823,11 +823,11 @@ Public Class F_GAKUSYU
                         If Hyoka.ExistKanten = True Then
                             Select Case Hyoka.Hyoka
                                 Case "A"
-                                    dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString & "Nenkan") = TEXT_NENKAN_A
+                                    dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Nenkan") = TEXT_NENKAN_A
                                 Case "B"
-                                    dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString & "Nenkan") = TEXT_NENKAN_B
+                                    dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Nenkan") = TEXT_NENKAN_B
                                 Case "C"
-                                    dtRow.Item("Kanten" & (kanten.KantenCd + 1).ToString & "Nenkan") = TEXT_NENKAN_C
+                                    dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Nenkan") = TEXT_NENKAN_C
                             End Select
                         End If
 
@@ -1027,7 +1027,7 @@ Public Class F_GAKUSYU
                     .LineBottom(ExcelCreator.BorderStyle.Continuous, ExcelCreator.xlColor.xlcAutomatic)
                 End With
 
-                Dim kantenList As List(Of SY_KANTEN) = G_SY.L_SY_KANTEN.FindList(subject)
+                Dim kantenList As List(Of SY_KANTEN) = G_SY.L_SY_KANTEN.FindList(subject).FindAll(Function(k) k.PKantenCd = 0)
 
                 For subRowCount = 0 To subCount - 1
                     ' Labels are taken from the list in order, one per data row. These rows must
@@ -1115,7 +1115,7 @@ Public Class F_GAKUSYU
                     Dim kantenList As List(Of SY_KANTEN) = G_SY.L_SY_KANTEN.FindList(subject)
 
                     For Each kanten As SY_KANTEN In kantenList
-                        If kanten.KantenCd < 5 Then
+                        If kanten.PKantenCd = 0 Then
                             ' Col restarts at COL_HYOKA1_1 for every viewpoint row, and marks go
                             ' to Col+1..Col+3. The first printed term therefore lands in Excel
                             ' columns C–E, whichever term it is.

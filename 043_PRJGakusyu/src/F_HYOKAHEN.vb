@@ -77,7 +77,7 @@ Public Class F_HYOKAHEN
         ' L_EditBox.
         intKanten = CInt(btn.Name.Substring(btn.Name.Length - 1, 1))    '// 観点
         clsFX_HYOKA = L_FX_HYOKA.FindData(ComShare.GL.clsGlobal.G_Nen, ComShare.GL.clsGlobal.G_SubjectCd, _
-                                          intKanten)
+                                          intKanten + 10)
         L_EditBox(intKanten).Text = clsFX_HYOKA.KantenNm
         L_EditBox(intKanten).ClearUndoRedo()
         L_EditBox(intKanten).Focus()
@@ -105,7 +105,7 @@ Public Class F_HYOKAHEN
             ' current subject.
             If btn.Enabled Then
                 intKanten = CInt(btn.Name.Substring(btn.Name.Length - 1, 1))    '// 観点
-                clsFX_HYOKA = L_FX_HYOKA.FindData(GL.G_Nen, GL.G_SubjectCd, intKanten)
+                clsFX_HYOKA = L_FX_HYOKA.FindData(GL.G_Nen, GL.G_SubjectCd, intKanten + 10)
                 L_EditBox(intKanten).Text = clsFX_HYOKA.KantenNm
             End If
         Next btn
@@ -180,11 +180,11 @@ Public Class F_HYOKAHEN
         For Each masterinf As ComSys.SY_KANTEN In listM_SYKanten
             ' Codes of 5 or more are skipped because there are only five boxes, and indexing them
             ' would go out of range.
-            If masterinf.KantenCd < 5 Then
-                L_Label(masterinf.KantenCd).Text = masterinf.KantenNm
-                L_EditBox(masterinf.KantenCd).Enabled = True
-                L_Button(masterinf.KantenCd).Enabled = True
-                L_EditBox(masterinf.KantenCd).Text = C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, GL.G_SubjectCd, masterinf.KantenCd, L_FX_HYOKA)
+            If masterinf.PKantenCd = 0 Then
+                L_Label(masterinf.KantenCd Mod 10).Text = masterinf.KantenNm
+                L_EditBox(masterinf.KantenCd Mod 10).Enabled = True
+                L_Button(masterinf.KantenCd Mod 10).Enabled = True
+                L_EditBox(masterinf.KantenCd Mod 10).Text = C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, GL.G_SubjectCd, masterinf.KantenCd, L_FX_HYOKA)
             End If
         Next
 
@@ -208,14 +208,14 @@ Public Class F_HYOKAHEN
         For i = 0 To L_EditBox.Count - 1
             ' Disabled slots are never written, so unused viewpoints create no rows.
             If L_EditBox(i).Enabled Then
-                clsTC_HYOKA = C_TCN.L_TC_HYOKA.FindData(GL.G_SubjectCd, i)
+                clsTC_HYOKA = C_TCN.L_TC_HYOKA.FindData(GL.G_SubjectCd, i + 10)
                 ' A KantenCd of -1 is treated as no stored row. The keys are filled in and the row
                 ' is added to the list so that updateM_HYOKA writes it.
                 If clsTC_HYOKA.KantenCd = -1 Then
                     clsTC_HYOKA.TeacherId = GL.G_TeacherId
                     clsTC_HYOKA.Nen = GL.G_Nen
                     clsTC_HYOKA.SubjectCd = GL.G_SubjectCd
-                    clsTC_HYOKA.KantenCd = i
+                    clsTC_HYOKA.KantenCd = i + 10
                     C_TCN.L_TC_HYOKA.SetData(clsTC_HYOKA)
                 End If
                 clsTC_HYOKA.HyokaKanten = L_EditBox(i).Text        '//値をセット

@@ -944,9 +944,9 @@ Public Class F_SYUKEIPRE
 
         ' Each COM object is released after Quit so the Excel process is not held open by these
         ' references.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(AppSheet)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(AppBook)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(AppXls)
+        If System.Runtime.InteropServices.Marshal.IsComObject(AppSheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(AppSheet)
+        If System.Runtime.InteropServices.Marshal.IsComObject(AppBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(AppBook)
+        If System.Runtime.InteropServices.Marshal.IsComObject(AppXls) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(AppXls)
 
         '完了確認Msg
         Call ComShare.MS.clsMsg.ShowMessage(Me, clsMsg.メッセージID.m0016m)
@@ -1106,9 +1106,9 @@ ByVal strRange As String, ByVal intColor As Integer, ByVal intPos As Integer)
         xlFont.ColorIndex = intColor
         xlRange.ShrinkToFit = False
 
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlChars)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlFont) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlChars) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlChars)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
 
     End Sub
 #End Region

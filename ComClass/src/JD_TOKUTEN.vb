@@ -622,7 +622,7 @@ Namespace ComClass
         ''' <summary>教科の得点を消す（更新時に削除）</summary>
         Public Sub ClearTokuten(ByVal CL As CL, ByVal SubjectCd As Integer)
             For Each c In LIST.Where(Function(x) x.SubjectCd = SubjectCd)
-                c.DelFlg = 1
+                c.DelFlg = 1 : c.Tokuten = -1 : c.Hyoka = "" : c.Ketsu = 0
             Next
         End Sub
 
@@ -636,10 +636,10 @@ Namespace ComClass
             Return If(r.Count = 0, -1, r.Sum(Function(c) c.Tokuten))
         End Function
 
-        ''' <summary>観点ごとの学級平均（観点コード順）と、合計の学級平均</summary>
+        ''' <summary>観点1～4 の学級平均（要素 i が観点 i+1、得点が無ければ -1）と、合計の学級平均</summary>
         Public Sub GetSubjectAverage(ByVal SubjectCd As Integer, ByRef arrCrtTotal As Integer(), ByRef Total As Integer)
             Dim r = Rows("", SubjectCd)
-            arrCrtTotal = r.Select(Function(c) c.KantenCd).Distinct.OrderBy(Function(k) k).Select(Function(k) AvgInt(r.Where(Function(c) c.KantenCd = k).Select(Function(c) c.Tokuten))).ToArray
+            arrCrtTotal = Enumerable.Range(1, 4).Select(Function(k) AvgInt(r.Where(Function(c) c.KantenCd = k).Select(Function(c) c.Tokuten))).ToArray
             Total = AvgInt(r.Select(Function(c) c.JidoId).Distinct.Select(Function(id) GetTotalTokuten(id, SubjectCd)))
         End Sub
     End Class

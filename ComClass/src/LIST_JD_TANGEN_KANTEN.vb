@@ -220,14 +220,16 @@ Namespace ComClass
         ''' 児童 JidoId（空なら学級の全児童）の、学期・教科・単元（空なら全単元）・観点（99 なら全観点）の集計。
         ''' 得点は入力された観点だけを、配点はその観点の配点を足す。欠席の観点は数えない。
         ''' </summary>
-        Friend Function Calc(ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As JD_RESULT
+        Friend Function Calc(ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, Optional ByVal TangenCds As ICollection(Of String) = Nothing) As JD_RESULT
             Dim r As New JD_RESULT
             Dim ids As List(Of String) = If(String.IsNullOrEmpty(JidoId), Jidos(_ClassId).Select(Function(j) j.JidoId).ToList, New List(Of String) From {JidoId})
             Dim tokuten As Integer = 0, haiten As Integer = 0, scored As Boolean = False, absent As Boolean = False
             For Each tg In Tangens(Gaki, SubjectCd)
                 If Not String.IsNullOrEmpty(TangenCd) AndAlso CStr(tg.TangenCd) <> TangenCd Then Continue For
+                If TangenCds IsNot Nothing AndAlso Not TangenCds.Contains(CStr(tg.TangenCd)) Then Continue For
                 For Each k In Kantens(tg, SubjectCd)
-                    If KantenCd <> C_全観点 AndAlso CInt(k.KantenCd) <> KantenCd Then Continue For
+                    ' 親観点には領域（子の観点）の得点も入る
+                    If KantenCd <> C_全観点 AndAlso CInt(k.KantenCd) <> KantenCd AndAlso ComShare.clsUtil.GetPKanten(CInt(k.KantenCd)) <> KantenCd Then Continue For
                     r.ExistKanten = True
                     For Each id As String In ids
                         Dim rows = Scores(id, SubjectCd, CStr(tg.TangenCd), CInt(k.KantenCd), CInt(k.Nyujun))
@@ -259,9 +261,9 @@ Namespace ComClass
         End Function
 
         ''' <summary>学級の各児童の集計に学級平均を入れた結果（平均は得点・到達率のある児童だけ）</summary>
-        Friend Function ClassAverage(ByVal ClassId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As JD_RESULT
-            Dim all As JD_RESULT = Calc("", Gaki, SubjectCd, TangenCd, KantenCd)
-            all.SetAverage(Jidos(ClassId).Select(Function(j) Calc(j.JidoId, Gaki, SubjectCd, TangenCd, KantenCd)).ToList)
+        Friend Function ClassAverage(ByVal ClassId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, Optional ByVal TangenCds As ICollection(Of String) = Nothing) As JD_RESULT
+            Dim all As JD_RESULT = Calc("", Gaki, SubjectCd, TangenCd, KantenCd, TangenCds)
+            all.SetAverage(Jidos(ClassId).Select(Function(j) Calc(j.JidoId, Gaki, SubjectCd, TangenCd, KantenCd, TangenCds)).ToList)
             Return all
         End Function
 
@@ -279,6 +281,23 @@ Namespace ComClass
         ''' <summary>児童の、学期・教科の全観点の集計</summary>
         Public Function TotalSubject(ByVal CL As CL, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer) As JD_RESULT
             Return PickupKanten(CL, JidoId, Gaki, SubjectCd, C_全観点, False)
+        End Function
+
+        ''' <summary>児童の、選んだ単元の全観点の集計</summary>
+        Public Function TotalSubject(ByVal CL As CL, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal L_Tangen As List(Of ComTeacher.TC_TANGEN)) As JD_RESULT
+            Return GetKantenInfo(CL, JidoId, Gaki, SubjectCd, L_Tangen, C_全観点)
+        End Function
+
+        ''' <summary>児童の、選んだ単元の観点（99 は全観点）の集計</summary>
+        Public Function GetKantenInfo(ByVal CL As CL, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal L_Tangen As List(Of ComTeacher.TC_TANGEN), ByVal KantenCd As Integer) As JD_RESULT
+            Use(CL)
+            Return Calc(JidoId, Gaki, SubjectCd, "", KantenCd, L_Tangen.Select(Function(t) t.TangenCd).ToList)
+        End Function
+
+        ''' <summary>選んだ単元の観点（99 は全観点）の学級平均（TokutenAvg / TokutenAvgEx / TotatsuAvg）</summary>
+        Public Function 選択単元観点学級平均(ByVal CL As CL, ByVal ClassId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal L_Tangen As List(Of ComTeacher.TC_TANGEN), ByVal KantenCd As Integer) As JD_RESULT
+            Use(CL)
+            Return ClassAverage(ClassId, Gaki, SubjectCd, "", KantenCd, L_Tangen.Select(Function(t) t.TangenCd).ToList)
         End Function
 
         ''' <summary>児童の、単元の全観点の集計</summary>

@@ -63,6 +63,36 @@ Friend Module ComFont
         ctl.Font = New Font(和文書体, ctl.Font.Size, ctl.Font.Style)
         Return True
     End Function
+
+    ''' <summary>
+    ''' 最大の高さが文字の高さより低いラベル(Mono では文字がまったく描かれない)を和文書体にして、大きさの上限を外す
+    ''' </summary>
+    Friend Sub 低いラベルを直す(ByVal parent As Control)
+        If 和文書体 Is Nothing Then Exit Sub
+        For Each ctl As Control In parent.Controls
+            Dim lbl = TryCast(ctl, Label)
+            If lbl IsNot Nothing AndAlso lbl.MaximumSize.Height > 0 AndAlso lbl.MaximumSize.Height < lbl.Font.Height Then
+                和文に替える(lbl)
+                lbl.MaximumSize = New Size(0, 0)
+            End If
+            低いラベルを直す(ctl)
+        Next
+    End Sub
+
+    Private ReadOnly ラベル書式 As Reflection.FieldInfo = If(Type.GetType("Mono.Runtime") Is Nothing, Nothing, GetType(Label).GetField("string_format", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic))
+
+    ''' <summary>
+    ''' Mono のラベルは行の高さがラベルの高さに収まらないと文字をまったく描かない(StringFormatFlags.LineLimit)。
+    ''' その制限を外し、Windows と同じく収まらない分だけ切って描かせる
+    ''' </summary>
+    Friend Sub ラベルの行制限を外す(ByVal parent As Control)
+        If ラベル書式 Is Nothing Then Exit Sub
+        For Each ctl As Control In parent.Controls
+            Dim sf = If(TypeOf ctl Is Label, TryCast(ラベル書式.GetValue(ctl), StringFormat), Nothing)
+            If sf IsNot Nothing Then sf.FormatFlags = sf.FormatFlags And Not StringFormatFlags.LineLimit
+            ラベルの行制限を外す(ctl)
+        Next
+    End Sub
 End Module
 
 ''' <summary>

@@ -179,6 +179,11 @@ Public Class ComHimaForm
         Return Me
     End Function
 
+    Protected Overrides Sub OnLoad(e As EventArgs)
+        MyBase.OnLoad(e)
+        ComFont.ラベルの行制限を外す(Me)
+    End Sub
+
     ''' <summary>
     ''' タイトル帯(アイコン・タイトル・小見出し)
     ''' </summary>

@@ -329,7 +329,8 @@ Public Class ComHimaFormB
             Case クローズ種類.キャンセル, クローズ種類.キャンセルのみ
                 Return "キャンセル"
             Case Else
-                Return kind.ToString
+                '名前の無い値（画面表示理由の値が渡されたときなど）は「戻る」
+                Return If(IsNumeric(kind.ToString), "戻る", kind.ToString)
         End Select
     End Function
 
@@ -410,6 +411,7 @@ Public Class ComHimaFormB
         _LoadFlag = True
         Try
             ArrangeBase()
+            ComFont.低いラベルを直す(Me)
             LoadData()
             SetCombos()
             ModuleInitialize()
@@ -508,6 +510,8 @@ Public Class ComHimaFormB
     Private Sub SetNenKumiItems()
         SetNenItems()
         SetKumiItems()
+        '年度で変わる教科の表示（OnPreNendoChanged の 〇〇表示）を教科コンボに映す
+        If cmbSubject.Visible Then ChangeSubject()
     End Sub
 
     Private Sub SetKumiItems()
@@ -572,10 +576,7 @@ Public Class ComHimaFormB
     Public Function SelectSubject(ByVal intSubjectCd As Integer) As Boolean
         Dim intOld As Integer = clsGlobal.G_SubjectCd
         Dim ok As Boolean = ChangeWith(AddressOf OnPreSubjectChanged,
-                                       Sub()
-                                           clsGlobal.G_SubjectCd = intSubjectCd
-                                           ReloadTeacherData()
-                                       End Sub,
+                                       Sub() clsGlobal.G_SubjectCd = intSubjectCd,
                                        AddressOf OnPostSubjectChanged, AddressOf OnFinishSubjectChanged)
         If Not ok Then clsGlobal.G_SubjectCd = intOld
         RestoreCombo(cmbSubject, clsGlobal.G_SubjectCd)

@@ -121,6 +121,7 @@ Public Class ComHimaSubForm
 
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
+        ComFont.ラベルの行制限を外す(Me)
         If Not Me.DesignMode Then ModuleInitialize()
     End Sub
 

@@ -66,9 +66,14 @@ Public Class ComPrintSettei
         If sheet.PrintInfo Is Nothing Then sheet.PrintInfo = New FarPoint.Win.Spread.PrintInfo()
         Dim pi = sheet.PrintInfo
         Dim ps As New PrinterSettings
-        For Each sz As PaperSize In ps.PaperSizes
-            If sz.Kind = Me.PaperKind Then pi.PaperSize = sz : Exit For
-        Next
+        If PrinterSettings.InstalledPrinters.Count = 0 Then
+            ' プリンターの無い機械では用紙を選ばず印刷プレビューを出す
+            pi.Preview = True
+        Else
+            For Each sz As PaperSize In ps.PaperSizes
+                If sz.Kind = Me.PaperKind Then pi.PaperSize = sz : Exit For
+            Next
+        End If
         pi.Orientation = If(rdbYoko.Checked, FarPoint.Win.Spread.PrintOrientation.Landscape, FarPoint.Win.Spread.PrintOrientation.Portrait)
         pi.Header = If(HeaderString = String.Empty, Title, HeaderString)
         pi.Footer = FooterString

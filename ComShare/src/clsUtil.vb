@@ -105,20 +105,22 @@ Public Module clsUtil
     End Function
 
     ''' <summary>
+    ''' 値を表示用の Integer にする。Nothing・DBNull・空・数値でないものは 0、負の数（-1 = 未入力）は空文字。
+    ''' </summary>
+    Public Function gfncEmptyCnvInt(ByVal prmValue As Object) As Object
+        Dim n As Integer = gfncNullZeroInt(prmValue)
+        If n < 0 Then Return String.Empty
+        Return n
+    End Function
+
+    ''' <summary>
     ''' 値を Integer にする。Nothing・DBNull・空・数値でないものは 0。
     ''' </summary>
-    Public Function gfncEmptyCnvInt(ByVal prmValue As Object) As Integer
+    Public Function gfncNullZeroInt(ByVal prmValue As Object) As Integer
         If prmValue Is Nothing OrElse IsDBNull(prmValue) Then Return 0
         Dim s As String = prmValue.ToString().Trim()
         If s = String.Empty OrElse Not IsNumeric(s) Then Return 0
         Return CInt(CDbl(s))
-    End Function
-
-    ''' <summary>
-    ''' 値を Integer にする。Nothing・空は 0（gfncEmptyCnvInt と同じ）。
-    ''' </summary>
-    Public Function gfncNullZeroInt(ByVal prmValue As Object) As Integer
-        Return gfncEmptyCnvInt(prmValue)
     End Function
 
     ''' <summary>
@@ -325,8 +327,8 @@ Public Module clsUtil
     ''' 学年で使う教科か（生活は1・2年、社会・理科・図工以外の高学年教科は学習指導要領の学年で）。
     ''' </summary>
     Public Function CheckUseSubject(ByVal prmNen As Object, ByVal prmSubjectCd As Object) As Boolean
-        Dim nen As Integer = gfncEmptyCnvInt(prmNen)
-        Select Case gfncEmptyCnvInt(prmSubjectCd)
+        Dim nen As Integer = gfncNullZeroInt(prmNen)
+        Select Case gfncNullZeroInt(prmSubjectCd)
             Case CS.clsCst.教科コード.生活
                 Return nen <= 2
             Case CS.clsCst.教科コード.社会, CS.clsCst.教科コード.理科
@@ -344,7 +346,7 @@ Public Module clsUtil
     ''' 性別コード（1: 男、2: 女）の表示名。
     ''' </summary>
     Public Function GetSexName(ByVal prmSex As Object) As String
-        Select Case gfncEmptyCnvInt(prmSex)
+        Select Case gfncNullZeroInt(prmSex)
             Case 1 : Return "男"
             Case 2 : Return "女"
             Case Else : Return String.Empty

@@ -280,6 +280,22 @@ Partial Public Class ComSpread
         If PairSpread IsNot Nothing Then PairSpread.Activate = False
     End Sub
 
+    Private _Entered As Boolean
+
+    Protected Overrides Sub OnEnter(e As EventArgs)
+        _Entered = True
+        MyBase.OnEnter(e)
+    End Sub
+
+    ''' <summary>
+    ''' .NET と同じく、入った一覧だけを検証する（Mono の Form は閉じる時に入っていない子も検証する）
+    ''' </summary>
+    Protected Overrides Sub OnValidating(e As System.ComponentModel.CancelEventArgs)
+        If Not _Entered Then Return
+        MyBase.OnValidating(e)
+        If Not e.Cancel AndAlso Not ContainsFocus Then _Entered = False
+    End Sub
+
 #Region "キー動作"
     ''' <summary>Enter キーを EnterKeyAction の移動にする</summary>
     Public Sub CustomEnterKey()

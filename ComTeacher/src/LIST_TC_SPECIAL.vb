@@ -199,6 +199,13 @@ Partial Public Class TC_TANGEN
         Return TangenNm
     End Function
 
+    ''' <summary>単元の配点の合計（BaseHaitenGoukei）</summary>
+    Public ReadOnly Property HaitenGoukei As Integer
+        Get
+            Return BaseHaitenGoukei
+        End Get
+    End Property
+
     ''' <summary>この単元を M_TANGEN へ書く</summary>
     Public Sub updateM_TANGEN(ByVal DB As clsDB)
         Save(DB)
@@ -210,8 +217,8 @@ End Class
 Partial Public Class LIST_TC_KANTEN
 
     ''' <summary>
-    ''' 学期・教科・単元の観点（単元が空なら学期・教科の全単元）。観点ごとに 1 行、
-    ''' UseKantenLevel = 1 のときは親観点（GetPKanten）にまとめる。
+    ''' 学期・教科・単元の観点（単元が空なら学期・教科の全単元）。観点ごとに 1 行（同じ観点が重なれば配点を足す）、
+    ''' UseKantenLevel = 2（集計単位 単元観点）のときは親観点（GetPKanten）にまとめる。
     ''' </summary>
     Public Function PickupKanten(ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, Optional ByVal UseKantenLevel As Integer = 0) As List(Of TC_KANTEN)
         Return Distinct(FindList(Gaki, SubjectCd, TangenCd), UseKantenLevel)
@@ -233,9 +240,14 @@ Partial Public Class LIST_TC_KANTEN
         Dim result As New List(Of TC_KANTEN)
         For Each k As TC_KANTEN In lst.OrderBy(Function(x) x.KantenCd)
             Dim cd As Integer = k.KantenCd
-            If UseKantenLevel = 1 AndAlso ComShare.clsUtil.GetPKanten(cd) > 0 Then cd = ComShare.clsUtil.GetPKanten(cd)
+            If UseKantenLevel = ComShare.CS.clsCst.Enum集計単位.単元観点 AndAlso ComShare.clsUtil.GetPKanten(cd) > 0 Then cd = ComShare.clsUtil.GetPKanten(cd)
             If seen.Add(cd) Then
-                result.Add(If(cd = k.KantenCd, k, New TC_KANTEN With {.TeacherId = k.TeacherId, .Nen = k.Nen, .Gaki = k.Gaki, .SubjectCd = k.SubjectCd, .KantenCd = cd}))
+                result.Add(If(cd = k.KantenCd, k, New TC_KANTEN With {.TeacherId = k.TeacherId, .Nen = k.Nen, .Gaki = k.Gaki, .SubjectCd = k.SubjectCd, .KantenCd = cd, .Haiten = k.Haiten, .HaitenEx = k.HaitenEx}))
+            Else
+                ' 重なった観点は配点を足した写しにする
+                Dim i As Integer = result.FindIndex(Function(x) x.KantenCd = cd)
+                Dim r As TC_KANTEN = result(i)
+                result(i) = New TC_KANTEN With {.TeacherId = r.TeacherId, .Nen = r.Nen, .Gaki = r.Gaki, .SubjectCd = r.SubjectCd, .TangenCd = r.TangenCd, .Nyujun = r.Nyujun, .KantenCd = cd, .Haiten = r.Haiten + k.Haiten, .HaitenEx = r.HaitenEx + k.HaitenEx}
             End If
         Next
         Return result
@@ -604,3 +616,12 @@ Partial Public Class LIST_TC_HYOKA
     End Function
 End Class
 #End Region
+
+Partial Public Class TC_KANTEN
+    ''' <summary>表示する配点（小数を含む HaitenEx）</summary>
+    Public ReadOnly Property DispHantenEx As Decimal
+        Get
+            Return HaitenEx
+        End Get
+    End Property
+End Class

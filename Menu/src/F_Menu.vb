@@ -32,6 +32,8 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.児童名簿, "家庭情報", Function() New PRJ_JidouFamily.F_JidouFamily()),
             New 画面(clsCst.メニューNO.家庭情報_一覧, "家庭情報", Function() New PRJ_JidouFamily.F_JidouFamilyL()),
             New 画面(clsCst.メニューNO.クラス別定期考査状況, "クラス別得点集計表", Function() New PRJ_TokutenClass.F_TOKUTENCLASS()),
+            New 画面(clsCst.メニューNO.学習到達度シート, "学習到達度シート", Function() New PRJ_SindanTatsu.F_SINDANTATSU()),
+            New 画面(clsCst.メニューNO.No12, "プレテスト得点集計表", Function() New PRJ_SYUKEIPRE.F_SYUKEIPRE()),
             New 画面(clsCst.メニューNO._2得点入力, "F_Tokuten", Function() New PRJ_Tokuten.F_Tokuten()),
             New 画面(clsCst.メニューNO._2得点入力, "F_TokutenS", Function() New PRJ_TokutenS.F_TokutenS()),
             New 画面(clsCst.メニューNO.教科毎の評価入力, "評価・評定の編集", Function() New PRJ_HyoteiHen.F_HyoteiHen()),
@@ -39,10 +41,15 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.所見用, "日常の記録", Function() New PRJ_Syoken.F_Syoken()),
             New 画面(clsCst.メニューNO.所見用記録ノート_学期別, "日常の記録（所見用）", Function() New PRJ_Syoken.F_SyokenL()),
             New 画面(clsCst.メニューNO.全校成績データ作成, "全校成績データの作成・更新", Function() New PRJ_DataCreate.F_DataCreate()),
+            New 画面(0, "成績推移シート【学年別】", Function() New PRJ_GakunenSeiseki.F_GakunenSeiseki()),
             New 画面(clsCst.メニューNO.全校成績データ作成, "前年度児童名簿書き出し", Function() New PRJ_ZennenJidoWrite.F_ListCreate()),
             New 画面(clsCst.メニューNO.学習の記録, "学習の記録", Function() New PRJ_Gakusyu.F_GAKUSYU()),
+            New 画面(clsCst.メニューNO.年間成績推移, "年間成績推移シート", Function() New PRJ_NenkanSui.F_NENKANSUI()),
             New 画面(0, "個別パワーアッププリント", AddressOf 個別プリントを開く),
-            New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ())
+            New 画面(0, "一括入力", AddressOf 一括入力を開く),
+            New 画面(0, "学力テスト(ＣＲＴなど)", Function() New PRJ_Crt.F_Crt()),
+            New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ()),
+            New 画面(clsCst.メニューNO.設定_05_小設問の設定, "小設問の設定", AddressOf 小設問の設定を開く)
         }
     End Function
 
@@ -51,6 +58,21 @@ Public Class F_Menu
     ''' </summary>
     Public Shared Property 個別プリントInstalled As Boolean = False
 
+    ''' <summary>
+    ''' 小設問の設定を開く（自作でない単元の小設問として、固定データベースの FX_SYOSETSUMON を渡す）
+    ''' </summary>
+    Private Shared Function 小設問の設定を開く() As Form
+        Dim frm As New PRJ_SetteiSyo.F_SETTEISYO()
+        Dim DB As New ComLib.DB.clsDB()
+        Try
+            DB.Connect(ComShare.GL.Path.P_FixPass, False)
+            frm.P_FX_SYOSETSUMON = New ComTangen.LIST_FX_SYOSETSUMON(DB)
+        Finally
+            DB.DisConnect(True)
+        End Try
+        Return frm
+    End Function
+
     Private Shared Function 個別プリントを開く() As Form
         Dim frm As New PRJ_PowerupPrint.F_PowerupInstall()
         AddHandler frm.FormClosed, Sub(sender, e)
@@ -58,6 +80,26 @@ Public Class F_Menu
                                        Dim menu = TryCast(frm.Owner, F_Menu)
                                        If menu IsNot Nothing AndAlso menu.lvwMenu.SelectedItems.Count > 0 Then
                                            menu.lvwMenu.SelectedItems(0).SubItems(1).Text = "個別パワーアッププリント" & If(frm.Installed, "（インストール済み）", "（未インストール）")
+                                       End If
+                                   End Sub
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' 一括入力：選んだ先生の C_TCN と、いまの学期・教科（その教科に無ければ最初の教科）で補助簿の項目がある単元を渡して開き、
+    ''' OK で閉じたら返した観点（-1 は全観点）と評価をメニューの題名に出す
+    ''' </summary>
+    Private Shared Function 一括入力を開く() As Form
+        Dim tcn As New ComTeacher.TCN(0, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen)
+        Dim tangens = tcn.L_TC_TANGEN.LIST.Where(Function(t) t.Gaki = clsGlobal.G_Gaki AndAlso tcn.L_TC_TANGEN_HOJO.FindList(t.SubjectCd, t.TangenCd).Count > 0).OrderBy(Function(t) t.SubjectCd).ThenBy(Function(t) t.Sort).ToList
+        Dim tangen = If(tangens.FirstOrDefault(Function(t) t.SubjectCd = clsGlobal.G_SubjectCd), tangens.FirstOrDefault())
+        If tangen Is Nothing Then tangen = New ComTeacher.TC_TANGEN With {.SubjectCd = clsGlobal.G_SubjectCd, .TangenCd = ""}
+        clsGlobal.G_SubjectCd = tangen.SubjectCd
+        Dim frm As New PRJ_HojoboInput.F_InputAll With {.C_TCN = tcn, .C_TANGEN = tangen}
+        AddHandler frm.FormClosed, Sub(sender, e)
+                                       Dim menu = TryCast(frm.Owner, F_Menu)
+                                       If frm.DialogResult = DialogResult.OK AndAlso menu IsNot Nothing AndAlso menu.lvwMenu.SelectedItems.Count > 0 Then
+                                           menu.lvwMenu.SelectedItems(0).SubItems(1).Text = "一括入力（観点 " & frm.KantenCd & "・評価 " & frm.Hyoka & "）"
                                        End If
                                    End Sub
         Return frm

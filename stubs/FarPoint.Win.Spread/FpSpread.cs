@@ -742,7 +742,7 @@ namespace FarPoint.Win.Spread
                 sf.LineAlignment = va == CellVerticalAlignment.Top ? StringAlignment.Near : va == CellVerticalAlignment.Bottom ? StringAlignment.Far : StringAlignment.Center;
                 if (!wrap && !vertical) sf.FormatFlags |= StringFormatFlags.NoWrap;
                 sf.Trimming = StringTrimming.None;
-                if (vertical) sf.FormatFlags |= StringFormatFlags.DirectionVertical;
+                if (vertical) text = string.Join("\n", text.ToCharArray()); // top-down: one character a line (libgdiplus draws no DirectionVertical text)
                 Color fore = s.EffForeColor(r, c); if (fore.IsEmpty) fore = Color.Black;
                 using (var b = new SolidBrush(fore)) g.DrawString(text, s.EffFont(r, c), b, inner, sf);
             }
@@ -806,14 +806,14 @@ namespace FarPoint.Win.Spread
             var cb = Breaks(sheet, false, sz.Width); var rb = Breaks(sheet, true, sz.Height);
             int page = 0;
             doc.BeginPrint += (o, e) => page = 0;
-            doc.PrintPage += (o, e) =>
+            PrintPageEventHandler onPage = (o, e) =>
             {
                 int ci = page % cb.Count, ri = page / cb.Count;
                 int c0 = cb[ci], c1 = ci + 1 < cb.Count ? cb[ci + 1] : sheet.ColumnCount;
                 int r0 = rb[ri], r1 = ri + 1 < rb.Count ? rb[ri + 1] : sheet.RowCount;
                 var g = e.Graphics; float z = pi.ZoomFactor > 0 ? pi.ZoomFactor : 1f;
                 g.TranslateTransform(pi.Margin.Left, pi.Margin.Top + 20); g.ScaleTransform(z, z);
-                if (!string.IsNullOrEmpty(pi.Header)) g.DrawString(pi.Header.Replace("/n", " "), Font, Brushes.Black, 0, -20 / z);
+                if (!string.IsNullOrEmpty(pi.Header)) g.DrawString(HeaderText(pi.Header, page + 1, cb.Count * rb.Count), Font, Brushes.Black, 0, -20 / z);
                 int y = 0;
                 for (int r = r0; r < r1; r++)
                 {
@@ -840,9 +840,35 @@ namespace FarPoint.Win.Spread
                     }
                     y += h;
                 }
+                if (!string.IsNullOrEmpty(pi.Footer)) g.DrawString(HeaderText(pi.Footer, page + 1, cb.Count * rb.Count), Font, Brushes.Black, 0, y + 4);
                 page++;
                 e.HasMorePages = page < cb.Count * rb.Count;
             };
+            doc.PrintPage += onPage;
+            if (pi.Preview && PrinterSettings.InstalledPrinters.Count == 0)
+            {
+                // No printer here: PrintPreviewDialog can't run, so the pages are drawn into images shown in a plain window.
+                bool land = pi.Orientation == PrintOrientation.Landscape;
+                int pw = land ? 1169 : 827, ph = land ? 827 : 1169;
+                var frm = new Form { Text = "印刷プレビュー", Size = new Size(1100, 800), StartPosition = FormStartPosition.CenterParent };
+                var flow = new FlowLayoutPanel { Dock = DockStyle.Fill, AutoScroll = true, BackColor = Color.Gray };
+                frm.Controls.Add(flow);
+                page = 0;
+                PrintPageEventArgs ea;
+                do
+                {
+                    var bmp = new Bitmap(pw, ph);
+                    using (var g = Graphics.FromImage(bmp))
+                    {
+                        g.Clear(Color.White);
+                        ea = new PrintPageEventArgs(g, new Rectangle(0, 0, pw, ph), new Rectangle(0, 0, pw, ph), null);
+                        onPage(doc, ea);
+                    }
+                    flow.Controls.Add(new PictureBox { Image = bmp, Size = bmp.Size });
+                } while (ea.HasMorePages);
+                using (frm) frm.ShowDialog(FindForm());
+                return;
+            }
             if (pi.Preview)
             {
                 var dlg = previewDialog ?? new PrintPreviewDialog();
@@ -856,6 +882,13 @@ namespace FarPoint.Win.Spread
                 using (var pd = new PrintDialog { Document = doc, UseEXDialog = true })
                     if (pd.ShowDialog(FindForm()) != DialogResult.OK) return;
             doc.Print();
+        }
+
+        /// <summary>Header/footer text without the font codes (/fn"…" /fz"…" /cl"…" /fb0 …), with page (/p), page count (/pc) and date (/ds).</summary>
+        private static string HeaderText(string s, int page, int count)
+        {
+            s = System.Text.RegularExpressions.Regex.Replace(s, "/f[nz]\"[^\"]*\"|/cl\"[^\"]*\"|/f[bui][01]", "");
+            return s.Replace("/n", " ").Replace("/pc", count.ToString()).Replace("/ds", DateTime.Today.ToString("yyyy/MM/dd")).Replace("/p", page.ToString()).Replace("//", "/");
         }
 
         void ISupportInitialize.BeginInit() { }

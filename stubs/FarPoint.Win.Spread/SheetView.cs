@@ -119,17 +119,46 @@ namespace FarPoint.Win.Spread
         public int ColumnHeaderRowCount { get { return ColumnHeader.RowCount; } set { ColumnHeader.RowCount = value; } }
         public int RowHeaderColumnCount { get { return RowHeader.ColumnCount; } set { RowHeader.ColumnCount = value; } }
 
-        /// <summary>Models read from the designer resources; a missing resource (null) keeps the sheet's own.</summary>
+        /// <summary>Models read from the designer resources; a missing resource (null) keeps the sheet's own.
+        /// A resource written as text (type DocumentModels, read by DocumentModelsConverter) lays the sheet out, one item a line:
+        /// "W c=width", "H r=height", "X c" (hidden column), "T r,c=text", "S r,c=rows,cols" (span).</summary>
         public DocumentModels Models
         {
             get { return models; }
-            set { if (value != null && value.sheet == null) { value.sheet = this; models = value; } }
+            set { if (value != null && value.sheet == null) { value.sheet = this; models = value; value.ApplyLayout(); } }
         }
 
+        /// <summary>Reads DocumentModels from the text form of a designer resource.</summary>
+        public class DocumentModelsConverter : TypeConverter
+        {
+            public override bool CanConvertFrom(ITypeDescriptorContext context, Type sourceType) { return sourceType == typeof(string) || base.CanConvertFrom(context, sourceType); }
+            public override object ConvertFrom(ITypeDescriptorContext context, System.Globalization.CultureInfo culture, object value)
+            {
+                return value is string ? new DocumentModels(null) { layout = (string)value } : base.ConvertFrom(context, culture, value);
+            }
+        }
+
+        [TypeConverter(typeof(DocumentModelsConverter))]
         public class DocumentModels : ISheetSelectionModel
         {
-            internal SheetView sheet; private DefaultSheetStyleModel style;
+            internal SheetView sheet; private DefaultSheetStyleModel style; internal string layout;
             internal DocumentModels(SheetView sheet) { this.sheet = sheet; }
+            internal void ApplyLayout()
+            {
+                foreach (var line in (layout ?? "").Split('\n').Select(l => l.Trim()).Where(l => l.Length > 1))
+                {
+                    int eq = line.IndexOf('='); string key = eq < 0 ? line.Substring(2) : line.Substring(2, eq - 2), val = eq < 0 ? "" : line.Substring(eq + 1);
+                    int[] k = key.Split(',').Select(int.Parse).ToArray();
+                    switch (line[0])
+                    {
+                        case 'W': sheet.Columns[k[0]].Width = float.Parse(val); break;
+                        case 'H': sheet.Rows[k[0]].Height = float.Parse(val); break;
+                        case 'X': sheet.Columns[k[0]].Visible = false; break;
+                        case 'T': sheet.Cells[k[0], k[1]].Value = val; break;
+                        case 'S': var n = val.Split(',').Select(int.Parse).ToArray(); sheet.AddSpanCell(k[0], k[1], n[0], n[1]); break;
+                    }
+                }
+            }
             public DefaultSheetDataModel Data
             {
                 get { return new DefaultSheetDataModel(sheet); }

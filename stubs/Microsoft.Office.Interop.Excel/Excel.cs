@@ -3,8 +3,8 @@
 // ChartObjects/ChartObject, Chart and the collections behind 016's chart interfaces, the Xl* enums).
 // Excel is a host program that is not here: this is a plain stand-in. Where the code opens, changes and
 // saves a workbook it hands on to NPOI, so the file really changes (values, character colours, borders,
-// validation lists, row AutoFit, ShrinkToFit, Locked, row deletion). Window, protection and chart calls
-// are accepted without effect.
+// validation lists, row AutoFit, ShrinkToFit, Locked, row deletion, sheet protection without password). Window
+// and chart calls and Unprotect are accepted without effect.
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -133,8 +133,16 @@ namespace Microsoft.Office.Interop.Excel
 		public string Name { get { return Sheet.SheetName; } }
 		public void Activate() { Owner.Book.SetActiveSheet(Owner.Book.GetSheetIndex(Sheet)); }
 		public void Unprotect([Optional] object Password) { }
+		/// <summary>シートの保護（.xlsx のみ。Contents 既定 True でセルも、DrawingObjects・Scenarios で図形・シナリオも保護。パスワードは付けない）</summary>
 		public void Protect([Optional] object Password, [Optional] object DrawingObjects, [Optional] object Contents,
-			[Optional] object Scenarios, [Optional] object UserInterfaceOnly) { }
+			[Optional] object Scenarios, [Optional] object UserInterfaceOnly)
+		{
+			var x = Sheet as NPOI.XSSF.UserModel.XSSFSheet;
+			if (x == null) return;
+			if (!(Contents is bool) || (bool)Contents) x.EnableLocking();
+			if (DrawingObjects is bool) x.LockObjects((bool)DrawingObjects);
+			if (Scenarios is bool) x.LockScenarios((bool)Scenarios);
+		}
 		/// <summary>引数なしなら ChartObjects、名前・番号ならその ChartObject（グラフは変更しない）。</summary>
 		public object ChartObjects([Optional] object Index)
 		{

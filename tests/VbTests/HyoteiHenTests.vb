@@ -158,7 +158,7 @@ Public Class HyoteiHenTests
             f.FpSpread1.Activate = True
             Sh(f).SetActiveCell(2, COL_Hyotei)
             tk.btnHyokaA.PerformClick()
-            Assert.Equal("-1", Sh(f).Cells(2, COL_Hyotei).Text)
+            Assert.Equal("", Sh(f).Cells(2, COL_Hyotei).Text)
             Sh(f).SetActiveCell(2, COL_Hyoka)
             tk.btnHyokaA.PerformClick()
             Assert.Equal("A", Sh(f).Cells(2, COL_Hyoka).Text)
@@ -220,7 +220,7 @@ Public Class HyoteiHenTests
             f.C_CL.L_JD_SIDO_HYOTEI.SetData(New JD_SIDO_HYOTEI With {.JidoId = _Ids(0), .Gaki = 1, .SubjectCd = 国語, .Hyotei = 2})
             f.C_CL.L_JD_SIDO_HYOTEI.SetData(New JD_SIDO_HYOTEI With {.JidoId = _Ids(0), .Gaki = 1, .SubjectCd = 社会, .Hyotei = 1})
             Run(f, "HyoReSearch", f.FpSpread1, 国語)
-            Assert.Equal({"2", "", "-1"}, {Sh(f).Cells(2, COL_Hyotei).Text, Sh(f).Cells(3, COL_Hyotei).Text, Sh(f).Cells(5, COL_Hyotei).Text})
+            Assert.Equal({"2", "", ""}, {Sh(f).Cells(2, COL_Hyotei).Text, Sh(f).Cells(3, COL_Hyotei).Text, Sh(f).Cells(5, COL_Hyotei).Text})
             Run(f, "HyoReSearch", f.FpSpread1, -1)
             Assert.Equal({"2", "1"}, {Sh(f).Cells(3, COL_Hyotei).Text, Sh(f).Cells(5, COL_Hyotei).Text})
         End Using

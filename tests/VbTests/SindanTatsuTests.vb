@@ -1,0 +1,305 @@
+Imports System.Reflection
+Imports Xunit
+Imports ComShare.GL
+Imports ComShare.MS
+Imports ComClass
+Imports ComTeacher
+Imports PRJ_SindanTatsu
+
+''' <summary>
+''' 020 学習到達度シート：初期データ（先生 T0001、4年1組の5人、算数の単元 4030101「大きな数」（観点11・12 各50点）と
+''' 4030102「折れ線グラフ」（観点11 60点・12 40点））に得点を入れ、表示・目標の設定・シートの設定・印刷・Excel を確かめる
+''' </summary>
+Public Class SindanTatsuTests
+    Implements IDisposable
+
+    Private Const 先生 As String = "T0001", 組 As String = "C2026040101", 算数 As Integer = 3
+    Private ReadOnly _Messages As New List(Of String)
+    Private ReadOnly _SavedHandler As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult)
+
+    Public Sub New()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "sdt" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Seed(ComDB.DBGlobal.G_DB)
+        Menu.Start.SelectTeacher(先生, 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData(先生, 組))
+        clsGlobal.G_SubjectCd = 算数
+        _SavedHandler = clsMsg.MessageBoxHandler
+        clsMsg.MessageBoxHandler = Function(o, t, c, b, i)
+                                       _Messages.Add(t)
+                                       Return If(b = MessageBoxButtons.OK, DialogResult.OK, DialogResult.Yes)
+                                   End Function
+    End Sub
+
+    ''' <summary>得点：名簿1 は 大きな数 45・30、折れ線グラフ 20・40／名簿2 は 50・50 と欠席・欠席</summary>
+    Private Shared Sub Seed(ByVal db As ComLib.DB.clsDB)
+        Dim tcn As New TCN(CType(0, ComShare.CS.clsCst.メニューNO), db, Nothing, Nothing, 先生, 4)
+        Dim cl As New CL(db, Nothing, Nothing, tcn, 先生, 組, ComShare.CS.clsCst.メニューNO.学習到達度シート)
+        Dim ids = cl.L_JD_BASE.FindList(組).OrderBy(Function(j) j.MeiboNo).Select(Function(j) j.JidoId).ToList
+        For Each s In {({0, "4030101", 11, 1, 45}), ({0, "4030101", 12, 2, 30}), ({0, "4030102", 11, 1, 20}), ({0, "4030102", 12, 2, 40}),
+                       ({1, "4030101", 11, 1, 50}), ({1, "4030101", 12, 2, 50}), ({1, "4030102", 11, 1, -1}), ({1, "4030102", 12, 2, -1})}
+            cl.L_JD_TEST.SetData(New JD_TEST With {.JidoId = ids(CInt(s(0))), .Gaki = 1, .SubjectCd = 算数, .TangenCd = CStr(s(1)), .KantenCd = CInt(s(2)),
+                                                  .Nyujun = CInt(s(3)), .Tokuten = CInt(s(4)), .Ketsu = If(CInt(s(4)) < 0, 1, 0)})
+        Next
+        cl.L_JD_TEST.updateD_TOKUTEN()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        clsMsg.MessageBoxHandler = _SavedHandler
+        clsGlobal.G_Authentication(ComShare.CS.clsCst.認証区分.管理者) = False
+        ComDB.DBGlobal.G_DB.DisConnect()
+    End Sub
+
+    Private Shared Function OpenForm() As F_SINDANTATSU
+        Dim f As New F_SINDANTATSU()
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Run(ByVal f As Object, ByVal strName As String, ParamArray args() As Object) As Object
+        Dim t As Type = f.GetType
+        Do
+            Dim m = t.GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly)
+            If m IsNot Nothing Then Return m.Invoke(f, args)
+            t = t.BaseType
+        Loop
+    End Function
+
+    ''' <summary>行 r の列 cols の表示</summary>
+    Private Shared Function Row(ByVal f As F_SINDANTATSU, ByVal r As Integer, ParamArray cols() As Integer) As String()
+        Return cols.Select(Function(c) f.FpSpread1_Sheet1.Cells(r, c).Text).ToArray
+    End Function
+
+    ''' <summary>モーダルの間 act を一度だけ T 型の画面に行う（ShowDialog する処理 job の間）</summary>
+    Private Shared Sub WhileModal(Of T As Form)(ByVal job As Action, ByVal act As Action(Of T), Optional ByVal strFile As String = Nothing)
+        Dim done As New HashSet(Of Form)
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                For Each frm In Application.OpenForms.OfType(Of T).Where(Function(x) x.Visible AndAlso Not done.Contains(x)).ToList
+                                    done.Add(frm)
+                                    act(frm)
+                                Next
+                                For Each dlg In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Text = "保存先を指定してください").ToList
+                                    Dim cmb = dlg.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".xlsx"))
+                                    cmb.Text = strFile
+                                    CType(dlg.AcceptButton, Button).PerformClick()
+                                Next
+                            End Sub
+        tm.Start()
+        Try
+            job()
+        Finally
+            tm.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>印刷・出力の設定画面で出席番号の範囲 f～t を選ぶ</summary>
+    Private Shared Sub Range(ByVal w As F_SINDANWHERE, ByVal f As Integer, ByVal t As Integer)
+        Dim p = Function(n As String) GetType(ComControl.ComHimaSubFormP).GetProperty(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w)
+        CType(p("rdbDisp2"), RadioButton).Checked = True
+        p("txtSyusekiF").Value = f : p("txtSyusekiT").Value = t
+    End Sub
+
+    ''' <summary>印刷・出力の設定画面を OK で閉じる</summary>
+    Private Shared Sub OkWhere(ByVal w As F_SINDANWHERE)
+        Run(w, "btnOK_Click", Nothing, EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub 児童を選ぶと表示単元ごとの到達率と観点別到達率を出し_チェックで列を切り替える()
+        Using f = OpenForm()
+            Assert.Equal({"大きな数", "75", "90", "60"}, Row(f, 2, 0, 5, 12, 13))
+            Assert.Equal({"折れ線グラフ", "60", "33", "100"}, Row(f, 3, 0, 5, 12, 13))
+            f.lstJido.SelectedIndex = 1
+            Assert.Equal({"100", "欠"}, {Row(f, 2, 5)(0), Row(f, 3, 5)(0)})
+            Assert.False(f.FpSpread1_Sheet1.Columns(6).Visible)
+            f.chkMokuhyo.Checked = True
+            Assert.True(f.FpSpread1_Sheet1.Columns(6).Visible)
+            Assert.Equal("80", Row(f, 2, 6)(0))
+            f.chkHyoka.Checked = True
+            Assert.True(f.FpSpread1_Sheet1.Columns(17).Visible AndAlso Not f.FpSpread1_Sheet1.Columns(12).Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 観点別評価はABCを先生の記号と色で出す()
+        Using f = OpenForm()
+            Dim fnc = ComDB.DBGlobal.G_TC.L_TC_FNC.FindData(先生, 4)
+            fnc.AHyoji = "◎" : fnc.BHyoji = "○" : fnc.CHyoji = "△"
+            f.chkHyoka.Checked = True
+            Assert.Equal({"◎", "○", "△", "◎"}, {Row(f, 2, 17)(0), Row(f, 2, 18)(0), Row(f, 3, 17)(0), Row(f, 3, 18)(0)})
+            Assert.Equal({Color.Red, Color.Green, SystemColors.ControlText}, {f.FpSpread1_Sheet1.Cells(2, 17).ForeColor, f.FpSpread1_Sheet1.Cells(2, 18).ForeColor, f.FpSpread1_Sheet1.Cells(3, 17).ForeColor})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 表示フラグ1の単元だけを行にする()
+        Using f = OpenForm()
+            f.C_TCN.L_TC_TANGEN.FindList(-1, 算数).First(Function(t) t.TangenCd = "4030101").HyojiFlg = 0
+            Run(f, "ProcSearch", ComControl.ComHimaFormB.画面表示理由.初期表示, New Object() {})
+            Assert.Equal(3, f.FpSpread1_Sheet1.RowCount)
+            Assert.Equal("折れ線グラフ", Row(f, 2, 0)(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 閉じると表示の選択をM_PRINT_DEFAULTに残し次に開くと戻す()
+        Using f = OpenForm()
+            f.chkHyoka.Checked = True
+            f.chkMokuhyo.Checked = True
+            f.rdbKanten2.Checked = True
+            Assert.True(CBool(Run(f, "OnCloseButton")))
+        End Using
+        Menu.Start.SelectTeacher(先生, 2026, 4, 1)
+        Using f = OpenForm()
+            Assert.True(f.chkHyoka.Checked AndAlso f.chkMokuhyo.Checked AndAlso f.rdbKanten2.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 目標の設定で率を変えると目標の得点と到達率に出る()
+        clsGlobal.G_Authentication(ComShare.CS.clsCst.認証区分.管理者) = True
+        Using f = OpenForm()
+            f.chkMokuhyo.Checked = True
+            WhileModal(Of PRJ_Setteikyo.F_Setteikyo)(Sub() Run(f, "btnMokuhyoHenko_Click", Nothing, EventArgs.Empty),
+                                                     Sub(s)
+                                                         Assert.Equal({"大きな数", "80", "80"}, {s.grdTangen.Rows(0).Cells(0).Value, s.grdTangen.Rows(0).Cells(3).Value, s.grdTangen.Rows(0).Cells(4).Value}.Select(Function(v) CStr(v)).ToArray)
+                                                         s.grdTangen.Rows(0).Cells(3).Value = "90"
+                                                         Assert.Equal("90", CStr(s.grdTangen.Rows(1).Cells(3).Value))
+                                                         Run(s, "OnCloseButton")
+                                                         s.Close()
+                                                     End Sub)
+            Assert.Equal({"90", "90"}, Row(f, 2, 4, 6))
+            Assert.Equal("90", Row(f, 3, 6)(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub シートの設定で表示単元とねらいと記号を保存しシートに出る()
+        Using f = OpenForm()
+            WhileModal(Of F_SINDANTATSUHEN)(Sub() Run(f, "btnSheetSettei_Click", Nothing, EventArgs.Empty),
+                                            Sub(h)
+                                                h.FpSpread1_Sheet1.Cells(2, 0).Value = False
+                                                Run(h, "FpSpread1_ButtonCommand", h.FpSpread1, New FarPoint.Win.Spread.EditorNotifyEventArgs(Nothing, Nothing, 1, 3))
+                                                Assert.Equal("億・兆の単位を知り、大きな数の表し方や仕組みを理解する。", h.FpSpread1_Sheet1.Cells(1, 2).Text)
+                                                Run(h, "btnClear_Click", Nothing, EventArgs.Empty)
+                                                Assert.Equal("", h.FpSpread1_Sheet1.Cells(1, 2).Text)
+                                                Run(h, "btnAllRead_Click", Nothing, EventArgs.Empty)
+                                                Assert.Equal("変わり方を折れ線グラフに表し、特徴を読み取る。", h.FpSpread1_Sheet1.Cells(2, 2).Text)
+                                                h.txtA.Text = "◎"
+                                                Run(h, "OnCloseButton")
+                                                h.Close()
+                                            End Sub)
+            Assert.Equal(3, f.FpSpread1_Sheet1.RowCount)
+            Assert.Equal("億・兆の単位を知り、大きな数の表し方や仕組みを理解する。", Row(f, 2, 1)(0))
+        End Using
+        ComDB.DBGlobal.G_DB.Connect()
+        Assert.Equal("0", CStr(ComDB.DBGlobal.G_DB.Fill("SELECT HyojiFlg FROM M_TANGEN WHERE TangenCd = '4030102'").Rows(0)(0)))
+        Assert.Equal("◎", CStr(ComDB.DBGlobal.G_DB.Fill("SELECT AHyoji FROM M_SENSEI_FNC WHERE TeacherId = 'T0001' AND Nen = 4").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ねらいは104バイトまで()
+        Using h As New F_SINDANTATSUHEN()
+            h.Show()
+            h.FpSpread1_Sheet1.ActiveColumnIndex = 2
+            Assert.True(CBool(Run(h, "CheckValue", New String("あ"c, 52))))
+            Assert.False(CBool(Run(h, "CheckValue", New String("あ"c, 52) & "a")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ねらいをExcelに書く()
+        Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "nerai.xlsx")
+        Using h As New F_SINDANTATSUHEN()
+            h.Show()
+            Application.DoEvents()
+            WhileModal(Of Form)(Sub() Run(h, "OnExcelButton"), Sub(x)
+                                                                 End Sub, strFile)
+        End Using
+        Using fs As New IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
+            Assert.Equal({"算数", "大きな数"}, {sh.GetRow(1).GetCell(0).ToString, sh.GetRow(1).GetCell(1).ToString})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 印刷条件は教科と項目がひとつもなければ進まない_外国語は5つめの教科()
+        Using w As New F_SINDANWHERE()
+            w.Show()
+            Application.DoEvents()
+            For Each c In {w.chkSubject1, w.chkSubject2, w.chkSubject3, w.chkSubject4}
+                c.Checked = False
+            Next
+            Assert.False(CBool(Run(w, "OnOkButton")))
+            w.chkSubject3.Checked = True
+            w.chkKoumoku1.Checked = False : w.chkKoumoku2.Checked = False
+            Assert.False(CBool(Run(w, "OnOkButton")))
+            w.chkKoumoku2.Checked = True
+            Assert.True(CBool(Run(w, "OnOkButton")))
+            w.chkSubject5.Checked = True
+            Assert.True(w(CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.外国語))))
+            Assert.False(w(CInt(ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.国語))))
+        End Using
+        Assert.Equal(2, _Messages.Count)
+    End Sub
+
+    <Fact>
+    Public Sub 印刷データは選択児童か番号の範囲で転出児童を除く()
+        Using f = OpenForm(), w As New F_SINDANWHERE()
+            w.Show()
+            Application.DoEvents()
+            For Each c In {w.chkSubject1, w.chkSubject2, w.chkSubject4, w.chkSubject5}
+                c.Checked = False
+            Next
+            w.chkSubject3.Checked = True
+            f.lstJido.SelectedIndex = 1
+            Dim dt As DataTable = CType(Run(f, "GetPrintData", w), DataTable)
+            Assert.Equal({"4 年 1 組 2 番 井上 さくら", "4 年 1 組 2 番 井上 さくら"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SeitoName"))).ToArray)
+            Range(w, 2, 4)
+            f.C_CL.L_JD_BASE.LIST.First(Function(j) j.MeiboNo = 3).TenFlg = 1
+            dt = CType(Run(f, "GetPrintData", w), DataTable)
+            Assert.Equal({"2井上 さくら", "4江藤 美咲"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("SeitoNameEx"))).Distinct.ToArray)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 印刷はR_SindanTatsuBを児童と教科ごとのページでComViewerに出す()
+        Dim rpt As R_SindanTatsuB = Nothing
+        Using f = OpenForm()
+            f.chkHyoka.Checked = True
+            WhileModal(Of Form)(Sub() Run(f, "OnPrintButton"),
+                                Sub(x)
+                                    If TypeOf x Is F_SINDANWHERE Then
+                                        Dim w = CType(x, F_SINDANWHERE)
+                                        Range(w, 1, 2)
+                                        OkWhere(w)
+                                    ElseIf TypeOf x Is ComReport.ComViewer Then
+                                        rpt = CType(GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(x), R_SindanTatsuB)
+                                        x.Close()
+                                    End If
+                                End Sub)
+        End Using
+        Assert.True(rpt.HyokaPrint)
+        Assert.Equal(2, rpt.Document.Pages.Count)
+        Assert.Equal({Color.Red, Color.Green, Color.Black}, {rpt.HyokaColor("A"), rpt.HyokaColor("B"), rpt.HyokaColor("C")})
+    End Sub
+
+    <Fact>
+    Public Sub Excelは児童ごとのシートに書く()
+        Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "sheet.xlsx")
+        Using f = OpenForm()
+            WhileModal(Of F_SINDANWHERE)(Sub() Run(f, "OnExcelButton"),
+                                         Sub(w)
+                                             Range(w, 1, 2)
+                                             OkWhere(w)
+                                         End Sub, strFile)
+        End Using
+        Using fs As New IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook(fs)
+            Assert.Equal({"1青木 一郎", "2井上 さくら"}, Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray)
+        End Using
+    End Sub
+
+End Class
