@@ -384,7 +384,7 @@ Partial Public Class F_ClassHensei
                 For Each l_SY_KANTEN In G_SY.L_SY_KANTEN.GetKantenList(i_intKyouka, True, True, True)
                     Dim l_jdkantensub As JD_SIDO_HYOKA
 
-                    l_jdkantensub = l_JD_SIDO_HYOKA.FindData(l_JidoInfo.P_JD_BASE.JidoId, clsGlobal.G_Gaki, i_intKyouka, l_SY_KANTEN.PKantenCd)
+                    l_jdkantensub = l_JD_SIDO_HYOKA.FindData(l_JidoInfo.P_JD_BASE.JidoId, clsGlobal.G_Gaki, i_intKyouka, l_SY_KANTEN.KantenCd)
 
                     '評価がA・B・Cの場合
                     Select Case l_jdkantensub.Hyoka

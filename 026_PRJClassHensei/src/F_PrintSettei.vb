@@ -288,7 +288,7 @@ Public Class F_PrintSettei
                         Me.Close()
                         Return Windows.Forms.DialogResult.Cancel
                     Else
-                        If pd.PrinterSettings.IsValid = False Then
+                        If pd.PrinterSettings.IsValid = False AndAlso Drawing.Printing.PrinterSettings.InstalledPrinters.Count > 0 Then
                             ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.E284_プリンターがインストールされていません)
                             Me.Close()
                             Return Windows.Forms.DialogResult.Cancel
@@ -351,7 +351,7 @@ Public Class F_PrintSettei
                         Me.Close()
                         Return Windows.Forms.DialogResult.Cancel
                     Else
-                        If pd.PrinterSettings.IsValid = False Then
+                        If pd.PrinterSettings.IsValid = False AndAlso Drawing.Printing.PrinterSettings.InstalledPrinters.Count > 0 Then
                             ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.E284_プリンターがインストールされていません)
                             Me.Close()
                             Return Windows.Forms.DialogResult.Cancel
@@ -522,7 +522,7 @@ Public Class F_PrintSettei
         pnlIchiran.Enabled = False
 
         Dim _TC_PRINT_KENIN As ComTeacher.TC_PRINT_DEFAULT = _
-                      ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(FormName)
+                      ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(MyBase.Name)
 
         ' Saved settings are looked up by FormName, so FormName must be set before the form loads.
         ' S01 holds the paper name.
@@ -608,7 +608,7 @@ Public Class F_PrintSettei
         '戻り値　：なし
         '================================
         Dim _TC_PRINT_KENIN As ComTeacher.TC_PRINT_DEFAULT = _
-                          ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(FormName)
+                          ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(MyBase.Name)
         _TC_PRINT_KENIN.TeacherId = ComShare.GL.clsGlobal.G_TeacherId
         _TC_PRINT_KENIN.Title = MyBase.Name
 
@@ -677,12 +677,14 @@ Public Class F_PrintSettei
         printDialog.ShowIcon = False
         ' Relies on PrintPreviewDialog keeping its ToolStrip at Controls(1); otherwise DirectCast
         ' throws.
-        Dim tool = DirectCast(printDialog.Controls(1), ToolStrip)
+        Dim tool = TryCast(printDialog.Controls(1), ToolStrip)
+        If tool IsNot Nothing Then ' Mono の PrintPreviewDialog は ToolStrip を持たない
         tool.Items(3).Visible = False
         tool.Items(4).Visible = False
         tool.Items(5).Visible = False
         tool.Items(6).Visible = False
         tool.Items(7).Visible = False
+        End If
         _FpSpread.SetPrintPreview(printDialog)
         _FpSpread.ActiveSheet.PrintInfo = pi
 

@@ -1,7 +1,6 @@
 Imports ComDB.clsDBCLRead
 Imports ComShare
 Imports ComShare.CS
-Imports MS = ComShare.MS.clsMsg
 Imports MSG = ComShare.MS.clsMsg.メッセージID
 Imports GL = ComShare.GL.clsGlobal
 Imports ID41 = ComShare.CS.clsCst.教科コード
@@ -189,7 +188,7 @@ Public Class F_PSoukan
         For Each objTangen In lstReturn
             strTangenCd = ID43.第１種別.ToID & objTangen.TangenCd.Substring(1)
             objTangen_1 = C_TCN.L_TC_TANGEN.FindData(intGaki, intSubjectCd, strTangenCd)
-            If String.IsNullOrEmpty(objTangen_1.TangenCd) = False Then
+            If String.IsNullOrEmpty(objTangen_1?.TangenCd) = False Then
                 intCount = intCount + 1
             End If
         Next
@@ -372,7 +371,7 @@ Public Class F_PSoukan
                             objTangen_Pre = C_TCN.L_TC_TANGEN.FindData(GL.G_Gaki, GL.G_SubjectCd, strTangenCd)
                             ' An empty TangenCd on the lookup result means there is no matching
                             ' pre-test unit.
-                            If String.IsNullOrEmpty(objTangen_Pre.TangenCd) Then
+                            If String.IsNullOrEmpty(objTangen_Pre?.TangenCd) Then
                                 '単元コードが対応しない場合
                                 Me.sprBody_Sheet1.Cells(intRow, intCol).Value = "-"
                             Else
@@ -435,7 +434,7 @@ Public Class F_PSoukan
                             strTangenCd = ID43.第１種別.ToID & objTangen.TangenCd.Substring(1)
                             objTangen_Pre = C_TCN.L_TC_TANGEN.FindData(GL.G_Gaki, GL.G_SubjectCd, strTangenCd)
 
-                            If String.IsNullOrEmpty(objTangen_Pre.TangenCd) Then
+                            If String.IsNullOrEmpty(objTangen_Pre?.TangenCd) Then
                                 Me.sprBody_Sheet1.Cells(intRow, intCol).Value = "-"
                             Else
                                 With Me.C_CL.L_JD_TANGEN_KANTEN.GetTangenInfo(Me.C_CL, Me.lstJido.SelectedValue, GL.G_Gaki, GL.G_SubjectCd, strTangenCd)
@@ -778,7 +777,7 @@ Public Class F_PSoukan
                                 ' a rate. Example: 55 then 70 gives ↑.
                                 intTotatsu_Pre = -1
                                 intTotatsu_Test = -1
-                                If String.IsNullOrEmpty(objTangen_Pre.TangenCd) Then
+                                If String.IsNullOrEmpty(objTangen_Pre?.TangenCd) Then
                                     '単元コードが対応しない場合
                                     dtRow("PreVal" & intLoop.ToString) = "-"
                                 Else
@@ -826,7 +825,7 @@ Public Class F_PSoukan
                             ' whole-unit comparison.
                             intTotatsu_Pre = -1
                             intTotatsu_Test = -1
-                            If String.IsNullOrEmpty(objTangen_Pre.TangenCd) Then
+                            If String.IsNullOrEmpty(objTangen_Pre?.TangenCd) Then
                                 dtRow("PreVal0") = "-"
                             Else
                                 ' For whole-unit rates only Ketsu = 1 becomes TXT_KESSEKI. Any

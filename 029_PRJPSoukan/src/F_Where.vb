@@ -64,7 +64,7 @@ Public Class F_Where
     ''' </summary>
     ''' <param name="intSubject"></param>
     ''' <returns></returns>
-    Default ReadOnly Property SubjectPrint(ByVal intSubject As Integer) As Boolean
+    Default ReadOnly Property Item(ByVal intSubject As Integer) As Boolean
         Get
             Dim blnRet As Boolean
 

@@ -365,6 +365,7 @@ Partial Class F_ClassGakuryoku
         Me.UseMaximumButton = False
         Me.体育表示 = False
         Me.全校学年コンボ使用 = True
+        Me.学期コンボ種類 = ComControl.ComHimaFormB.学期種類.通常
         Me.全校管理 = True
         Me.全面使用 = True
         Me.図工表示 = False

@@ -835,7 +835,7 @@ Public Class F_ClassGakuryoku
         xlsBook.Save()
 
         ' Only the sheet reference taken here is released.
-        Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
+        If Runtime.InteropServices.Marshal.IsComObject(xlsSheet) Then Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
     End Sub
 
 

@@ -381,12 +381,12 @@ Public Class F_SetteiHojobo
         Dim saiyo As TC_SAIYO = C_TCN.L_TC_SAIYO.FindData(G_Gaki, CInt(教科コード.外国語活動))
         ' Gaki = -1 marks a term with no record. Every term in the teacher's term system is then
         ' given A=5, B=3, C=1, which satisfies CheckSoten, with full marks of 100.
-        If saiyo.Gaki = -1 Then
+        If saiyo.TeacherId = "" Then
 
             For Each sc As SY_GAKI In G_SY.L_SY_GAKI.FindList(G_TC.D_TC_INFO.Gakisei)
                 Dim tcSaiyo As TC_SAIYO = C_TCN.L_TC_SAIYO.FindData(sc.Gaki, CInt(教科コード.外国語活動))
 
-                If tcSaiyo.Gaki = -1 Then
+                If tcSaiyo.TeacherId = "" Then
                     tcSaiyo.TeacherId = G_TeacherId
                     tcSaiyo.Nen = G_Nen
                     tcSaiyo.Gaki = sc.Gaki

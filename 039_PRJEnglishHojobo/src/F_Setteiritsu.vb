@@ -672,7 +672,7 @@ Public Class F_Setteiritsu
                 objTcnSaiyo.Nen = G_Nen
                 objTcnSaiyo.Gaki = objSyGaki.Gaki
                 objTcnSaiyo.SubjectCd = 14
-                objTcnSaiyo.TestCd = String.Empty
+                objTcnSaiyo.TestCd = 0
                 objTcnSaiyo.POmomiFlg = 0
                 objTcnSaiyo.PHanFlg = 0
                 objTcnSaiyo.POmomiRitsu = 0

@@ -34,7 +34,7 @@ Partial Public Class F_GakuBunseki
     Public Property L_FX_GAKUTORE_SUBJECT As ComTangen.LIST_FX_GAKUTORE_SUBJECT = Nothing
 #End Region
 
-    Private Sub lstJido_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub lstJido_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lstJido.SelectedIndexChanged
         ' While _LoadFlag is True the change is ignored and no search runs.
         If Me._LoadFlag Then Exit Sub
         Call ProcSearch(ComControl.ComHimaFormB.画面表示理由.再表示)
@@ -104,7 +104,7 @@ Partial Public Class F_GakuBunseki
                 strLblNm = "Koku"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)
                 strLblNm = "Sya"
-            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)
+            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数), CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.総合)
                 strLblNm = "San"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科)
                 strLblNm = "Ri"
@@ -129,7 +129,7 @@ Partial Public Class F_GakuBunseki
                 strLblNm = "Koku"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)
                 strLblNm = "Sya"
-            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)
+            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数), CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.総合)
                 strLblNm = "San"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科)
                 strLblNm = "Ri"
@@ -151,7 +151,7 @@ Partial Public Class F_GakuBunseki
                 strLblNm = "Koku"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)
                 strLblNm = "Sya"
-            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)
+            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数), CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.総合)
                 strLblNm = "San"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科)
                 strLblNm = "Ri"
@@ -174,7 +174,7 @@ Partial Public Class F_GakuBunseki
                 strLblNm = "Koku"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)
                 strLblNm = "Sya"
-            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)
+            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数), CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.総合)
                 strLblNm = "San"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科)
                 strLblNm = "Ri"
@@ -197,7 +197,7 @@ Partial Public Class F_GakuBunseki
                 strLblNm = "Koku"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)
                 strLblNm = "Sya"
-            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)
+            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数), CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.総合)
                 strLblNm = "San"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科)
                 strLblNm = "Ri"
@@ -497,7 +497,7 @@ Partial Public Class F_GakuBunseki
                 strLblNm = "Koku"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.社会)
                 strLblNm = "Sya"
-            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数)
+            Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.算数), CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.総合)
                 strLblNm = "San"
             Case CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.教科コード.理科)
                 strLblNm = "Ri"

@@ -17,7 +17,7 @@ Partial Public Class F_GakuBunseki
         ''' <summary>
         ''' 学年平均
         ''' </summary>
-        Public Property GakunenAverage As Integer '学年平均
+        'Public Property GakunenAverage As Integer '学年平均
     End Class
 
 

@@ -20,6 +20,8 @@ Public Class F_Class
     Public Enum 起動モード種類
         クラス別
         通知表
+        ''' <summary>049 の F_Syoken が渡す名前（通知表と同じ動き）</summary>
+        総合所見 = 通知表
     End Enum
 
     ' JD_MIMAMORIのコントロール
@@ -98,6 +100,7 @@ Public Class F_Class
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmbClass_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbClass.SelectedIndexChanged
+        If Me.L_JD_MIMAMORI Is Nothing Then Exit Sub ' OnLoad の途中でコンボを選んだとき（一覧はこのあと OnLoad が作る）
 
         Try
             ' DB接続を開く
@@ -121,6 +124,7 @@ Public Class F_Class
     ''' <param name="e"></param>
     ''' <remarks></remarks>
     Private Sub cmbJido_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbJido.SelectedIndexChanged
+        If Me.L_JD_MIMAMORI Is Nothing Then Exit Sub ' OnLoad の途中でコンボを選んだとき（一覧はこのあと OnLoad が作る）
         Dim JidoItem As JIDO_ITEM = CType(cmbJido.SelectedItem, JIDO_ITEM)
         ' An empty JidoId is the "全ての児童" entry, so the whole selected class is shown.
         If String.IsNullOrEmpty(JidoItem.JidoId) Then

@@ -129,29 +129,31 @@ Public Class F_SelectJido
 
 #Region "コンボボックス変更"
     Private Sub cmbNen_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbNen.SelectedIndexChanged
+        Dim blnOpen As Boolean = P_DB.IsConnected() ' OnLoad の接続中に選び直したときはその接続を使う
         Try
             'DB接続
-            P_DB.Connect(ComShare.GL.Path.P_ORIGINALDB)
+            If Not blnOpen Then P_DB.Connect(ComShare.GL.Path.P_ORIGINALDB)
             '組のコンボボックスをセット
             SetClassCombo()
             '児童一覧作成
             CreateJidoList()
         Finally
             'DB切断
-            P_DB.DisConnect(True)
+            If Not blnOpen Then P_DB.DisConnect(True)
         End Try
 
         SpreadSet()
     End Sub
     Private Sub cmbClass_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbClass.SelectedIndexChanged
+        Dim blnOpen As Boolean = P_DB.IsConnected() ' OnLoad の接続中に選び直したときはその接続を使う
         Try
             'DB接続
-            P_DB.Connect(ComShare.GL.Path.P_ORIGINALDB)
+            If Not blnOpen Then P_DB.Connect(ComShare.GL.Path.P_ORIGINALDB)
             '児童一覧作成
             CreateJidoList()
         Finally
             'DB切断
-            P_DB.DisConnect(True)
+            If Not blnOpen Then P_DB.DisConnect(True)
         End Try
 
         SpreadSet()

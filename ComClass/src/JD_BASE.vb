@@ -393,7 +393,14 @@ Namespace ComClass
                 Case 検索モード.児童, 検索モード.直接指定
                     sql &= "M.JidoId = @p0"
                 Case Else
-                    sql &= "@p0 IS NOT NULL OR 0 = 0"
+                    ' Value は表示範囲：15桁の日付キー(yyyyMMdd0000000)ならその日以降、ほかの値は前回の最終 TokoNo 以降、空は全件
+                    If Value IsNot Nothing AndAlso Value.Length = 15 Then
+                        sql &= "(M.TokoNen * 10000 + M.TokoTuki * 100 + M.TokoHi) >= CAST(substr(@p0, 1, 8) AS INTEGER)"
+                    ElseIf Not String.IsNullOrEmpty(Value) Then
+                        sql &= "M.TokoNo >= CAST(@p0 AS INTEGER)"
+                    Else
+                        sql &= "@p0 IS NOT NULL OR 0 = 0"
+                    End If
             End Select
             LIST = New List(Of JD_MIMAMORI)
             Using dt As DataTable = Fill(DB, sql & " ORDER BY M.TokoNo DESC", If(Value, ""))

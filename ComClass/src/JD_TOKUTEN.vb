@@ -504,8 +504,10 @@ Namespace ComClass
             Next
         End Sub
 
-        Private Function Rows(ByVal SubjectCd As Integer, ByVal JidoId As String) As List(Of JD_GAKUTORE)
-            Return LIST.Where(Function(g) g.DelFlg <> 1 AndAlso (SubjectCd < 0 OrElse g.SubjectCd = SubjectCd) AndAlso (JidoId = "" OrElse g.JidoId = JidoId)).ToList
+        ''' <summary>教科・児童の行。TCN があれば単元のいまの入力状況（小設問入力なら Status 1、ほかは 0）の行だけ</summary>
+        Private Function Rows(ByVal SubjectCd As Integer, ByVal JidoId As String, Optional ByVal TCN As Object = Nothing) As List(Of JD_GAKUTORE)
+            Return LIST.Where(Function(g) g.DelFlg <> 1 AndAlso (SubjectCd < 0 OrElse g.SubjectCd = SubjectCd) AndAlso (JidoId = "" OrElse g.JidoId = JidoId) AndAlso
+                                  (TCN Is Nothing OrElse g.Status = If(CInt(TCN.L_TC_SYOSETSU_GAKUTORE.FindData(g.SubjectCd, g.TangenCd).Status) = 1, 1, 0))).ToList
         End Function
 
         Private Shared Function Scored(ByVal l As IEnumerable(Of JD_GAKUTORE)) As List(Of JD_GAKUTORE)
@@ -514,14 +516,14 @@ Namespace ComClass
 
         ''' <summary>教科の到達率の平均</summary>
         Public Function GetSubjectAverage(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal SubjectCd As Integer) As Integer
-            Return AvgInt(Scored(Rows(SubjectCd, "")).Where(Function(g) g.Totatsu >= 0).Select(Function(g) g.Totatsu))
+            Return AvgInt(Scored(Rows(SubjectCd, "", TCN)).Where(Function(g) g.Totatsu >= 0).Select(Function(g) g.Totatsu))
         End Function
 
         ''' <summary>教科の集計（到達率の合計・人数・欠席者数・各平均）</summary>
         Public Sub GetSubjectAverage(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal FX_SUBJECT As Object, ByVal SubjectCd As Integer,
                                      ByRef TotatsuGoukei As Integer, ByRef JinsuGoukei As Integer, ByRef KetsujiGoukei As Integer, ByRef TotatsuHeikin As Integer,
                                      ByRef MondaiAHeikin As Integer, ByRef MondaiBHeikin As Integer, ByRef GoukeiHeikin As Integer, ByRef Jinsu As Integer)
-            Dim all = Rows(SubjectCd, "")
+            Dim all = Rows(SubjectCd, "", TCN)
             Dim s = Scored(all)
             TotatsuGoukei = s.Where(Function(g) g.Totatsu >= 0).Sum(Function(g) g.Totatsu)
             Jinsu = s.Select(Function(g) g.JidoId).Distinct.Count
@@ -536,7 +538,7 @@ Namespace ComClass
         ''' <summary>児童の教科の合計（Tokuten = 合計の和、TotatuRitu = 到達率の平均、全部欠席なら Ketsu=1）</summary>
         Public Function GetSubjectTotal(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal JidoId As String, ByVal SubjectCd As Integer) As JD_RESULT
             Dim r As New JD_RESULT
-            Dim all = Rows(SubjectCd, JidoId)
+            Dim all = Rows(SubjectCd, JidoId, TCN)
             Dim s = Scored(all)
             r.ExistKanten = all.Count > 0
             If s.Count > 0 Then
@@ -550,7 +552,7 @@ Namespace ComClass
 
         ''' <summary>児童の全教科の合計（無ければ -1）</summary>
         Public Function GetAllSubject(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal JidoId As String) As Integer
-            Dim s = Scored(Rows(-1, JidoId))
+            Dim s = Scored(Rows(-1, JidoId, TCN))
             Return If(s.Count = 0, -1, s.Sum(Function(g) g.Goukei))
         End Function
 
@@ -568,7 +570,7 @@ Namespace ComClass
         ''' <summary>児童の全教科の問題A・問題B・合計の和と到達率の平均</summary>
         Public Sub GetAllSubject(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal FX_SUBJECT As Object, ByVal JidoId As String,
                                  ByRef TokutenA As Integer, ByRef TokutenB As Integer, ByRef Goukei As Integer, ByRef Totatsu As Integer)
-            Dim s = Scored(Rows(-1, JidoId))
+            Dim s = Scored(Rows(-1, JidoId, TCN))
             TokutenA = If(s.Count = 0, -1, s.Where(Function(g) g.TokutenA >= 0).Sum(Function(g) g.TokutenA))
             TokutenB = If(s.Count = 0, -1, s.Where(Function(g) g.TokutenB >= 0).Sum(Function(g) g.TokutenB))
             Goukei = If(s.Count = 0, -1, s.Sum(Function(g) g.Goukei))

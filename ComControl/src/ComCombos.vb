@@ -265,6 +265,8 @@ Public Class ComHimaCombobox
         MyBase.New()
         Me.FirstBrank = False
         Me.Font = New Font("メイリオ", 12.0!)
+        ' 画面の背景に重ねる(設計で BackColor = Transparent を置く画面がある)
+        Me.SetStyle(ControlStyles.SupportsTransparentBackColor, True)
     End Sub
 
     ''' <summary>
@@ -355,12 +357,24 @@ Public Class ComHimaClassCombo
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property SelectedValue As String
         Get
+            ' 学級の行(TC_CLASS など ClassId を持つ項目)を直接足した時は、その ClassId が値
+            Dim it As Object = Me.SelectedItem
+            If it IsNot Nothing AndAlso Not TypeOf it Is ComItem AndAlso it.GetType.GetProperty("ClassId") IsNot Nothing Then Return CStr(CallByName(it, "ClassId", CallType.Get))
             Return Convert.ToString(MyBase.SelectedValue)
         End Get
         Set(value As String)
             MyBase.SelectedValue = value
         End Set
     End Property
+
+    ''' <summary>学級の行を直接足した時は「n年k組」と出す</summary>
+    Protected Overrides Sub OnFormat(e As ListControlConvertEventArgs)
+        MyBase.OnFormat(e)
+        Dim it As Object = e.ListItem
+        If it IsNot Nothing AndAlso Not TypeOf it Is ComItem AndAlso it.GetType.GetProperty("ClassId") IsNot Nothing AndAlso it.GetType.GetProperty("Nen") IsNot Nothing Then
+            e.Value = String.Format("{0}年{1}組", CallByName(it, "Nen", CallType.Get), CallByName(it, "Kumi", CallType.Get))
+        End If
+    End Sub
 End Class
 
 ''' <summary>

@@ -91,6 +91,20 @@ Public Class ComHimaButton
 End Class
 
 ''' <summary>
+''' 画面の土台のパネル。デザイナが BeginInit/EndInit を呼ぶ（CType(pnlBase, ISupportInitialize)）ので受けるだけ
+''' </summary>
+Public Class ComBasePanel
+    Inherits Panel
+    Implements System.ComponentModel.ISupportInitialize
+
+    Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+    End Sub
+
+    Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+    End Sub
+End Class
+
+''' <summary>
 ''' 画像(キー名 ImageName またはファイル ImageFile)とキャプションを出すピクチャ
 ''' </summary>
 Public Class ComHimaPicture
@@ -313,25 +327,17 @@ Public Class ComHimaLabel
 
     ''' <summary>この幅を超える文字は ShrinkFont で縮める(0 は制限なし)</summary>
     Public Property MaximumWidth As Integer
-    Public Property ShrinkFont As Boolean
 
-    Protected Overrides Sub OnPaint(e As PaintEventArgs)
-        If Not ShrinkFont OrElse MaximumWidth <= 0 Then
-            MyBase.OnPaint(e)
-            Exit Sub
-        End If
+    ''' <summary>
+    ''' 文字が MaximumWidth に収まるまでフォントを 0.5pt ずつ小さくする(AutoSize なら幅も縮む)
+    ''' </summary>
+    Public Sub ShrinkFont()
+        If MaximumWidth <= 0 Then Exit Sub
         Dim sz As Single = Me.Font.Size
-        Dim f As New Font(Me.Font, Me.Font.Style)
-        Do While sz > 5 AndAlso TextRenderer.MeasureText(Me.Text, f).Width > MaximumWidth
+        Do While sz > 5 AndAlso TextRenderer.MeasureText(Me.Text, Me.Font).Width > MaximumWidth
             sz -= 0.5!
-            f.Dispose()
-            f = New Font(Me.Font.FontFamily, sz, Me.Font.Style)
+            Me.Font = New Font(Me.Font.FontFamily, sz, Me.Font.Style)
         Loop
-        Using br As New SolidBrush(Me.BackColor)
-            e.Graphics.FillRectangle(br, Me.ClientRectangle)
-        End Using
-        TextRenderer.DrawText(e.Graphics, Me.Text, f, Me.ClientRectangle, Me.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
-        f.Dispose()
     End Sub
 End Class
 
@@ -357,6 +363,16 @@ Public Class ComHimaEdit
         End Get
         Set(value As String)
             Me.Text = value
+        End Set
+    End Property
+
+    ''' <summary>背景色(設計の Transparent は、透明にできないテキストボックスなので白にする)</summary>
+    Public Overrides Property BackColor As Color
+        Get
+            Return MyBase.BackColor
+        End Get
+        Set(value As Color)
+            MyBase.BackColor = If(value.A < 255, Color.White, value)
         End Set
     End Property
 

@@ -163,10 +163,13 @@ Public Class ComHimaForm
     End Sub
 
     Private Sub OverrapPicture(ByVal parent As Control)
+        ' 画像は下地：ほかの部品の後ろへ回し、大きい画像ほど奥に置く(小さいアイコンは枠の画像の上に出る)
+        Dim pics = parent.Controls.OfType(Of ComHimaPicture)().OrderBy(Function(c) c.Width * c.Height).ToList()
+        For Each ctl As Control In pics
+            ctl.SendToBack()
+        Next
         For Each ctl As Control In parent.Controls
-            If TypeOf ctl Is ComHimaPicture Then
-                ctl.BringToFront()
-            ElseIf ctl.HasChildren Then
+            If Not TypeOf ctl Is ComHimaPicture AndAlso ctl.HasChildren Then
                 OverrapPicture(ctl)
             End If
         Next

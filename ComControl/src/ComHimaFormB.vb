@@ -224,7 +224,7 @@ Public Class ComHimaFormB
     Public Property 全面使用 As Boolean
     ''' <summary>全校のデータ(C_ZN)と年度/学年/組コンボを使う</summary>
     Public Property 全校管理 As Boolean
-    Public Property 全校年度コンボ使用 As Boolean
+    Public Property 全校年度コンボ使用 As Boolean = True
     Public Property 全校学年コンボ使用 As Boolean
     Public Property 全校組コンボ使用 As Boolean
     Public Property 教科コンボ使用 As Boolean = True
@@ -295,7 +295,7 @@ Public Class ComHimaFormB
     Public Sub New()
         MyBase.New()
         Me.ClientSize = New Size(1140, 690)
-        pnlBase = New Panel With {.Name = "pnlBase", .Location = New Point(11, 62), .Size = New Size(1118, 620), .BackColor = Color.White}
+        pnlBase = New ComBasePanel With {.Name = "pnlBase", .Location = New Point(11, 62), .Size = New Size(1118, 620), .BackColor = Color.White}
         pnlFill = New Panel With {.Name = "pnlFill", .Location = New Point(14, 50), .Size = New Size(1090, 558), .BackColor = Color.White}
         Dim pics() As ComHimaPicture = New ComHimaPicture(8) {}
         For i As Integer = 0 To 8

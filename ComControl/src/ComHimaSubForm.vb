@@ -169,6 +169,9 @@ Public Class ComHimaSubFormA
         Me.Controls.Add(pnlBottom)
     End Sub
 
+    ''' <summary>下段のボタンどうしの間隔の目安(画面側が設定し、ボタンの位置は画面側で詰める)</summary>
+    Public Property ArrangeValue As Integer
+
     ''' <summary>下段のボタン(閉じるのみ等は OK を出さない)</summary>
     Public Property ボタン As ボタン種類
         Get

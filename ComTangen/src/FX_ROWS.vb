@@ -61,8 +61,9 @@ Public Class FX_GAKUTORE_SUBJECT
     Public Property TangenCd As String = String.Empty
     ''' <summary>観点コード → 配点（小設問の順）</summary>
     Public Property KantenCd As New Dictionary(Of Integer, Integer)
-    Public Property KantenCdA As Integer = -1
-    Public Property KantenCdB As Integer = -1
+    ''' <summary>A・B 各部の観点コード（無ければ空）</summary>
+    Public Property KantenCdA As New List(Of Integer)
+    Public Property KantenCdB As New List(Of Integer)
     Public Property HaitenA As Integer = -1
     Public Property HaitenB As Integer = -1
     Public Property HaitenGokei As Integer = 0

@@ -147,8 +147,8 @@ Public Class LIST_FX_GAKUTORE_SUBJECT
                 o.KantenCd.Add(cd, L_SYOSETSUMON.GetHaiten(t.TangenCd, cd))
             Next
             Dim keys As List(Of Integer) = o.KantenCd.Keys.ToList()
-            If keys.Count > 0 Then o.KantenCdA = keys(0) : o.HaitenA = o.KantenCd(keys(0))
-            If keys.Count > 1 Then o.KantenCdB = keys(1) : o.HaitenB = o.KantenCd(keys(1))
+            If keys.Count > 0 Then o.KantenCdA.Add(keys(0)) : o.HaitenA = o.KantenCd(keys(0))
+            If keys.Count > 1 Then o.KantenCdB.Add(keys(1)) : o.HaitenB = o.KantenCd(keys(1))
             o.HaitenGokei = L_SYOSETSUMON.GetHaiten(t.TangenCd, -1)
             LIST.Add(o)
             _Nen.Add(t.Nen)

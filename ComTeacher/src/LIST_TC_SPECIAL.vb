@@ -588,9 +588,10 @@ End Class
 #Region "学力トレーニング"
 Partial Public Class LIST_TC_SYOSETSU_GAKUTORE
     ''' <summary>
-    ''' 渡した単元（FX_TANGEN_GAKUTORE の一覧）がどれも入力済み（Status = 1）か
+    ''' 渡した単元（FX_TANGEN_GAKUTORE の一覧、または LIST_FX_TANGEN_GAKUTORE なら現在の学年の単元）がどれも入力済み（Status = 1）か
     ''' </summary>
-    Public Function AllSubjectInput(ByVal Tangen As IEnumerable) As Boolean
+    Public Function AllSubjectInput(ByVal Tangen As Object) As Boolean
+        If Not TypeOf Tangen Is IEnumerable Then Tangen = Tangen.FindList(ComShare.GL.clsGlobal.G_Nen)
         For Each t As Object In Tangen
             If FindData(CInt(t.SubjectCd), CStr(t.TangenCd)).Status <> 1 Then Return False
         Next

@@ -34,6 +34,7 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.クラス別定期考査状況, "クラス別得点集計表", Function() New PRJ_TokutenClass.F_TOKUTENCLASS()),
             New 画面(clsCst.メニューNO.学習到達度シート, "学習到達度シート", Function() New PRJ_SindanTatsu.F_SINDANTATSU()),
             New 画面(clsCst.メニューNO.No12, "プレテスト得点集計表", Function() New PRJ_SYUKEIPRE.F_SYUKEIPRE()),
+            New 画面(CType(20, clsCst.メニューNO), "成績相関シート(プレテスト用)", Function() New PRJ_PSoukan.F_PSoukan()),
             New 画面(clsCst.メニューNO._2得点入力, "F_Tokuten", Function() New PRJ_Tokuten.F_Tokuten()),
             New 画面(clsCst.メニューNO._2得点入力, "F_TokutenS", Function() New PRJ_TokutenS.F_TokutenS()),
             New 画面(clsCst.メニューNO.教科毎の評価入力, "評価・評定の編集", Function() New PRJ_HyoteiHen.F_HyoteiHen()),
@@ -42,14 +43,20 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.所見用記録ノート_学期別, "日常の記録（所見用）", Function() New PRJ_Syoken.F_SyokenL()),
             New 画面(clsCst.メニューNO.全校成績データ作成, "全校成績データの作成・更新", Function() New PRJ_DataCreate.F_DataCreate()),
             New 画面(0, "成績推移シート【学年別】", Function() New PRJ_GakunenSeiseki.F_GakunenSeiseki()),
+            New 画面(0, "学力調査トレーニング", Function() New PRJ_GAKURYOKUTORE.F_GakuTore()),
+            New 画面(0, "クラス別学力シート", Function() New PRJ_ClassGakuryoku.F_ClassGakuryoku()),
             New 画面(clsCst.メニューNO.全校成績データ作成, "前年度児童名簿書き出し", Function() New PRJ_ZennenJidoWrite.F_ListCreate()),
             New 画面(clsCst.メニューNO.学習の記録, "学習の記録", Function() New PRJ_Gakusyu.F_GAKUSYU()),
             New 画面(clsCst.メニューNO.年間成績推移, "年間成績推移シート", Function() New PRJ_NenkanSui.F_NENKANSUI()),
             New 画面(0, "個別パワーアッププリント", AddressOf 個別プリントを開く),
             New 画面(0, "一括入力", AddressOf 一括入力を開く),
             New 画面(0, "学力テスト(ＣＲＴなど)", Function() New PRJ_Crt.F_Crt()),
+            New 画面(0, "みまもりノート", AddressOf みまもりノートを開く),
             New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ()),
-            New 画面(clsCst.メニューNO.設定_05_小設問の設定, "小設問の設定", AddressOf 小設問の設定を開く)
+            New 画面(clsCst.メニューNO.総合的な学習の時間, "学級編成サポート", Function() New PRJ_ClassHensei.F_ClassHensei()),
+            New 画面(clsCst.メニューNO.設定_05_小設問の設定, "小設問の設定", AddressOf 小設問の設定を開く),
+            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "外国語活動補助簿の設定", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHojobo())),
+            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "設定の書出・読込（外国語単元）", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHozonTangen()))
         }
     End Function
 
@@ -67,6 +74,41 @@ Public Class F_Menu
         Try
             DB.Connect(ComShare.GL.Path.P_FixPass, False)
             frm.P_FX_SYOSETSUMON = New ComTangen.LIST_FX_SYOSETSUMON(DB)
+        Finally
+            DB.DisConnect(True)
+        End Try
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' みまもりノートの「最新の投稿」の基準（前回閉じたときの最終の投稿 No）。閉じるたびに画面から受け取る
+    ''' </summary>
+    Public Shared Property みまもりLastNo As String = String.Empty
+
+    ''' <summary>
+    ''' みまもりノートを開く（ログイン中の先生と前回の最終投稿 No を渡し、閉じたら最終投稿 No を受け取る）
+    ''' </summary>
+    Private Shared Function みまもりノートを開く() As Form
+        Dim frm As New PRJ_MimamoriNote.F_MimamoriNote()
+        frm.P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO
+        frm.P_LAST_NO = みまもりLastNo
+        AddHandler frm.FormClosed, Sub(sender, e) みまもりLastNo = frm.P_LAST_NO
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' 外国語活動補助簿の設定・設定の書出・読込（外国語単元）：メニューで選んだ先生・学級の C_TCN / C_CL を渡す
+    ''' （どちらも学級の一覧を使わずに C_CL を読む）
+    ''' </summary>
+    Public Shared Function 外国語補助簿の画面(Of T As Form)(ByVal frm As T) As T
+        Dim menuNo = clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連
+        Dim DB = ComDB.DBGlobal.G_DB
+        DB.Connect()
+        Try
+            Dim tcn As New ComTeacher.TCN(menuNo, DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen, False, True)
+            Dim cl As New ComClass.CL(DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, tcn, clsGlobal.G_TeacherId, clsGlobal.G_ClassId, menuNo)
+            CallByName(frm, "C_TCN", CallType.Let, tcn)
+            CallByName(frm, "C_CL", CallType.Let, cl)
         Finally
             DB.DisConnect(True)
         End Try

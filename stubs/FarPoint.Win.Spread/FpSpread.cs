@@ -28,7 +28,7 @@ namespace FarPoint.Win.Spread
 
         public FpSpread()
         {
-            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw | ControlStyles.Selectable, true);
+            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.UserPaint | ControlStyles.ResizeRedraw | ControlStyles.Selectable | ControlStyles.SupportsTransparentBackColor, true);
             view = new SpreadView(this);
             Sheets = new SheetViewCollection(this);
             HorizontalScrollBar = new HScrollBar { Visible = false, Cursor = Cursors.Default };
@@ -617,7 +617,9 @@ namespace FarPoint.Win.Spread
         protected override void OnPaint(PaintEventArgs e)
         {
             var g = e.Graphics; var s = ActiveSheet;
-            g.Clear(s == null ? BackColor : s.GrayAreaBackColor);
+            Color clear = s == null ? BackColor : s.GrayAreaBackColor;
+            if (clear.A == 0) clear = Parent != null ? Parent.BackColor : SystemColors.Control; // 透明は親の色（ビットマップでは黒になる）
+            g.Clear(clear);
             if (s == null) return;
             if (layoutDirty) UpdateScrollBars();
             if (topRow < FrozenRows) topRow = FrozenRows;

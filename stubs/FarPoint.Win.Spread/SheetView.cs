@@ -12,6 +12,9 @@ using FarPoint.Win.Spread.CellType;
 
 namespace FarPoint.Win.Spread
 {
+    /// <summary>Inner margins of a cell (Cell.CellPadding; the callers set its sides).</summary>
+    public class CellPadding { public int Left { get; set; } public int Top { get; set; } public int Right { get; set; } public int Bottom { get; set; } }
+
     internal class CellData
     {
         public object Value; public object Tag; public StyleInfo Style = new StyleInfo();
@@ -408,7 +411,7 @@ namespace FarPoint.Win.Spread
         public object ParseFormatInfo { get { var d = D; return d == null ? null : d.ParseFormatInfo; } set { Each(d => d.ParseFormatInfo = value); } }
         public int RowSpan { get { var d = D; return d == null ? 1 : d.RowSpan; } set { s.Data(r, c, true).RowSpan = Math.Max(1, value); s.Changed(); } }
         public int ColumnSpan { get { var d = D; return d == null ? 1 : d.ColumnSpan; } set { s.Data(r, c, true).ColumnSpan = Math.Max(1, value); s.Changed(); } }
-        public Padding CellPadding { get; set; }
+        public CellPadding CellPadding { get; } = new CellPadding();
         public string Note { get; set; }
         public void ResetBackColor() { Each(d => d.Style.backColor = null); }
         public void ResetForeColor() { Each(d => d.Style.foreColor = null); }

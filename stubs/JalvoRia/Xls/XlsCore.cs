@@ -720,6 +720,11 @@ namespace JalvoRia.ExcelCreator.Xls
 			try
 			{
 				string[] parts = c.Replace("$", "").Split(':');
+				// 行番号だけ ("12") は行全体、行が先の形 ("1DA") は "DA1" と読む（034 の呼び出し）
+				if (parts.Length == 1 && System.Text.RegularExpressions.Regex.IsMatch(parts[0], "^[0-9]+$"))
+					return new[] { 0, int.Parse(parts[0]) - 1, 16383, int.Parse(parts[0]) - 1 };
+				var m = System.Text.RegularExpressions.Regex.Match(parts[0], "^([0-9]+)([A-Za-z]{1,3})$");
+				if (parts.Length == 1 && m.Success) parts[0] = m.Groups[2].Value + m.Groups[1].Value;
 				if (parts.Length <= 2 && System.Text.RegularExpressions.Regex.IsMatch(parts[0], "^[A-Za-z]{1,3}[0-9]+$"))
 				{
 					var a = new CellReference(parts[0].ToUpperInvariant());

@@ -1,0 +1,11 @@
+''' <summary>
+''' 成績相関シート(プレテスト用) 全教科(学期別)：児童ごとに改頁し、SubjectName ごとに見出しを繰り返す
+''' </summary>
+Public Class R_PSoukanA
+    Inherits R_PSoukan
+
+    Public Sub New()
+        MyBase.New("SubjectName")
+    End Sub
+
+End Class

@@ -1,0 +1,22 @@
+Imports GrapeCity.ActiveReports.SectionReportModel
+
+Partial Public Class R_ClassGakuryoku2020
+    Inherits GrapeCity.ActiveReports.SectionReport
+
+    Private WithEvents Detail As Detail
+
+    ''' <summary>
+    ''' 帳票の部品を作る（R_ClassGakuryoku と同じ明細で、チャートの列は無い）
+    ''' </summary>
+    Private Sub InitializeComponent()
+        Me.Detail = New Detail() With {.Name = "Detail"}
+        Me.Detail.Controls.AddRange(R_ClassGakuryoku.明細の部品(4.5!).ToArray())
+        Me.Detail.Height = 2.5!
+        Me.Sections.Add(Me.Detail)
+        Me.PageSettings.Orientation = GrapeCity.ActiveReports.Document.Section.PageOrientation.Landscape
+        Me.PageSettings.Margins.Left = 0.4!
+        Me.PageSettings.Margins.Right = 0.4!
+        Me.PrintWidth = 10.8!
+    End Sub
+
+End Class

@@ -1,0 +1,184 @@
+Imports System.Reflection
+Imports Xunit
+Imports ComShare.GL
+Imports ComShare.MS
+Imports ComTeacher
+Imports PRJ_EnglishHojobo
+
+''' <summary>
+''' 039 外国語活動補助簿の設定：先生 T0001 の 4年1組、外国語活動（12）1学期の単元 4120101 で、素点の初期値・大小の検査、
+''' 共通の評価項目の追加、クリアの学期を確かめる
+''' </summary>
+Public Class EnglishHojoboTests
+    Implements IDisposable
+
+    Private Const 先生 As String = "T0001", 組 As String = "C2026040101", 外国語活動 As Integer = 12, 単元 As String = "4120101"
+    Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
+    Private ReadOnly _Texts As New List(Of String)
+
+    Public Sub New()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,12,'4120101','Hello',0,0,0,1,'',0,100,1)")
+        Menu.Start.SelectTeacher(先生, 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData(先生, 組))
+        clsGlobal.G_SubjectCd = 外国語活動
+        clsMsg.MessageBoxHandler = Function(o, t, c, b, i)
+                                       _Texts.Add(t)
+                                       Return DialogResult.Yes
+                                   End Function
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        clsMsg.MessageBoxHandler = _Saved
+        For Each f In Application.OpenForms.OfType(Of Form).ToList
+            f.Dispose()
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect()
+    End Sub
+
+    Private Shared Sub Sql(ByVal s As String)
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute(s)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+    End Sub
+
+    Private Shared Function Scalar(ByVal s As String) As String
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim dt = ComDB.DBGlobal.G_DB.Fill(s)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Return String.Join(",", From r As DataRow In dt.Rows Select CStr(r(0)))
+    End Function
+
+    Private Shared Function Ctl(Of T As Control)(ByVal f As Form, ByVal name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>画面の非公開メソッドを呼ぶ</summary>
+    Private Shared Function Invoke(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Dim t As Type = o.GetType()
+        Dim m As MethodInfo = Nothing
+        While m Is Nothing
+            m = t.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            t = t.BaseType
+        End While
+        Return m.Invoke(o, args)
+    End Function
+
+    Private Function OpenSettei() As F_SetteiHojobo
+        Dim f = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHojobo())
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>開いた子画面は OK で、ファイルダイアログ（Mono の FileDialog の画面）は path を入れて閉じる。act を実行する間だけ見張る</summary>
+    Private Shared Sub Auto(ByVal path As String, ByVal act As Action)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.OfType(Of ComControl.ComHimaSubFormA).Where(Function(x) x.Modal).ToList
+                                   Invoke(d.Controls.Find("btnOK", True)(0), "OnClick", EventArgs.Empty)
+                               Next
+                               For Each w In Application.OpenForms.OfType(Of Form).Where(Function(x) x.GetType.FullName.Contains("CommonDialog")).ToList
+                                   t.Stop()
+                                   Dim all = AllControls(w)
+                                   all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                   all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As List(Of Control)
+        Dim lst As New List(Of Control)
+        For Each x As Control In c.Controls
+            lst.Add(x)
+            lst.AddRange(AllControls(x))
+        Next
+        Return lst
+    End Function
+
+    <Fact>
+    Public Sub 採用の無い学期は素点5_3_1で開き閉じるとM_SAIYOに書く()
+        Dim f = OpenSettei()
+        Assert.Equal({5D, 3D, 1D}, {Ctl(Of ComControl.ComNumber)(f, "numA").Value, Ctl(Of ComControl.ComNumber)(f, "numB").Value, Ctl(Of ComControl.ComNumber)(f, "numC").Value})
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Assert.Equal("5/3/1", Scalar("SELECT KanA || '/' || KanB || '/' || KanC FROM M_SAIYO WHERE SubjectCd = 12 AND Gaki = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub 素点はAからCへ下がらなければ書かない()
+        Dim f = OpenSettei()
+        Ctl(Of ComControl.ComNumber)(f, "numB").Value = 5
+        Assert.False(CBool(Invoke(f, "CheckSoten")))
+        Ctl(Of ComControl.ComNumber)(f, "numB").Value = 3
+        Ctl(Of ComControl.ComNumber)(f, "numC").Value = 3
+        Assert.False(CBool(Invoke(f, "CheckSoten")))
+        Assert.Equal(2, _Texts.Count)
+    End Sub
+
+    <Fact>
+    Public Sub 共通の評価項目はチェックした学期の単元に加える()
+        Dim tcn As New TCN(0, ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, 先生, 4)
+        Dim f As New F_KyotsuSetteiEnglish With {.C_TCN = tcn}
+        f.Show()
+        Application.DoEvents()
+        f.chkGaki.ForEach(Sub(c) c.Checked = (CInt(c.Tag) = 1))
+        f.txtHyoka2.Text = "英語で挨拶する"
+        Invoke(f.Controls.Find("btnOK", True)(0), "OnClick", EventArgs.Empty)
+        Assert.Equal(DialogResult.OK, f.DialogResult)
+        Assert.Equal("11:英語で挨拶する", Scalar("SELECT KantenCd || ':' || Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 12 AND TangenCd = '4120101'"))
+    End Sub
+
+    <Fact>
+    Public Sub 学期のクリアはチェックした学期を返し学期未選択は通さない()
+        Dim f As New F_SetteiClear With {.TangenSelected = False}
+        f.Show()
+        Application.DoEvents()
+        Assert.Equal(F_SetteiClear.クリアモード.学期, f.ClearMode)
+        Assert.Equal({1}, f.Gaki.ToArray)
+        f.chkGaki.ForEach(Sub(c) c.Checked = False)
+        Assert.False(CBool(Invoke(f, "OnOkButton")))
+    End Sub
+
+    <Fact>
+    Public Sub 初期値の項目をExcelに書き単元のクリアで消す()
+        Dim f = OpenSettei()
+        Dim cmb = Ctl(Of ComboBox)(f, "cmbTangen")
+        cmb.SelectedIndex = 0
+        Auto(Nothing, Sub() Invoke(f, "btnDefault_Click", f, EventArgs.Empty))
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Auto(path, Sub() Invoke(f, "OnExcelButton"))
+        Assert.True(IO.File.Exists(path))
+        Auto(Nothing, Sub() Invoke(f, "btnClear_Click", f, EventArgs.Empty))
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Assert.Equal("", Scalar("SELECT Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 12"))
+    End Sub
+
+    <Fact>
+    Public Sub 単元の設定は書き出したファイルから読み込める()
+        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140101','Colors',0,0,0,1,'',0,100,1)")
+        Sql("INSERT INTO M_SAIYO VALUES ('T0001',4,1,14,0,100,5,3,1,0,0,1.0,0,0.0,0,0,0,0)")
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N") & ".db")
+        Dim f = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozonTangen())
+        f.Show()
+        Application.DoEvents()
+        Ctl(Of RadioButton)(f, "rdbWrite").Checked = True
+        Auto(path, Sub() Invoke(f, "OnOkButton"))
+        Assert.True(IO.File.Exists(path))
+        Sql("DELETE FROM M_TANGEN WHERE SubjectCd = 14")
+        Dim g = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozonTangen())
+        g.Show()
+        Application.DoEvents()
+        Ctl(Of RadioButton)(g, "rdbRead").Checked = True
+        Auto(path, Sub() Invoke(g, "OnOkButton"))
+        Assert.Equal("Colors", Scalar("SELECT TangenNm FROM M_TANGEN WHERE SubjectCd = 14"))
+    End Sub
+
+End Class

@@ -1,0 +1,179 @@
+Imports System.Reflection
+Imports Xunit
+Imports ComClass
+Imports ComShare.GL
+Imports PRJ_GAKURYOKUTORE
+
+''' <summary>
+''' 042 学力調査トレーニング：初期データ（先生 T0001・4年1組・名簿1～5、国語 G4010 は 知技60・思判表40）に名簿26を加えた一時データベースで確かめる
+''' </summary>
+Public Class GakuToreTests
+    Implements IDisposable
+
+    Private Const 先生 As String = "T0001", 組 As String = "C2026040101", 国語 As Integer = 1
+
+    Public Sub New()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "gtr" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Dim cl As New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組, CType(0, ComShare.CS.clsCst.メニューNO))
+        cl.L_JD_BASE.SetData(New JD_BASE With {.Name = "山田 花子", .ClassIdJido = 組, .MeiboNo = 26})
+        cl.L_JD_BASE.updateD_JIDO(New ComTeacher.TC_INFO With {.TeacherId = 先生})
+        Menu.Start.SelectTeacher(先生, 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData(先生, 組))
+        clsGlobal.G_SubjectCd = 国語
+        ComShare.MS.clsMsg.MessageBoxHandler = Function(o, t, c, b, i) DialogResult.Yes
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ComShare.MS.clsMsg.MessageBoxHandler = Function(o, t, c, b, i) If(o Is Nothing, MessageBox.Show(t, c, b, i), MessageBox.Show(o, t, c, b, i))
+        ComDB.DBGlobal.G_DB.DisConnect()
+    End Sub
+
+    Private Shared Function Open() As F_GakuTore
+        Dim f As New F_GakuTore
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Private Shared Function Run(ByVal o As Object, ByVal strName As String, ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
+    End Function
+
+    Private Shared Function Row(ByVal sp As ComSpread.ComSpread, ByVal r As Integer, ParamArray cols() As Integer) As String
+        Return String.Join(",", cols.Select(Function(c) sp.ActiveSheet.Cells(r, c).Text))
+    End Function
+
+    ''' <summary>セル (r, c) に入力して離れる</summary>
+    Private Shared Sub Enter(ByVal f As F_GakuTore, ByVal sp As ComSpread.ComSpread, ByVal r As Integer, ByVal c As Integer, ByVal strText As String)
+        sp.ActiveSheet.SetActiveCell(r, c)
+        sp.ActiveSheet.Cells(r, c).Text = strText
+        Run(f, "FpSpread_LeaveCell", sp, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, r, c, r, c + 1))
+    End Sub
+
+    Private Shared Function Db(ByVal sql As String) As Object
+        ComDB.DBGlobal.G_DB.Connect()
+        Try
+            Dim dt As DataTable = ComDB.DBGlobal.G_DB.Fill(sql)
+            Return If(dt.Rows.Count = 0, Nothing, dt.Rows(0)(0))
+        Finally
+            ComDB.DBGlobal.G_DB.DisConnect(True)
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub 開くと名簿25までは左26からは右に配点を見出しに出す()
+        Using f = Open()
+            Assert.Equal("60,40,100", Row(f.FpSpread1, 1, 2, 3, 4))
+            Assert.Equal("1,青木 一郎", Row(f.FpSpread1, 2, 0, 1))
+            Assert.Equal("26,山田 花子", Row(f.FpSpread2, 2, 0, 1))
+            Assert.False(f.FpSpread1.ActiveSheet.Cells(2, 2).Locked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 配点の無い問題Bは入力できない()
+        Dim fix As New ComLib.DB.clsDB
+        fix.Connect(Path.P_FixPass, False)
+        fix.Execute("DELETE FROM FX_SYOSETSUMON_GAKUTORE WHERE TangenCd='G4010' AND RenNo=2")
+        fix.DisConnect()
+        Using f = Open()
+            Assert.False(f.FpSpread1.ActiveSheet.Cells(2, 2).Locked)
+            Assert.True(f.FpSpread1.ActiveSheet.Cells(2, 3).Locked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 降順では大きい番号から左に並ぶ()
+        Using f = Open()
+            f.rdbOrder2.Checked = True
+            Application.DoEvents()
+            Assert.Equal("26,山田 花子", Row(f.FpSpread1, 2, 0, 1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 入力すると合計と到達率が出て閉じると保存し欠も残る()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            Enter(f, f.FpSpread1, 2, 3, "30")
+            Assert.Equal("80,80", Row(f.FpSpread1, 2, 4, 5))
+            Enter(f, f.FpSpread1, 3, 2, "欠")
+            Assert.True(Run(f, "OnCloseButton"))
+        End Using
+        Assert.Equal("50", CStr(Db("SELECT TokutenA FROM D_GAKUTORE WHERE JidoId='J2026000001' AND SubjectCd=1")))
+        Assert.Equal("1", CStr(Db("SELECT Ketsu FROM D_GAKUTORE WHERE JidoId='J2026000002' AND SubjectCd=1")))
+    End Sub
+
+    <Fact>
+    Public Sub 印刷データは児童ごとに4教科と全教科()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            Run(f, "UpdateJD_GAKUTORE")
+            Dim dt As DataTable = Run(f, "GetPrintData")
+            Assert.Equal(6, dt.Rows.Count)
+            Assert.Equal({"50", "4 年 1 組"}, {dt.Rows(0)("intTokuten11"), dt.Rows(0)("strClass")})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 小設問で入力にすると合計を保存し得点表は両方とも読取専用()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
+                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+                s.Show()
+                s.grdTokuten.Rows(0).Cells(2).Value = "70"
+                s.grdTokuten.Rows(0).Cells(3).Value = "25"
+                s.chkSyosetsu.Checked = True
+                s.SaveData()
+            End Using
+            Assert.Equal("1", CStr(Db("SELECT Status FROM M_SYOSETSU_GAKUTORE WHERE SubjectCd=1 AND TangenCd='G4010'")))
+            Assert.Equal("60", CStr(Db("SELECT TokutenA FROM D_GAKUTORE WHERE JidoId='J2026000001' AND Status=1")))
+            f.C_TCN.L_TC_SYOSETSU_GAKUTORE.Reset()
+            Run(f, "ProcSearch", ComControl.ComHimaFormB.画面表示理由.再表示, New Object() {})
+            Assert.Equal("60,25,85", Row(f.FpSpread1, 2, 2, 3, 4))
+            Assert.True(f.FpSpread1.ActiveSheet.Cells(2, 2).Locked And f.FpSpread1.ActiveSheet.Cells(2, 3).Locked)
+            '集計は単元のいまの入力状況（小設問）の行だけ
+            Assert.Equal(85, f.C_CL.L_JD_GAKUTORE.GetSubjectTotal(f.C_TCN, Nothing, "J2026000001", 国語).Tokuten)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 診断シートの印刷は範囲外の児童を入れない()
+        Using f = Open()
+            Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE"}
+                    GetType(F_GakuBunseki).GetProperty(n).SetValue(b, GetType(F_GakuTore).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                Next
+                b.L_FX_GAKUTORE_SUBJECT = GetType(F_GakuTore).GetField("L_FX_GAKUTOFRE_SUBJECT", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                b.Show()
+                Application.DoEvents()
+                Using w As New F_GakuWhere
+                    Dim c = Function(n As String) As Object
+                                Return w.Controls.Find(n, True)(0)
+                            End Function
+                    c("rdbDisp2").Checked = True
+                    c("txtSyusekiF").Value = 2 : c("txtSyusekiT").Value = 3
+                    Dim dt As DataTable = Run(b, "GetPrintData", w)
+                    Assert.Equal({"J2026000002", "J2026000003"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("strJidoId"))).Distinct.ToArray)
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 得点集計表は学級の児童を並べる()
+        Using f = Open()
+            Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE"}
+                    GetType(F_GakuSyukei).GetProperty(n).SetValue(t, GetType(F_GakuTore).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                Next
+                t.L_FX_GAKUTORE_SUBJECT = GetType(F_GakuTore).GetField("L_FX_GAKUTOFRE_SUBJECT", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                t.Show()
+                Application.DoEvents()
+                Assert.Contains("青木 一郎", Enumerable.Range(0, t.FpSpread1_Sheet1.RowCount).Select(Function(r) t.FpSpread1_Sheet1.Cells(r, 1).Text))
+            End Using
+        End Using
+    End Sub
+End Class
