@@ -65,8 +65,9 @@ Public Class ClassHenseiTests
         Dim rpt As GrapeCity.ActiveReports.SectionReport = Nothing
         Dim titles As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
+        Dim before = Application.OpenForms.Cast(Of Form).ToList
         AddHandler t.Tick, Sub()
-                               For Each frm In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot f).ToList
+                               For Each frm In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot f AndAlso Not before.Contains(x)).ToList
                                    If TypeOf frm Is F_PrintSettei Then
                                        Dim p = DirectCast(frm, F_PrintSettei)
                                        If blnKojin Then p.rdbKojin.Checked = True Else p.rdbIchiran.Checked = True

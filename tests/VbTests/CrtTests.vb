@@ -138,6 +138,7 @@ Public Class CrtTests
             Run(f, "FpSpread_Validating", f.FpSpread1, New ComponentModel.CancelEventArgs)
             Assert.Equal("45,285", Row(f.FpSpread1, 2, 4, 10))
             Assert.Equal(45, Crt(f, "J2026000001", 2).Tokuten)
+            tk.Close()
         End Using
     End Sub
 
