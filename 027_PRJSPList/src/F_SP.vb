@@ -44,9 +44,9 @@ Public Class F_SP
     '===================================================================================
     ' Excel関連定数
     '===================================================================================
-    Friend Shared ReadOnly EXCEL_RED As Integer = 5
+    Friend Shared ReadOnly EXCEL_RED As Integer = 3
 
-    Friend Shared ReadOnly EXCEL_BLUE As Integer = 3
+    Friend Shared ReadOnly EXCEL_BLUE As Integer = 5
 
     Friend Shared ReadOnly EXCEL_LINE_DOT As Integer = -4115
 
@@ -706,19 +706,19 @@ Public Class F_SP
         Finally
 
             '解放処理
-            If xlRange IsNot Nothing Then Marshal.ReleaseComObject(xlRange)
-            If xlSheet IsNot Nothing Then Marshal.ReleaseComObject(xlSheet)
-            If xlSheets IsNot Nothing Then Marshal.ReleaseComObject(xlSheets)
+            If xlRange IsNot Nothing AndAlso Marshal.IsComObject(xlRange) Then Marshal.ReleaseComObject(xlRange)
+            If xlSheet IsNot Nothing AndAlso Marshal.IsComObject(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
+            If xlSheets IsNot Nothing AndAlso Marshal.IsComObject(xlSheets) Then Marshal.ReleaseComObject(xlSheets)
             If xlBook IsNot Nothing Then
                 ' The book was already saved, so it is closed without saving again.
                 xlBook.Close(False)
-                Marshal.ReleaseComObject(xlBook)
+                If Marshal.IsComObject(xlBook) Then Marshal.ReleaseComObject(xlBook)
             End If
 
-            If xlBooks IsNot Nothing Then Marshal.ReleaseComObject(xlBooks)
+            If xlBooks IsNot Nothing AndAlso Marshal.IsComObject(xlBooks) Then Marshal.ReleaseComObject(xlBooks)
             If xlApp IsNot Nothing Then
                 xlApp.Quit()    'Quitしないとプロセスが残る
-                Marshal.ReleaseComObject(xlApp)
+                If Marshal.IsComObject(xlApp) Then Marshal.ReleaseComObject(xlApp)
             End If
 
             '生成したプロセスの解放

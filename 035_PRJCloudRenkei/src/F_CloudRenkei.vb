@@ -285,11 +285,11 @@ Public Class F_CloudRenkei
         ' 1 or more (for example "1.5") selects the V1 pair; "0.9" or a non-numeric value selects
         ' the other pair. AndAlso keeps CDec from running on a non-numeric value.
         If IsNumeric(G_Version) AndAlso CDec(G_Version) >= 1 Then
-            _Key = "YOUR_ENCRYPTION_KEY_V1"
-            _IV = "YOUR_ENCRYPTION_IV_V1"
+            _Key = My.Settings.EncryptionKeyV1
+            _IV = My.Settings.EncryptionIVV1
         Else
-            _Key = "YOUR_ENCRYPTION_KEY"
-            _IV = "YOUR_ENCRYPTION_IV"
+            _Key = My.Settings.EncryptionKey
+            _IV = My.Settings.EncryptionIV
         End If
     End Sub
 

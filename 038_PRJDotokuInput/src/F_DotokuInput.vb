@@ -349,7 +349,7 @@ Public Class F_DotokuInput
     ''' </summary>
     Private Sub FpSpread_PasteItemExec(ByVal sender As Object, e As PasteItemExecEventArgs) Handles FpSpread1.PasteItemExec
         If e.PasteCol = FpSpread1_Sheet1.ColumnCount - 1 Then
-            Dim jd_memo As JD_DOTOKU_MEMO = CType(FpSpread1_Sheet1.Cells(e.PasteRow, e.PasteCol).Tag, JD_DOTOKU_MEMO)
+            Dim jd_memo As JD_DOTOKU_MEMO = CType(FpSpread1_Sheet1.Cells(e.PasteRow, COL_JIDO).Tag, JD_DOTOKU_MEMO)
             If jd_memo Is Nothing Then
                 Dim jdBase As JD_BASE = CType(FpSpread1_Sheet1.Cells(e.PasteRow, COL_MEIBONO).Tag, JD_BASE)
                 jd_memo = New JD_DOTOKU_MEMO

@@ -110,7 +110,7 @@ Public Class F_SetteiHozon
             ' This marker table is what CheckImportDB looks for when loading. Without it the file
             ' is rejected as not an export.
             CreateTableM_EXPORT(newDB)
-            G_DB.CopyTable(newDB, "M_DOTOKU_HOJOBO", strWhere, True)
+            G_DB.CopyTable(newDB, "M_DOTOKU_KANTEN", strWhere, True)
 
             newDB.Commit()
         Catch ex As Exception

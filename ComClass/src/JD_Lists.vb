@@ -86,6 +86,16 @@ Namespace ComClass
             Next
             CheckPoint = New String(c)
         End Sub
+
+        ''' <summary>
+        ''' チェックポイント（RenNo 1～10）ひとつを付ける・外す。
+        ''' </summary>
+        Public Sub SetCheckPointValue(ByVal prmRenNo As Integer, ByVal prmOn As Boolean)
+            If prmRenNo < 1 OrElse prmRenNo > 10 Then Return
+            Dim c As Char() = If(CheckPoint, "").PadRight(10, "0"c).ToCharArray
+            c(prmRenNo - 1) = If(prmOn, "1"c, "0"c)
+            CheckPoint = New String(c)
+        End Sub
     End Class
 
     Partial Public Class JD_DOTOKU_MEMO

@@ -351,3 +351,9 @@ End Class
 Public Class LIST_FX_SINDAN_KAN_COMENT
 End Class
 #End Region
+
+''' <summary>
+''' 固定マスタ（P_FixPass）の一覧の入れ物
+''' </summary>
+Public Class FX
+End Class

@@ -554,6 +554,11 @@ Partial Public Class TC_DOTOKU_TANGEN
     Public Property DataExist As Boolean
     ''' <summary>画面で印を付けるとき</summary>
     Public Property UseMark As Boolean
+
+    ''' <summary>コンボに出す教材名（UseMark のとき、記録のある教材に「●」）</summary>
+    Public Overrides Function ToString() As String
+        Return If(UseMark AndAlso DataExist, "●", "") & KyozaiNm
+    End Function
 End Class
 
 Partial Public Class LIST_TC_DOTOKU_KANTEN

@@ -55,8 +55,13 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.MY_設定, "少人数クラスの設定", Function() New PRJ_SetteiXyz.F_SETTEIXYZ()),
             New 画面(clsCst.メニューNO.総合的な学習の時間, "学級編成サポート", Function() New PRJ_ClassHensei.F_ClassHensei()),
             New 画面(clsCst.メニューNO.設定_05_小設問の設定, "小設問の設定", AddressOf 小設問の設定を開く),
+            New 画面(clsCst.メニューNO.小設問S_P表, "小設問反応表／Ｓ－Ｐ表", Function() New PRJ_SPList.F_SP()),
             New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "外国語活動補助簿の設定", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHojobo())),
-            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "設定の書出・読込（外国語単元）", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHozonTangen()))
+            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "設定の書出・読込（外国語単元）", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHozonTangen())),
+            New 画面(clsCst.メニューNO.メニューNO_ひまわり先生クラウドデータ連携, "ひまわり先生クラウドデータ連携", Function() New PRJ_CloudRenkei.F_CloudRenkei()),
+            New 画面(clsCst.メニューNO.H教務補助簿入力, "道徳補助簿入力", Function() New PRJ_DotokuInput.F_DotokuInput()),
+            New 画面(clsCst.メニューNO.道徳成長の記録, "成長の記録【道徳】", Function() New PRJ_DotokuInput.F_DotokuAyumi()),
+            New 画面(0, "評価項目の一括設定", Function() New PRJ_DotokuInput.F_KyotsuSettei() With {.C_TCN = 外国語補助簿の画面(New PRJ_DotokuInput.F_SetteiHozon()).C_TCN})
         }
     End Function
 
