@@ -133,7 +133,7 @@ namespace JalvoRia.ExcelCreator.Design
         [Description("")]
         [Browsable(true)]
         [Category("動作")]
-        public Orientation Orientation
+        public System.Windows.Forms.Orientation Orientation
         {
             set
             {

@@ -58,7 +58,7 @@ namespace JalvoRia.ExcelCreator.Design
 
 		private void MainForm_Load(object sender, EventArgs e)
 		{
-			this.cellInfoEditor.Orientation = Orientation.Vertical;
+			this.cellInfoEditor.Orientation = System.Windows.Forms.Orientation.Vertical;
 			this.cellInfoEditor.Clear();
 			
 			this.cellInfoEditor.Keyword = this.cells.Keyword;
@@ -340,8 +340,8 @@ namespace JalvoRia.ExcelCreator.Design
 				List<DropData> items = new List<DropData>();
 				if (frm.IsVarName)
 				{
-					CellPosition[] cps = ecCore.GetVarNames();
-					foreach (CellPosition cp in cps)
+					var cps = ecCore.GetVarNames();
+					foreach (var cp in cps)
 					{
 						DropData item = new DropData(ecCore.ExcelFileType, CellType.Variable);
 						item.sx = cp.sx+1;

@@ -761,7 +761,7 @@ namespace JalvoRia.ExcelCreator
 		///------------------------------------------------------------------------
 		public ErrorNo SetCellInfo(JalvoRia.ExcelCreator.Design.CellInfo cellInfo)
 		{
-			CellManager cellManager = new CellManager(this);
+			CellManager cellManager = new CellManager(new XlsCreator(coreComponent.ExcelFileType == ExcelFileType.Xls ? coreComponent.XlsCore : coreComponent.XlsxCore));
 			return cellManager.Run(cellInfo);
 		}
 

@@ -1149,7 +1149,7 @@ namespace JalvoRia.ExcelCreator
             // The pixel size is rounded from points at dpiY. Example: 11 pt at 960 dpi is 11 * 960
             // / 72 = 146.7, which rounds to 147.
             Font font = new Font(fontName, (float)(Tools.Round5((double)dpiY * (double)fontPoint, 72.0)),
-                FontStyle.Regular, GraphicsUnit.Pixel, 0);  //フォントの生成
+                System.Drawing.FontStyle.Regular, GraphicsUnit.Pixel, 0);  //フォントの生成
             // The width of the digit "9" is the character unit used for column widths.
             Size size = MeasureText(g, "9", font);
             cWidth = size.Width;
@@ -1177,7 +1177,7 @@ namespace JalvoRia.ExcelCreator
             Hdc hdc = new Hdc("");
             Graphics g = Graphics.FromHdc(hdc.HDC);
             Font font = new Font(fontName, (float)(Tools.Round5((double)dpiY * (double)fontPoint, 72.0)),
-                FontStyle.Regular, GraphicsUnit.Pixel, 0);//フォント生成
+                System.Drawing.FontStyle.Regular, GraphicsUnit.Pixel, 0);//フォント生成
             Size size = MeasureText(g, "9", font);
             cWidth = size.Width;
             cHeight = size.Height;
@@ -1205,7 +1205,7 @@ namespace JalvoRia.ExcelCreator
             // with 0.75, so the row height is returned in points.
             fNt = (float)(fontPoint * 4 / 3);
 
-            font = new Font(fontName, fNt, FontStyle.Regular,
+            font = new Font(fontName, fNt, System.Drawing.FontStyle.Regular,
                 GraphicsUnit.Pixel, 0);
             Hdc hdc = new Hdc("");
             Graphics g = Graphics.FromHdc(hdc.HDC);

@@ -40,6 +40,7 @@ Public Class F_DotokuInput
         InitializeComponent()
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
+        Me.学期コンボ種類 = 学期種類.通常   '学期コンボを出す（デザイナは基底の既定＝学期コンボありのまま。Excel・印刷・学期の切替が cmbGaki を読む）
 
     End Sub
 
@@ -1071,9 +1072,9 @@ Public Class F_DotokuInput
                 xlApp.Quit()
 
                 ' Each COM object is released so the hidden Excel process can end after Quit.
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlBook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlBooks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBooks)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
             End With
 
             clsMsg.ShowMessage(Me, clsMsg.メッセージID.エクセルデータ出力完了)

@@ -106,7 +106,7 @@ Public Class F_SetteiHozon
             newDB.BeginTransaction()
 
             ' The copy is limited to the current teacher, school year and grade.
-            Dim strWhere As String = "TeacherId = " & clsUtil.gfncNullCnvStr(G_TeacherId) & " AND Nendo = " & G_Nendo.ToString() & " AND Nen = " & G_Nen.ToString
+            Dim strWhere As String = "TeacherId = " & clsUtil.gfncNullCnvStr(G_TeacherId) & " AND Nen = " & G_Nen.ToString
             ' This marker table is what CheckImportDB looks for when loading. Without it the file
             ' is rejected as not an export.
             CreateTableM_EXPORT(newDB)

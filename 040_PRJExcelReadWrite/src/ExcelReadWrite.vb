@@ -1426,7 +1426,7 @@ Public Class ExcelReadWrite
                     Dim tan1 As TC_TANGEN = TCN.L_TC_TANGEN.FindData(head.Gaki, head.SubjectCd, data.TangenCd)
 
                     ' Columns for units with no TeacherId, or with Status 1, are skipped.
-                    If String.IsNullOrEmpty(tan1.TeacherId) Then
+                    If tan1 Is Nothing OrElse String.IsNullOrEmpty(tan1.TeacherId) Then
                         Continue For
                     End If
 
@@ -1437,7 +1437,7 @@ Public Class ExcelReadWrite
 
                     Dim kan1 As TC_KANTEN = TCN.L_TC_KANTEN.FindData(head.Gaki, head.SubjectCd, data.TangenCd, data.Nyujun)
                     ' The stored Haiten always wins over the value in the sheet.
-                    If data.Haiten <> kan1.Haiten Then
+                    If kan1 IsNot Nothing AndAlso data.Haiten <> kan1.Haiten Then
                         data.Haiten = kan1.Haiten
                     End If
 
@@ -1600,7 +1600,7 @@ Public Class ExcelReadWrite
                     Dim tan1 As TC_TANGEN = TCN.L_TC_TANGEN.FindData(head.Gaki, head.SubjectCd, data.TangenCd)
 
                     ' Columns for units with no TeacherId are skipped.
-                    If String.IsNullOrEmpty(tan1.TeacherId) Then
+                    If tan1 Is Nothing OrElse String.IsNullOrEmpty(tan1.TeacherId) Then
                         Continue For
                     End If
 

@@ -37,7 +37,7 @@ Public Class 入力規則Excel
 
                         ' Each Range is released right after use, locked or not, so COM references
                         ' do not build up while the loop runs.
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.Hyouka_ABC
                         Dim rng As Range = ws.Range(ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col))
 
@@ -58,7 +58,7 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.Hyotei
                         Dim a1 As String = ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col)
                         Dim rng As Range = ws.Range(a1)
@@ -74,7 +74,7 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.Seikatu
                         Dim rng As Range = ws.Range(ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col))
 
@@ -88,7 +88,7 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.Length
                         Dim rng As Range = ws.Range(ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col))
 
@@ -108,7 +108,7 @@ Public Class 入力規則Excel
                             rng.Validation.ShowError = False
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.Check
                         Dim rng As Range = ws.Range(ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col))
 
@@ -118,7 +118,7 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.Tokuten
                         Dim a1 As String = ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col)
                         Dim rng As Range = ws.Range(a1)
@@ -132,7 +132,7 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.All
                         Dim a1 As String = ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col)
                         Dim rng As Range = ws.Range(a1)
@@ -145,12 +145,12 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
 
-                        Marshal.ReleaseComObject(rng)
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                 End Select
             Next v
 
             ' The worksheet is released only after all of its cells have been handled.
-            Marshal.ReleaseComObject(ws)
+            If Marshal.IsComObject(ws) Then Marshal.ReleaseComObject(ws)
         Next i
     End Sub
 

@@ -259,7 +259,7 @@ Public Class F_Class
             ' is listed even with no notes.
             If 起動モード = 起動モード種類.通知表 Then
                 Sql.AppendLine("AND ")
-                Sql.AppendLine("      A.ClassId = B.ClassId ")
+                Sql.AppendLine("      A.ClassId = B.ClassIdJido ")
             End If
             ' Outside report-card mode only pupils with at least one note are listed. GROUP BY
             ' collapses the one row per note that this join yields.

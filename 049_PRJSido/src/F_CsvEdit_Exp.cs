@@ -227,7 +227,7 @@ namespace PRJ_Sido {
                                     JD_SIDO_HYOTEI jdHyotei = C_CL.L_JD_SIDO_HYOTEI.FindData(tmpJD.JidoId, 9, item.SubjectCd);
                                     // Grades are converted through gfncEmptyCnvInt before being
                                     // cut to 1 character.
-                                    sbLine.Append("\"" + Strings.RTrim(Strings.LSet(ComShare.clsUtil.gfncEmptyCnvInt(jdHyotei.Hyotei), 1)) + "\"");
+                                    sbLine.Append("\"" + Strings.RTrim(Strings.LSet(""+ComShare.clsUtil.gfncEmptyCnvInt(jdHyotei.Hyotei), 1)) + "\"");
                                     break;
                                 case ComTeacher.LIST_TC_SIDO_CSV.SIDO_CSV_ITEM.Enumデータ種別.総合所見:
                                     sbLine.Append("\"" + Strings.RTrim(Strings.LSet(jdInfo.SGnaiyo.Replace("\"", "\"\""), 400)) + "\"");

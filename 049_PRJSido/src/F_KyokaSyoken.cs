@@ -90,11 +90,11 @@ namespace PRJ_Sido
         {
             this.SetJD_SIDO_TOKUGAKU();
 
-            PRJ_Ayumi.F_PasteOption.児童 Jidou = PRJ_Ayumi.F_PasteOption.児童.選択中;
-            using (PRJ_Ayumi.F_PasteOption f_PasteOption = new PRJ_Ayumi.F_PasteOption())
+            F_PasteOption.児童 Jidou = F_PasteOption.児童.選択中;
+            using (F_PasteOption f_PasteOption = new F_PasteOption())
             {
-                f_PasteOption.ExecMode = PRJ_Ayumi.F_PasteOption.起動モード.通知表評価の貼り付け;
-                f_PasteOption.Syoken = PRJ_Ayumi.F_PasteOption.所見.特別支援;
+                f_PasteOption.ExecMode = F_PasteOption.起動モード.通知表評価の貼り付け;
+                f_PasteOption.Syoken = F_PasteOption.所見.特別支援;
                 if (f_PasteOption.ShowDialog(this) == DialogResult.OK)
                 {
                     this.AllClearUndoRedo();
@@ -106,7 +106,7 @@ namespace PRJ_Sido
                     {
                         // With the "selected" option, only the record whose JidoId equals _JidoId
                         // is rewritten.
-                        if (Jidou == PRJ_Ayumi.F_PasteOption.児童.全児童 || dr_JD_BASE.JidoId.CompareTo(this._JidoId) == 0)
+                        if (Jidou == F_PasteOption.児童.全児童 || dr_JD_BASE.JidoId.CompareTo(this._JidoId) == 0)
                         {
                             JD_SIDO_TOKUGAKU drSTK = C_CL.L_JD_SIDO_TOKUGAKU.FindData(dr_JD_BASE.JidoId);
                             if (rdbKeisiki1.Checked)

@@ -9,7 +9,6 @@ using ComDB;
 
 namespace PRJ_Sido
 {
-	[Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
 	public partial class F_Sido : ComControl.ComHimaFormC
 	{
 		[DebuggerStepThrough()]
@@ -380,7 +379,7 @@ namespace PRJ_Sido
             this.btnKyoka.BackColor = System.Drawing.Color.Transparent;
             this.btnKyoka.Caption = "教科別所見の編集";
             this.btnKyoka.CaptionOffsetY = 2;
-            this.btnKyoka.CaptionPosition = -1;
+            this.btnKyoka.CaptionPosition = enumPosition.なし;
             this.btnKyoka.Font = new System.Drawing.Font("メイリオ", 12F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.btnKyoka.ForeColor = System.Drawing.Color.White;
             this.btnKyoka.ImageName = "B_green";
@@ -395,7 +394,7 @@ namespace PRJ_Sido
             this.btnEditDtk.BackColor = System.Drawing.Color.Transparent;
             this.btnEditDtk.Caption = "道徳の編集";
             this.btnEditDtk.CaptionOffsetY = 2;
-            this.btnEditDtk.CaptionPosition = -1;
+            this.btnEditDtk.CaptionPosition = enumPosition.なし;
             this.btnEditDtk.Font = new System.Drawing.Font("メイリオ", 12F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.btnEditDtk.ForeColor = System.Drawing.Color.White;
             this.btnEditDtk.ImageName = "B_green";

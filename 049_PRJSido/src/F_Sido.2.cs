@@ -177,7 +177,7 @@ namespace PRJ_Sido
 									// Grades are written for subjects 1 to 9, in the same order as
 									// the grade headers.
 									JD_SIDO_HYOTEI SidoHyotei = C_CL.L_JD_SIDO_HYOTEI.FindData(SidoBaseInfo1.JidoId, 9, m);
-									sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(clsUtil.gfncEmptyCnvInt(SidoHyotei.Hyotei), 1))) + "\",")); //評定
+									sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(""+clsUtil.gfncEmptyCnvInt(SidoHyotei.Hyotei), 1))) + "\",")); //評定
 									m++;
 								} while (m <= 9);
 								

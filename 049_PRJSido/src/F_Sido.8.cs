@@ -149,7 +149,7 @@ namespace PRJ_Sido
 				row2["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.MeiboNo.ToString()));
 				row2["JidoNm"] = JD_BASE.Name;
 				row2["FName"] = JD_BASE.FName;
-				if (ComShare.clsUtil.IsDateCheck(ComShare.clsUtil.gfncEmptyCnvInt(JD_BASE.Seinen), ComShare.clsUtil.gfncEmptyCnvInt(JD_BASE.Seituki), ComShare.clsUtil.gfncEmptyCnvInt(JD_BASE.Seihi)))
+				if (ComShare.clsUtil.IsDateCheck(ComShare.clsUtil.gfncNullZeroInt(JD_BASE.Seinen), ComShare.clsUtil.gfncNullZeroInt(JD_BASE.Seituki), ComShare.clsUtil.gfncNullZeroInt(JD_BASE.Seihi)))
 				{
 					// A birth year under 1000 is taken as already being a Heisei year and printed
 					// as is. A four-digit year is converted to an era name and era year through

@@ -36,15 +36,15 @@ namespace PRJ_Sido
         private System.Windows.Forms.Control _ActiveControl;
         private System.Windows.Forms.Control _ActiveYousiki;
         private GrapeCity.ActiveReports.SectionReport _PreviewArpt;
-        private ComControl.ComExcel XlsCreator1;
-        private readonly string EXL_TMP_FILE1;
-        private readonly string EXL_TMP_FILE1B;
-        private readonly string EXL_TMP_FILE2;
-        private readonly string EXL_TMP_FILE2B;
-        private readonly string EXL_TMP_FILE3;
-        private readonly string EXL_TMP_FILE4;
-        private readonly string EXL_TMP_FILE4B;
-        private readonly string MDBPassword;
+        private ComControl.ComExcel XlsCreator1 = new ComControl.ComExcel();
+        private readonly string EXL_TMP_FILE1 = "指導要録様式1.xlsx";
+        private readonly string EXL_TMP_FILE1B = "指導要録様式1B.xlsx";
+        private readonly string EXL_TMP_FILE2 = "指導要録様式2.xlsx";
+        private readonly string EXL_TMP_FILE2B = "指導要録様式2B.xlsx";
+        private readonly string EXL_TMP_FILE3 = "指導要録抄本.xlsx";
+        private readonly string EXL_TMP_FILE4 = "指導要録様式4.xlsx";
+        private readonly string EXL_TMP_FILE4B = "指導要録様式4B.xlsx";
+        private readonly string MDBPassword = "";
         private GrapeCity.ActiveReports.Document.Section.Page _SidoPage1;
         private GrapeCity.ActiveReports.Document.Section.Page _SidoPage2;
 

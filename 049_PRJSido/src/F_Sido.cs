@@ -391,7 +391,7 @@ namespace PRJ_Sido
 			[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.Synchronized)]
 			set {
 				// Unlike the editor buttons, this one has a dedicated click handler.
-				EventHandler value_Click = this.btnExcelRWGai_Click;
+				EventHandler value_Click = (s, e) => this.btnExcelRW_Click();
 				if (this._btnExcelRWGai != null) {
 					this._btnExcelRWGai.Click -= value_Click;
 				}

@@ -391,7 +391,7 @@ namespace PRJ_Sido
             this.btnDotokuAyumi.BackColor = System.Drawing.Color.Transparent;
             this.btnDotokuAyumi.Caption = "成長の記録【道徳】を開く";
             this.btnDotokuAyumi.CaptionOffsetY = 1;
-            this.btnDotokuAyumi.CaptionPosition = -1;
+            this.btnDotokuAyumi.CaptionPosition = ComControl.ComHimaForm.enumPosition.なし;
             this.btnDotokuAyumi.Font = new System.Drawing.Font("メイリオ", 9.75F, System.Drawing.FontStyle.Bold);
             this.btnDotokuAyumi.ForeColor = System.Drawing.Color.White;
             this.btnDotokuAyumi.ImageName = "B_blue";

@@ -5,7 +5,7 @@ namespace PRJ_Sido
     /// <summary>
     /// R_Sido3 の概要の説明です。
     /// </summary>
-    [Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
+    //[Microsoft.VisualBasic.CompilerServices.DesignerGenerated()]
     public partial class R_Sido3
     {
 

@@ -211,21 +211,21 @@ namespace PRJ_Sido
 		private Label Label69;
 		private Label Label70;
 		private Label Label71;
-		private Label Label72;
-		private Label Label73;
-		private Label Label74;
-		private Label Label75;
-		private Label Label76;
-		private Label Label77;
-		private Label Label78;
-		private Label Label595;
+		private Label _Label72;
+		private Label _Label73;
+		private Label _Label74;
+		private Label _Label75;
+		private Label _Label76;
+		private Label _Label77;
+		private Label _Label78;
+		private Label _Label595;
 		/// <summary>
 		/// The page header, detail and footer sections follow the report's section layout, and the
 		/// detail section repeats for each pupil's entries.
 		/// </summary>
-		private PageHeader PageHeader;
-		private Detail Detail;
-		private PageFooter PageFooter;
+		private PageHeader _PageHeader;
+		private Detail _Detail;
+		private PageFooter _PageFooter;
 		#endregion
 
 		public R_Sido4()

@@ -991,7 +991,7 @@ Public Class F_SyukeiMin1
             For j As Integer = 2 To FpSpread1_Sheet1.ColumnCount - 1
                 TmpR = CInt(FpSpread1_Sheet1.Cells(i, j).Tag)
                 XlsCreator1.Cell(ExlR1C1ToA1(RowC, TmpC)).Value = FpSpread1_Sheet1.Cells(i, j).Value
-                XlsCreator1.Cell(ExlR1C1ToA1(RowC, TmpC)).Attr.FontColor = ExlColorChg(FpSpread1_Sheet1.Cells(i, j).ForeColor)
+                XlsCreator1.Cell(ExlR1C1ToA1(RowC, TmpC)).Attr.FontColor = CType(ExlColorChg(FpSpread1_Sheet1.Cells(i, j).ForeColor), JalvoRia.ExcelCreator.xlColor)
                 ' The last column is the grade and is centered; all other columns are
                 ' right-aligned.
                 If j <> FpSpread1_Sheet1.ColumnCount - 1 Then
@@ -1130,9 +1130,9 @@ Public Class F_SyukeiMin1
         xlks.Quit()
 
         ' These are released after Quit, in the order sheet, book, application.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsheet)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlbook)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlks)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsheet)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlbook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlbook)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlks)
 
 
         ShowMessage(Me, メッセージID.エクセル出力完了)
@@ -1163,9 +1163,9 @@ Public Class F_SyukeiMin1
         xlRange.ShrinkToFit = False
 
         ' The COM wrappers are released innermost first.
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlChars)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlFont) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlChars) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlChars)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
 
     End Sub
 

@@ -869,9 +869,9 @@ Public Class F_SyukeiMin2
         xlFont.ColorIndex = intColor
 
         xlRange.ShrinkToFit = False
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCharacters)
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlFont) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlFont)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlCharacters) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlCharacters)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlRange)
 
     End Sub
 #End Region

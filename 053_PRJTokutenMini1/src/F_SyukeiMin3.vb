@@ -872,12 +872,12 @@ Public Class F_SyukeiMin3
 
             ' Each COM sheet reference is released inside the loop. References that are not
             ' released keep the Excel process alive.
-            Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
+            If Runtime.InteropServices.Marshal.IsComObject(xlsSheet) Then Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheet)
         Next
         ' The first sheet is activated again before saving, so the book opens on it.
         xlsSheets.Item(1).Activate()
         xlsBook.Save()
-        Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
+        If Runtime.InteropServices.Marshal.IsComObject(xlsSheets) Then Runtime.InteropServices.Marshal.ReleaseComObject(xlsSheets)
     End Sub
 
     '教科別にグラフオブジェクトのデータラベル移動
@@ -909,7 +909,7 @@ Public Class F_SyukeiMin3
                     objPts1.Item(3).DataLabel.Left = 1
                     objPts1.Item(3).DataLabel.Top = 130 + ((iIndex - 1) * 10)
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(objPts1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
                 ElseIf TC_FNC.GetDisplayKantemCount(CInt(ComShare.CS.InputCharTypeExtend.ToID(教科コード.国語D)), Not chkGengo.Checked) = 4 Then
                     Dim objPts1 As Microsoft.Office.Interop.Excel.Points
                     objPts1 = objS.Item(iIndex).Points
@@ -926,7 +926,7 @@ Public Class F_SyukeiMin3
                     objPts1.Item(4).DataLabel.Left = 1
                     objPts1.Item(4).DataLabel.Top = 110 + ((iIndex - 1) * 10)
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(objPts1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
                 Else
 
                     Dim objPts1 As Microsoft.Office.Interop.Excel.Points
@@ -947,15 +947,15 @@ Public Class F_SyukeiMin3
                     objPts1.Item(5).DataLabel.Left = 1
                     objPts1.Item(5).DataLabel.Top = 70 + ((iIndex - 1) * 10)
 
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(objPts1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
                 End If
             Next
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objS)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objS) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objS)
 
         Else
             xlsChart.Delete()
         End If
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsChart)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsChart) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsChart)
 
         ' 算数
         xlsChart = xlsSheet.ChartObjects("Chart 3")
@@ -977,13 +977,13 @@ Public Class F_SyukeiMin3
                 objPts1.Item(3).DataLabel.Left = 1
                 objPts1.Item(3).DataLabel.Top = 140 + ((iIndex - 1) * 10)
 
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
+                If System.Runtime.InteropServices.Marshal.IsComObject(objPts1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objPts1)
             Next
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objS)
+            If System.Runtime.InteropServices.Marshal.IsComObject(objS) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(objS)
         Else
             xlsChart.Delete()
         End If
-        System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsChart)
+        If System.Runtime.InteropServices.Marshal.IsComObject(xlsChart) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlsChart)
     End Sub
 
 #End Region

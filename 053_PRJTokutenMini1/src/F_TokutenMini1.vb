@@ -565,7 +565,7 @@ Public Class F_TokutenMini1
         FpSpread1.CustomSaveBackColorAll()
         FpSpread1.CustomSetLeftTopCell(True)
 
-        If _TC_TANGEN_MINI Is Nothing Then
+        If _TC_TANGEN_MINI Is Nothing AndAlso Reason <> 画面表示理由.初期表示 Then
             cmbTangen.Focus()
         End If
 
@@ -785,6 +785,7 @@ Public Class F_TokutenMini1
     Private Sub SetJidoTokuten(ByVal FpSpread As ComSpread.ComSpread, ByVal intRow As Integer)
 
         Dim L_JD_TOKUTEN_MINI As List(Of JD_TOKUTEN_MINI) = DirectCast(FpSpread.ActiveSheet.Cells(intRow, COL_NAME).Tag, List(Of JD_TOKUTEN_MINI))
+        If L_JD_TOKUTEN_MINI Is Nothing Then Exit Sub
         Dim intTokutenTotal As Integer = 0
         Dim intKetsu As Integer = 0
         Dim blnTokutenExsit As Boolean = False

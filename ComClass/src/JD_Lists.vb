@@ -16,6 +16,18 @@ Namespace ComClass
                 CallByName(Me, "Yobi" & prmNo.ToString, CallType.Let, value)
             End Set
         End Property
+
+        ''' <summary>予備項目（記述）11～20（040 の Excel 読込が YobiValue(11～20) に入れる。表には列が無く、CL の中だけ）</summary>
+        Public Property Yobi11 As String = ""
+        Public Property Yobi12 As String = ""
+        Public Property Yobi13 As String = ""
+        Public Property Yobi14 As String = ""
+        Public Property Yobi15 As String = ""
+        Public Property Yobi16 As String = ""
+        Public Property Yobi17 As String = ""
+        Public Property Yobi18 As String = ""
+        Public Property Yobi19 As String = ""
+        Public Property Yobi20 As String = ""
     End Class
 
     Partial Public Class JD_INFO

@@ -229,6 +229,8 @@ Namespace ComClass
         ''' <summary>単元の得点をすべて消す（更新時に削除）</summary>
         Public Sub ClearTokuten(ByVal CL As CL, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String)
             For Each m In FindList(Gaki, "", MiniKbn, SubjectCd, TangenCd)
+                m.Tokuten = -1
+                m.Ketsu = 0
                 m.DelFlg = 1
             Next
         End Sub
@@ -282,12 +284,12 @@ Namespace ComClass
             Return d
         End Function
 
-        ''' <summary>集計（児童 "" は学級全体、単元 "" は全単元、観点 -1 は全観点）</summary>
+        ''' <summary>集計（児童 "" は学級全体、単元 "" は全単元、観点 -1 は全観点。観点4（言語）は他の観点の合計なので全観点には足さない）</summary>
         Private Function Total(ByVal JidoId As String, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As JD_RESULT
             Dim r As New JD_RESULT
             Dim rows = LIST.Where(Function(m) m.DelFlg <> 1 AndAlso m.Gaki = Gaki AndAlso m.MiniKbn = MiniKbn AndAlso m.SubjectCd = SubjectCd AndAlso
                                       (JidoId = "" OrElse m.JidoId = JidoId) AndAlso (TangenCd = "" OrElse m.TangenCd = TangenCd) AndAlso
-                                      (KantenCd = -1 OrElse m.KantenCd = KantenCd)).ToList
+                                      If(KantenCd = -1, m.KantenCd <> 4, m.KantenCd = KantenCd)).ToList
             r.ExistKanten = rows.Count > 0
             Dim cache As New Dictionary(Of String, Dictionary(Of Integer, Integer))
             Dim tokuten As Integer = 0, haiten As Integer = 0, scored As Boolean = False

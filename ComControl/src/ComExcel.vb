@@ -95,9 +95,10 @@ End Class
 Public Class ComExcelEx
     Inherits ComExcel
 
-    ''' <summary>行・列(1 から)のセル</summary>
-    Public Function CellEx(ByVal intRow As Integer, ByVal intCol As Integer) As Cell
-        Return Me.Cell(ComShare.clsUtil.ExlR1C1ToA1(intRow, intCol))
+    ''' <summary>行・列(1 から)のセルの値(空のセルは空文字)</summary>
+    Public Function CellEx(ByVal intRow As Integer, ByVal intCol As Integer) As Object
+        Dim v As Object = Me.Cell(ComShare.clsUtil.ExlR1C1ToA1(intRow, intCol)).Value
+        Return If(v, String.Empty)
     End Function
 End Class
 

@@ -291,6 +291,17 @@ Public Class ComHimaSubPanel
         Next
     End Sub
 
+    ''' <summary>
+    ''' 渡したコントロールを渡した順に、表示中のものだけ見出しの下から間隔 intSpace で上詰めに並べる(049 F_Syoken)
+    ''' </summary>
+    Public Sub ArrangeTopToBottom(ByVal intSpace As Integer, ByVal ctrls() As Control)
+        Dim intPos As Integer = If(_Title = String.Empty, 0, TITLE_HEIGHT) + Me.Padding.Top
+        For Each c As Control In ctrls
+            If c Is Nothing OrElse Not c.Visible Then Continue For
+            c.Top = intPos : intPos += c.Height + intSpace
+        Next
+    End Sub
+
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         MyBase.OnPaint(e)
         If _Title = String.Empty Then Exit Sub

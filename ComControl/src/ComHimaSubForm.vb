@@ -119,6 +119,19 @@ Public Class ComHimaSubForm
     Protected Overridable Sub ModuleInitialize()
     End Sub
 
+    ''' <summary>
+    ''' コントロールを intTop から上から順に並べ、画面の高さを合わせる。items は (コントロール, 次との間隔) の組の並び
+    ''' </summary>
+    Protected Sub ArrangeControlEx(ByVal intTop As Integer, ByVal ParamArray items() As Object)
+        Dim y As Integer = intTop
+        For i As Integer = 0 To items.Length - 2 Step 2
+            Dim c As Control = DirectCast(items(i), Control)
+            If c.Dock = DockStyle.None Then c.Top = y
+            y += c.Height + CInt(items(i + 1))
+        Next
+        Me.ClientSize = New Size(Me.ClientSize.Width, y)
+    End Sub
+
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
         ComFont.ラベルの行制限を外す(Me)

@@ -45,6 +45,12 @@ Public Class SY_GAKI
     ''' <summary>学期（1～3、9=学年）</summary>
     Public Property Gaki As Integer = -1
     Public Property NmGaki As String = String.Empty
+    ''' <summary>学期名の頭の１字（1学期→1、前期→前：049 の様式１Excel の狭い学期欄）</summary>
+    Public ReadOnly Property NmGakiOmit1 As String
+        Get
+            Return Strings.Left(NmGaki, 1)
+        End Get
+    End Property
 
     Public Overrides Function ToString() As String
         Return NmGaki

@@ -99,13 +99,13 @@ End Class
 #Region "機能設定"
 Partial Public Class TC_FNC
     ''' <summary>
-    ''' ミニテストのレーダーチャートに出す観点（国語は言語を分けるとき漢字 5・言葉 6、分けないとき言語 4）
+    ''' ミニテストのレーダーチャートに出す観点（国語は言語を分けるとき漢字 5・言葉 6、分けないとき言語 4。言語 Crt4Flg は国語だけで、算数は 1～3）
     ''' </summary>
     Public Function GetRaderChartDisplay(ByVal SubjectCd As Integer, ByVal UseGengo As Boolean) As Integer()
         Dim lst As New List(Of Integer)
         Dim flgs As Integer() = {Crt1Flg, Crt2Flg, Crt3Flg, Crt4Flg}
         For i As Integer = 0 To flgs.Length - 1
-            If flgs(i) <> 0 Then lst.Add(i + 1)
+            If flgs(i) <> 0 AndAlso (i < 3 OrElse SubjectCd = 1) Then lst.Add(i + 1)
         Next
         If SubjectCd = 1 AndAlso lst.Contains(4) AndAlso Not UseGengo Then
             lst.Remove(4)
@@ -480,6 +480,11 @@ End Class
 Partial Public Class TC_TANGEN_MINI
     ''' <summary>得点のデータがあるか（画面が付ける。テーブルの列ではない）</summary>
     Public Property DataExist As Boolean
+
+    ''' <summary>単元コンボの表示（得点のある単元に●）</summary>
+    Public Overrides Function ToString() As String
+        Return If(DataExist, "●", "") & TangenNm
+    End Function
 End Class
 
 Partial Public Class LIST_TC_KANTEN_MINI
@@ -567,6 +572,12 @@ Partial Public Class LIST_TC_DOTOKU_KANTEN
         For Each k As TC_DOTOKU_KANTEN In LIST
             k.DelFlg = 1
         Next
+    End Sub
+
+    ''' <summary>行を置く。置いた行は生きている行（設定の読込は学期ごとに全削除してから同じ行を置き直す）</summary>
+    Public Overrides Sub SetData(ByVal data As TC_DOTOKU_KANTEN)
+        data.DelFlg = 0
+        MyBase.SetData(data)
     End Sub
 End Class
 

@@ -11,6 +11,8 @@ Partial Public Class TC_SIDO_CSV
     Public Property HenshuNm As String
     Public Property CsvKakidasi As Integer
     Public Property HoryuFlg As Integer
+    ''' <summary>年度（049 F_SetteiHozon の書き出しがこの年度の行を選ぶ）</summary>
+    Public Property Nendo As Integer = ComShare.GL.clsGlobal.G_Nendo
 
     Friend Overrides ReadOnly Property TableName As String
         Get

@@ -44,7 +44,7 @@ Partial Public Class LIST_TC_TANGEN_MINI
     ''' 条件に合う行（省略・空文字・-1 は条件なし）
     ''' </summary>
     Public Function FindList(Optional ByVal Nen As Integer = -1, Optional ByVal Gaki As Integer = -1, Optional ByVal MiniKbn As Integer = -1, Optional ByVal SubjectCd As Integer = -1, Optional ByVal TangenCd As String = Nothing) As List(Of TC_TANGEN_MINI)
-        Return Pick("Nen", Nen, "Gaki", Gaki, "MiniKbn", MiniKbn, "SubjectCd", SubjectCd, "TangenCd", TangenCd)
+        Return Pick("Nen", Nen, "Gaki", Gaki, "MiniKbn", MiniKbn, "SubjectCd", SubjectCd, "TangenCd", TangenCd).OrderBy(Function(t) t.Gaki).ThenBy(Function(t) t.Sort).ToList
     End Function
 
     ''' <summary>

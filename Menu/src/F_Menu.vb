@@ -32,6 +32,9 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.児童名簿, "家庭情報", Function() New PRJ_JidouFamily.F_JidouFamily()),
             New 画面(clsCst.メニューNO.家庭情報_一覧, "家庭情報", Function() New PRJ_JidouFamily.F_JidouFamilyL()),
             New 画面(clsCst.メニューNO.クラス別定期考査状況, "クラス別得点集計表", Function() New PRJ_TokutenClass.F_TOKUTENCLASS()),
+            New 画面(clsCst.メニューNO.手入力形成プリント_国語_算数, "形成プリント（国語・算数）", Function() New PRJ_TokutenMini1.F_TokutenMini1()),
+            New 画面(clsCst.メニューNO.形成プリント設定, "形成プリント設定", Function() New PRJ_TokutenMini1.F_SetteiMini1()),
+            New 画面(0, "成績相関シート（形成プリント・テスト）", Function() New PRJ_TokutenMini1.F_SyukeiMin3()),
             New 画面(clsCst.メニューNO.学習到達度シート, "学習到達度シート", Function() New PRJ_SindanTatsu.F_SINDANTATSU()),
             New 画面(clsCst.メニューNO.No12, "プレテスト得点集計表", Function() New PRJ_SYUKEIPRE.F_SYUKEIPRE()),
             New 画面(CType(20, clsCst.メニューNO), "成績相関シート(プレテスト用)", Function() New PRJ_PSoukan.F_PSoukan()),
@@ -60,8 +63,19 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "設定の書出・読込（外国語単元）", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHozonTangen())),
             New 画面(clsCst.メニューNO.メニューNO_ひまわり先生クラウドデータ連携, "ひまわり先生クラウドデータ連携", Function() New PRJ_CloudRenkei.F_CloudRenkei()),
             New 画面(clsCst.メニューNO.H教務補助簿入力, "道徳補助簿入力", Function() New PRJ_DotokuInput.F_DotokuInput()),
+            New 画面(clsCst.メニューNO.通知票作成, "通知表プレビュー", Function() 通知表プレビューを開く()),
             New 画面(clsCst.メニューNO.道徳成長の記録, "成長の記録【道徳】", Function() New PRJ_DotokuInput.F_DotokuAyumi()),
-            New 画面(0, "評価項目の一括設定", Function() New PRJ_DotokuInput.F_KyotsuSettei() With {.C_TCN = 外国語補助簿の画面(New PRJ_DotokuInput.F_SetteiHozon()).C_TCN})
+            New 画面(clsCst.メニューNO.指導要録, "指導要録用資料の作成", Function() New PRJ_Sido.F_Sido()),
+            New 画面(0, "評価項目の一括設定", Function()
+                                             clsGlobal.G_SubjectCd = CInt(clsCst.教科コード.総合教科) ' 総合の単元に評価項目を一括で足す画面
+                                             Return New PRJ_DotokuInput.F_KyotsuSettei() With {.C_TCN = 外国語補助簿の画面(New PRJ_DotokuInput.F_SetteiHozon()).C_TCN}
+                                         End Function),
+            New 画面(clsCst.メニューNO.評価入力, "Excel書出・読込（得点入力集計表）", Function() Excel書出読込を開く(clsCst.メニューNO.評価入力, PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.得点入力集計表)),
+            New 画面(clsCst.メニューNO.H教務補助簿入力, "Excel書出・読込（補助簿）", Function() Excel書出読込を開く(clsCst.メニューNO.H教務補助簿入力, PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.補助簿)),
+            New 画面(clsCst.メニューNO.通知票作成, "Excel書出・読込（通知表）", Function() Excel書出読込を開く(clsCst.メニューNO.通知票作成, PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.通知表)),
+            New 画面(clsCst.メニューNO.指導要録, "Excel書出・読込（指導要録）", Function() Excel書出読込を開く(clsCst.メニューNO.指導要録, PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.指導要録)),
+            New 画面(clsCst.メニューNO.通知票作成, "Excel書出・読込（校務支援システム連携　通知表）", Function() Excel書出読込を開く(clsCst.メニューNO.通知票作成, PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.校務支援システム連携_通知表)),
+            New 画面(clsCst.メニューNO.指導要録, "Excel書出・読込（校務支援システム連携　指導要録）", Function() Excel書出読込を開く(clsCst.メニューNO.指導要録, PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.校務支援システム連携_指導要録))
         }
     End Function
 
@@ -118,6 +132,56 @@ Public Class F_Menu
             DB.DisConnect(True)
         End Try
         Return frm
+    End Function
+
+    ''' <summary>
+    ''' Excel の書出・読込（040）：メニューで選んだ先生・学級・学期の TCN / CL を渡す
+    ''' </summary>
+    Public Shared Function Excel書出読込を開く(ByVal menuNo As clsCst.メニューNO, ByVal kubun As PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分) As Form
+        Dim DB = ComDB.DBGlobal.G_DB
+        Dim frm As New PRJ_ExcelReadWrite.F_ReadWriteSelect With {.P_Kubun = kubun, .P_Gaki = Math.Max(clsGlobal.G_Gaki, 1)}
+        DB.Connect()
+        Try
+            frm.P_TCN = New ComTeacher.TCN(menuNo, DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, clsGlobal.G_TeacherId, clsGlobal.G_Nen, False, True)
+            frm.P_CL = New ComClass.CL(DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, frm.P_TCN, clsGlobal.G_TeacherId, clsGlobal.G_ClassId, menuNo)
+        Finally
+            DB.DisConnect(True)
+        End Try
+        Return frm
+    End Function
+
+    Private Shared 通知表プレビュー As PRJ_Preview.F_ImagePreview
+    Private Shared プレビュー項目 As Integer = 0
+
+    ''' <summary>
+    ''' 通知表プレビュー：先生の書式（無ければ標準。データの Xml に無ければプログラムの隣の Xml から写す）のレイアウトを読み、
+    ''' 学級の最初の児童・いまの学期で、選ぶたびにレイアウトの次の項目を表示する。画面はモードレスで表示して RefreshView し、
+    ''' 閉じても隠れるだけなので同じ画面を大きさ・位置そのままで使う（メニューがダイアログで開く画面は返さない）
+    ''' </summary>
+    Public Shared Function 通知表プレビューを開く() As Form
+        Dim ta = ComDB.DBGlobal.G_TC.L_TC_SYOSIKI.FindData(clsGlobal.G_TeacherId)
+        Dim strName As String = If(String.IsNullOrEmpty(ta.SyoshikiMei), "標準", ta.SyoshikiMei)
+        Dim strXml As String = PRJ_TsutiSakusei.TsutiXml.GetXmlFileName(False, strName, PRJ_TsutiSakusei.EnumPaperType.通知票_校長所見除く, PRJ_TsutiSakusei.EnumPattern.Ptn01)
+        Dim strShipped As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Xml", strName & ".xml")
+        If Not IO.File.Exists(strXml) AndAlso IO.File.Exists(strShipped) Then IO.File.Copy(strShipped, strXml)
+        Dim owner As Form = Application.OpenForms.OfType(Of F_Menu).FirstOrDefault
+        If Not PRJ_TsutiSakusei.CheckSyoshiki(owner, strName, ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei) Then Return Nothing
+        PRJ_TsutiSakusei.InitializeGlobal()
+        PRJ_TsutiSakusei.TsutiXml.LoadXML(strXml, PRJ_TsutiSakusei.G_Page, PRJ_TsutiSakusei.G_Tsuika, PRJ_TsutiSakusei.G_Rectangle,
+                                          PRJ_TsutiSakusei.G_Yobi, PRJ_TsutiSakusei.G_System, Nothing, Nothing, -1)
+        PRJ_TsutiSakusei.G_Gakunen = clsGlobal.G_Nen
+        Dim items = PRJ_TsutiSakusei.G_Entities(clsGlobal.G_Nen).Select(Function(x) x.SubName).DefaultIfEmpty("総合所見").ToList
+        If 通知表プレビュー Is Nothing OrElse 通知表プレビュー.IsDisposed Then 通知表プレビュー = New PRJ_Preview.F_ImagePreview
+        With 通知表プレビュー
+            .児童 = New ComClass.LIST_JD_BASE(ComDB.DBGlobal.G_DB, Nothing, clsGlobal.G_ClassId).LIST.FirstOrDefault
+            .学期 = clsGlobal.G_Gaki
+            .図形名 = items(プレビュー項目 Mod items.Count)
+            .FormName = .図形名
+            プレビュー項目 += 1
+            If Not .Visible Then .Show(owner)
+            .RefreshView()
+        End With
+        Return Nothing
     End Function
 
     Private Shared Function 個別プリントを開く() As Form
@@ -188,6 +252,7 @@ Public Class F_Menu
         If lvwMenu.SelectedItems.Count = 0 Then Return
         Dim o As 画面 = DirectCast(lvwMenu.SelectedItems(0).Tag, 画面)
         Using frm As Form = o.Create()
+            If frm Is Nothing Then Return ' 自分で表示した（または開けなかった）画面
             frm.ShowDialog(Me)
         End Using
     End Sub

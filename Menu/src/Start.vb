@@ -29,7 +29,8 @@ Public Module Start
         Path.P_FixPass = IO.Path.Combine(strFolder, "Fix.db")
         Path.P_TemplatePass = IO.Path.Combine(strFolder, "Template.db")
         Path.P_ManagementPass = IO.Path.Combine(strFolder, "Management.db")
-        Path.P_KikanHenkanPass = IO.Path.Combine(strFolder, "KikanHenkan.db")
+        ' 基幹変換（049 のデータ作成）のひな形はプログラムの Template フォルダにある
+        Path.P_KikanHenkanPass = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "KikanHenkan.db")
         Path.P_TemporaryPath = IO.Path.Combine(strFolder, "Temp")
         Path.P_ImagePass = IO.Path.Combine(strFolder, "Image")
         Path.P_IconPass = IO.Path.Combine(strFolder, "Icon")

@@ -52,8 +52,29 @@ Public Class TsutiXml
                         .HyokaKigo = Kigo(ge.@HyokaKigo)}
                 Next
             Next
+            For Each el In root.Elements("Item").Where(Function(x) ForNen(x, n))
+                G_Entities(n).Add(NewEntity(el))
+            Next
         Next
     End Sub
+
+    ''' <summary>
+    ''' &lt;Item Name Link Title SubjectCd Gaki X Y Width Height FontSize Visible Fields&gt; の項目
+    ''' （Link 省略は Name、Gaki と Fields はカンマ区切りで省略は全学期・欄1つ、位置と大きさは mm）
+    ''' </summary>
+    Private Shared Function NewEntity(ByVal el As XElement) As Entity
+        Dim en As New Entity With {
+            .SubName = el.@Name,
+            .LinkName = If(el.@Link, el.@Name),
+            .Title = If(el.@Title, String.Empty),
+            .SubjectCd = CInt(If(el.@SubjectCd, "0")),
+            .Bounds = New RectangleF(Val(el.@X), Val(el.@Y), Val(el.@Width), Val(el.@Height)),
+            .FontSize = CSng(Val(If(el.@FontSize, "10.5"))),
+            .Visible = If(el.@Visible, "1") <> "0"}
+        en.Gaki.AddRange(If(el.@Gaki, String.Empty).Split(","c).Where(Function(x) x <> String.Empty).Select(Function(x) CInt(x)))
+        en.Fields.AddRange(If(el.@Fields, String.Empty).Split(","c).Select(Function(x) New EntityField With {.Name = x}))
+        Return en
+    End Function
 
     ''' <summary>Nen 属性が無いか n に等しい要素か</summary>
     Private Shared Function ForNen(ByVal el As XElement, ByVal n As Integer) As Boolean

@@ -3,7 +3,8 @@
 // detail), raising each section's Format in print order (page header, group header(s), detail per row, group
 // footer(s), page footer, report header/footer) so the report code fills its controls, fills bound controls
 // (DataField) from the row, draws each printed section's controls onto page images (Document.Pages) at their
-// positions, breaking pages when the next section does not fit or NewPage asks, then raises ReportEnd.
+// positions, breaking pages when the next section does not fit or NewPage asks (a section taller than the page
+// continues on the next page), then raises ReportEnd. Pages outlive the report (a viewer may still show them).
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -156,8 +157,19 @@ namespace GrapeCity.ActiveReports
                 EndPage();
                 StartPage();
             }
-            s.Render(_g, new PointF(PageSettings.Margins.Left * Page.Dpi, _y), this);
-            _y += h;
+            // A section taller than the space left continues on the next page(s), cut at the page bottom.
+            for (float done = 0; ; )
+            {
+                float room = _bottom - _y;
+                var state = _g.Save();
+                if (h - done > room) _g.SetClip(new RectangleF(0, _y, _page.Image.Width, room));
+                s.Render(_g, new PointF(PageSettings.Margins.Left * Page.Dpi, _y - done), this);
+                _g.Restore(state);
+                if (h - done <= room + 1f || room <= 1f) { _y += h - done; break; }
+                done += room;
+                EndPage();
+                StartPage();
+            }
             if (np == NewPage.After || np == NewPage.BeforeAfter) EndPage();
         }
 
@@ -229,7 +241,7 @@ namespace GrapeCity.ActiveReports
 
         protected override void Dispose(bool disposing)
         {
-            if (disposing) Document?.Dispose();
+            // The pages stay usable after the report is disposed (a viewer may still show them).
             base.Dispose(disposing);
         }
     }

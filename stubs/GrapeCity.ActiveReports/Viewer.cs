@@ -65,7 +65,7 @@ namespace GrapeCity.ActiveReports.Viewer.Win
         private readonly PageView _view;
         private readonly ToolStripComboBox _zoomBox = new ToolStripComboBox();
         private readonly ToolStripLabel _pageLabel = new ToolStripLabel();
-        private SectionDocument _document;
+        private SectionDocument _document = new SectionDocument();   // never null, as the viewer starts with an empty document
         private int _currentPage;
 
         public Viewer()

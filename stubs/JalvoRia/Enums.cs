@@ -72,7 +72,7 @@ namespace JalvoRia.ExcelCreator
 		CantWriteBook = Write, BadActionn = Action, NotDataType = DataKind, INVALID_VALUE = ErrorValue, ClearStock = Clear,
 		ReservedStock = Copy, PasteStock = Paste, InsertStock = Insert, DelateStock = Delete, BadOutLength = Length,
 		BadCellFormat = Attr, BadFunctionParam = Param, NoneData = NoData, EndData = EndOfData, BadVarPoint = VarPoint,
-		BadBreakCount = BreakCount, BadMemory = InternalMemory, BadMemory2 = Memory, NoneMemory = Memory, ErrorInternal = Internal,
+		BadBreakCount = BreakCount, BadMemory = InternalMemory, BadMemory2 = Memory, NoneMemory = Locate, ErrorInternal = Internal,
 		DoubleOpen = DupOpen, NonSheetMode = NotSheet, NonVariable = NotVariable, BadXlsVersion = Version, ErrorSaveStream = SaveStream,
 		ErrSaveFileDelete = SaveDelete, ClassCreate = Create, ClassTempCreate = TempCreate, ClassTempOpen = TempOpen,
 		ClassStream = Stream, ClassEmbedFile = EmbedFile, ClassDocument = Document,

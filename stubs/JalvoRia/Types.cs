@@ -7,6 +7,8 @@ using System.Runtime.CompilerServices;
 
 // 010's BIFF engine (assembly JalvoRia.Xls) fills these holders' internal fields.
 [assembly: InternalsVisibleTo("JalvoRia.Xls")]
+// 003/005/009 (Creator, Document, View) build as JalvoRia.ExcelCreator.Creator and use the internal CellManager, Tools, XlsxCreator.XlsxCore.
+[assembly: InternalsVisibleTo("JalvoRia.ExcelCreator.Creator")]
 
 namespace JalvoRia.ExcelCreator
 {
@@ -17,11 +19,17 @@ namespace JalvoRia.ExcelCreator
 		public string VarName = "";
 		public CellPosition() { }
 		public CellPosition(int sx, int sy, int ex, int ey) { this.sx = sx; this.sy = sy; this.ex = ex < 0 ? sx : ex; this.ey = ey < 0 ? sy : ey; }
+		/// <summary>文字列（セルの数式など）を持つ範囲: CellString はその文字列</summary>
+		public CellPosition(string cellString, int sx, int sy, int ex, int ey) : this(sx, sy, ex, ey) { this.cellString = cellString; }
+		private readonly string cellString;
+		/// <summary>Rectangle（X, Y = 開始、Width, Height = 終了の列・行）の範囲</summary>
+		public CellPosition(System.Drawing.Rectangle rect) : this(rect.X, rect.Y, rect.Width, rect.Height) { }
 		/// <summary>A1 形式の範囲文字列</summary>
 		public string CellString
 		{
 			get
 			{
+				if (cellString != null) return cellString;
 				if (sx < 0 || sy < 0) return "";
 				string s = Xls.XlsCore.ToA1(sx, sy);
 				return (sx == ex && sy == ey) ? s : s + ":" + Xls.XlsCore.ToA1(ex, ey);

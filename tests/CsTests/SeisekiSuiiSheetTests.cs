@@ -3,6 +3,7 @@ using System.Data;
 using System.IO;
 using System.Linq;
 using System.Reflection;
+using System.Text.RegularExpressions;
 using ComClass;
 using ComDB;
 using clsGlobal = ComShare.GL.clsGlobal;
@@ -198,6 +199,28 @@ namespace CsTests
                 Assert.Equal(new[] { 72d, 80d, 90d }, new[] { 3, 4, 12 }.Select(c => sh.GetRow(5).GetCell(c).NumericCellValue));
                 Assert.True(sh.GetRow(5).GetCell(5) == null || sh.GetRow(5).GetCell(5).CellType == NPOI.SS.UserModel.CellType.Blank);
                 Assert.Equal(76d, sh.GetRow(12).GetCell(3).NumericCellValue);
+            }
+        }
+
+        [Fact]
+        public void Excelの児童シートのグラフは自分のシートを参照する()
+        {
+            string file = Path.Combine(_Dir, "out.xlsx");
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "個人別成績推移シート.xlsx"), file);
+            using (var f = OpenForm())
+            using (var range = new Where(f, false, 1, 2))
+            {
+                Run(f, "MakeExcelFile", file, range);
+            }
+            using (var fs = File.OpenRead(file))
+            {
+                var wb = new XSSFWorkbook(fs);
+                for (int i = 0; i < wb.NumberOfSheets; i++)
+                {
+                    var charts = ((XSSFDrawing)wb.GetSheetAt(i).DrawingPatriarch).GetCharts();
+                    var refs = charts.SelectMany(c => Regex.Matches(new StreamReader(c.GetPackagePart().GetInputStream()).ReadToEnd(), "<c:f>'?(.*?)'?!").Cast<Match>().Select(m => m.Groups[1].Value));
+                    Assert.Equal(Enumerable.Repeat(wb.GetSheetName(i), 10), refs);
+                }
             }
         }
     }

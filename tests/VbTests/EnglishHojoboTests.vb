@@ -6,20 +6,20 @@ Imports ComTeacher
 Imports PRJ_EnglishHojobo
 
 ''' <summary>
-''' 039 外国語活動補助簿の設定：先生 T0001 の 4年1組、外国語活動（12）1学期の単元 4120101 で、素点の初期値・大小の検査、
+''' 039 外国語活動補助簿の設定：先生 T0001 の 4年1組、外国語活動（14）1学期の単元 4140101 で、素点の初期値・大小の検査、
 ''' 共通の評価項目の追加、クリアの学期を確かめる
 ''' </summary>
 Public Class EnglishHojoboTests
     Implements IDisposable
 
-    Private Const 先生 As String = "T0001", 組 As String = "C2026040101", 外国語活動 As Integer = 12, 単元 As String = "4120101"
+    Private Const 先生 As String = "T0001", 組 As String = "C2026040101", 外国語活動 As Integer = 14, 単元 As String = "4140101"
     Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
     Private ReadOnly _Texts As New List(Of String)
 
     Public Sub New()
         Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N")))
         Menu.Start.OpenDatabase()
-        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,12,'4120101','Hello',0,0,0,1,'',0,100,1)")
+        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140101','Hello',0,0,0,1,'',0,100,1)")
         Menu.Start.SelectTeacher(先生, 2026, 4, 1)
         Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData(先生, 組))
         clsGlobal.G_SubjectCd = 外国語活動
@@ -108,7 +108,7 @@ Public Class EnglishHojoboTests
         Dim f = OpenSettei()
         Assert.Equal({5D, 3D, 1D}, {Ctl(Of ComControl.ComNumber)(f, "numA").Value, Ctl(Of ComControl.ComNumber)(f, "numB").Value, Ctl(Of ComControl.ComNumber)(f, "numC").Value})
         Assert.True(CBool(Invoke(f, "UpdateHojobo")))
-        Assert.Equal("5/3/1", Scalar("SELECT KanA || '/' || KanB || '/' || KanC FROM M_SAIYO WHERE SubjectCd = 12 AND Gaki = 1"))
+        Assert.Equal("5/3/1", Scalar("SELECT KanA || '/' || KanB || '/' || KanC FROM M_SAIYO WHERE SubjectCd = 14 AND Gaki = 1"))
     End Sub
 
     <Fact>
@@ -132,7 +132,7 @@ Public Class EnglishHojoboTests
         f.txtHyoka2.Text = "英語で挨拶する"
         Invoke(f.Controls.Find("btnOK", True)(0), "OnClick", EventArgs.Empty)
         Assert.Equal(DialogResult.OK, f.DialogResult)
-        Assert.Equal("11:英語で挨拶する", Scalar("SELECT KantenCd || ':' || Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 12 AND TangenCd = '4120101'"))
+        Assert.Equal("11:英語で挨拶する", Scalar("SELECT KantenCd || ':' || Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 14 AND TangenCd = '4140101'"))
     End Sub
 
     <Fact>
@@ -158,12 +158,36 @@ Public Class EnglishHojoboTests
         Assert.True(IO.File.Exists(path))
         Auto(Nothing, Sub() Invoke(f, "btnClear_Click", f, EventArgs.Empty))
         Assert.True(CBool(Invoke(f, "UpdateHojobo")))
-        Assert.Equal("", Scalar("SELECT Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 12"))
+        Assert.Equal("", Scalar("SELECT Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 14"))
+    End Sub
+
+    <Fact>
+    Public Sub 全学期の一括設定は044の画面で入れた素点を出し閉じるとM_SAIYOに書く()
+        Dim f = OpenSettei()
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each d In Application.OpenForms.OfType(Of PRJ_HojoboInput.F_ItirituSettei).Where(Function(x) x.Modal).ToList
+                                   t.Stop()
+                                   d.numA.Value = 9
+                                   d.numB.Value = 6
+                                   d.numC.Value = 2
+                                   Invoke(d.Controls.Find("btnOK", True)(0), "OnClick", EventArgs.Empty)
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Invoke(f, "btnItirituSettei_Click", f, EventArgs.Empty)
+        Finally
+            t.Dispose()
+        End Try
+        Assert.Equal({9D, 6D, 2D}, {Ctl(Of ComControl.ComNumber)(f, "numA").Value, Ctl(Of ComControl.ComNumber)(f, "numB").Value, Ctl(Of ComControl.ComNumber)(f, "numC").Value})
+        Assert.True(CBool(Invoke(f, "OnCloseButton")))
+        Assert.Equal("3,9/6/2", Scalar("SELECT COUNT(*) || ',' || MIN(KanA) || '/' || MIN(KanB) || '/' || MAX(KanC) FROM M_SAIYO WHERE SubjectCd = 14 AND KanA = 9"))
     End Sub
 
     <Fact>
     Public Sub 単元の設定は書き出したファイルから読み込める()
-        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140101','Colors',0,0,0,1,'',0,100,1)")
+        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140102','Colors',0,0,0,1,'',0,100,1)")
         Sql("INSERT INTO M_SAIYO VALUES ('T0001',4,1,14,0,100,5,3,1,0,0,1.0,0,0.0,0,0,0,0)")
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N") & ".db")
         Dim f = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozonTangen())
@@ -178,7 +202,7 @@ Public Class EnglishHojoboTests
         Application.DoEvents()
         Ctl(Of RadioButton)(g, "rdbRead").Checked = True
         Auto(path, Sub() Invoke(g, "OnOkButton"))
-        Assert.Equal("Colors", Scalar("SELECT TangenNm FROM M_TANGEN WHERE SubjectCd = 14"))
+        Assert.Equal("Colors", Scalar("SELECT TangenNm FROM M_TANGEN WHERE TangenCd = '4140102'"))
     End Sub
 
 End Class

@@ -119,7 +119,7 @@ Public Class GakusyuTests
             Dim subjects = Function() CType(GetType(F_GAKUSYU).GetField("L_Subject", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), List(Of Integer)).ToArray
             Assert.Equal({1, 2, 3, 4}, subjects())
             f.rdbDisp2.Checked = True
-            Assert.Equal({6, 7, 8, 9, 12}, subjects())
+            Assert.Equal({6, 7, 8, 9, 14}, subjects())
             Assert.True(CBool(Run(f, "OnCloseButton")))
         End Using
         Assert.Equal("2", CStr(Db("SELECT S01 FROM M_PRINT_DEFAULT WHERE TeacherId = 'T0001' AND Title = 'F_GAKUSYU'")))

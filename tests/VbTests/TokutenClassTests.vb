@@ -94,6 +94,7 @@ Public Class TokutenClassTests
         AddHandler t.Tick, Sub()
                                For Each v In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
                                    rpt = CType(GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(v), GrapeCity.ActiveReports.SectionReport)
+                                   If v.Viewer.Document IsNot rpt.Document Then Continue For ' 帳票を Run する前（Form_Load の最初の DoEvents）：次の刻みで
                                    Assert.NotEmpty(rpt.Document.Pages)
                                    v.Close()
                                Next

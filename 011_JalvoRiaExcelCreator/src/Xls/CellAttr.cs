@@ -199,6 +199,12 @@ namespace JalvoRia.ExcelCreator.Xls
 			this.parentComponent.SetError(this.parentComponent.XlsCore.ErrorNo);
 		}
 
+		/// <summary>Right-up diagonal with the default thin black line (049 F_Sido: unused boxes).</summary>
+		public void LineRightUp()
+		{
+			this.LineRightUp(BorderStyle.Thin, xlColor.Black);
+		}
+
 		public void LineRightUp(BorderStyle borderStyle, xlColor borderColor)
 		{
 			this.parentComponent.XlsCore.LineRightUp = (BorderStyle)((int)borderStyle + (int)borderColor);

@@ -16,7 +16,7 @@ namespace JalvoRia.ExcelCreator.Xls
 	/// XlsCreator の概集の説明です。
 	/// </summary>
 	[ToolboxBitmap(typeof(XlsCreator), "Xls.16.v10.bmp")]
-	public class XlsCreator : System.ComponentModel.Component
+	public partial class XlsCreator : System.ComponentModel.Component
 	{
 		//製品名
 		private const string productName = "ExcelCreator 2016";

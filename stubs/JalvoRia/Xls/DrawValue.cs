@@ -4,8 +4,9 @@ namespace JalvoRia.ExcelCreator.Xls
 {
 	public class DrawValue
 	{
-		public int lineColor, lineWeight, lineStyle, lineDash, arrowStyleS, arrowSizeS, arrowStyleE, arrowSizeE, arrowTypeS, arrowTypeE;
-		public int fillColor, fontPoint, fontColor, fontStyle, fontULine, textAnchor, textVertical, textAlign;
+		public uint lineColor, lineWeight, fillColor;
+		public int lineStyle, lineDash, arrowStyleS, arrowSizeS, arrowStyleE, arrowSizeE, arrowTypeS, arrowTypeE;
+		public int fontPoint, fontColor, fontStyle, fontULine, textAnchor, textVertical, textAlign;
 		public string fontName = "";
 		public bool isNoFill, islnNoFill;
 	}
@@ -13,5 +14,9 @@ namespace JalvoRia.ExcelCreator.Xls
 
 namespace JalvoRia.ExcelCreator.Xlsx
 {
-	public class DrawValue : Xls.DrawValue { }
+	public class DrawValue : Xls.DrawValue
+	{
+		// the xlsx engine keeps these as int (015 sets them without a cast)
+		public new int lineColor, lineWeight, fillColor;
+	}
 }

@@ -20,6 +20,7 @@ namespace JalvoRia.ExcelCreator.Xls
 	internal class PdfCreator : IDisposable
 	{
 		public PdfCreator(string fileName, StreamMode mode) { }
+		public PdfCreator(string fileName, StreamMode mode, ExcelFileType fileType) { }
 		public bool DoubleMode, IsReplaceYenSign, PdfIsRegacyFontStyle, ApplyPrintArea, ApplyFormula;
 		public string PdfAuthor, PdfApplication, PdfProducer, PdfSubject, PdfTitle, PdfOwnerPassword, PdfUserPassword;
 		public string[] PdfEmbedFonts;
@@ -34,9 +35,15 @@ namespace JalvoRia.ExcelCreator.Xls
 		public void Dispose() { }
 	}
 
-	internal class HtmlCreator
+	internal class HtmlCreator : IDisposable
 	{
 		public HtmlCreator(XlsCore core) { }
+		public HtmlCreator() { }
+		public int PageZoom;
+		public Point LimitCellPosition;
+		public string GetHtml(string tableName) { return ""; }
+		public string GetDefaultHtml() { return ""; }
+		public void Dispose() { }
 		public DocType DocType;
 		public string HtmlTitle, ScriptPath, ImagePath;
 		public int EditMode, TableScale, DateFomart;

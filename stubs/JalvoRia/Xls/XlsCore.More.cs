@@ -5,6 +5,7 @@
 using System;
 using System.Drawing;
 using JalvoRia.Xls;
+using NPOI.SS.UserModel;
 
 namespace JalvoRia.ExcelCreator.Xls
 {
@@ -46,15 +47,15 @@ namespace JalvoRia.ExcelCreator.Xls
 		public void GetHeaderFooter(ref string header, ref string footer) { header = footer = ""; }
 		public void GetMargin(ref Rectangle margin, ref short header, ref short footer) { }
 		public void GetPageMode2(ref int paperSize, ref int scale, ref int orientation, ref int resolution) { }
-		public void GetPaperSize(ref double height, ref double width, ref string paperName) { }
+		public void GetPaperSize(ref int height, ref int width, ref string paperName) { }
 		public void GetSheetMode(ref int order, ref int center) { }
 		public Rectangle[] GetPrintArea() { return new Rectangle[0]; }
-		public double GetRowHeight(int row) { return book == null ? 0 : (Sheet.GetRow(row) ?? Sheet.CreateRow(row)).HeightInPoints; }
+		public double GetRowHeight(int row) { if (book == null || row < 0) return 0; IRow r = Sheet.GetRow(row); return r == null ? Sheet.DefaultRowHeightInPoints : r.HeightInPoints; }
 		public int GetColWidth(int col) { return book == null || col < 0 ? 0 : (int)Sheet.GetColumnWidth(col); }
 		public bool IsKeyword(string s) { return !string.IsNullOrEmpty(Keyword) && s != null && s.StartsWith(Keyword, StringComparison.Ordinal); }
 
 		/// <summary>A1 形式の範囲（"B2", "$B$2:C5"）を列・行（0 始まり）に分ける。相対参照なら印が true</summary>
-		public static bool XlsSharedA1toXYW(string a1, ref int sx, ref int sy, ref int ex, ref int ey, ref bool sRelative, ref bool eRelative)
+		public static bool XlsSharedA1toXYW(string a1, ref int sx, ref int sy, ref int ex, ref int ey, ref int sRelative, ref int eRelative)
 		{
 			if (string.IsNullOrEmpty(a1)) return false;
 			string[] parts = a1.Split(':');
@@ -63,8 +64,8 @@ namespace JalvoRia.ExcelCreator.Xls
 				var s = new NPOI.SS.Util.CellReference(parts[0]);
 				var e = new NPOI.SS.Util.CellReference(parts.Length > 1 ? parts[1] : parts[0]);
 				sx = s.Col; sy = s.Row; ex = e.Col; ey = e.Row;
-				sRelative = !s.IsColAbsolute && !s.IsRowAbsolute;
-				eRelative = !e.IsColAbsolute && !e.IsRowAbsolute;
+				sRelative = !s.IsColAbsolute && !s.IsRowAbsolute ? 1 : 0;
+				eRelative = !e.IsColAbsolute && !e.IsRowAbsolute ? 1 : 0;
 				return true;
 			}
 			catch (Exception) { return false; }

@@ -8,7 +8,9 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.IO;
+using System.Text.RegularExpressions;
 using JalvoRia.Xls;
+using NPOI.OpenXml4Net.OPC;
 using NPOI.HSSF.UserModel;
 using NPOI.SS.UserModel;
 using NPOI.SS.Util;
@@ -235,8 +237,28 @@ namespace JalvoRia.ExcelCreator.Xls
 			ISheet copy = book.CloneSheet(no);
 			int idx = book.GetSheetIndex(copy);
 			book.SetSheetName(idx, name);
+			if (copy is XSSFSheet && book.GetSheetAt(no).DrawingPatriarch is XSSFDrawing srcDg) CopyCharts(srcDg.GetPackagePart(), ((XSSFDrawing)copy.DrawingPatriarch).GetPackagePart(), book.GetSheetName(no), name);
 			copy.IsSelected = false;
 			if (insertPosition >= 0 && insertPosition < idx) book.SetSheetOrder(name, insertPosition);
+		}
+
+		/// <summary>NPOI の複製シートは元のシートのグラフ部品を共有し、系列は元のシートを指したままになる。Excel がグラフ付きのシートを
+		/// 複製するときと同じく、グラフごとに部品を作り、元のシート名の参照を新しいシート名にする（xlsx）。</summary>
+		private static void CopyCharts(PackagePart src, PackagePart dst, string srcName, string name)
+		{
+			foreach (PackageRelationship rel in dst.GetRelationshipsByType(XSSFRelation.CHART.Relation))
+			{
+				PackagePart chart = src.GetRelatedPart(src.GetRelationship(rel.Id));
+				string xml = new StreamReader(chart.GetInputStream()).ReadToEnd();
+				xml = Regex.Replace(xml, "(?<=[>(,])(" + Regex.Escape(srcName) + "|'" + Regex.Escape(srcName.Replace("'", "''")) + "')!", ("'" + name.Replace("'", "''") + "'!").Replace("$", "$$"));
+				int n = 1;
+				while (dst.Package.ContainPart(PackagingUriHelper.CreatePartName(XSSFRelation.CHART.GetFileName(n)))) n++;
+				PackagePart part = dst.Package.CreatePart(PackagingUriHelper.CreatePartName(XSSFRelation.CHART.GetFileName(n)), XSSFRelation.CHART.ContentType);
+				using (var w = new StreamWriter(part.GetOutputStream(), new System.Text.UTF8Encoding(false))) w.Write(xml);
+				foreach (PackageRelationship r in chart.Relationships) part.AddRelationship(r.TargetUri, r.TargetMode.Value, r.RelationshipType, r.Id);
+				dst.RemoveRelationship(rel.Id);
+				dst.AddRelationship(part.PartName, TargetMode.Internal, rel.RelationshipType, rel.Id);
+			}
 		}
 		#endregion
 
@@ -361,6 +383,7 @@ namespace JalvoRia.ExcelCreator.Xls
 		#region 書式
 		public string Format
 		{
+			get { ICell c = GetCell(sx, sy, false); return c == null ? "" : c.CellStyle.GetDataFormatString(); }
 			set
 			{
 				short f = book == null ? (short)0 : book.CreateDataFormat().GetFormat(value);
@@ -991,5 +1014,5 @@ namespace JalvoRia.ExcelCreator.Xls
 namespace JalvoRia.Xls
 {
 	/// <summary>Stands in for the engine's attribute selector (JalvoRia.Xls.AttrType) used by Cell.FormattedString.</summary>
-	public enum AttrType { ATTR_FORMAT = 0, ATTR_FONT, ATTR_ALIGN, ATTR_BORDER, ATTR_PATTERN }
+	public enum AttrType { ATTR_FORMAT = 0, ATTR_FONT, ATTR_ALIGN, ATTR_BORDER, ATTR_PATTERN, XF }
 }

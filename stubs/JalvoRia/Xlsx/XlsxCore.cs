@@ -25,10 +25,10 @@ namespace JalvoRia.ExcelCreator.Xlsx
 		// xlsx 側の書式 API: 色は System.Drawing.Color（*2 は xlColor）、罫線はメソッド（線種 + 色）。
 		// xlColor は Xls.XlsCore のやり方（線種と色を重ねた値）で渡す。Color の色は扱わない（自動の色）。
 		public new Color FontColor { set { } }
-		public new Color BackColor { set { } }
+		public new Color BackColor { get { return Color.White; } set { } }
 		public new Color ForeColor { set { } }
 		public new xlColor FontColor2 { set { base.FontColor = value; } }
-		public new xlColor BackColor2 { set { base.BackColor = value; } }
+		public new xlColor BackColor2 { get { return base.BackColor; } set { base.BackColor = value; } }
 		public new xlColor ForeColor2 { set { base.ForeColor = value; } }
 		public new void LineTop(BorderStyle style, xlColor color) { base.LineTop = Packed(style, color); }
 		public new void LineTop(BorderStyle style, Color color) { base.LineTop = style; }
@@ -46,6 +46,19 @@ namespace JalvoRia.ExcelCreator.Xlsx
 		public void Box(BorderStyle style, BoxType type, Color color) { Box(style, type); }
 		private static BorderStyle Packed(BorderStyle style, xlColor color) { return (BorderStyle)((int)style | (int)color); }
 
+		// 図形・テキストボックスの読み出し（このスタンドインでは図形を数えないので呼ばれない）
+		internal void GetShapeType(ref int shapeType, ref int index) { index++; }
+		internal void GetShapeData(int index, ref JalvoRia.Xlsx.SHAPEDATA data, ref JalvoRia.Xlsx.SHAPEPOSITION pos) { }
+		internal bool GetTextBoxInfo(int index, ref JalvoRia.Xlsx.TEXTBOXINFO info) { return false; }
+		internal void GetTextBoxData(int index, int row, int col, ref JalvoRia.Xlsx.TEXTBOXDATA data) { }
+		/// <summary>列幅・行の高さ（0 から count 未満まで）</summary>
+		public void GetColWidthEx(ref int[] widths, int count) { for (int i = 0; i < count && i < widths.Length; i++) widths[i] = GetColWidth(i); }
+		public void GetRowHeightEx(int[] heights, int count) { for (int i = 0; i < count && i < heights.Length; i++) heights[i] = (int)(GetRowHeight(i) * 100); }
+		/// <summary>次のセルのデータ（このスタンドインではセルを返さない: 次の番号 0）</summary>
+		public void GetReadBin(ref int x, ref int y, ref int attrNo, ref string s, ref int width, ref double numData, ref int high, ref string formula, int index, ref int nextIndex) { nextIndex = 0; }
+		public int CreateBookEx(string fileName, int sheetCount, xlsxVersion version, out object bookInfo) { return CreateBookEx(fileName, sheetCount, (xlsVersion)version, out bookInfo); }
+		public int CreateBookEx(System.IO.Stream stream, int sheetCount, xlsxVersion version, out object bookInfo) { return CreateBookEx(stream, sheetCount, (xlsVersion)version, out bookInfo); }
+
 		public void Header2(string left, string center, string right, HeaderFooterType type) { }
 		public void Footer2(string left, string center, string right, HeaderFooterType type) { }
 		public void GetHeaderFooter2(ref string header, ref string footer) { GetHeaderFooter(ref header, ref footer); }
@@ -53,7 +66,7 @@ namespace JalvoRia.ExcelCreator.Xlsx
 		public void TableRowDelete(int y, int count) { }
 
 		/// <summary>A1 形式の範囲を列・行（0 始まり）と相対参照の印に分ける</summary>
-		public static bool XlsxSharedA1toXYW(string a1, ref int sx, ref int sy, ref int ex, ref int ey, ref bool sRelative, ref bool eRelative)
+		public static bool XlsxSharedA1toXYW(string a1, ref int sx, ref int sy, ref int ex, ref int ey, ref int sRelative, ref int eRelative)
 		{
 			return XlsSharedA1toXYW(a1, ref sx, ref sy, ref ex, ref ey, ref sRelative, ref eRelative);
 		}

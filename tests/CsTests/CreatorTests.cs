@@ -1,0 +1,51 @@
+extern alias creator;
+using System;
+using System.IO;
+using JalvoRia.ExcelCreator;
+using Creator = creator::JalvoRia.ExcelCreator.Creator;
+using NPOI.SS.UserModel;
+using NPOI.XSSF.UserModel;
+using Xunit;
+using DesignCellInfo = JalvoRia.ExcelCreator.Design.CellInfo;
+using DesignDataType = JalvoRia.ExcelCreator.Design.DataType;
+
+namespace CsTests
+{
+	/// <summary>003's unified Creator: a book from a template, cells written directly and through SetCellInfo (011's CellManager).</summary>
+	public class CreatorTests : IDisposable
+	{
+		private readonly string dir = Path.Combine(Path.GetTempPath(), "CreatorTests_" + Guid.NewGuid().ToString("N"));
+
+		public CreatorTests() { Directory.CreateDirectory(dir); }
+		public void Dispose() { try { Directory.Delete(dir, true); } catch (IOException) { } }
+
+		[Fact]
+		public void CreatorWritesCellsAndCellInfoIntoTemplateCopy()
+		{
+			string template = Path.Combine(dir, "t.xlsx"), output = Path.Combine(dir, "o.xlsx");
+			var wb = new XSSFWorkbook();
+			wb.CreateSheet("雛形");
+			using (var fs = File.Create(template)) wb.Write(fs, false);
+
+			using (var creator = new Creator())
+			{
+				Assert.Equal(0, creator.OpenBook(output, template));
+				creator.Cell("B2").Value = "山田";
+				creator.Cell("C3").Value = 12.5;
+				var child = new DesignCellInfo { ID = "D4", InfoKind = 2 };
+				child.CellValue.DataType = DesignDataType.Comment;
+				child.CellValue.Comment = "備考";
+				var root = new DesignCellInfo();
+				root.CellInfoes.Add(child);
+				Assert.Equal(ErrorNo.NoError, creator.SetCellInfo(root));
+				creator.CloseBook(true);
+				Assert.Equal(ErrorNo.NoError, creator.ErrorNo);
+			}
+
+			ISheet sh = new XSSFWorkbook(output).GetSheet("雛形");
+			Assert.Equal("山田", sh.GetRow(1).GetCell(1).StringCellValue);
+			Assert.Equal(12.5, sh.GetRow(2).GetCell(2).NumericCellValue);
+			Assert.Equal("備考", sh.GetRow(3).GetCell(3).StringCellValue);
+		}
+	}
+}

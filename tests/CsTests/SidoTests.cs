@@ -1,0 +1,118 @@
+using System;
+using System.Linq;
+using System.Reflection;
+using ComDB;
+using GrapeCity.ActiveReports;
+using GrapeCity.ActiveReports.SectionReportModel;
+using PRJ_Sido;
+using Xunit;
+using WinForms = System.Windows.Forms;
+
+namespace CsTests
+{
+    /// <summary>
+    /// 049 F_Sido のプレビューと印刷：4年1組（starter data、児童 5 人）。様式と設定（外国語活動形式・SidoKyokaSyoken の S01）で帳票が決まる。
+    /// </summary>
+    public class SidoTests : IDisposable
+    {
+        private readonly string _Dir = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "sido" + Guid.NewGuid().ToString("N"));
+
+        public SidoTests()
+        {
+            global::Menu.Start.SetPath(_Dir);
+            global::Menu.Start.OpenDatabase();
+            global::Menu.Start.SelectTeacher("T0001", 2026, 4, 1);
+            global::Menu.Start.SelectClass(DBGlobal.G_TC.L_TC_CLASS.LIST[0]);
+        }
+
+        public void Dispose()
+        {
+            DBGlobal.G_DB.DisConnect();
+        }
+
+        private static object Member(F_Sido f, string name)
+        {
+            var flags = BindingFlags.NonPublic | BindingFlags.Instance;
+            var p = typeof(F_Sido).GetProperty(name, flags);
+            return p != null ? p.GetValue(f) : typeof(F_Sido).GetField(name, flags).GetValue(f);
+        }
+
+        private static void Call(F_Sido f, string name)
+        {
+            var m = typeof(F_Sido).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance);
+            var ps = m.GetParameters();
+            m.Invoke(f, ps.Length == 0 ? null : new object[] { Enum.ToObject(ps[0].ParameterType, 0), new object[0] });
+        }
+
+        private static F_Sido Open(int yousiki, string title, string s01)
+        {
+            var f = new F_Sido();
+            f.Show();
+            WinForms.Application.DoEvents();
+            DBGlobal.G_TC.L_TC_PRINT_DEFAULT.SetData(new ComTeacher.TC_PRINT_DEFAULT { Title = title, S01 = s01 });
+            ((WinForms.RadioButton)Member(f, "rdbYousiki" + yousiki)).Checked = true;
+            Call(f, "ProcSearch");
+            return f;
+        }
+
+        [Theory]
+        [InlineData(1, "外国語活動形式", "0", "R_SidoB", 2)]
+        [InlineData(1, "外国語活動形式", "1", "R_Sido", 2)]
+        [InlineData(2, "外国語活動形式", "0", "R_Sido2B", 2)]
+        [InlineData(2, "外国語活動形式", "", "R_Sido2", 2)]
+        [InlineData(3, "外国語活動形式", "", "R_Sido3", 1)]
+        [InlineData(4, "SidoKyokaSyoken", "", "R_Sido4B", 2)]
+        [InlineData(4, "SidoKyokaSyoken", "2", "R_Sido4", 2)]
+        public void プレビュー_様式と設定の帳票で選んだ児童の表と裏(int yousiki, string title, string s01, string report, int pages)
+        {
+            var f = Open(yousiki, title, s01);
+            try
+            {
+                var rpt = (SectionReport)Member(f, "_PreviewArpt");
+                Assert.Equal(report, rpt.GetType().Name);
+                Assert.Equal(pages, rpt.Document.Pages.Count);
+                var detail = rpt.Sections["Detail"].Controls;
+                Assert.Contains("青木 一郎", ((Label)detail.First(c => c.DataField == "JidoNm" && c.Visible)).Text);
+                Assert.Equal(DateTime.Now.ToShortDateString(), ((Label)detail["lblDate1"]).Text);
+                var viewer = (GrapeCity.ActiveReports.Viewer.Win.Viewer)Member(f, "rvwSido");
+                Assert.Same(Member(f, "_SidoPage1"), viewer.Document.Pages.Single());
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
+        /// <summary>印刷：クラス全員（S01 = 0）を流し、S04（表）・S05（裏）が "1" のページだけが ComViewer に残る</summary>
+        [Fact]
+        public void 印刷_表裏の選択でページが残る()
+        {
+            var f = Open(2, "外国語活動形式", "1");
+            try
+            {
+                Assert.Equal(10, PrintedPages(f, "1", "1"));
+                Assert.Equal(5, PrintedPages(f, "1", "0"));
+                Assert.Equal(5, PrintedPages(f, "0", "1"));
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
+        private static int PrintedPages(F_Sido f, string s04, string s05)
+        {
+            typeof(F_Sido).GetField("_TC_PRINT_DEFAULT", BindingFlags.NonPublic | BindingFlags.Instance)
+                .SetValue(f, new ComTeacher.TC_PRINT_DEFAULT { Title = "Sido", S01 = "0", S04 = s04, S05 = s05 });
+            int pages = -1, ticks = 0;
+            var timer = new WinForms.Timer { Interval = 100 };
+            timer.Tick += (s, e) =>
+            {
+                var v = WinForms.Application.OpenForms.OfType<ComReport.ComViewer>().FirstOrDefault();
+                // ComViewer の Load は途中で DoEvents を呼ぶので、文書が入ってから読む
+                if (v == null || v.Viewer.Document.Pages.Count == 0 && ++ticks < 50) return;
+                timer.Stop();
+                pages = v.Viewer.Document.Pages.Count;
+                v.Close();
+            };
+            timer.Start();
+            try { Call(f, "ProcPrint"); }
+            finally { timer.Stop(); timer.Dispose(); }
+            return pages;
+        }
+    }
+}

@@ -1,0 +1,302 @@
+Imports System.Reflection
+Imports Xunit
+Imports ComShare.GL
+Imports ComShare.MS
+Imports ComTeacher
+Imports PRJ_DotokuInput
+
+''' <summary>
+''' 038 道徳補助簿入力：先生 T0001 の 4年1組で、道徳設定（教材の追加・保留）、教材の入力とクリア、ねらい・デジ徳、
+''' Excel、設定の書出・読込、成長の記録のグラフ、評価項目の一括設定を、メニューから開いた画面で確かめる
+''' </summary>
+Public Class DotokuInputTests
+    Implements IDisposable
+
+    Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
+    Private ReadOnly _Texts As New List(Of String)
+    Private ReadOnly _Before As List(Of Form) = Application.OpenForms.OfType(Of Form).ToList
+
+    Public Sub New()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "dtk" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData("T0001", "C2026040101"))
+        clsMsg.MessageBoxHandler = Function(o, t, c, b, i)
+                                       _Texts.Add(t)
+                                       Return DialogResult.Yes
+                                   End Function
+    End Sub
+
+    ''' <summary>このテストで開いた画面だけを閉じる（ほかのテストの画面には触れない）</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        clsMsg.MessageBoxHandler = _Saved
+        For Each f In Application.OpenForms.OfType(Of Form).Except(_Before).ToList
+            f.Dispose()
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect()
+    End Sub
+
+    Private Shared Function Scalar(ByVal s As String) As String
+        ComDB.DBGlobal.G_DB.Connect()
+        Dim dt = ComDB.DBGlobal.G_DB.Fill(s)
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Return String.Join(",", From r As DataRow In dt.Rows Select CStr(r(0)))
+    End Function
+
+    Private Shared Function Invoke(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Dim t As Type = o.GetType()
+        Dim m As MethodInfo = Nothing
+        While m Is Nothing
+            m = t.GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.DeclaredOnly)
+            t = t.BaseType
+        End While
+        Return m.Invoke(o, args)
+    End Function
+
+    ''' <summary>メニューの題名の画面を作って開く</summary>
+    Private Shared Function Open(Of T As Form)(ByVal title As String) As T
+        Dim f = CType(Menu.F_Menu.画面一覧().First(Function(g) g.Title = title).Create(), T)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>act の間、ファイルダイアログ（Mono の FileDialog の画面）に path を入れて閉じる</summary>
+    Private Shared Sub Auto(ByVal path As String, ByVal act As Action)
+        Using t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   For Each w In Application.OpenForms.OfType(Of Form).Where(Function(x) x.GetType.FullName.Contains("CommonDialog")).ToList
+                                       Dim all = AllControls(w)
+                                       all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                       all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            act()
+            t.Stop()
+        End Using
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As List(Of Control)
+        Dim lst As New List(Of Control)
+        For Each x As Control In c.Controls
+            lst.Add(x)
+            lst.AddRange(AllControls(x))
+        Next
+        Return lst
+    End Function
+
+    ''' <summary>道徳設定で１学期に教材を２つ足し（１つは保留）、OK で書く</summary>
+    Private Shared Sub 教材を設定()
+        Using f = Menu.F_Menu.外国語補助簿の画面(New PRJ_SetteiDotoku.F_SetteiDotoku())
+            f.Show()
+            Application.DoEvents()
+            f.grdTangen.Rows.Add(1, 1, "はしの上のおおかみ", False)
+            f.grdTangen.Rows.Add(1, 2, "保留する教材", True)
+            Assert.True(CBool(Invoke(f, "OnOkButton")))
+        End Using
+    End Sub
+
+    ''' <summary>入力画面を開いて最初の教材を選ぶ</summary>
+    Private Shared Function OpenInput() As F_DotokuInput
+        Dim f = Open(Of F_DotokuInput)("道徳補助簿入力")
+        f.cmbTangen.SelectedIndex = 0
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub 道徳設定_教材と保留を書き観点とチェックポイントを用意する()
+        教材を設定()
+        Assert.Equal("1:0,2:1", Scalar("SELECT KyozaiCd || ':' || HoryuFlg FROM M_DOTOKU_TANGEN WHERE TeacherId='T0001' ORDER BY KyozaiCd"))
+        Assert.NotEqual("", Scalar("SELECT RenNo FROM M_DOTOKU_KANTEN WHERE TeacherId='T0001'"))
+        Assert.NotEqual("", Scalar("SELECT RenNo FROM M_DOTOKU_CHECKPOINT WHERE TeacherId='T0001'"))
+    End Sub
+
+    <Fact>
+    Public Sub 保留の教材は教材コンボに出ない()
+        教材を設定()
+        Dim f = Open(Of F_DotokuInput)("道徳補助簿入力")
+        Assert.Equal({"はしの上のおおかみ"}, f.cmbTangen.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub ねらいは教材名とねらいを一つの窓に出す()
+        教材を設定()
+        Dim f = OpenInput()
+        Invoke(f, "btnNerai_Click", f, EventArgs.Empty)
+        Invoke(f, "btnNerai_Click", f, EventArgs.Empty)
+        Dim w = Assert.Single(f.OwnedForms.OfType(Of F_Nerai))
+        Assert.Equal("「はしの上のおおかみ」のねらい", w.pnlNerai.Title)
+    End Sub
+
+    <Fact>
+    Public Sub デジ徳は自作教材なら連携先が無いと伝え_ほかは児童の行で連携して無ければ伝える()
+        教材を設定()
+        Dim f = OpenInput()
+        f.FpSpread1_Sheet1.SetActiveCell(3, 2)
+        Invoke(f, "btnHimaPoke_Click", f.btnHimaPokeMa, EventArgs.Empty)
+        Assert.Equal({clsMsg.GetText(clsMsg.メッセージID.該当データがなかった為_選択した教材が表示されます)}, _Texts)
+        CType(f.cmbTangen.SelectedItem, TC_DOTOKU_TANGEN).JisakuFlg = 1
+        Invoke(f, "btnHimaPoke_Click", f.btnHimaPokeWs, EventArgs.Empty)
+        Assert.Equal(clsMsg.GetText(clsMsg.メッセージID.自作教材は他の連携先データがない為_すべて不明と表示されます), _Texts.Last)
+    End Sub
+
+    <Fact>
+    Public Sub Excelは題名と見取りの見出しと児童を書く()
+        教材を設定()
+        Dim f = OpenInput()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "dtk" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Auto(path, Sub() Invoke(f, "OnExcelButton"))
+        Assert.Equal({clsMsg.GetText(clsMsg.メッセージID.エクセルデータ出力完了)}, _Texts)
+        Using fs = IO.File.OpenRead(path)
+            Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
+            Assert.Contains("はしの上のおおかみ", sh.GetRow(0).GetCell(3).ToString)
+            Assert.Equal(f.FpSpread1_Sheet1.Cells(0, 2).Text, sh.GetRow(1).GetCell(2).ToString)
+            Assert.Equal(f.FpSpread1_Sheet1.Cells(3, 1).Text, sh.GetRow(3).GetCell(1).ToString)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 設定の書出を読み込むと観点が戻る()
+        教材を設定()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "dtk" & Guid.NewGuid().ToString("N") & ".db")
+        Dim f = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozon())
+        f.Show()
+        Application.DoEvents()
+        f.rdbWrite.Checked = True
+        Auto(path, Sub() Invoke(f, "OnOkButton"))
+        Dim before = Scalar("SELECT RenNo || KantenNm FROM M_DOTOKU_KANTEN ORDER BY RenNo")
+        Scalar("DELETE FROM M_DOTOKU_KANTEN")
+        Dim g = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozon())
+        g.Show()
+        Application.DoEvents()
+        g.rdbRead.Checked = True
+        Auto(path, Sub() Invoke(g, "OnOkButton"))
+        Assert.Equal(DialogResult.OK, g.DialogResult)
+        Assert.Equal(before, Scalar("SELECT RenNo || KantenNm FROM M_DOTOKU_KANTEN ORDER BY RenNo"))
+    End Sub
+
+    <Fact>
+    Public Sub グラフ_チェックポイント別に付いた授業を数える()
+        教材を設定()
+        Dim tcn = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozon())
+        Dim cl = tcn.C_CL
+        Dim jido = cl.L_JD_BASE.LIST(0).JidoId
+        Dim h As New ComClass.JD_DOTOKU_HOJOBO With {.JidoId = jido, .Gaki = 1, .KyozaiCd = "1", .RenNo = 1}
+        h.SetCheckPointValue(2, True)
+        cl.L_JD_DOTOKU_HOJOBO.SetData(h)
+        Dim g As New GraphControl With {.C_TCN = tcn.C_TCN, .C_CL = cl, .JidoId = jido,
+            .L_DOTOKU_TANGEN = tcn.C_TCN.L_TC_DOTOKU_TANGEN.PickupByGaki(1), .種類 = GraphControl.グラフ種類.チェックポイント別}
+        g.Initialize()
+        Assert.Equal({0, 1}, g.Bars.Take(2).Select(Function(b) b.Item2).ToArray)
+    End Sub
+
+    ''' <summary>総合（13）の１学期に「総合的な学習の時間の学習活動及び成果」の単元を作り、観点 4 の項目を n 個入れておく</summary>
+    Private Shared Sub 総合の単元(ByVal n As Integer)
+        Scalar("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,13,'S1','まちたんけん',6,1,0,1,'',0,0,1)")
+        For i As Integer = 1 To n
+            Scalar("INSERT INTO M_TANGEN_HOJO VALUES ('T0001',4,13,'S1',4," & i & ",'項目" & i & "'," & i & ",0,0)")
+        Next
+    End Sub
+
+    ''' <summary>メニューの「評価項目の一括設定」を開き、１学期に項目を２つ入れて OK を押す</summary>
+    Private Shared Function 一括設定() As F_KyotsuSettei
+        Dim f = Open(Of F_KyotsuSettei)("評価項目の一括設定")
+        f.chkGaki1.Checked = True
+        f.txtHyoka1.Text = "課題を見つける"
+        f.txtHyoka3.Text = "まとめる"
+        Invoke(f.Controls.Find("btnOK", True)(0), "OnClick", EventArgs.Empty)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub 一括設定は総合の単元に項目を足しM_TANGEN_HOJOに書く()
+        総合の単元(1)
+        Assert.Equal(DialogResult.OK, 一括設定().DialogResult)
+        Assert.Equal("項目1:1,課題を見つける:2,まとめる:3", Scalar("SELECT Komoku || ':' || Sort FROM M_TANGEN_HOJO WHERE SubjectCd = 13 ORDER BY Sort"))
+    End Sub
+
+    <Fact>
+    Public Sub 一括設定は単元の項目が30を超えるなら何も書かない()
+        総合の単元(29)
+        一括設定()
+        Assert.Equal("29", Scalar("SELECT COUNT(*) FROM M_TANGEN_HOJO WHERE SubjectCd = 13"))
+        Assert.Equal({clsMsg.GetText(clsMsg.メッセージID.E_W0288, "まちたんけん")}, _Texts)
+    End Sub
+
+    <Fact>
+    Public Sub メモの貼り付けは児童ごとに一つのメモに入り閉じると書く()
+        教材を設定()
+        Dim f = OpenInput()
+        Dim sh = f.FpSpread1_Sheet1, memo = sh.ColumnCount - 1
+        For Each s In {"よく考えた", "友だちの意見を聞いた"}
+            sh.Cells(3, memo).Value = s
+            Invoke(f, "FpSpread_PasteItemExec", f.FpSpread1, New ComSpread.PasteItemExecEventArgs With {.PasteRow = 3, .PasteCol = memo, .PasteValue = s})
+        Next
+        Dim jido = CType(sh.Cells(3, 0).Tag, ComClass.JD_BASE).JidoId
+        Assert.Single(f.C_CL.L_JD_DOTOKU_MEMO.FindList(jido, "1"))
+        Assert.True(CBool(Invoke(f, "OnCloseButton")))
+        Assert.Equal("友だちの意見を聞いた", Scalar("SELECT Memo FROM D_DOTOKU_MEMO WHERE JidoId = '" & jido & "' AND KyozaiCd = '1'"))
+    End Sub
+
+    <Fact>
+    Public Sub 成長の記録のチェックポイントフィルターは選んだチェックポイントの付いた教材だけを残す()
+        教材を設定()
+        Dim f = Open(Of F_DotokuAyumi)("成長の記録【道徳】")
+        Dim jido = f.C_CL.L_JD_BASE.LIST(0).JidoId
+        Dim h As New ComClass.JD_DOTOKU_HOJOBO With {.JidoId = jido, .Gaki = 1, .KyozaiCd = "1", .RenNo = 1}
+        h.SetCheckPointValue(2, True)
+        f.C_CL.L_JD_DOTOKU_HOJOBO.SetData(h)
+        f.lstJido.SelectedValue = jido
+        Dim filter = CType(GetType(F_DotokuAyumi).GetField("_Filter1", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Boolean())
+        Dim tangen = f.C_TCN.L_TC_DOTOKU_TANGEN.PickupByGaki(1).First(Function(t) t.KyozaiCd = 1)
+        filter(0) = True
+        Assert.False(CBool(Invoke(f, "CheckKyozai", tangen)))
+        filter(1) = True
+        Assert.True(CBool(Invoke(f, "CheckKyozai", tangen)))
+    End Sub
+
+    <Fact>
+    Public Sub 印刷は教材名と学年組と学期を見出しにしてプレビューを出す()
+        教材を設定()
+        Dim f = OpenInput()
+        Dim before = Application.OpenForms.OfType(Of Form).ToList
+        Dim titles As New List(Of String), hd As String = Nothing
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each d In Application.OpenForms.OfType(Of Form).Except(before).ToList
+                                       If TypeOf d Is ComControl.ComPrintSettei Then
+                                           If titles.Count > 0 Then Continue For
+                                           titles.Add(d.Name)
+                                           d.BeginInvoke(Sub() Invoke(d, "btnOK_Click", Nothing, EventArgs.Empty))
+                                       Else
+                                           titles.Add(d.Text)
+                                           hd = f.FpSpread1_Sheet1.PrintInfo.Header
+                                           d.Close()
+                                       End If
+                                   Next
+                               End Sub
+            t.Start()
+            Invoke(f, "OnPrintButton")
+            t.Stop()
+        End Using
+        Assert.Equal({"", "印刷プレビュー"}, titles)
+        Assert.Contains("道徳補助簿入力　はしの上のおおかみ", hd)
+        Assert.Contains("4 年 1 組 1学期", hd)
+    End Sub
+
+    <Fact>
+    Public Sub クリアは教材の見取りとメモを消して閉じると書く()
+        教材を設定()
+        Dim f = OpenInput()
+        Dim sh = f.FpSpread1_Sheet1
+        CType(sh.Cells(3, 2).Tag, ComClass.JD_DOTOKU_HOJOBO).SetCheckPointValue(1, True)
+        sh.Cells(3, sh.ColumnCount - 1).Value = "よく考えた"
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Invoke(f, "btnDataClear_Click", f, EventArgs.Empty)
+        Assert.Equal("", sh.Cells(3, 2).Text & sh.Cells(3, sh.ColumnCount - 1).Text)
+        Assert.True(CBool(Invoke(f, "OnCloseButton")))
+        Assert.Equal("0000000000", Scalar("SELECT DISTINCT CheckPoint FROM D_DOTOKU_HOJOBO"))
+        Assert.Equal("", Scalar("SELECT IFNULL(Memo, '') FROM D_DOTOKU_MEMO WHERE Memo <> ''"))
+    End Sub
+End Class

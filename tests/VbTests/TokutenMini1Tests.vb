@@ -1,0 +1,297 @@
+Imports System.Reflection
+Imports Xunit
+Imports ComShare.GL
+Imports ComShare.MS
+Imports PRJ_TokutenMini1
+
+''' <summary>
+''' 053 形成プリント：先生 T0001 の 4年1組（初期データの5人）で、設定・入れ替え・得点入力・集計表・成績相関シートを動かす。
+''' 相関の準備は国語の単元 K1（観点 1・2・3・5・6 各10点）・算数 S1（観点 1～3）と、同じ観点のテスト T1・T2。
+''' </summary>
+Public Class TokutenMini1Tests
+    Implements IDisposable
+
+    Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
+    Private ReadOnly _Msgs As New List(Of String)
+    Private _Save As String
+
+    Public Sub New()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "tm1" & Guid.NewGuid().ToString("N"))
+        Menu.Start.SetPath(dir)
+        Menu.Start.OpenDatabase()
+        Seed()
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST(0))
+        clsGlobal.G_SubjectCd = 1
+        _Save = IO.Path.Combine(dir, "out.xlsx")
+        clsMsg.MessageBoxHandler = Function(o, t, c, b, i)
+                                       _Msgs.Add(t)
+                                       Return If(b = MessageBoxButtons.OK, DialogResult.OK, DialogResult.Yes)
+                                   End Function
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        clsMsg.MessageBoxHandler = _Saved
+        ComDB.DBGlobal.G_DB.DisConnect()
+    End Sub
+
+    ''' <summary>プリント K1/S1 とテスト T1/T2 の配点・得点（名簿 j・観点の n 番目で決まる値）</summary>
+    Private Shared Sub Seed()
+        Dim db = ComDB.DBGlobal.G_DB
+        Dim sqls As New List(Of String) From {
+            "INSERT INTO M_TANGEN_MINI VALUES ('T0001',4,1,1,1,'K1','国語プリント',1,0),('T0001',4,1,1,3,'S1','算数プリント',1,0)",
+            "INSERT INTO M_TANGEN VALUES ('T0001',4,1,1,'T1','国語テスト',1,0,0,1,'',0,50,1),('T0001',4,1,3,'T2','算数テスト',1,0,0,1,'',0,30,1)"}
+        Dim kk = {1, 2, 3, 5, 6}
+        For n = 0 To 4
+            sqls.Add(String.Format("INSERT INTO M_KANTEN_MINI VALUES ('T0001',1,'K1',{0},{1},10)", n + 1, kk(n)))
+            sqls.Add(String.Format("INSERT INTO M_TANGEN_KANTEN VALUES ('T0001',4,1,1,'T1',{0},{1},10,10)", n + 1, kk(n)))
+            If n < 3 Then
+                sqls.Add(String.Format("INSERT INTO M_KANTEN_MINI VALUES ('T0001',1,'S1',{0},{0},10)", n + 1))
+                sqls.Add(String.Format("INSERT INTO M_TANGEN_KANTEN VALUES ('T0001',4,1,3,'T2',{0},{0},10,10)", n + 1))
+            End If
+            For j = 1 To 5
+                Dim id = "J202600000" & j
+                sqls.Add(String.Format("INSERT INTO D_TOKUTEN_MINI VALUES ('{0}',1,1,1,'K1',{1},{2},0)", id, kk(n), (j * 3 + n * 2) Mod 11))
+                sqls.Add(String.Format("INSERT INTO D_TOKUTEN VALUES ('{0}',1,1,'T1',0,{1},{2},{3},0)", id, n + 1, kk(n), (j * 2 + n * 3) Mod 11))
+                If n < 3 Then
+                    sqls.Add(String.Format("INSERT INTO D_TOKUTEN_MINI VALUES ('{0}',1,1,3,'S1',{1},{2},0)", id, n + 1, (j + n * 4) Mod 11))
+                    sqls.Add(String.Format("INSERT INTO D_TOKUTEN VALUES ('{0}',1,3,'T2',0,{1},{1},{2},0)", id, n + 1, (j * 4 + n) Mod 11))
+                End If
+            Next
+        Next
+        For Each s In sqls
+            db.Execute(s)
+        Next
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String) As String
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        Try
+            Return String.Join("|", db.Fill(sql).Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray)))
+        Finally
+            db.DisConnect(True)
+        End Try
+    End Function
+
+    Private Shared Function Invoke(ByVal o As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Dim t As Type = o.GetType
+        Dim m As MethodInfo = Nothing
+        While m Is Nothing
+            m = t.GetMethods(BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).FirstOrDefault(Function(x) x.Name = name AndAlso x.GetParameters.Length = args.Length)
+            t = t.BaseType
+        End While
+        Return m.Invoke(o, args)
+    End Function
+
+    Private Shared Function Field(ByVal o As Object, ByVal name As String) As Object
+        Dim t As Type = o.GetType
+        While t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly) Is Nothing
+            t = t.BaseType
+        End While
+        Return t.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.DeclaredOnly).GetValue(o)
+    End Function
+
+    Private Shared Function Open(Of T As Form)(ByVal f As T) As T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>act の間、開いた子画面を片付ける：範囲の画面は rng(出席番号 from-to、Nothing は選択中の児童のみ)で OK、
+    ''' 印刷の設定は OK、プレビューは帳票を report に取って閉じ、ファイルの画面は保存先を入れる、onDialog は残りの画面に</summary>
+    Private Function Auto(ByVal act As Action, Optional ByVal rng As Integer() = Nothing, Optional ByVal onDialog As Func(Of Form, Boolean) = Nothing) As GrapeCity.ActiveReports.SectionReport
+        Dim report As GrapeCity.ActiveReports.SectionReport = Nothing
+        Dim t As New Timer With {.Interval = 200}
+        Dim done As New HashSet(Of Form)
+        AddHandler t.Tick, Sub()
+                               Dim d = Application.OpenForms.OfType(Of Form).LastOrDefault(Function(x) x.Modal)
+                               If d Is Nothing OrElse Not done.Add(d) Then Return
+                               d.BeginInvoke(New Action(Sub() Handle(d, rng, onDialog, report)))
+                           End Sub
+        t.Start()
+        Try
+            act()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return report
+    End Function
+
+    Private Sub Handle(ByVal d As Form, ByVal rng As Integer(), ByVal onDialog As Func(Of Form, Boolean), ByRef report As GrapeCity.ActiveReports.SectionReport)
+        If TypeOf d Is F_WhereMini1 Then
+            If rng IsNot Nothing Then
+                CType(d.Controls.Find("rdbDisp2", True)(0), RadioButton).Checked = True
+                CType(d.Controls.Find("txtSyusekiF", True)(0), Object).Value = rng(0)
+                CType(d.Controls.Find("txtSyusekiT", True)(0), Object).Value = rng(1)
+            End If
+            Invoke(d, "btnOK_Click", Nothing, EventArgs.Empty)
+            If d.DialogResult = DialogResult.None Then d.DialogResult = DialogResult.Cancel
+        ElseIf TypeOf d Is ComControl.ComPrintSettei Then
+            Invoke(d, "btnOK_Click", Nothing, EventArgs.Empty)
+        ElseIf TypeOf d Is ComReport.ComViewer Then
+            report = CType(Field(d, "_Report"), GrapeCity.ActiveReports.SectionReport)
+            d.Close()
+        ElseIf d.GetType.FullName.Contains("CommonDialog") Then
+            Dim all = AllControls(d)
+            all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = _Save
+            all.OfType(Of Button).First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+        ElseIf onDialog IsNot Nothing AndAlso onDialog(d) Then
+        ElseIf d.GetType.Assembly Is GetType(Form).Assembly Then
+            d.Close()
+        End If
+    End Sub
+
+    Private Shared Function AllControls(ByVal c As Control) As List(Of Control)
+        Dim lst As New List(Of Control)
+        For Each x As Control In c.Controls
+            lst.Add(x)
+            lst.AddRange(AllControls(x))
+        Next
+        Return lst
+    End Function
+
+    Private Shared Function Row(ByVal sh As FarPoint.Win.Spread.SheetView, ByVal r As Integer, ByVal cols As Integer()) As String
+        Return String.Join(",", cols.Select(Function(c) sh.Cells(r, c).Text))
+    End Function
+
+    ''' <summary>得点の入力（名簿1～3の 漢字/言葉…の5観点のうち1列目・2列目）と検証</summary>
+    Private Shared Sub Enter(ByVal f As F_TokutenMini1, ByVal r As Integer, ByVal c As Integer, ByVal v As Object)
+        f.FpSpread1_Sheet1.SetActiveCell(r, c)
+        f.FpSpread1_Sheet1.Cells(r, c).Value = v
+        Invoke(f, "FpSpread_Validating", f.FpSpread1, New System.ComponentModel.CancelEventArgs)
+    End Sub
+
+    <Fact>
+    Public Sub 得点入力_単元を選び入力し全員満点とクリアを経て閉じると保存する()
+        clsGlobal.G_SubjectCd = 3
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = 0
+            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,", Row(f.FpSpread1_Sheet1, 0, {2, 3, 4, 5}))
+            Enter(f, 2, 2, 10)
+            Enter(f, 3, 2, "欠")
+            Assert.Equal({"1,青木 一郎,10,5,9,24", "2,井上 さくら,欠,欠,欠,欠"}, {Row(f.FpSpread1_Sheet1, 2, {0, 1, 2, 3, 4, 5}), Row(f.FpSpread1_Sheet1, 3, {0, 1, 2, 3, 4, 5})})
+            Invoke(f, "ComTenkey_OnSetAllMax", Nothing, New System.ComponentModel.CancelEventArgs)
+            Assert.Equal("10,10,10,30", Row(f.FpSpread1_Sheet1, 3, {2, 3, 4, 5}))
+            Invoke(f, "btnClear_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(",,,", Row(f.FpSpread1_Sheet1, 2, {2, 3, 4, 5}))
+            Enter(f, 2, 2, 8)
+            Assert.True(CBool(Invoke(f, "OnCloseButton")))
+            Assert.Equal("J2026000001,1,8,0", Scalar("SELECT JidoId, KantenCd, Tokuten, Ketsu FROM D_TOKUTEN_MINI WHERE TangenCd = 'S1' AND Tokuten >= 0"))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 設定_教科書から単元を作り並べ替えて基準を確かめ閉じると保存し入れ替えで保留する()
+        Dim f = Open(New F_SetteiMini1())
+        Try
+            f.cmbSyurui.SelectedIndex = 1
+            f.cmbTextBook.SelectedIndex = f.cmbTextBook.Items.Count - 1
+            Assert.Equal({"漢字ミニテスト１", "漢字ミニテスト２"}, {f.FpSpread1_Sheet1.Cells(1, 0).Text, f.FpSpread1_Sheet1.Cells(2, 0).Text})
+            f.FpSpread1_Sheet1.SetActiveCell(2, 0)
+            Invoke(f, "btnUp_Click", Nothing, EventArgs.Empty)
+            f.numKijunB.Value = 90
+            Dim e As New System.ComponentModel.CancelEventArgs
+            Invoke(f, "numKijunB_Validating", Nothing, e)
+            Assert.True(e.Cancel)
+            f.numKijunB.Value = 60
+            Assert.True(CBool(Invoke(f, "OnCloseButton")))
+            Assert.Equal("M4010102,1|M4010101,2", Scalar("SELECT TangenCd, Sort FROM M_TANGEN_MINI WHERE TangenCd LIKE 'M401010%' ORDER BY Sort"))
+            Using h As New F_Kokusan_Horyu With {.C_TCN = f.C_TCN, .SyuruiCd = 1}
+                Open(h)
+                Application.DoEvents()
+                Dim names = Enumerable.Range(0, h.FpSpread1_Sheet1.RowCount).Select(Function(r) h.FpSpread1_Sheet1.Cells(r, 1).Text).ToList
+                Assert.True(names.IndexOf("漢字ミニテスト２") < names.IndexOf("漢字ミニテスト１"))
+                h.FpSpread1_Sheet1.ClearSelection()
+                h.FpSpread1_Sheet1.AddSelection(names.IndexOf("漢字ミニテスト２"), 0, 1, 1)
+                Invoke(h, "btnReserve_Click", Nothing, EventArgs.Empty)
+                Assert.Equal("漢字ミニテスト２", h.FpSpread2_Sheet1.Cells(h.FpSpread2_Sheet1.RowCount - 1, 0).Text)
+                Assert.True(CBool(Invoke(h, "OnOkButton")))
+                h.Close()
+            End Using
+            Assert.Equal("0", Scalar("SELECT Gaki FROM M_TANGEN_MINI WHERE TangenCd = 'M4010102'"))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 集計表_ABC表示と印刷とExcel()
+        clsGlobal.G_SubjectCd = 3
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            Dim seen As String = Nothing
+            Auto(Sub() Invoke(f, "btnTokutenSyukei1_Click", Nothing, EventArgs.Empty), onDialog:=Function(d)
+                                                                                                  Dim s = TryCast(d, F_SyukeiMin1)
+                                                                                                  If s Is Nothing OrElse seen IsNot Nothing Then Return False
+                                                                                                  s.rdbDisp2.Checked = True
+                                                                                                  seen = Row(s.FpSpread1_Sheet1, 5, {0, 1, 2, 3, 4, 5})
+                                                                                                  Auto(Sub() Invoke(s, "OnPrintButton"))
+                                                                                                  Auto(Sub() Invoke(s, "OnExcelButton"))
+                                                                                                  s.Close()
+                                                                                                  Return True
+                                                                                              End Function)
+            Assert.Equal("1,青木 一郎,C,B,A,15", seen)
+            Assert.True(IO.File.Exists(_Save))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 相関_児童と言語で観点と矢印を出し_国語は5枠に詰めて学期を6枠目に置く()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim lbl = Function(s As String) f.Controls.Find(s, True)(0)
+            Assert.Equal({"関心・意欲・態度", "30", "20", "↓"}, {"Kanten1", "Print1", "Test1", "Soukan1"}.Select(Function(k) lbl("lblKokugo" & k).Text).ToArray)
+            Assert.Equal(Color.Black, lbl("lblKokugoSoukan1").ForeColor)
+            Assert.Equal({"→", "↑"}, {lbl("lblKokugoSoukan2").Text, lbl("lblKokugoSoukan3").Text})
+            Assert.Equal(Color.Red, lbl("lblKokugoSoukan3").ForeColor)
+            Dim fnc = ComDB.DBGlobal.G_TC.L_TC_FNC.FindData("T0001", 4)
+            Assert.Equal({1, 2, 3, 4, 0, 9}, CType(Invoke(f, "GetKokugoKanten", fnc), Integer()))
+            f.chkGengo.Checked = True
+            Assert.Equal({1, 2, 3, 5, 6, 9}, CType(Invoke(f, "GetKokugoKanten", fnc), Integer()))
+            CType(Field(f, "_lstJido"), ComControl.ComListJido).SelectedIndex = 1
+            Assert.Equal("60/40/↓", String.Join("/", {"Print1", "Test1", "Soukan1"}.Select(Function(k) lbl("lblKokugo" & k).Text)))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 相関_印刷は出席番号の範囲の児童を1人1ページ_Excelは観点数でひな形を選び児童ごとのシート()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim rpt = Auto(Sub() Invoke(f, "OnPrintButton"), {2, 3})
+            Dim r = Assert.IsType(Of R_ChartGakki)(rpt)
+            Assert.Equal(2, r.Document.Pages.Count)
+            Assert.Equal({"↑", "→", "↓"}.Select(Function(a) r.GetArrowColor(a)), {Color.Red, Color.SeaGreen, Color.Black})
+            Assert.Null(Auto(Sub() Invoke(f, "OnPrintButton"), {3, 2}))
+            ' 観点 4 つ（言語をまとめる）→ Ｂ、5 つ（漢字・言葉に分ける）→ Ｃ：国語のグラフの点の数で分かる
+            For Each p In {({False, "$C$3:$C$6"}), ({True, "$C$3:$C$7"})}
+                f.chkGengo.Checked = CBool(p(0))
+                IO.File.Delete(_Save)
+                Auto(Sub() Invoke(f, "OnExcelButton"), {1, 2})
+                Using fs = IO.File.OpenRead(_Save)
+                    Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook(fs)
+                    Assert.Equal({"1青木 一郎", "2井上 さくら"}, Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray)
+                    Dim charts = CType(CType(wb.GetSheetAt(0), NPOI.XSSF.UserModel.XSSFSheet).GetDrawingPatriarch(), NPOI.XSSF.UserModel.XSSFDrawing).GetCharts()
+                    Assert.Contains(charts, Function(c) New IO.StreamReader(c.GetPackagePart().GetInputStream()).ReadToEnd.Contains(CStr(p(1))))
+                End Using
+            Next
+            Assert.Contains("転記が終了しました。", _Msgs)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+End Class
