@@ -12,7 +12,13 @@ rc=0
 for t in tests/VbTests/bin/Debug/VbTests.dll tests/CsTests/bin/Debug/CsTests.dll; do
   [ -f "$t" ] || continue
   n=$(basename "$t" .dll)
-  (cd "$(dirname "$t")" && timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$(basename "$t")" -noshadow -parallel none -xml "../../../results/$n.xml") || rc=1
+  # libgdiplus under Mono now and then aborts inside fontconfig (double free in GdipDeleteFont) and the run ends with no
+  # results: run such a dll once more. Failing tests are not run again.
+  for attempt in 1 2; do
+    (cd "$(dirname "$t")" && timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$(basename "$t")" -noshadow -parallel none -xml "../../../results/$n.xml") && break
+    [ -f "tests/results/$n.xml" ] && { rc=1; break; }
+    [ $attempt = 2 ] && rc=1 || echo "$n: the test process ended without results; running it again"
+  done
 done
 python3 - <<'PY'
 import glob, xml.etree.ElementTree as ET

@@ -285,7 +285,7 @@ Partial Public Class F_KyotsuSettei
                         objTanagenHoho.KantenCd = KantenCd
                         ' RenNo is fetched again for each item, after SetData has stored the
                         ' previous item.
-                        objTanagenHoho.RenNo = C_TCN.L_TC_TANGEN_HOJO.GetMaxRenNo(G_SubjectCd, objTangen.TangenCd) + 1
+                        objTanagenHoho.RenNo = C_TCN.L_TC_TANGEN_HOJO.GetMaxRenNo(G_SubjectCd, objTangen.TangenCd)
                         objTanagenHoho.Komoku = sMoji
                         objTanagenHoho.Sort = wCnt
                         objTanagenHoho.Gengo = iGengo

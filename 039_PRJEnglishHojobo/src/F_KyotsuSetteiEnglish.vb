@@ -90,7 +90,7 @@ Partial Public Class F_KyotsuSetteiEnglish
                 For Each s As String In lst
                     C_TCN.L_TC_TANGEN_HOJO.SetData(New TC_TANGEN_HOJO With {
                         .TeacherId = G_TeacherId, .Nen = G_Nen, .SubjectCd = subject, .TangenCd = t.TangenCd, .KantenCd = KantenCd,
-                        .RenNo = C_TCN.L_TC_TANGEN_HOJO.GetMaxRenNo(subject, t.TangenCd) + 1, .Komoku = s, .Sort = sort, .Gengo = 0})
+                        .RenNo = C_TCN.L_TC_TANGEN_HOJO.GetMaxRenNo(subject, t.TangenCd), .Komoku = s, .Sort = sort, .Gengo = 0})
                     sort += 1
                 Next
             Next

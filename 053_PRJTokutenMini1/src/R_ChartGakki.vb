@@ -76,8 +76,8 @@ Public Class R_ChartGakki
         ' チャートの観点名・値のラベル（MiniTestChart.SetReportLabel が置く。観点は最大 5、値は観点×2 系列）
         For i As Integer = 0 To 4
             Me.Detail.Controls.Add(New Label() With {.Name = "lbl" & strName & "Title" & i, .Visible = False, .Style = "font-size: 8pt; color: #000080"})
-            Me.Detail.Controls.Add(New Label() With {.Name = "lbl" & strName & "Data" & (i * 2), .Visible = False})
-            Me.Detail.Controls.Add(New Label() With {.Name = "lbl" & strName & "Data" & (i * 2 + 1), .Visible = False})
+            Me.Detail.Controls.Add(New Label() With {.Name = "lbl" & strName & "Data" & (i * 2), .Visible = False, .WordWrap = False})
+            Me.Detail.Controls.Add(New Label() With {.Name = "lbl" & strName & "Data" & (i * 2 + 1), .Visible = False, .WordWrap = False})
         Next
 
         Dim x0 As Single = W_CHART + 0.2!

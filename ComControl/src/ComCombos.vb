@@ -55,12 +55,51 @@ End Module
 ''' (代替書体の行の高さでは、コンボの項目やボタンの日本語が描かれない)。Windows では何もしない
 ''' </summary>
 Friend Module ComFont
-    Private ReadOnly 和文書体 As FontFamily = If(Type.GetType("Mono.Runtime") Is Nothing, Nothing, New Drawing.Text.InstalledFontCollection().Families.FirstOrDefault(Function(f) f.Name Like "*Sans CJK JP" OrElse f.Name Like "*Gothic*"))
+    Private ReadOnly 和文書体 As FontFamily = 和文書体を探す()
+
+    ''' <summary>入っている書体から和文書体を一つ選ぶ(選ばなかった書体はここで破棄し、GC の終了処理に残さない)</summary>
+    Private Function 和文書体を探す() As FontFamily
+        If Type.GetType("Mono.Runtime") Is Nothing Then Return Nothing
+        Dim found As FontFamily = Nothing
+        Using fc As New Drawing.Text.InstalledFontCollection()
+            For Each f As FontFamily In fc.Families
+                If found Is Nothing AndAlso (f.Name Like "*Sans CJK JP" OrElse f.Name Like "*Gothic*") Then found = f Else f.Dispose()
+            Next
+        End Using
+        Return found
+    End Function
+
+    Private ReadOnly 作ったフォント As New Dictionary(Of String, Font)
+
+    ''' <summary>
+    ''' 書体・大きさ・飾りごとに一つだけ作って使い回すフォント(破棄しないこと)。使い捨てのフォントは GC の終了処理スレッドで
+    ''' 消され、Mono ではその fontconfig 呼び出しが UI スレッドのものと重なって落ちる(double free)
+    ''' </summary>
+    Friend Function 共有フォント(ByVal family As FontFamily, ByVal sz As Single, ByVal style As FontStyle) As Font
+        Return 共有フォント(family.Name, sz, style, Function() New Font(family, sz, style))
+    End Function
+
+    ''' <summary>名前で指す書体の共有フォント(破棄しないこと)</summary>
+    Friend Function 共有フォント(ByVal name As String, ByVal sz As Single, Optional ByVal style As FontStyle = FontStyle.Regular) As Font
+        Return 共有フォント("名前:" & name, sz, style, Function() New Font(name, sz, style))
+    End Function
+
+    Private Function 共有フォント(ByVal key As String, ByVal sz As Single, ByVal style As FontStyle, ByVal make As Func(Of Font)) As Font
+        key &= "|" & sz.ToString(Globalization.CultureInfo.InvariantCulture) & "|" & CInt(style).ToString()
+        SyncLock 作ったフォント
+            Dim f As Font = Nothing
+            If Not 作ったフォント.TryGetValue(key, f) Then
+                f = make()
+                作ったフォント.Add(key, f)
+            End If
+            Return f
+        End SyncLock
+    End Function
 
     ''' <summary>ctl の書体が代替されていれば和文書体に替えて True</summary>
     Friend Function 和文に替える(ByVal ctl As Control) As Boolean
         If 和文書体 Is Nothing OrElse ctl.Font.Name = ctl.Font.OriginalFontName OrElse ctl.Font.Name = 和文書体.Name Then Return False
-        ctl.Font = New Font(和文書体, ctl.Font.Size, ctl.Font.Style)
+        ctl.Font = 共有フォント(和文書体, ctl.Font.Size, ctl.Font.Style)
         Return True
     End Function
 
@@ -264,7 +303,7 @@ Public Class ComHimaCombobox
     Public Sub New()
         MyBase.New()
         Me.FirstBrank = False
-        Me.Font = New Font("メイリオ", 12.0!)
+        Me.Font = ComFont.共有フォント("メイリオ", 12.0!)
         ' 画面の背景に重ねる(設計で BackColor = Transparent を置く画面がある)
         Me.SetStyle(ControlStyles.SupportsTransparentBackColor, True)
     End Sub

@@ -347,7 +347,7 @@ Public Class ComHimaLabel
         Dim sz As Single = Me.Font.Size
         Do While sz > 5 AndAlso TextRenderer.MeasureText(Me.Text, Me.Font).Width > MaximumWidth
             sz -= 0.5!
-            Me.Font = New Font(Me.Font.FontFamily, sz, Me.Font.Style)
+            Me.Font = ComFont.共有フォント(Me.Font.FontFamily, sz, Me.Font.Style)
         Loop
     End Sub
 End Class

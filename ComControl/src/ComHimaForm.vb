@@ -82,7 +82,7 @@ Public Class ComHimaForm
         Me.SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
         Me.BackColor = Color.FromArgb(255, 250, 235)
         Me.StartPosition = FormStartPosition.CenterScreen
-        Me.Font = New Font("メイリオ", 9.0!)
+        Me.Font = ComFont.共有フォント("メイリオ", 9.0!)
     End Sub
 
     ''' <summary>画面タイトル(タイトル帯とウィンドウの文字)</summary>

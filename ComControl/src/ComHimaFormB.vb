@@ -415,6 +415,7 @@ Public Class ComHimaFormB
             LoadData()
             SetCombos()
             ModuleInitialize()
+            btnSyoken.Visible = 所見一覧出力ボタン ' ModuleInitialize で変えた値も効かせる（F_Sido は担任でない先生で消す）
         Finally
             _LoadFlag = False
         End Try

@@ -42,7 +42,7 @@ Public Class ComHimaSubForm
         Me.MinimizeBox = False
         Me.ShowInTaskbar = False
         Me.BackColor = Color.FromArgb(250, 250, 240)
-        Me.Font = New Font("メイリオ", 9.0!)
+        Me.Font = ComFont.共有フォント("メイリオ", 9.0!)
     End Sub
 
     ''' <summary>タイトル帯の文字</summary>

@@ -27,7 +27,7 @@ Public Class ComListJido
     Public Sub New()
         MyBase.New()
         lstJido = New ListBox With {.Name = "lstJido", .Dock = DockStyle.Fill, .IntegralHeight = False,
-                                    .Font = New Font("ＭＳ ゴシック", 12.0!), .BorderStyle = BorderStyle.FixedSingle}
+                                    .Font = ComFont.共有フォント("ＭＳ ゴシック", 12.0!), .BorderStyle = BorderStyle.FixedSingle}
         Me.Controls.Add(lstJido)
         Me.Size = New Size(160, 540)
     End Sub

@@ -77,6 +77,10 @@ INSERT INTO S_KANTEN VALUES
  (13,4,'知識・技能','知技','知識・技能',0,4,0,1,0,4),
  (13,5,'思考・判断・表現','思判表','思考・判断・表現',0,5,0,1,0,5),
  (13,6,'主体的に学習に取り組む態度','態度','主体的に学習に取り組む態度',0,6,1,1,0,6);
+-- 国語のミニテストの言語（4）を分けた観点 5=漢字・6=言葉（053 のレーダーチャート・得点入力が名前を引く。OldFlg=2：どの観点の一覧にも出さない）
+INSERT INTO S_KANTEN VALUES
+ (1,5,'漢字','漢字','漢字',0,5,0,2,0,5),
+ (1,6,'言葉','言葉','言葉',0,6,0,2,0,6);
 
 -- グラフ色：SubjectCd=0 は全教科共通、ColorKbn 0=主色（棒・マーク）、1=副色（線）。観点 99 は総合
 CREATE TABLE S_GRAPH_COLOR (
@@ -865,7 +869,7 @@ INSERT INTO FX_SYOSETSUMON_GAKUTORE
  SELECT TangenCd, 1, '知識・技能の問題', 11, 60 FROM FX_TANGEN_GAKUTORE
  UNION ALL SELECT TangenCd, 2, '思考・判断・表現の問題', 12, 40 FROM FX_TANGEN_GAKUTORE;
 
--- ミニテスト（SchoolKbn 1=小学校、SyuruiCd は S_MINI、JunkyoCd は S_JUNKYO）
+-- ミニテスト（SchoolKbn 1=小学校、SyuruiCd は S_MINI、JunkyoCd は S_JUNKYO。観点はレーダーチャートの 1～3、国語の言語は 5 漢字・6 言葉）
 CREATE TABLE FX_MINI_TANGEN (
     SchoolKbn INTEGER NOT NULL,
     Nen       INTEGER NOT NULL,
@@ -889,9 +893,9 @@ CREATE TABLE FX_MINI_KANTEN (
     PRIMARY KEY (TangenCd, Nyujun)
 );
 INSERT INTO FX_MINI_KANTEN
- SELECT TangenCd, 1, 113, 10 FROM FX_MINI_TANGEN WHERE SyuruiCd = 1
- UNION ALL SELECT TangenCd, 2, 114, 10 FROM FX_MINI_TANGEN WHERE SyuruiCd = 1
- UNION ALL SELECT TangenCd, 1, 11, 20 FROM FX_MINI_TANGEN WHERE SyuruiCd = 2;
+ SELECT TangenCd, 1, 5, 10 FROM FX_MINI_TANGEN WHERE SyuruiCd = 1
+ UNION ALL SELECT TangenCd, 2, 6, 10 FROM FX_MINI_TANGEN WHERE SyuruiCd = 1
+ UNION ALL SELECT TangenCd, 1, 3, 20 FROM FX_MINI_TANGEN WHERE SyuruiCd = 2;
 
 -- 評価規準の文（学年・教科・観点）
 CREATE TABLE FX_HYOKA (

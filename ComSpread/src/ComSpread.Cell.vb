@@ -13,11 +13,29 @@ Partial Public Class ComSpread
         cell.CellType = ct
         cell.HorizontalAlignment = h
         cell.VerticalAlignment = v
-        cell.Font = New Font(strFont, CSng(sngSize), style)
+        cell.Font = セルのフォント(strFont, CSng(sngSize), style)
         cell.ImeMode = ime
         cell.Locked = blnLocked
         cell.TabStop = blnTabStop
     End Sub
+
+    Private Shared ReadOnly 作ったフォント As New Dictionary(Of String, Font)
+
+    ''' <summary>
+    ''' 書体・大きさ・飾りごとに一つだけ作って使い回すセルのフォント(破棄しないこと)。呼び出しごとに作ると、捨てたものが
+    ''' GC の終了処理スレッドで消され、Mono ではその fontconfig 呼び出しが UI スレッドのものと重なって落ちる
+    ''' </summary>
+    Private Shared Function セルのフォント(ByVal strFont As String, ByVal sngSize As Single, ByVal style As FontStyle) As Font
+        Dim key As String = strFont & "|" & sngSize.ToString(Globalization.CultureInfo.InvariantCulture) & "|" & CInt(style).ToString()
+        SyncLock 作ったフォント
+            Dim f As Font = Nothing
+            If Not 作ったフォント.TryGetValue(key, f) Then
+                f = New Font(strFont, sngSize, style)
+                作ったフォント.Add(key, f)
+            End If
+            Return f
+        End SyncLock
+    End Function
 
     ''' <summary>文字セルにする（1 セル）</summary>
     Public Sub CustomCellSetText(ByVal intRow As Integer, ByVal intCol As Integer,

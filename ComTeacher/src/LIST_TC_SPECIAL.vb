@@ -310,10 +310,10 @@ Partial Public Class LIST_TC_TANGEN_HOJO
         Return FindList(SubjectCd, TangenCd).FirstOrDefault(Function(h) h.UseTest = 1 AndAlso h.DelFlg <> 1)
     End Function
 
-    ''' <summary>単元の補助簿項目の RenNo の最大（無ければ 0）</summary>
+    ''' <summary>単元の補助簿項目に次に付ける RenNo（RenNo の最大 + 1、無ければ 1）。038・039 はこれをそのまま新しい項目に付ける</summary>
     Public Function GetMaxRenNo(ByVal SubjectCd As Integer, ByVal TangenCd As String) As Integer
         Dim lst As List(Of TC_TANGEN_HOJO) = FindList(SubjectCd, TangenCd)
-        Return If(lst.Count = 0, 0, lst.Max(Function(h) h.RenNo))
+        Return If(lst.Count = 0, 0, lst.Max(Function(h) h.RenNo)) + 1
     End Function
 
     ''' <summary>
@@ -334,7 +334,7 @@ Partial Public Class LIST_TC_TANGEN_HOJO
     ''' </summary>
     Public Sub 外国語補助簿デフォルト設定(ByVal SY As ComSys.SY, ByVal TangenCd As String)
         Dim subject As Integer = CInt(ComShare.CS.clsCst.教科コード.外国語活動)
-        Dim renNo As Integer = GetMaxRenNo(subject, TangenCd)
+        Dim renNo As Integer = GetMaxRenNo(subject, TangenCd) - 1
         For Each k As ComSys.SY_KANTEN In SY.L_SY_KANTEN.LIST.Where(Function(x) x.SubjectCd = subject AndAlso x.PKantenCd = 0)
             renNo += 1
             SetData(New TC_TANGEN_HOJO With {.TeacherId = TeacherId, .Nen = Nen, .SubjectCd = subject, .TangenCd = TangenCd,

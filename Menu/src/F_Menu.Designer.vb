@@ -66,6 +66,7 @@ Partial Class F_Menu
         'cmbClass
         '
         Me.cmbClass.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbClass.FormattingEnabled = True
         Me.cmbClass.Location = New System.Drawing.Point(435, 12)
         Me.cmbClass.Size = New System.Drawing.Size(140, 24)
         '

@@ -224,7 +224,22 @@ namespace GrapeCity.ActiveReports.SectionReportModel
             if (css.TryGetValue("font-weight", out weight) && weight.ToLowerInvariant() == "bold") fs |= FontStyle.Bold;
             if (css.TryGetValue("font-style", out fstyle) && fstyle.ToLowerInvariant() == "italic") fs |= FontStyle.Italic;
             if (css.TryGetValue("text-decoration", out deco) && deco.ToLowerInvariant().Contains("underline")) fs |= FontStyle.Underline;
-            return new Font(string.IsNullOrEmpty(family) ? "MS UI Gothic" : family.Trim('"', '\''), pt > 0 ? pt : 10f, fs);
+            return Shared(string.IsNullOrEmpty(family) ? "MS UI Gothic" : family.Trim('"', '\''), pt > 0 ? pt : 10f, fs);
+        }
+
+        private static readonly Dictionary<string, Font> made = new Dictionary<string, Font>();
+
+        /// <summary>One font per face/size/style, made once and kept (never dispose it): fonts thrown away per paint are freed by
+        /// the GC finalizer thread, and under Mono that fontconfig call can clash with the UI thread's (double free).</summary>
+        internal static Font Shared(string family, float pt, FontStyle fs)
+        {
+            string key = family + "|" + pt.ToString(CultureInfo.InvariantCulture) + "|" + (int)fs;
+            lock (made)
+            {
+                Font f;
+                if (!made.TryGetValue(key, out f)) made.Add(key, f = new Font(family, pt, fs));
+                return f;
+            }
         }
 
         public static Color ColorOf(string css, Color fallback)

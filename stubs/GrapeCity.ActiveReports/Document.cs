@@ -78,7 +78,8 @@ namespace GrapeCity.ActiveReports.Document.Section
         public float Width { get; set; } = 8.5f;
         /// <summary>Height of the page in inches.</summary>
         public float Height { get; set; } = 11f;
-        public Font Font { get; set; } = new Font(FontFamily.GenericSansSerif, 10f);
+        public Font Font { get; set; } = DefaultFont;
+        private static readonly Font DefaultFont = new Font(FontFamily.GenericSansSerif, 10f); // one for all pages (not one per page left to the finalizer)
         public WrapMode WrapMode { get; set; } = WrapMode.WordWrap;
         public Margins Margins { get; set; } = new Margins();
 

@@ -307,6 +307,30 @@ namespace CsTests
             finally { f.Dispose(); sido.Close(); sido.Dispose(); }
         }
 
+        /// <summary>総合所見：みまもりノートの貼り付け（F_Class で児童のノートを選ぶ）で所見の欄に入り、閉じると D_JIDO_INFO に書く</summary>
+        [Fact]
+        public void 総合所見_みまもりノートを貼り付けて保存()
+        {
+            DBGlobal.G_DB.Connect();
+            DBGlobal.G_DB.Execute("INSERT INTO D_MIMAMORI VALUES (1, 'J2026000001', '鈴木', '', '掃除を進んで行った', 2026, 5, 10, '0000000000', '')");
+            DBGlobal.G_DB.DisConnect();
+            var f = OpenSyoken();
+            try
+            {
+                Call(f, "txtSyoken_Enter", M(f, "txtSyoken1"), EventArgs.Empty);
+                Watch(w =>
+                {
+                    if (!(w is PRJ_MimamoriNote.F_Class)) return false;
+                    Click(Descendants(w).OfType<PRJ_MimamoriNote.TokoItem>().Single().Controls.Find("btnPaste", true)[0]);
+                    return true;
+                }, null, () => Call(f, "btnPasteNote_Click", f, EventArgs.Empty));
+                Assert.Contains("掃除を進んで行った", Ctl<WinForms.Control>(f, "txtSyoken1").Text);
+                Assert.True((bool)Call(f, "OnCloseButton"));
+                Assert.Contains("掃除を進んで行った", Query(ComShare.GL.Path.P_CURRENTDB, "SELECT Syoken FROM D_JIDO_INFO WHERE JidoId = 'J2026000001' AND Gaki = 1").Rows[0][0].ToString());
+            }
+            finally { f.Dispose(); }
+        }
+
         /// <summary>総合所見の画面のボタン：文例・一括入力・道徳あゆみの画面が開く</summary>
         [Fact]
         public void 総合所見_文例一括入力道徳あゆみの画面を開く()
