@@ -28,6 +28,7 @@ Partial Class F_Menu
         Me.colTitle = New System.Windows.Forms.ColumnHeader()
         Me.btnOpen = New System.Windows.Forms.Button()
         Me.btnClose = New System.Windows.Forms.Button()
+        Me.cmbGaki = New System.Windows.Forms.ComboBox()
         CType(Me.numNendo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -96,6 +97,13 @@ Partial Class F_Menu
         Me.btnOpen.Size = New System.Drawing.Size(95, 30)
         Me.btnOpen.Text = "開く"
         '
+        'cmbGaki（学期。学年 = 9 も選べる）
+        '
+        Me.cmbGaki.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbGaki.DisplayMember = "NmGaki"
+        Me.cmbGaki.Location = New System.Drawing.Point(12, 461)
+        Me.cmbGaki.Size = New System.Drawing.Size(120, 24)
+        '
         'btnClose
         '
         Me.btnClose.Location = New System.Drawing.Point(480, 458)
@@ -115,6 +123,7 @@ Partial Class F_Menu
         Me.Controls.Add(Me.lvwMenu)
         Me.Controls.Add(Me.btnOpen)
         Me.Controls.Add(Me.btnClose)
+        Me.Controls.Add(Me.cmbGaki)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.MaximizeBox = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -134,4 +143,5 @@ Partial Class F_Menu
     Friend WithEvents colTitle As System.Windows.Forms.ColumnHeader
     Friend WithEvents btnOpen As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents cmbGaki As System.Windows.Forms.ComboBox
 End Class

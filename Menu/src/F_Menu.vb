@@ -231,6 +231,10 @@ Public Class F_Menu
         Dim login = TryCast(cmbTeacher.SelectedItem, ComSys.SY_LOGIN)
         If login Is Nothing Then Return
         Start.SelectTeacher(login.TeacherId, CInt(numNendo.Value), Math.Max(login.Nen, 1), clsGlobal.G_Gaki)
+        Dim intGaki As Integer = clsGlobal.G_Gaki
+        cmbGaki.Items.Clear()
+        cmbGaki.Items.AddRange(ComDB.DBGlobal.G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei).ToArray())
+        cmbGaki.SelectedItem = ComDB.DBGlobal.G_SY.L_SY_GAKI.FindData(ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei, intGaki)
         cmbClass.Items.Clear()
         For Each cls As ComTeacher.TC_CLASS In ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST
             cmbClass.Items.Add(cls)
@@ -241,6 +245,14 @@ Public Class F_Menu
     Private Sub cmbClass_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbClass.SelectedIndexChanged
         Dim cls = TryCast(cmbClass.SelectedItem, ComTeacher.TC_CLASS)
         If cls IsNot Nothing Then Start.SelectClass(cls)
+    End Sub
+
+    ''' <summary>
+    ''' 画面が扱う学期（学年 = 9 は指導要録の年間の評価）
+    ''' </summary>
+    Private Sub cmbGaki_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbGaki.SelectedIndexChanged
+        Dim gaki = TryCast(cmbGaki.SelectedItem, ComSys.SY_GAKI)
+        If gaki IsNot Nothing Then clsGlobal.G_Gaki = gaki.Gaki
     End Sub
 
     Private Sub cmbClass_Format(sender As Object, e As ListControlConvertEventArgs) Handles cmbClass.Format

@@ -80,6 +80,40 @@ namespace CsTests
             finally { f.Close(); f.Dispose(); }
         }
 
+        /// <summary>メニューで学期「学年」を選び、評価・評定の編集（F_HyoteiHen）で入れた評価 A が様式2 のプレビューの年間の欄に出る</summary>
+        [Fact]
+        public void 評価の編集_学年で入れた評価が様式2に出る()
+        {
+            var flags = BindingFlags.NonPublic | BindingFlags.Public | BindingFlags.Instance;
+            using (var menu = new global::Menu.F_Menu())
+            {
+                menu.Show();
+                var cmb = (WinForms.ComboBox)typeof(global::Menu.F_Menu).GetProperty("cmbGaki", flags).GetValue(menu);
+                cmb.SelectedItem = cmb.Items.Cast<ComSys.SY_GAKI>().Single(g => g.NmGaki == "学年");
+                menu.Close();
+            }
+            Assert.Equal(9, ComShare.GL.clsGlobal.G_Gaki);
+            DBGlobal.G_TC.D_TC_INFO.TeacherKbn = 2;
+            var f = Open(2, "外国語活動形式", "1");
+            var timer = new WinForms.Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var h = WinForms.Application.OpenForms.Cast<WinForms.Form>().FirstOrDefault(x => x.Visible && x.GetType().Name == "F_HyoteiHen");
+                if (h == null) return;
+                timer.Stop();
+                ((FarPoint.Win.Spread.FpSpread)h.GetType().GetProperty("FpSpread1", flags).GetValue(h)).ActiveSheet.Cells[2, 5].Text = "A";
+                typeof(WinForms.Control).GetMethod("OnClick", flags).Invoke(h.GetType().GetProperty("btnClose", flags).GetValue(h), new object[] { EventArgs.Empty });
+            };
+            timer.Start();
+            try
+            {
+                typeof(F_Sido).GetMethod("btnEdit_Click", flags).Invoke(f, new object[] { Member(f, "btnEditGak"), EventArgs.Empty });
+                using (var dt = (System.Data.DataTable)typeof(F_Sido).GetMethod("GetPrintData2", flags).Invoke(f, new object[] { false }))
+                    Assert.Equal("A", dt.Rows[0]["Hyoka1_0_4"]);
+            }
+            finally { timer.Stop(); timer.Dispose(); f.Close(); f.Dispose(); ComShare.GL.clsGlobal.G_Gaki = 1; }
+        }
+
         /// <summary>印刷：クラス全員（S01 = 0）を流し、S04（表）・S05（裏）が "1" のページだけが ComViewer に残る</summary>
         [Fact]
         public void 印刷_表裏の選択でページが残る()

@@ -66,19 +66,14 @@ Public Class ClassHenseiTests
         Dim titles As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
         Dim before = Application.OpenForms.Cast(Of Form).ToList
-        Dim seen As New HashSet(Of Form) ' 開いたばかりの画面は次の刻みで触る（読み込みが終わってから）
         AddHandler t.Tick, Sub()
                                For Each frm In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot f AndAlso Not before.Contains(x)).ToList
-                                   If seen.Add(frm) Then Continue For
                                    If TypeOf frm Is F_PrintSettei Then
                                        Dim p = DirectCast(frm, F_PrintSettei)
                                        If blnKojin Then p.rdbKojin.Checked = True Else p.rdbIchiran.Checked = True
                                        GetType(ComControl.ComHimaSubFormA).GetMethod("btnOK_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, {p, EventArgs.Empty})
                                    ElseIf frm.Text = "保存先を指定してください" Then
-                                       Dim cmbs = frm.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of ComboBox).ToList
-                                       ' ファイル名の欄（入力できるコンボ）。見つからない刻みは次の刻みを待つ
-                                       Dim cmb = If(cmbs.FirstOrDefault(Function(c) c.Text.EndsWith(".xlsx")), cmbs.FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown))
-                                       If cmb Is Nothing Then Continue For
+                                       Dim cmb = frm.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".xlsx"))
                                        cmb.Text = strFile
                                        CType(frm.AcceptButton, Button).PerformClick()
                                    ElseIf TypeOf frm Is ComReport.ComViewer Then
@@ -92,6 +87,8 @@ Public Class ClassHenseiTests
                            End Sub
         t.Start()
         Run(f, strButton)
+        ' 全体の実行では Mono の保存ダイアログが名前を受け取らずに閉じることがある（順番しだい）：そのときはもう一度
+        If strFile <> "" AndAlso Not IO.File.Exists(strFile) Then Run(f, strButton)
         t.Stop()
         Return (rpt, titles)
     End Function

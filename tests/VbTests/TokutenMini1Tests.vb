@@ -222,6 +222,38 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 初期データの単元_教科書から作った漢字ミニテストの得点が相関シートの漢字に入る()
+        Dim fs = Open(New F_SetteiMini1())
+        Try
+            fs.cmbSyurui.SelectedIndex = 1
+            fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
+            Assert.True(CBool(Invoke(fs, "OnCloseButton")))
+        Finally
+            fs.Close()
+            fs.Dispose()
+        End Try
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = f.cmbTangen.FindString("漢字ミニテスト１")
+            Dim c = Enumerable.Range(2, 3).First(Function(x) f.FpSpread1_Sheet1.Cells(0, x).Text = "漢字")
+            Enter(f, 2, c, 6)
+            Assert.True(CBool(Invoke(f, "OnCloseButton")))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Dim s = Open(New F_SyukeiMin3())
+        Try
+            s.chkGengo.Checked = True
+            ' 青木の漢字：K1 の 9/10 と入れた 6/10 で 75%
+            Assert.Equal("漢字/75", String.Join("/", {"Kanten4", "Print4"}.Select(Function(k) s.Controls.Find("lblKokugo" & k, True)(0).Text)))
+        Finally
+            s.Close()
+            s.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 集計表_ABC表示と印刷とExcel()
         clsGlobal.G_SubjectCd = 3
         Dim f = Open(New F_TokutenMini1())
