@@ -270,7 +270,10 @@ Namespace ComClass
         ''' <summary>児童の、学期・教科・観点の集計（JidoId が空なら学級全体）</summary>
         Public Function PickupKanten(ByVal CL As CL, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal KantenCd As Integer, Optional ByVal blnOption As Boolean = False) As JD_RESULT
             Use(CL)
-            Return Calc(JidoId, Gaki, SubjectCd, "", KantenCd)
+            Dim r As JD_RESULT = Calc(JidoId, Gaki, SubjectCd, "", KantenCd)
+            ' ミニテストの観点（-1 全観点、1 関意態・2 思判表・3 技能・4 言語・5 漢字・6 言葉）の観点がテストに無ければ、名前の合うテストの観点で読む
+            If Not r.ExistKanten AndAlso (KantenCd = -1 OrElse (KantenCd >= 1 AndAlso KantenCd <= 6)) Then r = Calc(JidoId, Gaki, SubjectCd, "", {C_全観点, 0, 13, 12, 11, 11, 111, 112}(KantenCd + 1))
+            Return r
         End Function
 
         ''' <summary>児童の、学期・教科・観点の集計</summary>

@@ -284,6 +284,7 @@ Public Class TokutenMini1Tests
             Dim lbl = Function(s As String) f.Controls.Find(s, True)(0)
             Assert.Equal({"関心・意欲・態度", "30", "20", "↓"}, {"Kanten1", "Print1", "Test1", "Soukan1"}.Select(Function(k) lbl("lblKokugo" & k).Text).ToArray)
             Assert.Equal(Color.Black, lbl("lblKokugoSoukan1").ForeColor)
+            Assert.Equal("36", lbl("lblKokugoTest6").Text) ' 学期（-1）のテスト：T1 の 18/50
             Assert.Equal({"→", "↑"}, {lbl("lblKokugoSoukan2").Text, lbl("lblKokugoSoukan3").Text})
             Assert.Equal(Color.Red, lbl("lblKokugoSoukan3").ForeColor)
             Dim fnc = ComDB.DBGlobal.G_TC.L_TC_FNC.FindData("T0001", 4)
