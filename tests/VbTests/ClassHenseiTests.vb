@@ -87,8 +87,6 @@ Public Class ClassHenseiTests
                            End Sub
         t.Start()
         Run(f, strButton)
-        ' 全体の実行では Mono の保存ダイアログが名前を受け取らずに閉じることがある（順番しだい）：そのときはもう一度
-        If strFile <> "" AndAlso Not IO.File.Exists(strFile) Then Run(f, strButton)
         t.Stop()
         Return (rpt, titles)
     End Function

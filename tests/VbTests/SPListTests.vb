@@ -13,6 +13,7 @@ Public Class SPListTests
 
     Private Const 先生 As String = "T0001", 組1 As String = "C2026040101", 自作 As String = "4039901"
     Private ReadOnly _Msgs As New List(Of String)
+    Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
 
     Public Sub New()
         Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "spl" & Guid.NewGuid().ToString("N")))
@@ -53,6 +54,7 @@ Public Class SPListTests
         For Each f In Application.OpenForms.OfType(Of F_SP).ToList
             f.Dispose()
         Next
+        clsMsg.MessageBoxHandler = _Saved
         ComDB.DBGlobal.G_DB.DisConnect()
     End Sub
 

@@ -14,6 +14,7 @@ Public Class SetteiSyoTests
     Private Const 先生 As String = "T0001", 自作 As String = "4039901", 提供 As String = "4030101"
     Private Const COL_KantenCd As Integer = 1, COL_Daisetsu As Integer = 2, COL_Haiten As Integer = 5
     Private ReadOnly _Msgs As New List(Of String)
+    Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
     Private _Answer As DialogResult = DialogResult.Yes
 
     Public Sub New()
@@ -41,6 +42,7 @@ Public Class SetteiSyoTests
         For Each f In Application.OpenForms.OfType(Of F_SETTEISYO).ToList
             f.Dispose()
         Next
+        clsMsg.MessageBoxHandler = _Saved
         ComDB.DBGlobal.G_DB.DisConnect()
     End Sub
 

@@ -15,6 +15,7 @@ Public Class SetteiXyzTests
 
     Private Const 先生 As String = "T0001", 算数 As Integer = 3
     Private ReadOnly _Msgs As New List(Of String)
+    Private ReadOnly _Saved As Func(Of IWin32Window, String, String, MessageBoxButtons, MessageBoxIcon, DialogResult) = clsMsg.MessageBoxHandler
 
     Public Sub New()
         Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "sxz" & Guid.NewGuid().ToString("N")))
@@ -33,6 +34,7 @@ Public Class SetteiXyzTests
         For Each f In Application.OpenForms.Cast(Of Form).ToList
             If TypeOf f Is F_SETTEIXYZ OrElse TypeOf f Is F_SETTEIXYZ_NAME Then f.Dispose()
         Next
+        clsMsg.MessageBoxHandler = _Saved
         ComDB.DBGlobal.G_DB.DisConnect()
     End Sub
 
