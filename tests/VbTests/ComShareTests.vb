@@ -82,17 +82,23 @@ Public Class ComShareTests
                                            shown.Add(t & "|" & b.ToString() & "|" & i.ToString())
                                            Return If(b = MessageBoxButtons.YesNo, DialogResult.No, DialogResult.OK)
                                        End Function
-            Assert.Equal(DialogResult.No, clsMsg.ShowMessage(Nothing, clsMsg.メッセージID.削除します_よろしいですか))
+            Assert.Equal(DialogResult.No, clsMsg.ShowMessage(Nothing, clsMsg.メッセージID.削除します_よろしいですか, "山田先生"))
             Assert.Equal(DialogResult.No, MS.clsMsg.ShowMessage(Nothing, clsMsg.メッセージID.Q0411, "2024/04/01"))
             Assert.Equal(DialogResult.OK, clsMsg.ShowMessage(Nothing, clsMsg.メッセージID.ID4_の指定が不正です, "教科"))
             Assert.Equal(DialogResult.OK, clsMsg.ShowMessage(Nothing, 28, "学期"))
+            Assert.Equal(DialogResult.No, clsMsg.ShowMessage(Nothing, 83))
+            clsMsg.ShowMessage(Nothing, clsMsg.メッセージID.入力値の大小比較, "Ａの素点", "Ｂの素点")
+            clsMsg.ShowMessage(Nothing, clsMsg.メッセージID.その他)
         Finally
             clsMsg.MessageBoxHandler = saved
         End Try
-        Assert.Equal("削除します よろしいですか|YesNo|Question", shown(0))
+        Assert.Equal("山田先生を削除します。よろしいですか？|YesNo|Question", shown(0))
         Assert.StartsWith("2024/04/01に書き出されたデータです", shown(1))
         Assert.Equal("教科の指定が不正です|OK|Error", shown(2))
         Assert.Equal("学期は少なくとも1つは選んでください。|OK|Error", shown(3))
+        Assert.Equal("すべての得点をクリアします。よろしいですか？|YesNo|Question", shown(4))
+        Assert.Equal("Ａの素点はＢの素点より大きい値を入力してください。|OK|Error", shown(5))
+        Assert.Equal("処理が完了しました。|OK|" & MessageBoxIcon.Information.ToString(), shown(6))
     End Sub
 
     <Fact>
