@@ -135,7 +135,7 @@ Public Class CloudRenkeiTests
     <Fact>
     Public Sub 読み込むと出席番号と教科と観点で照合して評価と所見を書く()
         Click("btnRead", MakeFile(Hyoka(2026, "1")))
-        Assert.Contains("保存しました。", _Texts)
+        Assert.Contains("データの読み込みが完了しました。", _Texts)
         Assert.Equal("B", Scalar("SELECT Hyoka FROM D_AYUMI_HYOKA WHERE JidoId = 'J2026000002' AND Gaki = 1 AND SubjectCd = 1 AND KantenCd = 2"))
         Assert.Equal("よく頑張りました。", Scalar("SELECT Syoken FROM D_AYUMI_JIDO WHERE JidoId = 'J2026000001' AND Gaki = 1"))
     End Sub

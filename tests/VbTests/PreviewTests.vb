@@ -147,7 +147,7 @@ Public Class PreviewTests
         Finally
             clsMsg.MessageBoxHandler = saved
         End Try
-        Assert.Equal({"書き出す書式がありません。"}, texts.ToArray)
+        Assert.Equal({"通知表の書式が設定されていません。"}, texts.ToArray)
     End Sub
 
     <Fact>
