@@ -105,6 +105,65 @@ namespace CsTests
 			Assert.Equal(30f, sh.GetRow(4).HeightInPoints);
 		}
 
+		/// <summary>A template whose row 1 holds inline strings (as our templates do): A1 "出力日：", B1 "", C1 "メモ".</summary>
+		private string MakeInlineTemplate()
+		{
+			var wb = new XSSFWorkbook();
+			var row = (XSSFRow)wb.CreateSheet("雛形").CreateRow(0);
+			string[] texts = { "出力日：", "", "メモ" };
+			for (int i = 0; i < texts.Length; i++)
+			{
+				row.CreateCell(i);
+				var ct = row.GetCTRow().c[i];
+				ct.t = NPOI.OpenXmlFormats.Spreadsheet.ST_CellType.inlineStr;
+				ct.@is = new NPOI.OpenXmlFormats.Spreadsheet.CT_Rst { t = texts[i] };
+			}
+			string path = Path.Combine(dir, "inline.xlsx");
+			using (var fs = File.Create(path)) wb.Write(fs, false);
+			return path;
+		}
+
+		[Fact]
+		public void WrittenValueReplacesInlineString()
+		{
+			string output = Path.Combine(dir, "value.xlsx");
+			using (var xls = new XlsCreator())
+			{
+				xls.OpenBook(output, MakeInlineTemplate());
+				xls.Cell("A1").Value = "出力日：2026/12/15";
+				xls.CloseBook(true);
+			}
+			Assert.Equal("出力日：2026/12/15", Read(output).GetSheetAt(0).GetRow(0).GetCell(0).StringCellValue);
+		}
+
+		[Fact]
+		public void ApostropheMarksTextAndIsNotWritten()
+		{
+			string output = Path.Combine(dir, "mark.xlsx");
+			using (var xls = new XlsCreator())
+			{
+				xls.OpenBook(output, MakeTemplate(".xlsx"));
+				xls.Cell("B1").Value = "'Hello! あいさつ";
+				xls.CloseBook(true);
+			}
+			ICell cell = Read(output).GetSheetAt(0).GetRow(0).GetCell(1);
+			Assert.Equal(CellType.String, cell.CellType);
+			Assert.Equal("Hello! あいさつ", cell.StringCellValue);
+		}
+
+		[Fact]
+		public void ColumnDeleteCarriesValueOverInlineString()
+		{
+			string output = Path.Combine(dir, "coldel.xlsx");
+			using (var xls = new XlsCreator())
+			{
+				xls.OpenBook(output, MakeInlineTemplate());
+				xls.ColumnDelete(1, 1);
+				xls.CloseBook(true);
+			}
+			Assert.Equal("メモ", Read(output).GetSheetAt(0).GetRow(0).GetCell(1).StringCellValue);
+		}
+
 		[Fact]
 		public void MissingTemplateAndDuplicateSheetNameAreErrors()
 		{

@@ -804,10 +804,12 @@ namespace JalvoRia.ExcelCreator.Xls
 					action(GetCell(x, y, true));
 		}
 
+		/// <summary>書き込んだ値がセルの元の内容（インライン文字列・数式）に替わる。' で始まる文字列は ' を除いた文字列として書く。</summary>
 		private static void SetCellValue(ICell cell, object value)
 		{
-			if (value == null || value is DBNull) { cell.SetBlank(); return; }
-			if (value is string) { string s = (string)value; if (s.Length == 0) cell.SetBlank(); else cell.SetCellValue(s); return; }
+			cell.SetBlank();
+			if (value == null || value is DBNull) return;
+			if (value is string) { string s = ((string)value).StartsWith("'") ? ((string)value).Substring(1) : (string)value; if (s.Length > 0) cell.SetCellValue(s); return; }
 			if (value is bool) { cell.SetCellValue((bool)value); return; }
 			if (value is DateTime) { cell.SetCellValue(((DateTime)value).ToOADate()); return; }
 			if (value is IConvertible && !(value is char))
@@ -931,6 +933,8 @@ namespace JalvoRia.ExcelCreator.Xls
 			ICell old = dstRow.GetCell(x);
 			if (src == null) { if (old != null) dstRow.RemoveCell(old); return; }
 			ICell dst = old ?? dstRow.CreateCell(x);
+			// 元のセルの内容（インライン文字列など）を残さない
+			if (dst != src) dst.SetBlank();
 			ICellStyle st = src.CellStyle;
 			if (st.Index >= 0 && src.Sheet.Workbook == dstRow.Sheet.Workbook) dst.CellStyle = st;
 			switch (src.CellType)
