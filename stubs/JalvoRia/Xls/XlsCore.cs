@@ -809,7 +809,7 @@ namespace JalvoRia.ExcelCreator.Xls
 		{
 			cell.SetBlank();
 			if (value == null || value is DBNull) return;
-			if (value is string) { string s = ((string)value).StartsWith("'") ? ((string)value).Substring(1) : (string)value; if (s.Length > 0) cell.SetCellValue(s); return; }
+			if (value is string) { string s = (string)value; if (s.StartsWith("'", StringComparison.Ordinal)) s = s.Substring(1); if (s.Length > 0) cell.SetCellValue(s); return; }
 			if (value is bool) { cell.SetCellValue((bool)value); return; }
 			if (value is DateTime) { cell.SetCellValue(((DateTime)value).ToOADate()); return; }
 			if (value is IConvertible && !(value is char))
