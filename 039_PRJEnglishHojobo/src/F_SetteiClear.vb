@@ -27,7 +27,7 @@ Partial Public Class F_SetteiClear
     ''' <summary>チェックした学期（担任の学期制の学期のうち）</summary>
     Public ReadOnly Property Gaki As List(Of Integer)
         Get
-            Return chkGaki.Where(Function(c) c.Visible AndAlso c.Checked).Select(Function(c) CInt(c.Tag)).ToList
+            Return chkGaki.Where(Function(c) c.Checked).Select(Function(c) CInt(c.Tag)).ToList
         End Get
     End Property
 

@@ -317,7 +317,7 @@ Partial Public Class LIST_TC_TANGEN_HOJO
     End Function
 
     ''' <summary>
-    ''' 教科の補助簿項目に削除の印を付ける（TangenCd が空なら全単元。Gaki は単元の学期、-1 は全学期）
+    ''' 教科の補助簿項目に削除の印を付けて M_TANGEN_HOJO へ書く（呼び出し側のトランザクションで。TangenCd が空なら全単元。Gaki は単元の学期、-1 は全学期）
     ''' </summary>
     Public Sub TangenHojoClear(ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String)
         For Each h As TC_TANGEN_HOJO In FindList(SubjectCd, TangenCd)
@@ -327,10 +327,11 @@ Partial Public Class LIST_TC_TANGEN_HOJO
             End If
             h.DelFlg = 1
         Next
+        updateM_TANGEN_HOJO()
     End Sub
 
     ''' <summary>
-    ''' 外国語活動の単元に、観点マスタの観点ごとの補助簿項目を 1 つずつ入れる
+    ''' 外国語活動の単元に、観点マスタの観点ごとの補助簿項目を 1 つずつ入れて M_TANGEN_HOJO へ書く（呼び出し側のトランザクションで）
     ''' </summary>
     Public Sub 外国語補助簿デフォルト設定(ByVal SY As ComSys.SY, ByVal TangenCd As String)
         Dim subject As Integer = CInt(ComShare.CS.clsCst.教科コード.外国語活動)
@@ -340,13 +341,14 @@ Partial Public Class LIST_TC_TANGEN_HOJO
             SetData(New TC_TANGEN_HOJO With {.TeacherId = TeacherId, .Nen = Nen, .SubjectCd = subject, .TangenCd = TangenCd,
                                              .KantenCd = k.KantenCd, .RenNo = renNo, .Komoku = k.KantenNm, .Sort = renNo, .Gengo = 0, .UseTest = 0})
         Next
+        updateM_TANGEN_HOJO()
     End Sub
 
     ''' <summary>
-    ''' 別の先生の一覧から、学期・教科の単元の補助簿項目を写す（この先生のものとして足す）。写したら True。
+    ''' 別の先生の一覧から、学期・教科の単元の補助簿項目を写す（この先生のものとして足す）。
+    ''' 写し元の教科の項目に、この先生のどの学期の単元にも無い単元のものがあれば True（単元名不確定）。
     ''' </summary>
     Public Function Import(ByVal DB As clsDB, ByVal TCN As TCN, ByVal Src As LIST_TC_TANGEN_HOJO, ByVal Gaki As Integer, ByVal SubjectCd As Integer) As Boolean
-        Dim done As Boolean = False
         For Each t As TC_TANGEN In TCN.L_TC_TANGEN.PickupTangen(TCN, Gaki, SubjectCd)
             For Each h As TC_TANGEN_HOJO In Src.FindList(SubjectCd, t.TangenCd)
                 Dim c As TC_TANGEN_HOJO = h.Copy(Of TC_TANGEN_HOJO)()
@@ -354,10 +356,10 @@ Partial Public Class LIST_TC_TANGEN_HOJO
                 c.Nen = TCN.Nen
                 c.DelFlg = 0
                 SetData(c)
-                done = True
             Next
         Next
-        Return done
+        Dim tangens As List(Of TC_TANGEN) = TCN.L_TC_TANGEN.PickupTangen(TCN, -1, SubjectCd)
+        Return Src.FindList(SubjectCd).Any(Function(h) Not tangens.Any(Function(t) t.TangenCd = h.TangenCd))
     End Function
 
     Private ReadOnly Property TeacherId As String

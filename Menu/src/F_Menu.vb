@@ -59,7 +59,10 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.総合的な学習の時間, "学級編成サポート", Function() New PRJ_ClassHensei.F_ClassHensei()),
             New 画面(clsCst.メニューNO.設定_05_小設問の設定, "小設問の設定", AddressOf 小設問の設定を開く),
             New 画面(clsCst.メニューNO.小設問S_P表, "小設問反応表／Ｓ－Ｐ表", Function() New PRJ_SPList.F_SP()),
-            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "外国語活動補助簿の設定", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHojobo())),
+            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "外国語活動補助簿の設定", Function()
+                                                                                              clsGlobal.G_SubjectCd = CInt(clsCst.教科コード.外国語活動) ' 全学期の一括設定（044）が読む教科
+                                                                                              Return 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHojobo())
+                                                                                          End Function),
             New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "設定の書出・読込（外国語単元）", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHozonTangen())),
             New 画面(clsCst.メニューNO.メニューNO_ひまわり先生クラウドデータ連携, "ひまわり先生クラウドデータ連携", Function() New PRJ_CloudRenkei.F_CloudRenkei()),
             New 画面(clsCst.メニューNO.H教務補助簿入力, "道徳補助簿入力", Function() New PRJ_DotokuInput.F_DotokuInput()),

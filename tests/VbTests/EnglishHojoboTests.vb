@@ -163,11 +163,16 @@ Public Class EnglishHojoboTests
 
     <Fact>
     Public Sub 全学期の一括設定は044の画面で入れた素点を出し閉じるとM_SAIYOに書く()
-        Dim f = OpenSettei()
+        clsGlobal.G_SubjectCd = 3 ' ほかの画面で使った教科（算数）のまま、メニューから開く
+        Dim f = CType(Menu.F_Menu.画面一覧().First(Function(g) g.Title = "外国語活動補助簿の設定").Create(), F_SetteiHojobo)
+        f.Show()
+        Application.DoEvents()
+        Dim shown As Decimal() = Nothing
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each d In Application.OpenForms.OfType(Of PRJ_HojoboInput.F_ItirituSettei).Where(Function(x) x.Modal).ToList
                                    t.Stop()
+                                   shown = {d.numA.Value, d.numB.Value, d.numC.Value, d.numM.Value}
                                    d.numA.Value = 9
                                    d.numB.Value = 6
                                    d.numC.Value = 2
@@ -180,15 +185,47 @@ Public Class EnglishHojoboTests
         Finally
             t.Dispose()
         End Try
+        Assert.Equal({5D, 3D, 1D, 100D}, shown)
         Assert.Equal({9D, 6D, 2D}, {Ctl(Of ComControl.ComNumber)(f, "numA").Value, Ctl(Of ComControl.ComNumber)(f, "numB").Value, Ctl(Of ComControl.ComNumber)(f, "numC").Value})
         Assert.True(CBool(Invoke(f, "OnCloseButton")))
         Assert.Equal("3,9/6/2", Scalar("SELECT COUNT(*) || ',' || MIN(KanA) || '/' || MIN(KanB) || '/' || MAX(KanC) FROM M_SAIYO WHERE SubjectCd = 14 AND KanA = 9"))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM M_SAIYO WHERE Manten <> 100"))
+    End Sub
+
+    <Fact>
+    Public Sub 単元を選ばない学期の初期値とクリアはM_TANGEN_HOJOに書く()
+        Dim f = OpenSettei()
+        Auto(Nothing, Sub() Invoke(f, "btnDefault_Click", f, EventArgs.Empty))
+        Assert.NotEqual("0", Scalar("SELECT COUNT(*) FROM M_TANGEN_HOJO WHERE SubjectCd = 14 AND TangenCd = '4140101'"))
+        Auto(Nothing, Sub() Invoke(f, "btnClear_Click", f, EventArgs.Empty))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM M_TANGEN_HOJO WHERE SubjectCd = 14"))
+    End Sub
+
+    <Fact>
+    Public Sub 設定の書出読込は通常の単元の評価項目を戻す()
+        Sql("INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES ('T0001',4,14,'4140101',11,1,'英語で挨拶する',1,0,0)")
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N") & ".db")
+        Dim f = OpenSettei()
+        Dim d As New F_SetteiHozon With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+        d.Show()
+        Application.DoEvents()
+        Ctl(Of RadioButton)(d, "rdbWrite").Checked = True
+        Auto(path, Sub() Invoke(d, "OnOkButton"))
+        Sql("DELETE FROM M_TANGEN_HOJO WHERE SubjectCd = 14")
+        Dim r As New F_SetteiHozon With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+        r.Show()
+        Application.DoEvents()
+        Ctl(Of RadioButton)(r, "rdbRead").Checked = True
+        Ctl(Of CheckBox)(r, "chkHyokakomoku").Checked = True
+        Auto(path, Sub() Invoke(r, "OnOkButton"))
+        Assert.Equal("英語で挨拶する", Scalar("SELECT Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 14 AND TangenCd = '4140101'"))
     End Sub
 
     <Fact>
     Public Sub 単元の設定は書き出したファイルから読み込める()
         Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140102','Colors',0,0,0,1,'',0,100,1)")
         Sql("INSERT INTO M_SAIYO VALUES ('T0001',4,1,14,0,100,5,3,1,0,0,1.0,0,0.0,0,0,0,0)")
+        Sql("INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES ('T0001',4,14,'4140102',11,1,'色を言う',1,0,0)")
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N") & ".db")
         Dim f = Menu.F_Menu.外国語補助簿の画面(New F_SetteiHozonTangen())
         f.Show()
@@ -203,6 +240,8 @@ Public Class EnglishHojoboTests
         Ctl(Of RadioButton)(g, "rdbRead").Checked = True
         Auto(path, Sub() Invoke(g, "OnOkButton"))
         Assert.Equal("Colors", Scalar("SELECT TangenNm FROM M_TANGEN WHERE TangenCd = '4140102'"))
+        Assert.Equal("色を言う", Scalar("SELECT Komoku FROM M_TANGEN_HOJO WHERE TangenCd = '4140102'"))
+        Assert.Contains("データの読み込み", _Texts.Last())
     End Sub
 
 End Class

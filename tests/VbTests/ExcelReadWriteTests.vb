@@ -166,7 +166,6 @@ Public Class ExcelReadWriteTests
 
     <Fact>
     Public Sub 補助簿は評価とメモをD_TOKUTEN_HOJOとD_HOJO_MEMOに書く()
-        Sql("UPDATE M_TANGEN SET TangenKbn=4 WHERE TangenCd='4030101'")
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.補助簿)
         Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "D6", "b", "E7", "よく考えた")), String.Join("/", _Texts))
         Assert.Equal("B", Scalar("SELECT Hyoka FROM D_TOKUTEN_HOJO WHERE JidoId='J2026000001' AND TangenCd='4030101' AND RenNo=1"))
@@ -175,7 +174,6 @@ Public Class ExcelReadWriteTests
 
     <Fact>
     Public Sub 補助簿のファイルは得点入力集計表として読まない()
-        Sql("UPDATE M_TANGEN SET TangenKbn=4 WHERE TangenCd='4030101'")
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.補助簿)
         Dim path As String = IO.Path.Combine(_Dir, "h.xlsx")
         Auto(path, Sub() f.書出())
