@@ -60,8 +60,11 @@ Namespace ComClass
             LoadClass(DB, "")
         End Sub
 
+        ''' <summary>キーの行。無ければ学期 Gaki を入れた新しい行（一覧には入れない）</summary>
         Public Function FindData(ByVal Gaki As Integer, ByVal JidoId As String, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal RenNo As Integer) As JD_TOKUTEN_HOJO
-            Return Find({"Gaki", "JidoId", "SubjectCd", "TangenCd", "RenNo"}, Gaki, JidoId, SubjectCd, TangenCd, RenNo)
+            Dim r As JD_TOKUTEN_HOJO = Find({"Gaki", "JidoId", "SubjectCd", "TangenCd", "RenNo"}, Gaki, JidoId, SubjectCd, TangenCd, RenNo)
+            If String.IsNullOrEmpty(r.JidoId) Then r.Gaki = Gaki
+            Return r
         End Function
 
         Public Sub updateD_TOKUTEN_HOJO()

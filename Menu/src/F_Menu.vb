@@ -150,8 +150,36 @@ Public Class F_Menu
         Finally
             DB.DisConnect(True)
         End Try
+        If kubun = PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.通知表 Then
+            AddHandler frm.FormClosed, Sub(sender, e) If frm.P_Result Then 通知表を書く(frm.P_CL)
+        End If
         Return frm
     End Function
+
+    ''' <summary>
+    ''' 通知表の読込（通知表読込は CL に入れるだけ）で CL に入れた評価・評定・所見・生活・出欠を、ひとつのトランザクションで書く
+    ''' </summary>
+    Private Shared Sub 通知表を書く(ByVal CL As ComClass.CL)
+        Dim DB = ComDB.DBGlobal.G_DB
+        DB.Connect()
+        Try
+            DB.BeginTransaction()
+            CL.L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
+            CL.L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
+            CL.L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
+            CL.L_JD_AYUMI_SEIKATSU.updateD_AYUMI_SEIKATSU()
+            CL.L_JD_AYUMI_TOKUGAKU.updateD_AYUMI_TOKUGAKU()
+            CL.L_JD_INFO.updateD_JIDO_INFO()
+            CL.L_JD_SYUSSEKI_M.updateD_SYUSSEKI_M()
+            CL.L_JD_SYUSSEKI_S.updateD_SYUSSEKI_S()
+            DB.Commit()
+        Catch
+            DB.RollBack()
+            Throw
+        Finally
+            DB.DisConnect(True)
+        End Try
+    End Sub
 
     Private Shared 通知表プレビュー As PRJ_Preview.F_ImagePreview
     Private Shared プレビュー項目 As Integer = 0

@@ -168,7 +168,7 @@ Public Class ExcelReadWriteTests
     Public Sub 補助簿は評価とメモをD_TOKUTEN_HOJOとD_HOJO_MEMOに書く()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.補助簿)
         Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "D6", "b", "E7", "よく考えた")), String.Join("/", _Texts))
-        Assert.Equal("B", Scalar("SELECT Hyoka FROM D_TOKUTEN_HOJO WHERE JidoId='J2026000001' AND TangenCd='4030101' AND RenNo=1"))
+        Assert.Equal("1:B", Scalar("SELECT Gaki || ':' || Hyoka FROM D_TOKUTEN_HOJO WHERE JidoId='J2026000001' AND TangenCd='4030101' AND RenNo=1"))
         Assert.Equal("よく考えた", Scalar("SELECT Memo FROM D_HOJO_MEMO WHERE JidoId='J2026000002' AND TangenCd='4030101'"))
     End Sub
 
@@ -185,7 +185,7 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
-    Public Sub 通知表は評価と所見をCLに入れる()
+    Public Sub 通知表は評価と所見をCLに入れメニューの画面を閉じるとD_AYUMI_HYOKAとD_AYUMI_JIDOに書く()
         項目()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.通知表)
         Assert.False(RoundTrip(f, Sub(p)
@@ -200,6 +200,9 @@ Public Class ExcelReadWriteTests
                                  End Sub), String.Join("/", _Texts))
         Assert.Equal("A", f.P_CL.L_JD_AYUMI_HYOKA.FindData("J2026000001", 1, 3, 11).Hyoka)
         Assert.Equal("がんばった", f.P_CL.L_JD_AYUMI_JIDO.FindData("J2026000001", 1).Syoken)
+        f.Close()
+        Assert.Equal("A", Scalar("SELECT Hyoka FROM D_AYUMI_HYOKA WHERE JidoId='J2026000001' AND Gaki=1 AND SubjectCd=3 AND KantenCd=11"))
+        Assert.Equal("がんばった", Scalar("SELECT Syoken FROM D_AYUMI_JIDO WHERE JidoId='J2026000001' AND Gaki=1"))
     End Sub
 
     <Fact>
