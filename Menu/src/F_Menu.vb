@@ -59,7 +59,10 @@ Public Class F_Menu
             New 画面(clsCst.メニューNO.総合的な学習の時間, "学級編成サポート", Function() New PRJ_ClassHensei.F_ClassHensei()),
             New 画面(clsCst.メニューNO.設定_05_小設問の設定, "小設問の設定", AddressOf 小設問の設定を開く),
             New 画面(clsCst.メニューNO.小設問S_P表, "小設問反応表／Ｓ－Ｐ表", Function() New PRJ_SPList.F_SP()),
-            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "外国語活動補助簿の設定", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHojobo())),
+            New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "外国語活動補助簿の設定", Function()
+                                                                                              clsGlobal.G_SubjectCd = CInt(clsCst.教科コード.外国語活動) ' 全学期の一括設定（044）が読む教科
+                                                                                              Return 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHojobo())
+                                                                                          End Function),
             New 画面(clsCst.メニューNO.二次_設定_単元別設定_職員別設定1関連, "設定の書出・読込（外国語単元）", Function() 外国語補助簿の画面(New PRJ_EnglishHojobo.F_SetteiHozonTangen())),
             New 画面(clsCst.メニューNO.メニューNO_ひまわり先生クラウドデータ連携, "ひまわり先生クラウドデータ連携", Function() New PRJ_CloudRenkei.F_CloudRenkei()),
             New 画面(clsCst.メニューNO.H教務補助簿入力, "道徳補助簿入力", Function() New PRJ_DotokuInput.F_DotokuInput()),
@@ -147,8 +150,36 @@ Public Class F_Menu
         Finally
             DB.DisConnect(True)
         End Try
+        If kubun = PRJ_ExcelReadWrite.F_ReadWriteSelect.Enumデータ区分.通知表 Then
+            AddHandler frm.FormClosed, Sub(sender, e) If frm.P_Result Then 通知表を書く(frm.P_CL)
+        End If
         Return frm
     End Function
+
+    ''' <summary>
+    ''' 通知表の読込（通知表読込は CL に入れるだけ）で CL に入れた評価・評定・所見・生活・出欠を、ひとつのトランザクションで書く
+    ''' </summary>
+    Private Shared Sub 通知表を書く(ByVal CL As ComClass.CL)
+        Dim DB = ComDB.DBGlobal.G_DB
+        DB.Connect()
+        Try
+            DB.BeginTransaction()
+            CL.L_JD_AYUMI_HYOKA.updateD_AYUMI_HYOKA()
+            CL.L_JD_AYUMI_HYOTEI.updateD_AYUMI_HYOTEI()
+            CL.L_JD_AYUMI_JIDO.updateD_AYUMI_JIDO()
+            CL.L_JD_AYUMI_SEIKATSU.updateD_AYUMI_SEIKATSU()
+            CL.L_JD_AYUMI_TOKUGAKU.updateD_AYUMI_TOKUGAKU()
+            CL.L_JD_INFO.updateD_JIDO_INFO()
+            CL.L_JD_SYUSSEKI_M.updateD_SYUSSEKI_M()
+            CL.L_JD_SYUSSEKI_S.updateD_SYUSSEKI_S()
+            DB.Commit()
+        Catch
+            DB.RollBack()
+            Throw
+        Finally
+            DB.DisConnect(True)
+        End Try
+    End Sub
 
     Private Shared 通知表プレビュー As PRJ_Preview.F_ImagePreview
     Private Shared プレビュー項目 As Integer = 0
