@@ -163,6 +163,7 @@ Public Class ClassGakuryokuTests
                 Assert.Equal({"【国語】", "1組", "単元1", "87", "61", "▼"}, {v(1, 3), v(5, 1), v(5, 2), v(5, 3), v(5, 4), v(5, 65)})
                 Assert.Equal({"単元9", "75", "55"}, {v(33, 2), v(57, 3), v(57, 4)})
                 Assert.Equal("総合", v(5, intKCol))
+                Assert.Equal({"観点", "評価", "クラス", "学年"}, {v(4, intKCol), v(4, intKCol + 1), v(4, intKCol + 2), v(4, intKCol + 3)})
                 '2ブロック(56行)の後ろは消える
                 Assert.True(sh.LastRowNum < 58)
             End Using
