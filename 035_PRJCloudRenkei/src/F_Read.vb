@@ -42,7 +42,7 @@ Public Class F_Read
         Try
             ComDB.DBGlobal.G_DB.Connect()
             Dim CL As New ComClass.CL(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_SY, ComDB.DBGlobal.G_TC, Nothing, clsGlobal.G_TeacherId, _ClassId, ComShare.CS.clsCst.メニューNO.メニューNO_ひまわり先生クラウドデータ連携)
-            Dim L_YOSU As New ComTeacher.LIST_TC_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB, clsGlobal.G_TeacherId, _Nen)
+            Dim L_YOSU As New ComTeacher.LIST_TC_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB, ComDB.DBGlobal.G_TC.L_TC_SYOSIKI.FindData(clsGlobal.G_TeacherId).SyoshikiMei, _Nen)
 
             '児童の対応表（出席番号→JidoId）
             Dim JidoMap As New List(Of JidoIdMap)

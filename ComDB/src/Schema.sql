@@ -440,6 +440,13 @@ CREATE TABLE IF NOT EXISTS M_GAKUSYU_YOSU_SAVE (
     KantenFlg INTEGER,
     PRIMARY KEY (SyoshikiMei, Nen, Gaki, SubjectCd, KantenCd)
 );
+-- 先生が選んだ通知表の書式（SyoshikiMei = レイアウト Xml の名前、DelFlg = 1 は書式なし）
+CREATE TABLE IF NOT EXISTS M_SYOSIKI (
+    TeacherId TEXT NOT NULL,
+    SyoshikiMei TEXT,
+    DelFlg INTEGER,
+    PRIMARY KEY (TeacherId)
+);
 -- ==== END ComTeacher ====
 -- ==== BEGIN ComClass ====
 CREATE TABLE IF NOT EXISTS M_CLASS (
@@ -778,6 +785,7 @@ CREATE TABLE IF NOT EXISTS D_JIDO_CLASS (
 INSERT INTO S_ADMIN (AdminPassword) VALUES ('admin');
 INSERT INTO M_SENSEI (TeacherId, TeacherNm, TeacherKbn, Password, Gakisei, Gako, Tannin)
  VALUES ('T0001', '山田 花子', 1, '', 0, 'ひまわり小学校', '山田 花子');
+INSERT INTO M_SYOSIKI (TeacherId, SyoshikiMei, DelFlg) VALUES ('T0001', '標準', 0);
 INSERT INTO M_SENSEI_FNC (TeacherId, Nen, AHyoji, BHyoji, CHyoji, HojoHyokaFlg, Crt1Flg, Crt2Flg, Crt3Flg, Crt4Flg, Syuseki)
  VALUES ('T0001', 4, 'A', 'B', 'C', 0, 1, 1, 1, 1, 0);
 INSERT INTO M_CLASS (ClassId, TeacherId, Nendo, Nen, Kumi, ClassKbn, ClassNo, SubjectCd, Biko)

@@ -88,25 +88,26 @@ Public Class LIST_TC_NEN
 End Class
 
 ''' <summary>
-''' 通知表の書式（M_GAKUSYU_YOSU_SAVE の SyoshikiMei ごと）
+''' 先生が選んだ通知表の書式（M_SYOSIKI の 1 行）
 ''' </summary>
 Public Class TC_SYOSIKI
+    Public Property TeacherId As String = String.Empty
     Public Property SyoshikiMei As String = String.Empty
     Public Property DelFlg As Integer
 End Class
 
 ''' <summary>
-''' 保存してある通知表の書式の一覧
+''' 先生ごとの通知表の書式の一覧
 ''' </summary>
 Public Class LIST_TC_SYOSIKI
     Public Property LIST As New List(Of TC_SYOSIKI)
 
     Public Sub New(ByVal DB As clsDB)
-        LIST = TCDB.Select(Of TC_SYOSIKI)(DB, "SELECT DISTINCT SyoshikiMei FROM M_GAKUSYU_YOSU_SAVE ORDER BY SyoshikiMei", TCDB.P())
+        LIST = TCDB.Select(Of TC_SYOSIKI)(DB, "SELECT TeacherId, SyoshikiMei, DelFlg FROM M_SYOSIKI ORDER BY TeacherId", TCDB.P())
     End Sub
 
-    ''' <summary>書式名の行。無ければ SyoshikiMei が空の行</summary>
-    Public Function FindData(ByVal SyoshikiMei As String) As TC_SYOSIKI
-        Return If(LIST.Find(Function(x) x.SyoshikiMei = SyoshikiMei), New TC_SYOSIKI)
+    ''' <summary>先生の書式の行。無ければ SyoshikiMei が空の行</summary>
+    Public Function FindData(ByVal TeacherId As String) As TC_SYOSIKI
+        Return If(LIST.Find(Function(x) x.TeacherId = TeacherId), New TC_SYOSIKI)
     End Function
 End Class

@@ -38,6 +38,13 @@ Public Module Start
         For Each strDir As String In {Path.P_TemporaryPath, Path.P_ImagePass, Path.P_IconPass, Path.P_XmlPass}
             IO.Directory.CreateDirectory(strDir)
         Next
+        ' 出荷する通知表のレイアウト（プログラムの隣の Xml、先生の書式 標準 など）をデータの Xml へ写す（有るものはそのまま）
+        Dim strShipped As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Xml")
+        If IO.Directory.Exists(strShipped) Then
+            For Each strXml As String In IO.Directory.GetFiles(strShipped, "*.xml")
+                If Not IO.File.Exists(IO.Path.Combine(Path.P_XmlPass, IO.Path.GetFileName(strXml))) Then IO.File.Copy(strXml, IO.Path.Combine(Path.P_XmlPass, IO.Path.GetFileName(strXml)))
+            Next
+        End If
         ' バージョンアップ（個別パワーアッププリント）の案内ページ：設定 VersionUpUrl、空ならデータフォルダの VersionUp.html
         clsGlobal.G_VersionUpUrl = ConfigurationManager.AppSettings("VersionUpUrl")
         If String.IsNullOrEmpty(clsGlobal.G_VersionUpUrl) Then

@@ -5,7 +5,7 @@ Imports ComShare.MS
 Imports PRJ_CloudRenkei
 
 ''' <summary>
-''' 035 ひまわり先生クラウドデータ連携(F_CloudRenkei)。初期データ（2026年度 4年1組、先生 T0001）に国語の観点3つの書式と標準のレイアウトを足して動かす。
+''' 035 ひまわり先生クラウドデータ連携(F_CloudRenkei)。初期データ（2026年度 4年1組、先生 T0001 の書式 標準）の書式 標準 に国語の観点3つを足して動かす。
 ''' </summary>
 Public Class CloudRenkeiTests
     Implements IDisposable
@@ -17,13 +17,12 @@ Public Class CloudRenkeiTests
     Public Sub New()
         Menu.Start.SetPath(_Dir)
         Menu.Start.OpenDatabase()
-        Dim l As New ComTeacher.LIST_TC_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB, "T0001", 4)
+        Dim l As New ComTeacher.LIST_TC_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB, "標準", 4)
         For k As Integer = 1 To 3
-            l.SetData(New ComTeacher.TC_GAKUSYU_YOSU_SAVE With {.SyoshikiMei = "T0001", .Nen = 4, .Gaki = 1, .SubjectCd = 1, .KantenCd = k, .SubjectNm = "国語",
+            l.SetData(New ComTeacher.TC_GAKUSYU_YOSU_SAVE With {.SyoshikiMei = "標準", .Nen = 4, .Gaki = 1, .SubjectCd = 1, .KantenCd = k, .SubjectNm = "国語",
                       .SubjectNmRenkei = "国語", .KantenNm = "観点" & k, .Komoku = "項目" & k, .KyokaSort = 1, .KantenSort = k, .HyojiFlg = 1, .KantenFlg = 0})
         Next
         l.updateM_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB)
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Xml", "標準.xml"), IO.Path.Combine(Path.P_XmlPass, "T0001.xml"))
         Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
         ComDB.DBGlobal.G_DB.DisConnect()
         clsMsg.MessageBoxHandler = Function(o, t, c, b, i)
@@ -114,7 +113,7 @@ Public Class CloudRenkeiTests
     End Function
 
     <Fact>
-    Public Sub 書き出すと16進の暗号文になり復号すると評価項目と6学年の科目と段階が入る()
+    Public Sub 先生の書式で書き出し復号すると評価項目と6学年の科目と段階が入りその項目の評価を読み込む()
         Dim strFile As String = IO.Path.Combine(_Dir, "out.json")
         Click("btnWrite", strFile)
         Assert.Contains("処理が完了しました。", _Texts)
@@ -130,10 +129,12 @@ Public Class CloudRenkeiTests
         Assert.Equal({"1", "2", "3", "4", "5", "6"}, o("assist_subjects").Cast(Of Newtonsoft.Json.Linq.JProperty).Select(Function(p) p.Name).ToArray)
         Assert.Equal({"1", "2", "3", "4", "5", "6"}, o("assist_levels").Cast(Of Newtonsoft.Json.Linq.JProperty).Select(Function(p) p.Name).ToArray)
         Assert.Equal("A", CStr(o("assist_levels")("4")(0)("evaluation_a")))
-    End Sub
-
-    <Fact>
-    Public Sub 読み込むと出席番号と教科と観点で照合して評価と所見を書く()
+        ' 書き出した項目（観点2 項目2）へ返った評価 B を、画面で C に変えたあとに読み込む
+        Assert.Equal("観点2", CStr(o("evaluation_entries")(1)("display_1")))
+        Assert.Equal("項目2", CStr(o("evaluation_entries")(1)("display_2")))
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_AYUMI_HYOKA (JidoId, Gaki, SubjectCd, KantenCd, Hyoka) VALUES ('J2026000002', 1, 1, 2, 'C')")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
         Click("btnRead", MakeFile(Hyoka(2026, "1")))
         Assert.Contains("保存しました。", _Texts)
         Assert.Equal("B", Scalar("SELECT Hyoka FROM D_AYUMI_HYOKA WHERE JidoId = 'J2026000002' AND Gaki = 1 AND SubjectCd = 1 AND KantenCd = 2"))
@@ -165,11 +166,11 @@ Public Class CloudRenkeiTests
 
     <Fact>
     Public Sub 英語を表示する書式は書き出せない()
-        Dim l As New ComTeacher.LIST_TC_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB, "T0001", 4)
+        Dim l As New ComTeacher.LIST_TC_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB, "標準", 4)
         ComDB.DBGlobal.G_DB.Connect()
-        l.SetData(New ComTeacher.TC_GAKUSYU_YOSU_SAVE With {.SyoshikiMei = "T0001", .Nen = 4, .Gaki = 1, .SubjectCd = 11, .KantenCd = 1, .KantenNm = "英語", .Komoku = "", .HyojiFlg = 1})
+        l.SetData(New ComTeacher.TC_GAKUSYU_YOSU_SAVE With {.SyoshikiMei = "標準", .Nen = 4, .Gaki = 1, .SubjectCd = 11, .KantenCd = 1, .KantenNm = "英語", .Komoku = "", .HyojiFlg = 1})
         l.updateM_GAKUSYU_YOSU_SAVE(ComDB.DBGlobal.G_DB)
-        Assert.True(PRJ_TsutiSakusei.mdlInterface.CheckSyoshiki(Nothing, "T0001", 0))
+        Assert.True(PRJ_TsutiSakusei.mdlInterface.CheckSyoshiki(Nothing, "標準", 0))
         Dim d As New DataReadWrite
         Try
             Assert.False(d.CheckExportData())
