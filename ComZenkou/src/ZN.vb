@@ -353,7 +353,7 @@ Namespace ComZenkou
                 Dim ids = Jidos(T, c).Select(Function(j) j.JidoId).ToList
                 For Each g In Gakis(T)
                     For Each s In Subjects(T)
-                        Dim tgs = T.Tangens(g, s)
+                        Dim tgs = T.Tangens(g, s).Where(Function(tg) CInt(tg.Nen) = c.Nen).ToList
                         If tgs.Count = 0 Then Continue For
                         For Each tg In tgs
                             classRows.Add(Row(c, g, s, CStr(tg.TangenCd), CStr(tg.TangenNm), Rate(T, ids, g, s, CStr(tg.TangenCd))))

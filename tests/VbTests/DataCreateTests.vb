@@ -97,6 +97,25 @@ Public Class DataCreateTests
     End Sub
 
     <Fact>
+    Public Sub 二つの学年を持つ先生の学級別単元はその学級の学年の単元だけ()
+        ComDB.DBGlobal.G_DB.Connect()
+        For Each strSql In {"INSERT INTO M_CLASS (ClassId, TeacherId, Nendo, Nen, Kumi, ClassKbn, ClassNo, SubjectCd, Biko) VALUES ('C2026060101', 'T0001', 2026, 6, '1', 1, 1, 0, '')",
+                            "INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex, TenFlg) VALUES ('J2026000601', 2026, 'C2026060101', '中村 陽', 'なかむら よう', 1, 0)",
+                            "INSERT INTO D_JIDO_CLASS (JidoId, ClassIdJido, MeiboNo, SyusekiNo, ZasekiIti) VALUES ('J2026000601', 'C2026060101', 1, 1, 1)",
+                            "INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',6,1,3,'6030101','分数',0,0,0,1,'',0,100,1)",
+                            "INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES ('T0001',6,1,3,'6030101',1,11,100,100)",
+                            "INSERT INTO D_TOKUTEN (JidoId,Gaki,SubjectCd,TangenCd,Status,Nyujun,KantenCd,Tokuten,Ketsu) VALUES ('J2026000601',1,3,'6030101',0,1,11,80,0)"}
+            ComDB.DBGlobal.G_DB.Execute(strSql)
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        DataCreate(1)
+        Dim m As String = Path.P_ManagementPass
+        Assert.Equal(0, Count(m, "SELECT COUNT(*) FROM D_CLASS_TANGEN WHERE Nen = 4 AND TangenNm = '分数'"))
+        Assert.Equal(0, Count(m, "SELECT COUNT(*) FROM D_CLASS_TANGEN WHERE Nen = 6 AND TangenNm IN ('大きな数', 'たし算とひき算')"))
+        Assert.Equal(80, Count(m, "SELECT Totatsu FROM D_CLASS_TANGEN WHERE Nen = 6 AND Kumi = '1' AND TangenNm = '分数'"))
+    End Sub
+
+    <Fact>
     Public Sub 学期制は閉じると0_1_2で残り開き直すと同じ所を選びほかの値は3学期制()
         Dim strSql As String = "SELECT Gakisei FROM M_SENSEI WHERE TeacherId = '" & clsGlobal.G_TeacherId & "'"
         For intGakisei As Integer = 0 To 2
