@@ -43,7 +43,10 @@ Public Class TC
     ''' </summary>
     Public Sub Reload()
         D_TC_INFO = New LIST_TC_INFO(_DB, TeacherId).FindData(TeacherId)
+        ' 画面が一覧に入れた（まだ書いていない）印刷設定の行は、読み直しても残す
+        Dim print As LIST_TC_PRINT_DEFAULT = L_TC_PRINT_DEFAULT
         L_TC_PRINT_DEFAULT = New LIST_TC_PRINT_DEFAULT(_DB, TeacherId)
+        If print IsNot Nothing Then print.LIST.ForEach(AddressOf L_TC_PRINT_DEFAULT.SetData)
         L_TC_CLASS = New LIST_TC_CLASS(_DB, TeacherId)
         L_TC_SENKA = New LIST_TC_SENKA(_DB, TeacherId, -1)
         L_TC_FNC = New LIST_TC_FNC(_DB, TeacherId)

@@ -506,6 +506,45 @@ namespace CsTests
             finally { sido.Close(); sido.Dispose(); }
         }
 
+        /// <summary>印刷の F_Where で選んだ範囲は、そのあと編集の画面を開いて閉じても、終了で M_PRINT_DEFAULT に書かれ次に開くと戻る</summary>
+        [Fact]
+        public void 印刷の設定は編集の画面を開いたあとも終了で書かれ次に開くと戻る()
+        {
+            var f = OpenSido();
+            try
+            {
+                Watch(w =>
+                {
+                    if (w is F_Where)
+                    {
+                        Ctl<WinForms.RadioButton>(w, "rdbJido2").Checked = true;
+                        Ctl<WinForms.Control>(w, "txtMeiboNo1").Text = "2";
+                        Ctl<WinForms.Control>(w, "txtMeiboNo2").Text = "3";
+                        Ctl<WinForms.CheckBox>(w, "chkPage2").Checked = false;
+                        Click(Ctl<WinForms.Control>(w, "btnOK"));
+                        return true;
+                    }
+                    if (w.GetType().Name == "F_Sougou") { Click((WinForms.Control)M(w, "btnClose")); return true; }
+                    if (!(w is ComReport.ComViewer)) return false;
+                    w.Close();
+                    return true;
+                }, null, () => { Call(f, "OnPrintButton"); Call(f, "btnEdit_Click", M(f, "btnEditSou"), EventArgs.Empty); });
+                Assert.True((bool)Call(f, "OnCloseButton"));
+            }
+            finally { f.Close(); f.Dispose(); }
+            var dt = Query(ComShare.GL.Path.P_CURRENTDB, "SELECT S01, S02, S03, S04, S05 FROM M_PRINT_DEFAULT WHERE Title = 'F_Sido'");
+            Assert.Equal(new object[] { "2", "2", "3", "1", "0" }, dt.Rows[0].ItemArray);
+            global::Menu.Start.SelectTeacher("T0001", 2026, 4, 1);
+            DBGlobal.G_TC.D_TC_INFO.TeacherKbn = 2;
+            var g = OpenSido();
+            try
+            {
+                var pd = (ComTeacher.TC_PRINT_DEFAULT)M(g, "_TC_PRINT_DEFAULT");
+                Assert.Equal(new[] { "2", "2", "3", "1", "0" }, new[] { pd.S01, pd.S02, pd.S03, pd.S04, pd.S05 });
+            }
+            finally { g.Close(); g.Dispose(); }
+        }
+
         /// <summary>終了：様式の選択を M_PRINT_DEFAULT（Title = F_Sido）に書く</summary>
         [Fact]
         public void 終了_様式の選択をM_PRINT_DEFAULTに書く()
