@@ -1374,6 +1374,7 @@ Public Class F_PSoukan
                         .Cell(clsUtil.ExlR1C1ToA1(1, 10)).Attr.HorizontalAlignment = JalvoRia.ExcelCreator.HorizontalAlignment.Right
 
                         intExcelRow = 1
+                        intGakki = 0
 
                     End If
 

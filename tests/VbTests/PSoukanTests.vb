@@ -177,6 +177,39 @@ Public Class PSoukanTests
     End Sub
 
     <Fact>
+    Public Sub 年間のExcelは二人目の児童の値も見出しの下に書く()
+        Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "soukan_nen.xlsx")
+        Using f = OpenForm()
+            Dim t = Closer(Sub(w)
+                               w.rdbSelect3.Checked = True
+                               Dim c = Function(n As String) GetType(ComControl.ComHimaSubFormP).GetProperty(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w)
+                               c("rdbDisp2").Checked = True
+                               c("txtSyusekiF").Value = 1
+                               c("txtSyusekiT").Value = 2
+                           End Sub,
+                           Sub(frm)
+                               If frm.Text = "保存先を指定してください" Then
+                                   Dim cmb = frm.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".xlsx"))
+                                   cmb.Text = strFile
+                                   CType(frm.AcceptButton, Button).PerformClick()
+                               Else
+                                   frm.Close()
+                               End If
+                           End Sub)
+            Run(f, "OnExcelButton")
+            t.Stop()
+        End Using
+        Using fs As New IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim wb = New NPOI.XSSF.UserModel.XSSFWorkbook(fs)
+            Dim cells = Function(i As Integer, r As Integer) {0, 1, 2, 3}.Select(Function(c) If(wb.GetSheetAt(i).GetRow(r)?.GetCell(c)?.ToString, "")).ToArray
+            Assert.Equal({"1青木 一郎", "2井上 さくら"}, {wb.GetSheetName(0), wb.GetSheetName(1)})
+            Assert.Equal(cells(0, 1), cells(1, 1))
+            Assert.Equal({"かけ算", "60", "80", "↑"}, cells(0, 4))
+            Assert.Equal({"かけ算", "欠", "40", "-"}, cells(1, 4))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 相関の色は上がり赤_横ばい緑_ほかは黒()
         Using f As New F_PSoukan()
             Assert.Equal({Color.Red, Color.Green, Color.Black, Color.Black}, {"↑", "→", "↓", "-"}.Select(Function(s) CType(Run(f, "GetSokanForeColor", s), Color)).ToArray)
