@@ -31,7 +31,7 @@ Partial Public Class F_KyotsuSetteiEnglish
     Private Sub F_KyotsuSetteiEnglish_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         F_SetteiClear.学期チェック作成(Me, pnlGaki, chkGaki)
         Dim subject As Integer = CInt(clsCst.教科コード.外国語活動)
-        For Each k As SY_KANTEN In G_SY.L_SY_KANTEN.LIST.Where(Function(x) x.SubjectCd = subject AndAlso x.PKantenCd = 0)
+        For Each k As SY_KANTEN In G_SY.L_SY_KANTEN.LIST.Where(Function(x) x.SubjectCd = subject AndAlso x.PKantenCd = x.KantenCd)
             cmbKanten.Items.Add(k)
         Next
         cmbKanten.DisplayMember = "KantenNm"

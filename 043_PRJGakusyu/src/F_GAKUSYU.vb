@@ -345,7 +345,7 @@ Public Class F_GAKUSYU
             ' Viewpoints with code 5 or more never get a row. Every loop here filters on KantenCd
             ' < 5, so this count must stay in step with those filters. Example: codes 0, 1, 2, 3,
             ' 5 give 4 rows.
-            If kanten.PKantenCd <> 0 Then
+            If kanten.PKantenCd <> kanten.KantenCd Then
                 KantenCount -= 1
             End If
 
@@ -401,7 +401,7 @@ Public Class F_GAKUSYU
             kantenList = G_SY.L_SY_KANTEN.FindList(intSubject)
 
             For Each kanten As SY_KANTEN In kantenList
-                If kanten.PKantenCd = 0 Then
+                If kanten.PKantenCd = kanten.KantenCd Then
                     FpSpread1_Sheet1.Cells(currentRow, COL_KANTEN).Value = _
                     C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, intSubject, kanten.KantenCd, L_FX_HYOKA)
 
@@ -781,7 +781,7 @@ Public Class F_GAKUSYU
 
                 For Each kanten As SY_KANTEN In kantenList
 
-                    If kanten.PKantenCd = 0 Then
+                    If kanten.PKantenCd = kanten.KantenCd Then
                         strHyoka = C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, SubjectCodeList(iSubjectPos), kanten.KantenCd, L_FX_HYOKA)
 
                         ' Report fields are named by code + 1, so codes 0–4 fill Kanten1–Kanten5.
@@ -1027,7 +1027,7 @@ Public Class F_GAKUSYU
                     .LineBottom(ExcelCreator.BorderStyle.Continuous, ExcelCreator.xlColor.xlcAutomatic)
                 End With
 
-                Dim kantenList As List(Of SY_KANTEN) = G_SY.L_SY_KANTEN.FindList(subject).FindAll(Function(k) k.PKantenCd = 0)
+                Dim kantenList As List(Of SY_KANTEN) = G_SY.L_SY_KANTEN.FindList(subject).FindAll(Function(k) k.PKantenCd = k.KantenCd)
 
                 For subRowCount = 0 To subCount - 1
                     ' Labels are taken from the list in order, one per data row. These rows must
@@ -1115,7 +1115,7 @@ Public Class F_GAKUSYU
                     Dim kantenList As List(Of SY_KANTEN) = G_SY.L_SY_KANTEN.FindList(subject)
 
                     For Each kanten As SY_KANTEN In kantenList
-                        If kanten.PKantenCd = 0 Then
+                        If kanten.PKantenCd = kanten.KantenCd Then
                             ' Col restarts at COL_HYOKA1_1 for every viewpoint row, and marks go
                             ' to Col+1..Col+3. The first printed term therefore lands in Excel
                             ' columns C–E, whichever term it is.

@@ -180,7 +180,7 @@ Public Class F_HYOKAHEN
         For Each masterinf As ComSys.SY_KANTEN In listM_SYKanten
             ' Codes of 5 or more are skipped because there are only five boxes, and indexing them
             ' would go out of range.
-            If masterinf.PKantenCd = 0 Then
+            If masterinf.PKantenCd = masterinf.KantenCd Then
                 L_Label(masterinf.KantenCd Mod 10).Text = masterinf.KantenNm
                 L_EditBox(masterinf.KantenCd Mod 10).Enabled = True
                 L_Button(masterinf.KantenCd Mod 10).Enabled = True

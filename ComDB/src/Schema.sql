@@ -33,7 +33,7 @@ INSERT INTO S_GAKI VALUES
  (1,1,'前期'), (1,2,'後期'), (1,9,'学年'),
  (2,1,'1学期'), (2,2,'2学期'), (2,9,'学年');
 
--- 観点：親観点は PKantenCd=0・CKantenCd=KantenCd、子（領域）は KantenCd=親*10+連番・PKantenCd=親・CKantenCd=連番
+-- 観点：親観点は PKantenCd=CKantenCd=KantenCd（態度は CKantenCd=51）、子（領域）は KantenCd=親*10+連番・PKantenCd=親・CKantenCd=連番
 CREATE TABLE S_KANTEN (
     SubjectCd   INTEGER NOT NULL,
     KantenCd    INTEGER NOT NULL,
@@ -50,9 +50,9 @@ CREATE TABLE S_KANTEN (
 );
 -- 道徳・総合を除く教科に３観点と態度の２領域
 INSERT INTO S_KANTEN SELECT S.SubjectCd, K.* FROM S_SUBJECT S, (
-           SELECT 11 AS KantenCd,'知識・技能' AS KantenNm,'知技' AS KantenRkNm,'知識・技能' AS KantenSeiNm,0 AS PKantenCd,11 AS CKantenCd,0 AS TaidoFlg,0 AS OldFlg,1 AS TestFlg,10 AS SortNo
- UNION ALL SELECT 12,'思考・判断・表現','思判表','思考・判断・表現',0,12,0,0,1,20
- UNION ALL SELECT 13,'主体的に学習に取り組む態度','態度','主体的に学習に取り組む態度',0,13,1,0,0,30
+           SELECT 11 AS KantenCd,'知識・技能' AS KantenNm,'知技' AS KantenRkNm,'知識・技能' AS KantenSeiNm,11 AS PKantenCd,11 AS CKantenCd,0 AS TaidoFlg,0 AS OldFlg,1 AS TestFlg,10 AS SortNo
+ UNION ALL SELECT 12,'思考・判断・表現','思判表','思考・判断・表現',12,12,0,0,1,20
+ UNION ALL SELECT 13,'主体的に学習に取り組む態度','態度','主体的に学習に取り組む態度',13,51,1,0,0,30
  UNION ALL SELECT 131,'粘り強さ','粘り強さ','粘り強い取組を行おうとする側面',13,1,1,0,0,31
  UNION ALL SELECT 132,'自己調整','自己調整','自らの学習を調整しようとする側面',13,2,1,0,0,32
 ) K WHERE S.SubjectCd NOT IN (11, 13);

@@ -129,9 +129,9 @@ Public Class LIST_SY_KANTEN
     ''' 親観点だけ、または領域（領域が無ければ親観点）だけを取り出す
     ''' </summary>
     Private Function PickLevel(ByVal lst As List(Of SY_KANTEN), ByVal blnParent As Boolean) As List(Of SY_KANTEN)
-        Dim lstParent As List(Of SY_KANTEN) = lst.FindAll(Function(k) k.PKantenCd = 0)
+        Dim lstParent As List(Of SY_KANTEN) = lst.FindAll(Function(k) k.PKantenCd = 0 OrElse k.PKantenCd = k.KantenCd)
         If blnParent Then Return lstParent
-        Dim lstChild As List(Of SY_KANTEN) = lst.FindAll(Function(k) k.PKantenCd <> 0)
+        Dim lstChild As List(Of SY_KANTEN) = lst.Except(lstParent).ToList
         If lstChild.Count = 0 Then Return lstParent
         Return lstChild
     End Function

@@ -61,15 +61,16 @@ End Class
 #Region "観点"
 ''' <summary>
 ''' 観点マスタ（S_KANTEN）の１行。
-''' 親観点は PKantenCd=0・CKantenCd=KantenCd、子（領域）は PKantenCd=親・CKantenCd=連番（KantenCd=clsUtil.GetKanten(親, 連番)）
+''' 親観点は PKantenCd=CKantenCd=KantenCd（態度は CKantenCd=51）、子（領域）は PKantenCd=親・CKantenCd=連番（KantenCd=clsUtil.GetKanten(親, 連番)）。
+''' 作っただけの行は PKantenCd=CKantenCd=-1（034 の「総合」の欄）
 ''' </summary>
 Public Class SY_KANTEN
     Public Property SubjectCd As Integer = -1
     Private _KantenCd As Integer = -1
-    ''' <summary>観点コード（入れていなければ PKantenCd・CKantenCd から：親*10+子、親が無ければ子。016 の「総合」(0, 99) は 99）</summary>
+    ''' <summary>観点コード（入れていなければ、016 の「総合」(0, 99) のように親の無いものは子）</summary>
     Public Property KantenCd As Integer
         Get
-            If _KantenCd = -1 AndAlso (PKantenCd <> 0 OrElse CKantenCd <> 0) Then Return If(PKantenCd > 0, PKantenCd * 10 + CKantenCd, CKantenCd)
+            If _KantenCd = -1 AndAlso PKantenCd = 0 Then Return CKantenCd
             Return _KantenCd
         End Get
         Set(value As Integer)
@@ -81,8 +82,8 @@ Public Class SY_KANTEN
     Public Property KantenRkNm As String = String.Empty
     ''' <summary>正式名称</summary>
     Public Property KantenSeiNm As String = String.Empty
-    Public Property PKantenCd As Integer = 0
-    Public Property CKantenCd As Integer = 0
+    Public Property PKantenCd As Integer = -1
+    Public Property CKantenCd As Integer = -1
     ''' <summary>1=態度の観点</summary>
     Public Property TaidoFlg As Integer = 0
     ''' <summary>1=2020年度より前の観点</summary>

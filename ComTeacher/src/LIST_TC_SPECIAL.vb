@@ -335,7 +335,7 @@ Partial Public Class LIST_TC_TANGEN_HOJO
     Public Sub 外国語補助簿デフォルト設定(ByVal SY As ComSys.SY, ByVal TangenCd As String)
         Dim subject As Integer = CInt(ComShare.CS.clsCst.教科コード.外国語活動)
         Dim renNo As Integer = GetMaxRenNo(subject, TangenCd) - 1
-        For Each k As ComSys.SY_KANTEN In SY.L_SY_KANTEN.LIST.Where(Function(x) x.SubjectCd = subject AndAlso x.PKantenCd = 0)
+        For Each k As ComSys.SY_KANTEN In SY.L_SY_KANTEN.LIST.Where(Function(x) x.SubjectCd = subject AndAlso x.PKantenCd = x.KantenCd)
             renNo += 1
             SetData(New TC_TANGEN_HOJO With {.TeacherId = TeacherId, .Nen = Nen, .SubjectCd = subject, .TangenCd = TangenCd,
                                              .KantenCd = k.KantenCd, .RenNo = renNo, .Komoku = k.KantenNm, .Sort = renNo, .Gengo = 0, .UseTest = 0})

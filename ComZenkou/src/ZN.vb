@@ -283,11 +283,11 @@ Namespace ComZenkou
         Public Property P_ZN_JIDO As LIST_ZN_JIDO
 
         ''' <summary>
-        ''' 行を入れる。観点コードが無ければ親・子の観点コードから（親*10+子、親が無ければ子）、
+        ''' 行を入れる。観点コードが無ければ親・子の観点コードから（親観点 (P, P) は P、領域は 親*10+子、親が無ければ子）、
         ''' 管理番号が無ければ同じ年度・学年・組・名簿番号の児童のものを付ける（016 MakeupSeisekiSuii の行）。
         ''' </summary>
         Public Overrides Sub SetData(ByVal x As ZN_JIDO_SEISEKI)
-            If x.KantenCd = 0 Then x.KantenCd = If(x.PKantenCd > 0, x.PKantenCd * 10 + x.CKantenCd, x.CKantenCd)
+            If x.KantenCd = 0 Then x.KantenCd = If(x.PKantenCd > 0 AndAlso x.PKantenCd <> x.CKantenCd, x.PKantenCd * 10 + x.CKantenCd, x.CKantenCd)
             If String.IsNullOrEmpty(x.ManagementNo) AndAlso P_ZN_JIDO IsNot Nothing Then
                 Dim j As ZN_JIDO = P_ZN_JIDO.LIST.FirstOrDefault(Function(z) z.Nendo = x.Nendo AndAlso z.Nen = x.Nen AndAlso z.Kumi = x.Kumi AndAlso z.MeiboNo = x.MeiboNo)
                 If j IsNot Nothing Then x.ManagementNo = j.ManagementNo

@@ -85,9 +85,11 @@ Public Class ClassGakuryokuTests
             '87.9 は切り捨てで 87、学年は "\学年\" の行
             Assert.Equal({87, 61, 87, 69}, {sh.Cells(3, 3).Value, sh.Cells(3, 4).Value, sh.Cells(3, 5).Value, sh.Cells(14, 4).Value})
             Assert.Equal({"学期平均", 75, 55}, {sh.Cells(11, 2).Value, sh.Cells(11, 3).Value, sh.Cells(11, 4).Value})
-            Assert.Equal({"知識・技能", "A", 85, 70}, {sh.Cells(3, 7).Value, sh.Cells(3, 8).Value, sh.Cells(3, 9).Value, sh.Cells(3, 10).Value})
-            Assert.Equal({"思考・判断・表現", "B"}, {sh.Cells(5, 7).Value, sh.Cells(5, 8).Value})
-            Assert.Equal({Color.Red, Color.Green}, {sh.Cells(3, 8).ForeColor, sh.Cells(5, 8).ForeColor})
+            '観点は 総合・知識・技能・思考・判断・表現 の順
+            Assert.Equal("総合", sh.Cells(3, 7).Value)
+            Assert.Equal({"知識・技能", "A", 85, 70}, {sh.Cells(5, 7).Value, sh.Cells(5, 8).Value, sh.Cells(5, 9).Value, sh.Cells(5, 10).Value})
+            Assert.Equal({"思考・判断・表現", "B"}, {sh.Cells(7, 7).Value, sh.Cells(7, 8).Value})
+            Assert.Equal({Color.Red, Color.Green}, {sh.Cells(5, 8).ForeColor, sh.Cells(7, 8).ForeColor})
             Assert.False(sh.Columns(6).Visible)
         End Using
     End Sub
@@ -102,8 +104,8 @@ Public Class ClassGakuryokuTests
             Dim sh = f.FpSpread2_Sheet1
             Assert.True(sh.Columns(6).Visible)
             Assert.IsAssignableFrom(Of Image)(sh.Cells(3, 6).Value)
-            Assert.Equal({"関心・意欲・態度", "思考・判断・表現"}, {sh.Cells(3, 7).Value, sh.Cells(5, 7).Value})
-            Assert.Equal({"A", 90}, {sh.Cells(5, 8).Value, sh.Cells(5, 9).Value})
+            Assert.Equal({"総合", "関心・意欲・態度", "思考・判断・表現"}, {sh.Cells(3, 7).Value, sh.Cells(5, 7).Value, sh.Cells(7, 7).Value})
+            Assert.Equal({"A", 90}, {sh.Cells(7, 8).Value, sh.Cells(7, 9).Value})
             Combo(f, "cmbGaki").SelectedValue = 2
             Combo(f, "cmbNen").SelectedValue = 2
             Assert.Equal(1, Combo(f, "cmbGaki").SelectedValue)
@@ -163,6 +165,8 @@ Public Class ClassGakuryokuTests
                 Assert.Equal({"【国語】", "1組", "単元1", "87", "61", "▼"}, {v(1, 3), v(5, 1), v(5, 2), v(5, 3), v(5, 4), v(5, 65)})
                 Assert.Equal({"単元9", "75", "55"}, {v(33, 2), v(57, 3), v(57, 4)})
                 Assert.Equal("総合", v(5, intKCol))
+                '観点は 6 行ずつ：3 つ目（2020 は思判表、2019 は旧観点の 2 つ目）まで書く
+                Assert.Equal("思考・判断・表現", v(17, intKCol))
                 '2ブロック(56行)の後ろは消える
                 Assert.True(sh.LastRowNum < 58)
             End Using

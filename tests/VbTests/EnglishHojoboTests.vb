@@ -162,6 +162,15 @@ Public Class EnglishHojoboTests
     End Sub
 
     <Fact>
+    Public Sub 初期値の項目は表の観点の欄にそれぞれの観点名を出す()
+        Dim f = OpenSettei()
+        Ctl(Of ComboBox)(f, "cmbTangen").SelectedIndex = 0
+        Auto(Nothing, Sub() Invoke(f, "btnDefault_Click", f, EventArgs.Empty))
+        Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "FpSpread1").ActiveSheet
+        Assert.Equal({"知識・技能", "思考・判断・表現", "主体的に学習に取り組む態度"}, {sh.Cells(1, 0).Text, sh.Cells(2, 0).Text, sh.Cells(3, 0).Text})
+    End Sub
+
+    <Fact>
     Public Sub 全学期の一括設定は044の画面で入れた素点を出し閉じるとM_SAIYOに書く()
         Dim f = OpenSettei()
         Dim t As New Timer With {.Interval = 300}

@@ -236,6 +236,17 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
+    Public Sub 観点別の得点入力集計表は観点と態度の欄を読んでD_TOKUTENに書く()
+        Dim f = Open(F_ReadWriteSelect.Enumデータ区分.得点入力集計表)
+        DirectCast(f.Controls.Find("rdbKanten", True)(0), RadioButton).Checked = True
+        '算数：知技 D～F・思判表 G～I（単元 2 つと合計）、態度 J（大きな数）
+        Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "D11", 45, "H12", 30, "J11", "b")), String.Join("/", _Texts))
+        Assert.Equal("45", Scalar("SELECT Tokuten FROM D_TOKUTEN WHERE JidoId='J2026000001' AND TangenCd='4030101' AND Nyujun=1 AND KantenCd=11"))
+        Assert.Equal("30", Scalar("SELECT Tokuten FROM D_TOKUTEN WHERE JidoId='J2026000002' AND TangenCd='4030102' AND Nyujun=2 AND KantenCd=12"))
+        Assert.Equal("B", Scalar("SELECT Hyoka FROM D_TOKUTEN_HOJO WHERE JidoId='J2026000001' AND TangenCd='4030101'"))
+    End Sub
+
+    <Fact>
     Public Sub 別の学期のファイルは読まない()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.得点入力集計表)
         Dim path As String = IO.Path.Combine(_Dir, "t.xlsx")
