@@ -58,6 +58,20 @@ Public Class CustomTokutenCellType
     End Function
 End Class
 
+''' <summary>評定セル：1～5 の数字 1 文字を持つ（呼出元は CInt で読む）</summary>
+Public Class CustomHyoteiCellType
+    Inherits TextCellType
+
+    Public Sub New()
+        MaxLength = 1
+    End Sub
+
+    ''' <summary>評定として正しい文字か（空か 1～5）</summary>
+    Public Function IsValid(ByVal strText As String) As Boolean
+        Return String.IsNullOrEmpty(strText) OrElse (strText.Length = 1 AndAlso strText >= "1" AndAlso strText <= "5")
+    End Function
+End Class
+
 ''' <summary>評価セル：A/B/C を持つ（数字キー 3/2/1 でも入る）</summary>
 Public Class CustomHyokaCellType
     Inherits TextCellType

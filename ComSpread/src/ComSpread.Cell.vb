@@ -157,10 +157,10 @@ Partial Public Class ComSpread
         SetRange(intRow, intCol, intRow2, intCol2, ct, CellHorizontalAlignment.Center, CellVerticalAlignment.Center, strFont, sngSize, style, ImeMode.Disable, blnLocked, blnTabStop)
     End Sub
 
-    ''' <summary>評定セル（1 文字）にする</summary>
+    ''' <summary>評定セル（1～5 の数字 1 文字）にする</summary>
     Public Sub CustomCellSetHyotei(ByVal intRow As Integer, ByVal intCol As Integer, ByVal intRow2 As Integer, ByVal intCol2 As Integer,
                                    ByVal strFont As String, ByVal sngSize As Double, ByVal style As FontStyle, ByVal blnTabStop As Boolean, ByVal blnLocked As Boolean)
-        SetRange(intRow, intCol, intRow2, intCol2, New CustomTextCellType() With {.MaxLength = 1}, CellHorizontalAlignment.Center, CellVerticalAlignment.Center,
+        SetRange(intRow, intCol, intRow2, intCol2, New CustomHyoteiCellType(), CellHorizontalAlignment.Center, CellVerticalAlignment.Center,
                  strFont, sngSize, style, ImeMode.Disable, blnLocked, blnTabStop)
     End Sub
 

@@ -661,12 +661,20 @@ Partial Public Class ComSpread
         AddHandler ed.KeyDown, Sub(s, a) RaiseEvent CustomEditingControlKeyDown(s, a)
         AddHandler ed.KeyPress, AddressOf Editor_KeyPress
         Dim cb As ComboBox = TryCast(ed, ComboBox)
-        If cb IsNot Nothing Then AddHandler cb.SelectedIndexChanged, Sub(s, a) RaiseEvent CustomCellSelectedIndexChanged(Me, a)
+        Dim cell As Cell = EditCell
+        Dim ct As ComboBoxCellType = TryCast(cell.CellType, ComboBoxCellType)
+        ' 選んだ値をセルに入れてから知らせる（呼出元はセルの値を読む）
+        If cb IsNot Nothing Then AddHandler cb.SelectedIndexChanged, Sub(s, a)
+                                                                          If ct IsNot Nothing AndAlso cb.SelectedIndex >= 0 Then SetCellByUser(cell.Row, cell.Column, ct.ValueOf(cb.SelectedIndex))
+                                                                          RaiseEvent CustomCellSelectedIndexChanged(Me, a)
+                                                                      End Sub
     End Sub
 
     Private Sub Editor_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         RaiseEvent CustomEditingControlKeyPress(sender, e)
         If e.Handled Then Return
+        ' 評定セルは評定の数字しか受けない
+        If IsRefusedKey(ActiveSheet.ActiveCell.CellType, e.KeyChar) Then e.Handled = True : Return
         ' 得点セルではスペースで満点
         If e.KeyChar = " "c AndAlso TypeOf ActiveSheet.ActiveCell.CellType Is CustomTokutenCellType Then
             e.Handled = True
@@ -699,6 +707,7 @@ Partial Public Class ComSpread
                 SetManten()
                 Return
             End If
+            If IsRefusedKey(ct, e.KeyChar) Then e.Handled = True : Return
             Dim hyoka As CustomHyokaCellType = TryCast(ct, CustomHyokaCellType)
             If hyoka IsNot Nothing AndAlso Not Char.IsControl(e.KeyChar) Then
                 e.Handled = True
@@ -791,7 +800,14 @@ Partial Public Class ComSpread
         If tokuten IsNot Nothing Then Return tokuten.IsValid(strText)
         Dim hyoka As CustomHyokaCellType = TryCast(ct, CustomHyokaCellType)
         If hyoka IsNot Nothing Then Return hyoka.ToHyoka(strText) IsNot Nothing
+        Dim hyotei As CustomHyoteiCellType = TryCast(ct, CustomHyoteiCellType)
+        If hyotei IsNot Nothing Then Return hyotei.IsValid(strText)
         Return True
+    End Function
+
+    ''' <summary>評定セルに評定でない文字を打った</summary>
+    Private Shared Function IsRefusedKey(ByVal ct As Object, ByVal ch As Char) As Boolean
+        Return TypeOf ct Is CustomHyoteiCellType AndAlso Not Char.IsControl(ch) AndAlso Not DirectCast(ct, CustomHyoteiCellType).IsValid(ch.ToString())
     End Function
 
     Private Sub ShowInvalid(ByVal ct As Object)
