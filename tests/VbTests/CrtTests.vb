@@ -104,6 +104,28 @@ Public Class CrtTests
     End Sub
 
     <Fact>
+    Public Sub 評定の列は文字を打っても受けず数字の評定だけ入り離れても閉じても落ちない()
+        Using f = Open()
+            Dim sp = f.FpSpread1
+            sp.ActiveSheet.SetActiveCell(4, 11)
+            Dim keyPress = GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance)
+            keyPress.Invoke(sp, {New KeyPressEventArgs("A"c)})
+            Assert.False(sp.EditMode)
+            keyPress.Invoke(sp, {New KeyPressEventArgs("4"c)})
+            Dim letter As New KeyPressEventArgs("B"c)
+            keyPress.Invoke(sp.EditingControl, {letter})
+            Assert.True(letter.Handled)
+            sp.MoveBy(ComSpread.ComSpread.移動方向.下)
+            Assert.Equal(4, Crt(f, "J2026000003", 9).Tokuten)
+            Clipboard.SetText("C")
+            sp.ActiveSheet.SetActiveCell(5, 11)
+            sp.ActiveSheet.ClipboardPaste()
+            Assert.Equal("", Row(sp, 5, 11))
+            Assert.True(CBool(Run(f, "OnCloseButton")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 満点と欠席の設定解除と貼り付けが記録と平均に入る()
         Using f = Open()
             f.FpSpread1_Sheet1.SetActiveCell(5, 2)

@@ -286,6 +286,32 @@ Public Class DotokuInputTests
     End Sub
 
     <Fact>
+    Public Sub チェックポイントの系統をコンボで選ぶと色が付きOKで書く()
+        教材を設定()
+        Dim f = OpenInput()
+        Dim color As Color = Color.Empty
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   Dim k = Application.OpenForms.OfType(Of F_KomokuInput).FirstOrDefault
+                                   If k Is Nothing OrElse Not k.Visible Then Return
+                                   t.Stop()
+                                   k.FpSpread1_Sheet1.Cells(5, 0).Value = "友達と仲よくする"
+                                   k.FpSpread1_Sheet1.SetActiveCell(5, 1)
+                                   k.FpSpread1.EditMode = True
+                                   Dim cb = CType(k.FpSpread1.EditingControl, ComboBox)
+                                   cb.SelectedIndex = cb.FindString("Ｂ")
+                                   color = k.FpSpread1_Sheet1.Cells(5, 2).BackColor
+                                   Invoke(k, "btnOK_Click", Nothing, EventArgs.Empty)
+                                   If k.Visible Then k.Close()
+                               End Sub
+            t.Start()
+            Invoke(f, "btnCheckPoint_Click", f, EventArgs.Empty)
+        End Using
+        Assert.False(color.IsEmpty)
+        Assert.Equal("2", Scalar("SELECT KeitouNo FROM M_DOTOKU_CHECKPOINT WHERE TeacherId='T0001' AND CPNm='友達と仲よくする'"))
+    End Sub
+
+    <Fact>
     Public Sub クリアは教材の見取りとメモを消して閉じると書く()
         教材を設定()
         Dim f = OpenInput()
