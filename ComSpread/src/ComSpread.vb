@@ -785,7 +785,7 @@ Partial Public Class ComSpread
         Return True
     End Function
 
-    ''' <summary>アクティブセルの値が正しいか（得点は 0～満点か欠、評価は A/B/C）。誤りはメッセージを出す</summary>
+    ''' <summary>アクティブセルの値が正しいか（得点は 0～満点か欠、評価は A/B/C、評定は 1～5）。誤りはメッセージを出す</summary>
     Public Function CheckValue() As Boolean
         If ActiveSheet Is Nothing OrElse ActiveSheet.RowCount = 0 Then Return True
         Dim cell As Cell = ActiveSheet.ActiveCell
