@@ -162,14 +162,14 @@ Namespace ComClass
         End Sub
 
         ''' <summary>
-        ''' 国語：学期 Gaki・状態 Status の漢字・言葉の得点を「知識・技能」へ付け替える。
+        ''' 国語：学期 Gaki・状態 Status の漢字・言葉の得点（残す）を、単元ごとにその単元の「知識・技能」へ足す。
         ''' </summary>
         Public Sub KanjiKotobaToChigi(ByVal TCN As Object, ByVal Gaki As Integer, ByVal Status As Integer)
             L_JD_TEST.KanjiKotobaToChigi(TCN, "", Gaki, KokugoCd, "", Status)
         End Sub
 
         ''' <summary>
-        ''' 国語：学期 Gaki の漢字・言葉の得点を消す（更新時に削除）。
+        ''' 国語：学期 Gaki の、得点も欠も無い漢字・言葉の観点の行を消す（更新時に削除。入れた得点は残す）。
         ''' </summary>
         Public Sub DeleteKanjiKotoba(ByVal TCN As Object, ByVal Gaki As Integer, ByVal Status As Integer)
             L_JD_TEST.DeleteKanjiKotoba(Gaki, KokugoCd)
@@ -210,14 +210,11 @@ Namespace ComClass
             Return n.Contains("漢字") OrElse n.Contains("言葉")
         End Function
 
-        ''' <summary>教科の観点のうち、名前に Part を含む最初の観点コード（無ければ -1）</summary>
+        ''' <summary>教科の観点（親観点）のうち、名前に Part を含む観点コード（「知識」は知識・技能そのもの。無ければ -1）</summary>
         Friend Function KantenByName(ByVal SubjectCd As Integer, ByVal Part As String) As Integer
-            For Each tg In L_JD_TANGEN_KANTEN.TangensOf(Me, -1, SubjectCd)
-                For Each k In L_JD_TANGEN_KANTEN.Kantens(tg, SubjectCd)
-                    If KantenName(SubjectCd, CInt(k.KantenCd)).Contains(Part) Then Return CInt(k.KantenCd)
-                Next
-            Next
-            Return -1
+            If SY Is Nothing Then Return -1
+            Dim k As ComSys.SY_KANTEN = SY.L_SY_KANTEN.FindList(SubjectCd).Find(Function(x) x.PKantenCd = x.KantenCd AndAlso x.KantenNm.Contains(Part))
+            Return If(k Is Nothing, -1, k.KantenCd)
         End Function
 
         ''' <summary>単元（先生の設定）</summary>

@@ -342,6 +342,50 @@ namespace CsTests
             Assert.Equal(new object[] { "2", "1" }, Query("SELECT S01, S02 FROM M_PRINT_DEFAULT WHERE Title = 'F_TokutenS'").Rows[0].ItemArray);
         }
 
+        /// <summary>国語 1学期：白いぼうし（知技 20・知技(漢字) 30・知技(言葉) 20・思判表 30）と 漢字の広場１（漢字 50・言葉 50）。chkGengo を入れて開く</summary>
+        private static F_TokutenS OpenKokugo(bool blnGengo)
+        {
+            clsGlobal.G_SubjectCd = 1;
+            var tcn = new TCN(0, DBGlobal.G_DB, DBGlobal.G_SY, DBGlobal.G_TC, "T0001", 4);
+            tcn.L_TC_TANGEN.SetData(new TC_TANGEN { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 1, TangenCd = "4010101", TangenNm = "白いぼうし", HyojiFlg = 1, Nerai = "", Sort = 1 });
+            tcn.L_TC_TANGEN.SetData(new TC_TANGEN { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 1, TangenCd = "4010102", TangenNm = "漢字の広場１", HyojiFlg = 1, Nerai = "", Sort = 2 });
+            foreach (var k in new[] { new[] { 1, 1, 11, 20 }, new[] { 1, 2, 111, 30 }, new[] { 1, 3, 112, 20 }, new[] { 1, 4, 12, 30 }, new[] { 2, 1, 111, 50 }, new[] { 2, 2, 112, 50 } })
+                tcn.L_TC_KANTEN.SetData(new TC_KANTEN { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 1, TangenCd = "401010" + k[0], Nyujun = k[1], KantenCd = k[2], Haiten = k[3], HaitenEx = k[3] });
+            tcn.L_TC_TANGEN.updateM_TANGEN();
+            tcn.L_TC_KANTEN.updateM_TANGEN_KANTEN();
+            var f = Open<F_TokutenS>();
+            Get<ComControl.ComCheckBox>(f, "chkGengo").Checked = blnGengo;
+            return f;
+        }
+
+        /// <summary>名簿1 の行（5行目）に 列, 得点 … を入れて閉じ、その児童の D_TOKUTEN を「単元:入力順:観点=得点」で返す</summary>
+        private static string[] TypeAndClose(F_TokutenS f, params int[] cells)
+        {
+            var sh = Get<ComSpread.ComSpread>(f, "FpSpread1").ActiveSheet;
+            for (int i = 0; i < cells.Length; i += 2) sh.Cells[5, cells[i]].Value = cells[i + 1].ToString();
+            Assert.True((bool)Run(f, "OnCloseButton"));
+            return Query("SELECT TangenCd || ':' || Nyujun || ':' || KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE JidoId = 'J2026000001' ORDER BY TangenCd, Nyujun, KantenCd")
+                   .Rows.Cast<DataRow>().Select(r => (string)r[0]).ToArray();
+        }
+
+        [Fact]
+        public void 一覧_漢字言葉を知技へは漢字と言葉を残し単元の知技の行に一度だけ足す()
+        {
+            // 白いぼうし 知技 5・漢字 8・言葉 6・思判表 25、漢字の広場１ 漢字 13・言葉 10
+            var rows = TypeAndClose(OpenKokugo(true), 2, 5, 3, 8, 4, 6, 5, 25, 8, 13, 9, 10);
+            var expected = new[] { "4010101:1:11=19", "4010101:2:111=8", "4010101:3:112=6", "4010101:4:12=25", "4010102:1:111=13", "4010102:2:112=10" };
+            Assert.Equal(expected, rows);
+            // 開き直して閉じても足し直さない
+            Assert.Equal(expected, TypeAndClose(OpenKokugo(true)));
+        }
+
+        [Fact]
+        public void 一覧_漢字言葉を知技へ入れないときも入れた漢字と言葉の得点を書く()
+        {
+            var rows = TypeAndClose(OpenKokugo(false), 2, 18, 3, 12, 4, 8, 8, 13);
+            Assert.Equal(new[] { "4010101:1:11=18", "4010101:2:111=12", "4010101:3:112=8", "4010102:1:111=13" }, rows);
+        }
+
         [Fact]
         public void GetGoukeiCol_まとまりの合計と到達率の列を返す()
         {

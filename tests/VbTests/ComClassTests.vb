@@ -122,6 +122,23 @@ Public Class ComClassTests
     End Sub
 
     <Fact>
+    Public Sub 漢字言葉は残して単元の知識技能の行へ足す()
+        ' U1 の前に 漢字・言葉だけの単元 U0、U1 に 知技(漢字) を入力順 3 で足す。「知識」は知識・技能（11）そのもの
+        Dim tcn As TCN = NewTCN()
+        tcn.L_TC_TANGEN.SetData(New TC_TANGEN With {.TeacherId = "T1", .Nen = 3, .Gaki = 1, .SubjectCd = 1, .TangenCd = "U0", .TangenNm = "漢字", .Nerai = "", .HyojiFlg = 1})
+        For Each k In {({"U0", 1, 111}), ({"U0", 2, 112}), ({"U1", 3, 111})}
+            tcn.L_TC_KANTEN.SetData(New TC_KANTEN With {.TeacherId = "T1", .Nen = 3, .Gaki = 1, .SubjectCd = 1, .TangenCd = k(0), .Nyujun = k(1), .KantenCd = k(2), .Haiten = 20})
+        Next
+        tcn.L_TC_TANGEN.updateM_TANGEN()
+        tcn.L_TC_KANTEN.updateM_TANGEN_KANTEN()
+        Dim cl As New CL(_DB, New ComSys.SY(_DB), Nothing, NewTCN(), "T1", "C1", CType(0, ComShare.CS.clsCst.メニューNO))
+        SetScore(cl, 1, 1, 11, 10)
+        SetScore(cl, 1, 3, 111, 15)
+        cl.KanjiKotobaToChigi(Nothing, 1, 0)
+        Assert.Equal({"1:11=25", "3:111=15"}, cl.L_JD_TEST.LIST.Where(Function(t) t.DelFlg <> 1).Select(Function(t) t.Nyujun & ":" & t.KantenCd & "=" & t.Tokuten).OrderBy(Function(x) x))
+    End Sub
+
+    <Fact>
     Public Sub 補助簿は評価を点に換算して到達率と評価を出す()
         Dim cl As CL = NewCL()
         Dim id As String = cl.L_JD_BASE.FindList("C1")(0).JidoId

@@ -247,6 +247,26 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
+    Public Sub 観点別の漢字言葉は読むたびに漢字と言葉の行に書き単元の知技の行へ足す()
+        '国語 白いぼうし：知技 20・知技(漢字) 30・知技(言葉) 20・思判表 30
+        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,1,'4010101','白いぼうし',0,0,0,1,'',1,100,1)")
+        Sql("INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES ('T0001',4,1,1,'4010101',1,11,20,20),('T0001',4,1,1,'4010101',2,111,30,30),('T0001',4,1,1,'4010101',3,112,20,20),('T0001',4,1,1,'4010101',4,12,30,30)")
+        Sql("INSERT INTO M_SAIYO VALUES ('T0001',4,1,1,0,10,10,6,3,0,0,1.0,0,0.0,0,0,0,0)")
+        Dim f = Open(F_ReadWriteSelect.Enumデータ区分.得点入力集計表)
+        DirectCast(f.Controls.Find("rdbKanten", True)(0), RadioButton).Checked = True
+        DirectCast(f.Controls.Find("chkKanjiKotoba", True)(0), CheckBox).Checked = True
+        Dim lst = DirectCast(f.Controls.Find("lstSubject", True)(0), CheckedListBox)
+        For i = 0 To lst.Items.Count - 1
+            lst.SetItemChecked(i, lst.Items(i).ToString = "国語")
+        Next
+        '漢字 D・合計 E、言葉 F・合計 G、思判表 H・合計 I
+        For Each n In {1, 2}
+            Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "D11", 18, "F11", 15)), String.Join("/", _Texts))
+            Assert.Equal("1:11=33,2:111=18,3:112=15", Scalar("SELECT Nyujun || ':' || KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE JidoId='J2026000001' AND TangenCd='4010101' AND Tokuten >= 0 ORDER BY Nyujun"))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub 別の学期のファイルは読まない()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.得点入力集計表)
         Dim path As String = IO.Path.Combine(_Dir, "t.xlsx")
