@@ -165,6 +165,7 @@ Public Class ClassGakuryokuTests
                 Assert.Equal({"【国語】", "1組", "単元1", "87", "61", "▼"}, {v(1, 3), v(5, 1), v(5, 2), v(5, 3), v(5, 4), v(5, 65)})
                 Assert.Equal({"単元9", "75", "55"}, {v(33, 2), v(57, 3), v(57, 4)})
                 Assert.Equal("総合", v(5, intKCol))
+                Assert.Equal({"観点", "評価", "クラス", "学年"}, {v(4, intKCol), v(4, intKCol + 1), v(4, intKCol + 2), v(4, intKCol + 3)})
                 '観点は 6 行ずつ：3 つ目（2020 は思判表、2019 は旧観点の 2 つ目）まで書く
                 Assert.Equal("思考・判断・表現", v(17, intKCol))
                 '2ブロック(56行)の後ろは消える
