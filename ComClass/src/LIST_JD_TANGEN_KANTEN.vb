@@ -31,9 +31,6 @@ Namespace ComClass
             Me.New()
             _CL = CL
             LoadClass(DB, ClassId)
-            For Each t As JD_TEST In LIST
-                _Folded(FoldKey(t)) = Math.Max(t.Tokuten, 0)
-            Next
         End Sub
 
         Public Function FindData(ByVal Gaki As Integer, ByVal JidoId As String, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal Status As Integer, ByVal Nyujun As Integer, ByVal KantenCd As Integer) As JD_TEST
@@ -77,8 +74,8 @@ Namespace ComClass
         End Sub
 
         ''' <summary>
-        ''' 国語：漢字・言葉の観点の得点（そのまま残す）を、単元ごとにその単元の「知識・技能」の行（単元の知識・技能の入力順）へ足す。
-        ''' 足すのは読んだとき・前に足したときからの増減だけ（同じ得点を二度足さない）。単元に知識・技能の観点が無ければ何もしない。
+        ''' 国語：漢字・言葉の得点のうち、単元にその観点の列（同じ観点・入力順）が無いものを、その単元の「知識・技能」の行（単元の知識・技能の入力順）へ足して消す。
+        ''' 単元が列に見せる漢字・言葉の得点はそのまま残す（同じ得点を二度数えない）。単元に知識・技能の観点が無ければ何もしない。
         ''' </summary>
         Public Sub KanjiKotobaToChigi(ByVal TCN As Object, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer,
                                       ByVal TangenCd As String, ByVal Status As Integer)
@@ -86,38 +83,24 @@ Namespace ComClass
             If cl Is Nothing Then Exit Sub
             Dim chigi As Integer = cl.KantenByName(SubjectCd, "知識")
             If chigi < 0 Then Exit Sub
-            For Each g In LIST.Where(Function(x) (JidoId = "" OrElse x.JidoId = JidoId) AndAlso x.SubjectCd = SubjectCd AndAlso x.DelFlg <> 1 AndAlso
-                                                 (TangenCd = "" OrElse x.TangenCd = TangenCd) AndAlso x.Status = Status AndAlso
-                                                 (Gaki < 0 OrElse x.Gaki = Gaki) AndAlso cl.IsKanjiKotoba(SubjectCd, x.KantenCd)).
-                               GroupBy(Function(x) New With {Key x.JidoId, Key x.Gaki, Key x.TangenCd}).ToList
-                Dim tg As Object = cl.FindTangen(TCN, g.Key.Gaki, SubjectCd, g.Key.TangenCd)
-                Dim k As Object = If(tg Is Nothing, Nothing, cl.L_JD_TANGEN_KANTEN.Kantens(tg, SubjectCd).FirstOrDefault(Function(o) CInt(o.KantenCd) = chigi))
-                If k Is Nothing Then Continue For
-                Dim delta As Integer = 0
-                For Each t As JD_TEST In g
-                    Dim prev As Integer = 0
-                    _Folded.TryGetValue(FoldKey(t), prev)
-                    delta += Math.Max(t.Tokuten, 0) - prev
-                    _Folded(FoldKey(t)) = Math.Max(t.Tokuten, 0)
-                Next
-                If delta = 0 Then Continue For
-                Dim n As JD_TEST = FindData(g.Key.Gaki, g.Key.JidoId, SubjectCd, g.Key.TangenCd, Status, CInt(k.Nyujun), chigi)
+            For Each t As JD_TEST In LIST.Where(Function(x) (JidoId = "" OrElse x.JidoId = JidoId) AndAlso x.SubjectCd = SubjectCd AndAlso x.DelFlg <> 1 AndAlso
+                                                     (TangenCd = "" OrElse x.TangenCd = TangenCd) AndAlso x.Status = Status AndAlso
+                                                     (Gaki < 0 OrElse x.Gaki = Gaki) AndAlso cl.IsKanjiKotoba(SubjectCd, x.KantenCd)).ToList
+                Dim tg As Object = cl.FindTangen(TCN, t.Gaki, SubjectCd, t.TangenCd)
+                Dim ks As List(Of Object) = If(tg Is Nothing, New List(Of Object), cl.L_JD_TANGEN_KANTEN.Kantens(tg, SubjectCd))
+                Dim k As Object = ks.FirstOrDefault(Function(o) CInt(o.KantenCd) = chigi)
+                If k Is Nothing OrElse ks.Any(Function(o) CInt(o.KantenCd) = t.KantenCd AndAlso CInt(o.Nyujun) = t.Nyujun) Then Continue For
+                t.DelFlg = 1
+                Dim n As JD_TEST = FindData(t.Gaki, t.JidoId, SubjectCd, t.TangenCd, Status, CInt(k.Nyujun), chigi)
                 If n.JidoId = "" Then
-                    n = New JD_TEST With {.JidoId = g.Key.JidoId, .Gaki = g.Key.Gaki, .SubjectCd = SubjectCd, .TangenCd = g.Key.TangenCd,
+                    n = New JD_TEST With {.JidoId = t.JidoId, .Gaki = t.Gaki, .SubjectCd = SubjectCd, .TangenCd = t.TangenCd,
                                           .Status = Status, .Nyujun = CInt(k.Nyujun), .KantenCd = chigi, .Tokuten = -1}
                 End If
-                n.Tokuten = Math.Max(n.Tokuten, 0) + delta
-                n.Ketsu = 0
+                If t.Tokuten >= 0 Then n.Tokuten = Math.Max(n.Tokuten, 0) + t.Tokuten
+                n.Ketsu = If(n.Ketsu = 1 AndAlso t.Ketsu = 1, 1, 0)
                 SetData(n)
             Next
         End Sub
-
-        ''' <summary>知識・技能へ足した（読んだときの）漢字・言葉の得点</summary>
-        Private ReadOnly _Folded As New Dictionary(Of String, Integer)
-
-        Private Shared Function FoldKey(ByVal t As JD_TEST) As String
-            Return String.Join("|", t.JidoId, t.Gaki, t.SubjectCd, t.TangenCd, t.Status, t.Nyujun, t.KantenCd)
-        End Function
 
         ''' <summary>
         ''' 国語：漢字・言葉を知識・技能へ入れないとき（更新時）、得点も欠も無い漢字・言葉の観点の行を消す（入れた得点は残す）。

@@ -369,14 +369,16 @@ namespace CsTests
         }
 
         [Fact]
-        public void 一覧_漢字言葉を知技へは漢字と言葉を残し単元の知技の行に一度だけ足す()
+        public void 一覧_漢字言葉を知技へでも単元の列にある漢字と言葉は残し知技へ足さない()
         {
             // 白いぼうし 知技 5・漢字 8・言葉 6・思判表 25、漢字の広場１ 漢字 13・言葉 10
             var rows = TypeAndClose(OpenKokugo(true), 2, 5, 3, 8, 4, 6, 5, 25, 8, 13, 9, 10);
-            var expected = new[] { "4010101:1:11=19", "4010101:2:111=8", "4010101:3:112=6", "4010101:4:12=25", "4010102:1:111=13", "4010102:2:112=10" };
+            var expected = new[] { "4010101:1:11=5", "4010101:2:111=8", "4010101:3:112=6", "4010101:4:12=25", "4010102:1:111=13", "4010102:2:112=10" };
             Assert.Equal(expected, rows);
-            // 開き直して閉じても足し直さない
-            Assert.Equal(expected, TypeAndClose(OpenKokugo(true)));
+            // 開き直すと合計はそのまま、閉じても（配点を超えず）変わらない
+            var f = OpenKokugo(true);
+            Assert.Equal(new[] { "44", "23" }, new[] { 6, 10 }.Select(c => Get<ComSpread.ComSpread>(f, "FpSpread1").ActiveSheet.Cells[5, c].Text).ToArray());
+            Assert.Equal(expected, TypeAndClose(f));
         }
 
         [Fact]

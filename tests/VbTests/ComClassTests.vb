@@ -122,20 +122,18 @@ Public Class ComClassTests
     End Sub
 
     <Fact>
-    Public Sub 漢字言葉は残して単元の知識技能の行へ足す()
-        ' U1 の前に 漢字・言葉だけの単元 U0、U1 に 知技(漢字) を入力順 3 で足す。「知識」は知識・技能（11）そのもの
-        Dim tcn As TCN = NewTCN()
-        tcn.L_TC_TANGEN.SetData(New TC_TANGEN With {.TeacherId = "T1", .Nen = 3, .Gaki = 1, .SubjectCd = 1, .TangenCd = "U0", .TangenNm = "漢字", .Nerai = "", .HyojiFlg = 1})
-        For Each k In {({"U0", 1, 111}), ({"U0", 2, 112}), ({"U1", 3, 111})}
-            tcn.L_TC_KANTEN.SetData(New TC_KANTEN With {.TeacherId = "T1", .Nen = 3, .Gaki = 1, .SubjectCd = 1, .TangenCd = k(0), .Nyujun = k(1), .KantenCd = k(2), .Haiten = 20})
-        Next
-        tcn.L_TC_TANGEN.updateM_TANGEN()
-        tcn.L_TC_KANTEN.updateM_TANGEN_KANTEN()
+    Public Sub 単元に列の無い漢字の得点は単元の知識技能の行へ一度だけ足す()
+        ' U1 は 知技(11)・思判表(12) だけ。入力順 3 の 知技(漢字) 15 は U1 の知技 10 へ足して消し、二度保存しても足し直さない
         Dim cl As New CL(_DB, New ComSys.SY(_DB), Nothing, NewTCN(), "T1", "C1", CType(0, ComShare.CS.clsCst.メニューNO))
         SetScore(cl, 1, 1, 11, 10)
         SetScore(cl, 1, 3, 111, 15)
+        For i = 1 To 2
+            cl.KanjiKotobaToChigi(Nothing, 1, 0)
+            cl.L_JD_TEST.updateD_TOKUTEN()
+        Next
+        cl = New CL(_DB, New ComSys.SY(_DB), Nothing, NewTCN(), "T1", "C1", CType(0, ComShare.CS.clsCst.メニューNO))
         cl.KanjiKotobaToChigi(Nothing, 1, 0)
-        Assert.Equal({"1:11=25", "3:111=15"}, cl.L_JD_TEST.LIST.Where(Function(t) t.DelFlg <> 1).Select(Function(t) t.Nyujun & ":" & t.KantenCd & "=" & t.Tokuten).OrderBy(Function(x) x))
+        Assert.Equal({"1:11=25"}, cl.L_JD_TEST.LIST.Select(Function(t) t.Nyujun & ":" & t.KantenCd & "=" & t.Tokuten))
     End Sub
 
     <Fact>

@@ -248,7 +248,7 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
-    Public Sub 観点別の漢字言葉は読むたびに漢字と言葉の行に書き単元の知技の行へ足す()
+    Public Sub 観点別の漢字言葉は読むたびに漢字と言葉の行に書く()
         '国語 白いぼうし：知技 20・知技(漢字) 30・知技(言葉) 20・思判表 30
         Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,1,'4010101','白いぼうし',0,0,0,1,'',1,100,1)")
         Sql("INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES ('T0001',4,1,1,'4010101',1,11,20,20),('T0001',4,1,1,'4010101',2,111,30,30),('T0001',4,1,1,'4010101',3,112,20,20),('T0001',4,1,1,'4010101',4,12,30,30)")
@@ -263,7 +263,7 @@ Public Class ExcelReadWriteTests
         '漢字 D・合計 E、言葉 F・合計 G、思判表 H・合計 I
         For Each n In {1, 2}
             Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "D11", 18, "F11", 15)), String.Join("/", _Texts))
-            Assert.Equal("1:11=33,2:111=18,3:112=15", Scalar("SELECT Nyujun || ':' || KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE JidoId='J2026000001' AND TangenCd='4010101' AND Tokuten >= 0 ORDER BY Nyujun"))
+            Assert.Equal("2:111=18,3:112=15", Scalar("SELECT Nyujun || ':' || KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE JidoId='J2026000001' AND TangenCd='4010101' AND Tokuten >= 0 ORDER BY Nyujun"))
         Next
     End Sub
 
