@@ -74,7 +74,8 @@ Namespace ComClass
         End Sub
 
         ''' <summary>
-        ''' 国語：漢字・言葉の観点の得点を「知識・技能」の観点へ付け替える（観点名で判断）。
+        ''' 国語：漢字・言葉の得点のうち、単元にその観点の列（同じ観点・入力順）が無いものを、その単元の「知識・技能」の行（単元の知識・技能の入力順）へ足して消す。
+        ''' 単元が列に見せる漢字・言葉の得点はそのまま残す（同じ得点を二度数えない）。単元に知識・技能の観点が無ければ何もしない。
         ''' </summary>
         Public Sub KanjiKotobaToChigi(ByVal TCN As Object, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer,
                                       ByVal TangenCd As String, ByVal Status As Integer)
@@ -82,14 +83,18 @@ Namespace ComClass
             If cl Is Nothing Then Exit Sub
             Dim chigi As Integer = cl.KantenByName(SubjectCd, "知識")
             If chigi < 0 Then Exit Sub
-            For Each t As JD_TEST In LIST.Where(Function(x) (JidoId = "" OrElse x.JidoId = JidoId) AndAlso x.SubjectCd = SubjectCd AndAlso
+            For Each t As JD_TEST In LIST.Where(Function(x) (JidoId = "" OrElse x.JidoId = JidoId) AndAlso x.SubjectCd = SubjectCd AndAlso x.DelFlg <> 1 AndAlso
                                                      (TangenCd = "" OrElse x.TangenCd = TangenCd) AndAlso x.Status = Status AndAlso
                                                      (Gaki < 0 OrElse x.Gaki = Gaki) AndAlso cl.IsKanjiKotoba(SubjectCd, x.KantenCd)).ToList
+                Dim tg As Object = cl.FindTangen(TCN, t.Gaki, SubjectCd, t.TangenCd)
+                Dim ks As List(Of Object) = If(tg Is Nothing, New List(Of Object), cl.L_JD_TANGEN_KANTEN.Kantens(tg, SubjectCd))
+                Dim k As Object = ks.FirstOrDefault(Function(o) CInt(o.KantenCd) = chigi)
+                If k Is Nothing OrElse ks.Any(Function(o) CInt(o.KantenCd) = t.KantenCd AndAlso CInt(o.Nyujun) = t.Nyujun) Then Continue For
                 t.DelFlg = 1
-                Dim n As JD_TEST = FindData(t.Gaki, t.JidoId, t.SubjectCd, t.TangenCd, t.Status, t.Nyujun, chigi)
+                Dim n As JD_TEST = FindData(t.Gaki, t.JidoId, SubjectCd, t.TangenCd, Status, CInt(k.Nyujun), chigi)
                 If n.JidoId = "" Then
-                    n = New JD_TEST With {.JidoId = t.JidoId, .Gaki = t.Gaki, .SubjectCd = t.SubjectCd, .TangenCd = t.TangenCd,
-                                          .Status = t.Status, .Nyujun = t.Nyujun, .KantenCd = chigi, .Tokuten = -1}
+                    n = New JD_TEST With {.JidoId = t.JidoId, .Gaki = t.Gaki, .SubjectCd = SubjectCd, .TangenCd = t.TangenCd,
+                                          .Status = Status, .Nyujun = CInt(k.Nyujun), .KantenCd = chigi, .Tokuten = -1}
                 End If
                 If t.Tokuten >= 0 Then n.Tokuten = Math.Max(n.Tokuten, 0) + t.Tokuten
                 n.Ketsu = If(n.Ketsu = 1 AndAlso t.Ketsu = 1, 1, 0)
@@ -98,11 +103,11 @@ Namespace ComClass
         End Sub
 
         ''' <summary>
-        ''' 国語：漢字・言葉の観点の得点を消す（更新時に削除）。
+        ''' 国語：漢字・言葉を知識・技能へ入れないとき（更新時）、得点も欠も無い漢字・言葉の観点の行を消す（入れた得点は残す）。
         ''' </summary>
         Public Sub DeleteKanjiKotoba(ByVal Gaki As Integer, ByVal SubjectCd As Integer)
             If _CL Is Nothing Then Exit Sub
-            For Each t As JD_TEST In LIST.Where(Function(x) x.SubjectCd = SubjectCd AndAlso (Gaki < 0 OrElse x.Gaki = Gaki) AndAlso _CL.IsKanjiKotoba(SubjectCd, x.KantenCd))
+            For Each t As JD_TEST In LIST.Where(Function(x) x.SubjectCd = SubjectCd AndAlso (Gaki < 0 OrElse x.Gaki = Gaki) AndAlso x.Tokuten < 0 AndAlso x.Ketsu <> 1 AndAlso _CL.IsKanjiKotoba(SubjectCd, x.KantenCd))
                 t.DelFlg = 1
             Next
         End Sub

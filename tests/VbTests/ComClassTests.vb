@@ -122,6 +122,21 @@ Public Class ComClassTests
     End Sub
 
     <Fact>
+    Public Sub 単元に列の無い漢字の得点は単元の知識技能の行へ一度だけ足す()
+        ' U1 は 知技(11)・思判表(12) だけ。入力順 3 の 知技(漢字) 15 は U1 の知技 10 へ足して消し、二度保存しても足し直さない
+        Dim cl As New CL(_DB, New ComSys.SY(_DB), Nothing, NewTCN(), "T1", "C1", CType(0, ComShare.CS.clsCst.メニューNO))
+        SetScore(cl, 1, 1, 11, 10)
+        SetScore(cl, 1, 3, 111, 15)
+        For i = 1 To 2
+            cl.KanjiKotobaToChigi(Nothing, 1, 0)
+            cl.L_JD_TEST.updateD_TOKUTEN()
+        Next
+        cl = New CL(_DB, New ComSys.SY(_DB), Nothing, NewTCN(), "T1", "C1", CType(0, ComShare.CS.clsCst.メニューNO))
+        cl.KanjiKotobaToChigi(Nothing, 1, 0)
+        Assert.Equal({"1:11=25"}, cl.L_JD_TEST.LIST.Select(Function(t) t.Nyujun & ":" & t.KantenCd & "=" & t.Tokuten))
+    End Sub
+
+    <Fact>
     Public Sub 補助簿は評価を点に換算して到達率と評価を出す()
         Dim cl As CL = NewCL()
         Dim id As String = cl.L_JD_BASE.FindList("C1")(0).JidoId
