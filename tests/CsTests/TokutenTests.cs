@@ -378,6 +378,8 @@ namespace CsTests
             // 開き直すと合計はそのまま、閉じても（配点を超えず）変わらない
             var f = OpenKokugo(true);
             Assert.Equal(new[] { "44", "23" }, new[] { 6, 10 }.Select(c => Get<ComSpread.ComSpread>(f, "FpSpread1").ActiveSheet.Cells[5, c].Text).ToArray());
+            // 知技の列のクラス平均はその列の得点だけ（漢字・言葉の列は数えない）
+            Assert.Equal("5", Get<ComSpread.ComSpread>(f, "FpSpread1").ActiveSheet.Cells[4, 2].Text);
             Assert.Equal(expected, TypeAndClose(f));
         }
 
