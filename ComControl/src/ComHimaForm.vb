@@ -187,6 +187,35 @@ Public Class ComHimaForm
         ComFont.ラベルの行制限を外す(Me)
     End Sub
 
+    ''' <summary>閉じる(WM_CLOSE)の処理中</summary>
+    Private _閉じる処理中 As Boolean
+
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg <> &H10 Then MyBase.WndProc(m) : Exit Sub ' WM_CLOSE
+        _閉じる処理中 = True
+        Try
+            MyBase.WndProc(m)
+        Finally
+            _閉じる処理中 = False
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Mono は閉じる時に全部の子コントロール(使用不可のものも)を検証する。Framework と同じく、アクティブなコントロールだけを検証する
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        If Not _閉じる処理中 Then Return MyBase.ValidateChildren()
+        Dim ctl As Control = Me.ActiveControl
+        While TypeOf ctl Is ContainerControl AndAlso DirectCast(ctl, ContainerControl).ActiveControl IsNot Nothing
+            ctl = DirectCast(ctl, ContainerControl).ActiveControl
+        End While
+        If ctl Is Nothing OrElse Not ctl.CausesValidation Then Return True
+        Dim ce As New CancelEventArgs()
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, {ce})
+        If Not ce.Cancel Then GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, {EventArgs.Empty})
+        Return Not ce.Cancel
+    End Function
+
     ''' <summary>
     ''' タイトル帯(アイコン・タイトル・小見出し)
     ''' </summary>

@@ -94,6 +94,17 @@ Public Class ComControlTests
     End Sub
 
     <Fact>
+    Public Sub 閉じる時は使用不可の入力の検証で止まらない()
+        Using f = OpenForm()
+            Dim box As New TextBox With {.Enabled = False}
+            AddHandler box.Validating, Sub(s, e) e.Cancel = True
+            f.Controls.Add(box)
+            f.Close()
+            Assert.True(f.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 児童リストの選択は児童IDを返す()
         Using lst As New ComListJido
             lst.lstAddRow("J02", " 2  佐藤")
