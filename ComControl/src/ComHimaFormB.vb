@@ -202,7 +202,7 @@ Public Class ComHimaFormB
 #End Region
 
 #Region "フラグ・設定"
-    Private _学期コンボ種類 As 学期種類 = 学期種類.なし
+    Private _学期コンボ種類 As 学期種類 = 学期種類.通常
     Private _教科フレーム As 教科フレーム種類 = 教科フレーム種類.なし
     Private _戻るボタン As クローズ種類 = クローズ種類.メニューに戻る
     Private _印刷ボタン As 印刷種類 = 印刷種類.通常
@@ -415,6 +415,7 @@ Public Class ComHimaFormB
             LoadData()
             SetCombos()
             ModuleInitialize()
+            If clsGlobal.G_Gaki = 9 AndAlso cmbGaki.SelectedIndex < 0 AndAlso G_SY IsNot Nothing AndAlso G_TC IsNot Nothing Then SetGakiItems() ' 学年(9)で開く画面(ModuleInitialize で 9 にする画面も)は 学年 を選べる
             btnSyoken.Visible = 所見一覧出力ボタン ' ModuleInitialize で変えた値も効かせる（F_Sido は担任でない先生で消す）
         Finally
             _LoadFlag = False
@@ -495,12 +496,15 @@ Public Class ComHimaFormB
             cmbClass.SetClassItems(G_TC.L_TC_CLASS.LIST, clsGlobal.G_ClassId)
         End If
         cmbGaki.Visible = UseGakiCombo()
-        If cmbGaki.Visible AndAlso G_SY IsNot Nothing Then
-            Dim gakiSei As Integer = If(全校管理, _MyGakiSei, G_TC.D_TC_INFO.Gakisei)
-            cmbGaki.SetList(G_SY.L_SY_GAKI.FindList(gakiSei), "NmGaki", "Gaki", clsGlobal.G_Gaki)
-        End If
+        If G_SY IsNot Nothing Then SetGakiItems() ' 隠した学期コンボもメニューの学期を持つ(画面が cmbGaki を読む)
         cmbSubject.Visible = 教科コンボ使用
         If cmbSubject.Visible Then ChangeSubject()
+    End Sub
+
+    ''' <summary>学期コンボ：学期制の学期(学年(9)で開いていれば 学年 も)を出し、G_Gaki を選ぶ</summary>
+    Private Sub SetGakiItems()
+        Dim gakiSei As Integer = If(全校管理, _MyGakiSei, G_TC.D_TC_INFO.Gakisei)
+        cmbGaki.SetList(G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = gakiSei AndAlso (g.Gaki <> 9 OrElse clsGlobal.G_Gaki = 9)), "NmGaki", "Gaki", clsGlobal.G_Gaki)
     End Sub
 
     Private Sub SetNenItems()
@@ -517,8 +521,13 @@ Public Class ComHimaFormB
 
     Private Sub SetKumiItems()
         Dim lst = C_ZN.L_ZN_CLASS.LIST.Where(Function(x) x.Nendo = cmbNendo.SelectedValue AndAlso x.Nen = cmbNen.SelectedValue).ToList
-        cmbKumi.SetList(lst, "Kumi", Nothing, Nothing)
-        Dim zc = TryCast(cmbKumi.SelectedItem, ComZenkou.ZN_CLASS)
+        cmbKumi.SetList(lst.Select(Function(x) New ComItem(x.Kumi, x.Kumi & "組")).ToList, Nothing, Nothing, Nothing)
+        SetMyGakiSei()
+    End Sub
+
+    ''' <summary>選んだ組の学級の学期制</summary>
+    Private Sub SetMyGakiSei()
+        Dim zc = C_ZN.L_ZN_CLASS.LIST.FirstOrDefault(Function(x) x.Nendo = cmbNendo.SelectedValue AndAlso x.Nen = cmbNen.SelectedValue AndAlso x.Kumi = cmbKumi.SelectedValue)
         If zc IsNot Nothing Then _MyGakiSei = zc.GakiSei
     End Sub
 
@@ -672,11 +681,7 @@ Public Class ComHimaFormB
 
     Private Sub cmbKumi_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbKumi.SelectedIndexChanged
         If _LoadFlag Then _OldKumi = cmbKumi.SelectedItem : Exit Sub
-        If Not ChangeWith(AddressOf OnPreKumiChanged,
-                          Sub()
-                              Dim zc = TryCast(cmbKumi.SelectedItem, ComZenkou.ZN_CLASS)
-                              If zc IsNot Nothing Then _MyGakiSei = zc.GakiSei
-                          End Sub, AddressOf OnPostKumiChanged, AddressOf NoOp) Then
+        If Not ChangeWith(AddressOf OnPreKumiChanged, AddressOf SetMyGakiSei, AddressOf OnPostKumiChanged, AddressOf NoOp) Then
             _LoadFlag = True : cmbKumi.SelectedItem = _OldKumi : _LoadFlag = False
         End If
         _OldKumi = cmbKumi.SelectedItem

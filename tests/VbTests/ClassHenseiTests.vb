@@ -105,6 +105,16 @@ Public Class ClassHenseiTests
     End Sub
 
     <Fact>
+    Public Sub 組と学期のコンボは名前を出し_学年で開くと学年を選べる()
+        Using f = OpenForm()
+            Dim kumi = Combo(f, "cmbKumi"), gaki = Combo(f, "cmbGaki")
+            Assert.Equal({"全て", "1組"}, kumi.Items.Cast(Of Object).Select(Function(i) kumi.GetItemText(i)).ToArray)
+            Assert.Equal({"1学期", "2学期", "3学期", "学年"}, gaki.Items.Cast(Of Object).Select(Function(i) gaki.GetItemText(i)).ToArray)
+            Assert.Equal("学年", gaki.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 性別を選ぶと男子だけ女子だけで順位を付け直す()
         Using f = OpenForm()
             f.cmbSex.SelectedValue = 2
@@ -142,6 +152,7 @@ Public Class ClassHenseiTests
         Using fs As New IO.FileStream(strList, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
             Assert.Equal({"成績一覧表", "1", "青木 一郎", "2", "上田 健太"}, {v(sh, "A1"), v(sh, "A4"), v(sh, "B4"), v(sh, "A6"), v(sh, "B6")})
+            Assert.Equal({"4年全て", "4年全て　　年　間　全て"}, {sh.SheetName, v(sh, "O1")})
         End Using
         Using fs As New IO.FileStream(strCard, IO.FileMode.Open, IO.FileAccess.Read)
             Dim wb = New NPOI.XSSF.UserModel.XSSFWorkbook(fs)

@@ -112,6 +112,16 @@ Public Class EnglishHojoboTests
     End Sub
 
     <Fact>
+    Public Sub 学期コンボを出し学期を替えると前の学期の素点を書く()
+        Dim f = OpenSettei()
+        Dim cmb = Ctl(Of ComboBox)(f, "cmbGaki")
+        Assert.True(cmb.Visible)
+        cmb.SelectedIndex = 1
+        Assert.Equal(2, ComShare.GL.clsGlobal.G_Gaki)
+        Assert.Equal("5/3/1", Scalar("SELECT KanA || '/' || KanB || '/' || KanC FROM M_SAIYO WHERE SubjectCd = 14 AND Gaki = 1"))
+    End Sub
+
+    <Fact>
     Public Sub 素点はAからCへ下がらなければ書かない()
         Dim f = OpenSettei()
         Ctl(Of ComControl.ComNumber)(f, "numB").Value = 5

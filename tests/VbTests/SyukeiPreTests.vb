@@ -200,6 +200,16 @@ Public Class SyukeiPreTests
     End Sub
 
     <Fact>
+    Public Sub 学期コンボを隠してもメニューの学期を持つ()
+        Using f As New F_SYUKEIPRE With {.学期コンボ種類 = ComControl.ComHimaFormB.学期種類.なし}
+            f.Show()
+            Application.DoEvents()
+            Dim cmb = CType(f.Controls.Find("cmbGaki", True)(0), ComboBox)
+            Assert.Equal({False, "1学期"}, {cmb.Visible, CObj(cmb.Text)})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Excelは見出しと学級平均と児童を書きABCの行のAとBに色を付ける()
         Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "pre.xlsx")
         Dim t = Closer(Sub(frm)
@@ -221,7 +231,7 @@ Public Class SyukeiPreTests
                         Dim c As New NPOI.SS.Util.CellReference(a)
                         Return sh.GetRow(c.Row)?.GetCell(c.Col)?.ToString
                     End Function
-            Assert.Equal("4 年 1 組", sh.SheetName)
+            Assert.Equal({"4 年 1 組", "1学期"}, {sh.SheetName, v("T1")})
             Assert.Equal({"プレテスト得点集計表　【算数】", "4 年 1 組", "出席番号順", "かけ算", "学期", "100", "知識・技能", "50", "41", "青木 一郎", "40", "A 2人 B 3人 C 0人"},
                          {v("A1"), v("L1"), v("AA1"), v("C2"), v("M2"), v("C3"), v("C4"), v("C5"), v("C6"), v("B7"), v("C7"), v("A12")})
             Dim rt = CType(sh.GetRow(11).GetCell(0).RichStringCellValue, NPOI.XSSF.UserModel.XSSFRichTextString)
