@@ -323,7 +323,16 @@ Partial Public Class JD_SIDO_HYOTEI
     Public Property JidoId As String = ""
     Public Property Gaki As Integer = 0
     Public Property SubjectCd As Integer = 0
-    Public Property Hyotei As Integer = -1
+    Private _Hyotei As Integer = -1
+    ''' <summary>評定（-1 = 空。空の入力 Nothing（clsUtil.gfncNullDefInt）も -1 として空のまま保存・表示する）</summary>
+    Public Property Hyotei As Integer?
+        Get
+            Return _Hyotei
+        End Get
+        Set(value As Integer?)
+            _Hyotei = If(value, -1)
+        End Set
+    End Property
     ''' <summary>更新時に追加する行なら1。</summary>
     Public Property AddFlg As Integer = 0
     ''' <summary>更新時に書き直す行なら1。</summary>

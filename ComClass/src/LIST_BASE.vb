@@ -56,7 +56,7 @@ Namespace ComClass
             For Each dc As DataColumn In dr.Table.Columns
                 Dim p As System.Reflection.PropertyInfo = o.GetType.GetProperty(dc.ColumnName)
                 If p Is Nothing OrElse Not p.CanWrite OrElse dr(dc) Is DBNull.Value Then Continue For
-                p.SetValue(o, Convert.ChangeType(dr(dc), p.PropertyType))
+                p.SetValue(o, Convert.ChangeType(dr(dc), If(Nullable.GetUnderlyingType(p.PropertyType), p.PropertyType)))
             Next
         End Sub
 

@@ -697,6 +697,7 @@ Public Class ComHimaFormB
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        If _キャンセルボタン種類 = キャンセル種類.上書きボタン Then btnClose_Click(sender, e) : Exit Sub ' 上書きは閉じる時と同じく画面の保存を通す
         If OnCancelButton() Then
             Me.DialogResult = DialogResult.Cancel
             Me.Close()

@@ -29,7 +29,8 @@ Public Class F_AyumiHyotei
 
     Protected Overrides Sub ModuleInitialize()
         Dim y As Integer = 40
-        For Each g As ComSys.SY_GAKI In ComDB.DBGlobal.G_SY.L_SY_GAKI.FindList(ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei)
+        For Each intGaki As Integer In clsGakusyuYosu.GakiList() ' 年間(9)も
+            Dim g As ComSys.SY_GAKI = ComDB.DBGlobal.G_SY.L_SY_GAKI.FindData(ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei, intGaki)
             Dim chk As New CheckBox With {.Name = "chkGaki" & g.Gaki, .Text = If(g.Gaki = 9, "年間", g.NmGaki), .Tag = g.Gaki, .AutoSize = True, .Location = New Point(20, y)}
             chk.Checked = C_TCN.L_TC_SIDO_HYOTEI.FindList(g.Gaki).Any(Function(h) h.AutoFlg = 1)
             chkGaki.Add(chk)

@@ -290,4 +290,42 @@ Public Class HyoteiHenTests
             Assert.Equal({"B", "2"}, {Sh(f).Cells(2, COL_Hyoka).Text, Sh(f).Cells(2, COL_Hyotei).Text})
         End Using
     End Sub
+
+    <Fact>
+    Public Sub 空の評定は保存して開き直しても空のまま()
+        Using f = Open()
+            f.FpSpread1.SetValue(5, COL_Hyotei, "2")
+            Assert.True(CBool(Run(f, "OnCloseButton")))
+            Assert.Equal({"", "2"}, {Sh(f).Cells(2, COL_Hyotei).Text, Sh(f).Cells(5, COL_Hyotei).Text})
+        End Using
+        Assert.Equal(-1L, CLng(Db("SELECT Hyotei FROM D_SIDO_HYOTEI WHERE JidoId=@p0 AND Gaki=1 AND SubjectCd=1", _Ids(0))))
+        Using f = Open()
+            Assert.Equal({"", "2"}, {Sh(f).Cells(2, COL_Hyotei).Text, Sh(f).Cells(5, COL_Hyotei).Text})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 上書きボタンは画面の保存を通して閉じる()
+        Using f = Open()
+            f.FpSpread1.SetValue(2, COL_Hyoka, "A")
+            Run(f, "SetHyoka", f.FpSpread1, 2)
+            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.Controls.Find("btnCancel", True)(0), {EventArgs.Empty})
+            Assert.False(f.Visible)
+        End Using
+        Assert.Equal("A", Db("SELECT Hyoka FROM D_SIDO_HYOKA WHERE JidoId=@p0 AND Gaki=1 AND SubjectCd=1 AND KantenCd=11", _Ids(0)))
+    End Sub
+
+    <Fact>
+    Public Sub 評定の設定は年間も選べ閉じると保存される()
+        Using f = Open()
+            Using h As New F_AyumiHyotei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                h.Show()
+                Assert.Equal({"1学期", "2学期", "3学期", "年間"}, h.chkGaki.Select(Function(c) c.Text).ToArray)
+                h.chkGaki.First(Function(c) CInt(c.Tag) = 9).Checked = True
+                Assert.True(CBool(Run(h, "OnOkButton")))
+            End Using
+            Assert.True(CBool(Run(f, "OnCloseButton")))
+        End Using
+        Assert.Equal(1L, CLng(Db("SELECT AutoFlg FROM M_SIDO_HYOTEI WHERE Gaki=9 AND SubjectCd=1")))
+    End Sub
 End Class
