@@ -269,10 +269,10 @@ Public Class ComItem
         Value = v
         Text = t
     End Sub
-    ''' <summary>組コンボの項目として(表示する名前)</summary>
+    ''' <summary>組コンボの項目として</summary>
     Public ReadOnly Property Kumi As Object
         Get
-            Return Text
+            Return Value
         End Get
     End Property
     Public Overrides Function ToString() As String
