@@ -399,11 +399,12 @@ Namespace ComClass
             Save()
         End Sub
 
-        ''' <summary>教科の小設問の得点を消す（更新時に削除）</summary>
+        ''' <summary>教科の学力トレーニング（TGKbn 0）の小設問の得点を消して書き込む</summary>
         Public Sub RemoveTokutenSyo(ByVal SubjectCd As Integer)
-            For Each s In LIST.Where(Function(x) x.SubjectCd = SubjectCd)
+            For Each s In LIST.Where(Function(x) x.SubjectCd = SubjectCd AndAlso x.TGKbn = 0)
                 s.DelFlg = 1
             Next
+            Save()
         End Sub
 
         Private Shared Function TangenCds(ByVal L_FX_TANGEN As Object) As List(Of String)
@@ -483,10 +484,10 @@ Namespace ComClass
             Save()
         End Sub
 
-        ''' <summary>教科の得点を消す（更新時に削除）</summary>
+        ''' <summary>教科の、単元のいまの入力状況の得点を消す（空の行は更新時にそのまま書く）</summary>
         Public Sub ClearTokuten(ByVal CL As CL, ByVal SubjectCd As Integer)
-            For Each g In LIST.Where(Function(x) x.SubjectCd = SubjectCd)
-                g.DelFlg = 1
+            For Each g In Rows(SubjectCd, "", CL.TCN)
+                g.TokutenA = -1 : g.TokutenB = -1 : g.Goukei = -1 : g.Totatsu = -1 : g.Ketsu = 0
             Next
         End Sub
 
@@ -564,7 +565,7 @@ Namespace ComClass
             Dim v = LIST.Select(Function(g) g.JidoId).Distinct.Select(Function(id) GetAllSubject(TCN, L_FX_TANGEN, id)).Where(Function(x) x >= 0).ToList
             If v.Count > 0 Then
                 r.TokutenAvgEx = Math.Round(CDec(v.Average), 1, MidpointRounding.AwayFromZero)
-                r.TokutenAvg = r.TokutenAvgEx
+                r.TokutenAvg = AvgInt(v)
             End If
             Return r
         End Function

@@ -176,4 +176,65 @@ Public Class GakuToreTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub クリアすると表が空になりその後の入力は残って画面のとおり保存する()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            Enter(f, f.FpSpread1, 3, 2, "40")
+            Run(f, "UpdateJD_GAKUTORE")
+            Run(f, "btnClear_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(",,,|,,,", Row(f.FpSpread1, 2, 2, 3, 4, 5) & "|" & Row(f.FpSpread1, 3, 2, 3, 4, 5))
+            Enter(f, f.FpSpread1, 3, 2, "33")
+            Enter(f, f.FpSpread1, 3, 3, "22")
+            Assert.True(Run(f, "OnCloseButton"))
+        End Using
+        Using f = Open()
+            Assert.Equal(",|33,22", Row(f.FpSpread1, 2, 2, 3) & "|" & Row(f.FpSpread1, 3, 2, 3))
+        End Using
+        Assert.Equal("-1/-1,33/22", CStr(Db("SELECT group_concat(TokutenA || '/' || TokutenB) FROM (SELECT * FROM D_GAKUTORE WHERE SubjectCd=1 ORDER BY JidoId)")))
+    End Sub
+
+    <Fact>
+    Public Sub 小設問入力中のクリアは学力調査の小設問の得点だけすぐ消し直接入力の得点は残す()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_TOKUTEN_SYO (JidoId, TGKbn, SubjectCd, TangenCd, RenNo, Tokuten) VALUES ('J2026000001', 1, 1, '4010101', 1, 20)")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            Run(f, "UpdateJD_GAKUTORE")
+            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
+                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+                s.Show()
+                s.grdTokuten.Rows(0).Cells(2).Value = "45"
+                s.chkSyosetsu.Checked = True
+                s.SaveData()
+            End Using
+            f.C_TCN.L_TC_SYOSETSU_GAKUTORE.Reset()
+            Run(f, "ProcSearch", ComControl.ComHimaFormB.画面表示理由.再表示, New Object() {})
+            Run(f, "btnClear_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(",,,", Row(f.FpSpread1, 2, 2, 3, 4, 5))
+            Assert.Equal("1", CStr(Db("SELECT group_concat(TGKbn) FROM D_TOKUTEN_SYO")))
+            Assert.True(Run(f, "OnCloseButton"))
+        End Using
+        Assert.Equal("50,-1", CStr(Db("SELECT group_concat(TokutenA) FROM (SELECT * FROM D_GAKUTORE WHERE JidoId='J2026000001' ORDER BY Status)")))
+    End Sub
+
+    <Fact>
+    Public Sub 得点集計表の平均は総合も教科も同じ四捨五入()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50") : Enter(f, f.FpSpread1, 2, 3, "30")
+            Enter(f, f.FpSpread1, 3, 2, "50") : Enter(f, f.FpSpread1, 3, 3, "35")
+            Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE"}
+                    GetType(F_GakuSyukei).GetProperty(n).SetValue(t, GetType(F_GakuTore).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+                Next
+                t.L_FX_GAKUTORE_SUBJECT = GetType(F_GakuTore).GetField("L_FX_GAKUTOFRE_SUBJECT", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                t.Show()
+                Application.DoEvents()
+                Dim sh = t.FpSpread1_Sheet1
+                Assert.Equal({"83", "83"}, Enumerable.Range(0, sh.ColumnCount).Where(Function(c) sh.Cells(1, c).Text = "総計" AndAlso sh.Cells(3, c).Text <> "").Select(Function(c) sh.Cells(3, c).Text).ToArray)
+            End Using
+        End Using
+    End Sub
 End Class
