@@ -6,6 +6,7 @@ Imports ComTeacher
 ''' 小設問の得点入力（児童別）。児童ごとに単元の小設問（FX_SYOSETSUMON_GAKUTORE）の得点を入れ（配点まで）、
 ''' 「小設問で入力する」で TC_SYOSETSU_GAKUTORE.Status = 1。OK で D_TOKUTEN_SYO と状態を書き、
 ''' 状態 1 なら問題A・B（各部の観点の小設問の合計）を D_GAKUTORE（Status 1）へ書く。
+''' 得点入力（TGKbn 1）からは P_Syosetsu の小設問を入れ、OK では書かない（得点入力を閉じるときに書く）。
 ''' </summary>
 Public Class ComTokutenSyo
     Inherits Form
@@ -21,12 +22,16 @@ Public Class ComTokutenSyo
     Public Property C_CL As CL
     Public Property TangenCd As String
     Public Property InputMode As 入力モード
+    ''' <summary>D_TOKUTEN_SYO の区分（0 学力調査、1 得点入力）</summary>
+    Public Property TGKbn As Integer = 0
+    ''' <summary>得点入力の単元の小設問（RenNo・Syosetsu・KantenCd・Haiten・NyuJun）</summary>
+    Public Property P_Syosetsu As List(Of FX_SYOSETSUMON)
 
     Friend grdTokuten As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .RowHeadersVisible = False}
     Friend chkSyosetsu As New CheckBox With {.Text = "小設問で入力する", .AutoSize = True, .Left = 8, .Top = 10}
     Friend btnOK As New Button With {.Text = "OK", .Left = 400, .Top = 6, .DialogResult = DialogResult.None}
     Friend btnCancel As New Button With {.Text = "キャンセル", .Left = 490, .Top = 6, .Width = 100, .DialogResult = DialogResult.Cancel}
-    Private _Syosetsu As List(Of FX_SYOSETSUMON_GAKUTORE)
+    Private _Syosetsu As List(Of Object)
 
     Public Sub New()
         Me.Text = "小設問入力"
@@ -44,8 +49,9 @@ Public Class ComTokutenSyo
     Protected Overrides Sub OnLoad(e As EventArgs)
         MyBase.OnLoad(e)
         Dim SubjectCd As Integer = ComShare.GL.clsGlobal.G_SubjectCd
-        _Syosetsu = L_FX_SYOSETSUMON_GAKUTORE.LIST.Where(Function(s) s.TangenCd = TangenCd).OrderBy(Function(s) s.RenNo).ToList
-        chkSyosetsu.Checked = C_TCN.L_TC_SYOSETSU_GAKUTORE.FindData(SubjectCd, TangenCd).Status = 1
+        _Syosetsu = If(P_Syosetsu?.Cast(Of Object), L_FX_SYOSETSUMON_GAKUTORE.LIST.Where(Function(s) s.TangenCd = TangenCd).OrderBy(Function(s) s.RenNo)).ToList
+        chkSyosetsu.Checked = TGKbn = 0 AndAlso C_TCN.L_TC_SYOSETSU_GAKUTORE.FindData(SubjectCd, TangenCd).Status = 1
+        chkSyosetsu.Visible = TGKbn = 0
         grdTokuten.Columns.Add("colNo", "番")
         grdTokuten.Columns.Add("colName", "氏名")
         grdTokuten.Columns(0).ReadOnly = True : grdTokuten.Columns(1).ReadOnly = True
@@ -55,7 +61,7 @@ Public Class ComTokutenSyo
         For Each jd As JD_BASE In C_CL.L_JD_BASE.LIST
             Dim vals As New List(Of Object) From {jd.MeiboNo, jd.Name}
             For Each s In _Syosetsu
-                Dim t As JD_TOKUTEN_SYO = C_CL.L_JD_TOKUTEN_SYO.FindData(jd.JidoId, 0, SubjectCd, TangenCd, s.RenNo)
+                Dim t As JD_TOKUTEN_SYO = C_CL.L_JD_TOKUTEN_SYO.FindData(jd.JidoId, TGKbn, SubjectCd, TangenCd, s.RenNo)
                 vals.Add(If(t.Tokuten >= 0, CObj(t.Tokuten), ""))
             Next
             grdTokuten.Rows.Add(vals.ToArray)
@@ -73,7 +79,7 @@ Public Class ComTokutenSyo
     ''' <summary>OK：小設問の得点・状態を書き、状態 1 なら問題A・B の合計を D_GAKUTORE（Status 1）へ</summary>
     Friend Sub SaveData()
         Dim SubjectCd As Integer = ComShare.GL.clsGlobal.G_SubjectCd
-        Dim kanten As List(Of Integer) = L_FX_SYOSETSUMON_GAKUTORE.PickupKanten(TangenCd, ComShare.CS.clsCst.Enum集計単位.観点別)
+        Dim kanten As List(Of Integer) = If(TGKbn = 0, L_FX_SYOSETSUMON_GAKUTORE.PickupKanten(TangenCd, ComShare.CS.clsCst.Enum集計単位.観点別), New List(Of Integer))
         Dim kA As Integer = If(kanten.Count > 0, kanten(0), -2), kB As Integer = If(kanten.Count > 1, kanten(1), -2)
         Dim hA As Integer = If(kA > -2, L_FX_SYOSETSUMON_GAKUTORE.GetHaiten(TangenCd, kA), -1), hB As Integer = If(kB > -2, L_FX_SYOSETSUMON_GAKUTORE.GetHaiten(TangenCd, kB), -1)
         For Each r As DataGridViewRow In grdTokuten.Rows
@@ -81,10 +87,12 @@ Public Class ComTokutenSyo
             Dim a As Integer = -1, b As Integer = -1
             For i As Integer = 0 To _Syosetsu.Count - 1
                 Dim s = _Syosetsu(i)
-                Dim t As JD_TOKUTEN_SYO = C_CL.L_JD_TOKUTEN_SYO.FindData(id, 0, SubjectCd, TangenCd, s.RenNo)
-                t.JidoId = id : t.SubjectCd = SubjectCd : t.TangenCd = TangenCd : t.RenNo = s.RenNo
-                t.CKantenCd = s.KantenCd : t.PKantenCd = ComShare.clsUtil.GetPKanten(s.KantenCd) : t.NyuJun = i + 1
+                Dim t As JD_TOKUTEN_SYO = C_CL.L_JD_TOKUTEN_SYO.FindData(id, TGKbn, SubjectCd, TangenCd, s.RenNo)
+                t.JidoId = id : t.TGKbn = TGKbn : t.SubjectCd = SubjectCd : t.TangenCd = TangenCd : t.RenNo = s.RenNo
+                t.CKantenCd = s.KantenCd : t.PKantenCd = ComShare.clsUtil.GetPKanten(s.KantenCd) : t.NyuJun = If(TGKbn = 0, i + 1, s.NyuJun)
                 t.Tokuten = ToTokuten(r.Cells(i + 2).Value, s.Haiten)
+                ' 空は行を消す。記号は CLIP取込みと同じ（満点 ○、0 点 ×、ほか △）
+                t.DelFlg = If(t.Tokuten < 0, 1, 0) : t.Hyoka = If(t.Tokuten = s.Haiten, "○", If(t.Tokuten = 0, "×", "△"))
                 If Not C_CL.L_JD_TOKUTEN_SYO.LIST.Contains(t) Then C_CL.L_JD_TOKUTEN_SYO.LIST.Add(t)
                 If t.Tokuten < 0 Then Continue For
                 Dim k As Integer = If(t.PKantenCd <> 0, t.PKantenCd, s.KantenCd)
@@ -99,6 +107,10 @@ Public Class ComTokutenSyo
                 If Not C_CL.L_JD_GAKUTORE.LIST.Contains(g) Then C_CL.L_JD_GAKUTORE.LIST.Add(g)
             End If
         Next
+        If TGKbn <> 0 Then
+            Me.DialogResult = DialogResult.OK
+            Exit Sub
+        End If
         C_CL.L_JD_TOKUTEN_SYO.updateD_TOKUTEN_SYO()
         C_CL.L_JD_GAKUTORE.updateD_GAKUTORE()
         Dim st As TC_SYOSETSU_GAKUTORE = C_TCN.L_TC_SYOSETSU_GAKUTORE.FindData(SubjectCd, TangenCd)

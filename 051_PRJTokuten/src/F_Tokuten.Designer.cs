@@ -166,6 +166,7 @@ namespace PRJ_Tokuten
             this.btnSyosetsu.Name = "btnSyosetsu";
             this.btnSyosetsu.Location = new System.Drawing.Point(5, 222);
             this.btnSyosetsu.Size = new System.Drawing.Size(160, 36);
+            this.btnSyosetsu.Click += this.btnSyosetsu_Click;
             this.btnReadClicp.Caption = "CLIP取込み";
             this.btnReadClicp.Name = "btnReadClicp";
             this.btnReadClicp.Location = new System.Drawing.Point(5, 268);

@@ -71,7 +71,8 @@ namespace PRJ_Tokuten
         private const string EXL_TMP_FILE7 = "テスト得点表【単元別】態度.xlsx";
 
         private const string TEXT_欠席 = "欠";
-        private const int C_Status = 0;
+        // 得点の状態は単元の状態(小設問から入れる単元は 1)：小設問の和(FromSyosetsumon_Edlog)と同じ行を表示・入力する
+        private int C_Status => _TC_TANGEN.Status;
         private readonly Color CLR_TEN = Color.FromArgb(225, 225, 225);
 
         #endregion
@@ -235,6 +236,51 @@ namespace PRJ_Tokuten
             SetJD_TEST();
             _TC_HOJOBO.UseTest = chkTaido.Checked ? (int)CST_C.共通マスタ使用.使用 : 0;
             C_TCN.L_TC_TANGEN_HOJO.SetData(_TC_HOJOBO);
+            ProcSearch(画面表示理由.再表示, false);
+        }
+
+        /// <summary>
+        /// 小設問：単元の小設問(自作単元は M_TANGEN_SYO、ほかは FX_SYOSETSUMON)の得点を入れ、
+        /// CLIP取込みと同じく観点ごとの和を単元の得点にして表示する(書き込みは閉じる時)
+        /// </summary>
+        private void btnSyosetsu_Click(object sender, EventArgs e)
+        {
+            if (string.IsNullOrEmpty(_TangenCd)) return;
+            List<FX_SYOSETSUMON> lstSyo;
+            if (_TC_TANGEN.JisakuFlg == 1)
+            {
+                lstSyo = C_TCN.L_TC_TANGEN_SYO.FindList(GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, _TangenCd)
+                    .Select(s => new FX_SYOSETSUMON { TangenCd = s.TangenCd, RenNo = s.RenNo, Syosetsu = s.Syosetsu, KantenCd = s.KantenCd, Haiten = s.Haiten }).ToList();
+            }
+            else
+            {
+                var DB = new ComLib.DB.clsDB();
+                try
+                {
+                    DB.Connect(GL.Path.P_FixPass, false);
+                    lstSyo = new LIST_FX_SYOSETSUMON(DB).FindList(GL.clsGlobal.G_Nendo, _TangenCd);
+                }
+                finally
+                {
+                    DB.DisConnect(true);
+                }
+            }
+            var lstMaxManten = C_TCN.L_TC_KANTEN.FindList(GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, _TangenCd).Select(k => k.Haiten).ToList();
+            foreach (var s in lstSyo) s.NyuJun = GetNyuJun(lstMaxManten, s.KantenCd, s.Haiten);
+
+            SetJD_TEST();
+            using (var frm = new PRJ_GAKURYOKUTORE.ComTokutenSyo { C_TCN = C_TCN, C_CL = C_CL, TangenCd = _TangenCd, TGKbn = 1, P_Syosetsu = lstSyo })
+            {
+                if (frm.ShowDialog(this) != DialogResult.OK) return;
+            }
+            var lstTokutenSyo = C_CL.L_JD_TOKUTEN_SYO.FindList("", 1, GL.clsGlobal.G_SubjectCd, _TangenCd).Where(s => s.DelFlg == 0).ToList();
+            foreach (var id in lstTokutenSyo.Select(s => s.JidoId).Distinct())
+            {
+                C_CL.L_JD_TEST.FromSyosetsumon_Edlog(C_TCN, C_CL, id, _TangenCd, 0, lstTokutenSyo);
+                C_CL.L_JD_TEST.FromSyosetsumon_Edlog(C_TCN, C_CL, id, _TangenCd, 1, lstTokutenSyo);
+                C_CL.L_JD_TEST.KanjiKotobaToChigi(C_TCN, id, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, _TangenCd, 0);
+                C_CL.L_JD_TEST.KanjiKotobaToChigi(C_TCN, id, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, _TangenCd, 1);
+            }
             ProcSearch(画面表示理由.再表示, false);
         }
 

@@ -270,6 +270,44 @@ namespace CsTests
         }
 
         [Fact]
+        public void 小設問_3人の得点の観点ごとの和が観点の列に出て_閉じると小設問と得点を保存する()
+        {
+            // 小設問から入れる単元(状態 1)：S-P表が選べる単元
+            var db = new ComLib.DB.clsDB();
+            db.Connect(ComShare.GL.Path.P_CURRENTDB, false);
+            db.Execute("UPDATE M_TANGEN SET Status = 1 WHERE TangenCd = '4030101'");
+            db.DisConnect();
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4030101");
+            var timer = new WinForms.Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dlg = WinForms.Application.OpenForms.OfType<PRJ_GAKURYOKUTORE.ComTokutenSyo>().FirstOrDefault();
+                if (dlg == null) return;
+                timer.Stop();
+                var grd = Get<WinForms.DataGridView>(dlg, "grdTokuten");
+                foreach (var v in new[] { new[] { 0, 40, 30 }, new[] { 1, 50, 0 }, new[] { 2, 20, -1 } })
+                {
+                    grd.Rows[v[0]].Cells[2].Value = v[1].ToString();
+                    if (v[2] >= 0) grd.Rows[v[0]].Cells[3].Value = v[2].ToString();
+                }
+                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
+            };
+            timer.Start();
+            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+
+            var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            Assert.Equal(new[] { "40,30,70", "50,0,50", "20,,20", ",," }, Enumerable.Range(2, 4).Select(r => string.Join(",", new[] { K1, K2, GOUKEI }.Select(c => s1.ActiveSheet.Cells[r, c].Text))).ToArray());
+            Assert.Empty(Query("SELECT * FROM D_TOKUTEN_SYO").Rows);
+            Assert.True((bool)Run(f, "OnCloseButton"));
+
+            var syo = Query("SELECT JidoId || ':' || RenNo || '=' || Tokuten || Hyoka FROM D_TOKUTEN_SYO WHERE TGKbn = 1 ORDER BY JidoId, RenNo").Rows.Cast<DataRow>().Select(r => (string)r[0]);
+            Assert.Equal(new[] { "J2026000001:1=40△", "J2026000001:2=30△", "J2026000002:1=50○", "J2026000002:2=0×", "J2026000003:1=20△" }, syo);
+            var test = Query("SELECT JidoId || ':' || KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE TangenCd = '4030101' AND Status = 1 AND Tokuten >= 0 ORDER BY JidoId, KantenCd").Rows.Cast<DataRow>().Select(r => (string)r[0]);
+            Assert.Equal(new[] { "J2026000001:11=40", "J2026000001:12=30", "J2026000002:11=50", "J2026000002:12=0", "J2026000003:11=20" }, test);
+        }
+
+        [Fact]
         public void CLIP取込み_学校コードの列があっても得点が入り_他の単元の行は捨てる()
         {
             var f = Open<F_Tokuten>();
