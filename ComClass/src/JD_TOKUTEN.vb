@@ -494,11 +494,12 @@ Namespace ComClass
             Next
         End Sub
 
-        ''' <summary>学級の全児童を満点（問題A = 配点A、問題B = 配点B）にする</summary>
+        ''' <summary>学級の全児童の、単元のいまの入力状況の行を満点（問題A = 配点A、問題B = 配点B）にする</summary>
         Public Sub SetManten(ByVal CL As CL, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal HaitenA As Integer, ByVal HaitenB As Integer)
+            Dim st As Integer = If(CL.TCN.L_TC_SYOSETSU_GAKUTORE.FindData(SubjectCd, TangenCd).Status = 1, 1, 0)
             For Each id As String In JidoIds(CL, LIST)
-                Dim rows = LIST.Where(Function(x) x.JidoId = id AndAlso x.SubjectCd = SubjectCd AndAlso x.TangenCd = TangenCd).ToList
-                If rows.Count = 0 Then rows.Add(New JD_GAKUTORE With {.JidoId = id, .SubjectCd = SubjectCd, .TangenCd = TangenCd})
+                Dim rows = LIST.Where(Function(x) x.JidoId = id AndAlso x.SubjectCd = SubjectCd AndAlso x.TangenCd = TangenCd AndAlso x.Status = st).ToList
+                If rows.Count = 0 Then rows.Add(New JD_GAKUTORE With {.JidoId = id, .SubjectCd = SubjectCd, .TangenCd = TangenCd, .Status = st})
                 For Each g In rows
                     g.TokutenA = HaitenA
                     g.TokutenB = HaitenB

@@ -237,4 +237,18 @@ Public Class GakuToreTests
             End Using
         End Using
     End Sub
+
+    <Fact>
+    Public Sub 小設問入力をやめた単元の全員満点は直接入力の行を満点にし小設問の行は残す()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SYOSETSU_GAKUTORE (TeacherId, Nen, SubjectCd, TangenCd, Status) VALUES ('T0001', 4, 1, 'G4010', 0)")
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_GAKUTORE VALUES ('J2026000001', 1, 'G4010', 1, 1, 30, 20, 50, 50, 0)")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = Open()
+            Assert.True(Run(f, "SetAllManten"))
+            Assert.Equal("60,40,100", Row(f.FpSpread1, 2, 2, 3, 4))
+            Assert.True(Run(f, "OnCloseButton"))
+        End Using
+        Assert.Equal("60,30", CStr(Db("SELECT group_concat(TokutenA) FROM (SELECT * FROM D_GAKUTORE WHERE JidoId='J2026000001' ORDER BY Status)")))
+    End Sub
 End Class
