@@ -13,10 +13,11 @@ for t in tests/VbTests/bin/Debug/VbTests.dll tests/CsTests/bin/Debug/CsTests.dll
   [ -f "$t" ] || continue
   n=$(basename "$t" .dll)
   # libgdiplus under Mono now and then aborts inside fontconfig (double free in GdipDeleteFont) and the run ends with no
-  # results: run such a dll once more. Failing tests are not run again.
+  # results (or hangs in Mono's crash dumper: a run takes under two minutes, so it is killed after five): run such a dll
+  # once more. Failing tests are not run again.
   for attempt in 1 2; do
     # the program runs under the Japanese culture, as its users run it (Mono takes it from LANG)
-    (cd "$(dirname "$t")" && LANG=ja_JP.UTF-8 timeout 900 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$(basename "$t")" -noshadow -parallel none -xml "../../../results/$n.xml") && break
+    (cd "$(dirname "$t")" && LANG=ja_JP.UTF-8 timeout -k 10 300 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$(basename "$t")" -noshadow -parallel none -xml "../../../results/$n.xml") && break
     [ -f "tests/results/$n.xml" ] && { rc=1; break; }
     [ $attempt = 2 ] && rc=1 || echo "$n: the test process ended without results; running it again"
   done
