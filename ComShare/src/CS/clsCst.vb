@@ -284,7 +284,7 @@ Namespace CS
             "M_SENSEI", "M_SENSEI_FNC", "M_PRINT_DEFAULT", "M_TANGEN", "M_TANGEN_HOJO", "M_TANGEN_SYO",
             "M_TANGEN_MINI", "M_KANTEN_MINI", "M_SAIYO", "M_SAIYO_KANTEN", "M_SAIYO_MINI", "M_SENTAKU_TANGEN",
             "M_SENKA_TANTO", "M_SIDO_CSV", "M_SIDO_HYOTEI", "M_HYOKA", "M_DOTOKU_KANTEN", "M_DOTOKU_CHECKPOINT",
-            "M_GAKUSYU_YOSU_SAVE", "M_GAKUSYU_YOSU_SUBJECT_SAVE"}
+            "M_GAKUSYU_YOSU_SAVE", "M_GAKUSYU_YOSU_SUBJECT_SAVE", "M_SYOSIKI"}
         ''' <summary>クラスのデータ（ClassId で絞る）</summary>
         Public ReadOnly C_Tables_Class As String() = {"M_CLASS", "M_ZASEKI"}
         ''' <summary>児童のデータ（JidoId で絞る）</summary>
