@@ -310,10 +310,10 @@ Partial Public Class LIST_TC_TANGEN_HOJO
         Return FindList(SubjectCd, TangenCd).FirstOrDefault(Function(h) h.UseTest = 1 AndAlso h.DelFlg <> 1)
     End Function
 
-    ''' <summary>単元の補助簿項目に次に付ける RenNo（RenNo の最大 + 1、無ければ 1）。038・039 はこれをそのまま新しい項目に付ける</summary>
+    ''' <summary>単元の補助簿項目に次に付ける RenNo（RenNo の最大 + 1、無ければ 2。RenNo 1 は単元のテストの行）。038・039 はこれをそのまま新しい項目に付ける</summary>
     Public Function GetMaxRenNo(ByVal SubjectCd As Integer, ByVal TangenCd As String) As Integer
         Dim lst As List(Of TC_TANGEN_HOJO) = FindList(SubjectCd, TangenCd)
-        Return If(lst.Count = 0, 0, lst.Max(Function(h) h.RenNo)) + 1
+        Return If(lst.Count = 0, 1, lst.Max(Function(h) h.RenNo)) + 1
     End Function
 
     ''' <summary>

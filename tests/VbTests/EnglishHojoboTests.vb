@@ -263,4 +263,28 @@ Public Class EnglishHojoboTests
         Assert.Contains("データの読み込み", _Texts.Last())
     End Sub
 
+    <Fact>
+    Public Sub 表に入れた評価項目は単元のテストの行RenNo1を空けて2から番号を付ける()
+        Dim f = OpenSettei()
+        Ctl(Of ComboBox)(f, "cmbTangen").SelectedIndex = 0
+        Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "FpSpread1").ActiveSheet
+        sh.Cells(1, 0).Value = 11 : sh.Cells(1, 1).Value = "英語で挨拶できる"
+        sh.Cells(2, 0).Value = 12 : sh.Cells(2, 1).Value = "数を尋ね合う"
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Assert.Equal("2:英語で挨拶できる,3:数を尋ね合う", Scalar("SELECT RenNo || ':' || Komoku FROM M_TANGEN_HOJO WHERE SubjectCd = 14 ORDER BY RenNo"))
+    End Sub
+
+    <Fact>
+    Public Sub Excelは題名を最初の単元の上にだけ書く()
+        Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140102','Colors',0,0,0,1,'',0,100,2)")
+        Sql("INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES ('T0001',4,14,'4140101',11,2,'英語で挨拶する',1,0,0),('T0001',4,14,'4140102',11,2,'色を言う',1,0,0)")
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "ehj" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Auto(path, Sub() Invoke(OpenSettei(), "OnExcelButton"))
+        Using fs As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
+            Dim b = Enumerable.Range(0, 8).Select(Function(r) If(sh.GetRow(r)?.GetCell(1)?.ToString, "")).ToArray
+            Assert.Equal({"外国語活動補助簿の設定　4年", "Hello【1学期】", "観点", "知識・技能", "", "Colors【1学期】", "観点", "知識・技能"}, b)
+        End Using
+    End Sub
+
 End Class
