@@ -423,7 +423,7 @@ namespace PRJ_TokutenS
             var goukeiCol = GetGoukeiCol(col);
             JD_RESULT r = rdbTangen.Checked
                 ? _TangenKanten.GetTangenInfo(C_CL, jd.JidoId, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, info.TC_TANGEN.TangenCd)
-                : _TangenKanten.PickupKanten(C_CL, jd.JidoId, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, info.SY_KANTEN.KantenCd, false);
+                : _TangenKanten.観点別集計(C_CL, jd.JidoId, GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd, info.SY_KANTEN.KantenCd);
             var sheet = _FpSpread.ActiveSheet;
             if (goukeiCol[0] != null)
                 sheet.Cells[row, goukeiCol[0].ColIndex].Value = r.Tokuten >= 0 ? (object)r.Tokuten : (r.Ketsu == 1 ? TEXT_欠席 : null);

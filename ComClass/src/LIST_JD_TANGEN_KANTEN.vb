@@ -223,9 +223,9 @@ Namespace ComClass
 
         ''' <summary>
         ''' 児童 JidoId（空なら学級の全児童）の、学期・教科・単元（空なら全単元）・観点（99 なら全観点）の集計。
-        ''' 得点は入力された観点だけを、配点はその観点の配点を足す。欠席の観点は数えない。
+        ''' 得点は入力された観点だけを、配点はその観点の配点を足す。欠席の観点は数えない。blnChild が False なら子の観点（領域）は数えない。
         ''' </summary>
-        Friend Function Calc(ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, Optional ByVal TangenCds As ICollection(Of String) = Nothing, Optional ByVal Nyujun As Integer = -1) As JD_RESULT
+        Friend Function Calc(ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, Optional ByVal TangenCds As ICollection(Of String) = Nothing, Optional ByVal Nyujun As Integer = -1, Optional ByVal blnChild As Boolean = True) As JD_RESULT
             Dim r As New JD_RESULT
             Dim ids As List(Of String) = If(String.IsNullOrEmpty(JidoId), Jidos(_ClassId).Select(Function(j) j.JidoId).ToList, New List(Of String) From {JidoId})
             Dim tokuten As Integer = 0, haiten As Integer = 0, scored As Boolean = False, absent As Boolean = False
@@ -233,8 +233,8 @@ Namespace ComClass
                 If Not String.IsNullOrEmpty(TangenCd) AndAlso CStr(tg.TangenCd) <> TangenCd Then Continue For
                 If TangenCds IsNot Nothing AndAlso Not TangenCds.Contains(CStr(tg.TangenCd)) Then Continue For
                 For Each k In Kantens(tg, SubjectCd)
-                    ' 親観点には領域（子の観点）の得点も入る
-                    If KantenCd <> C_全観点 AndAlso CInt(k.KantenCd) <> KantenCd AndAlso ComShare.clsUtil.GetPKanten(CInt(k.KantenCd)) <> KantenCd Then Continue For
+                    ' 親観点には領域（子の観点）の得点も入る（blnChild が True のとき）
+                    If KantenCd <> C_全観点 AndAlso CInt(k.KantenCd) <> KantenCd AndAlso (Not blnChild OrElse ComShare.clsUtil.GetPKanten(CInt(k.KantenCd)) <> KantenCd) Then Continue For
                     If Nyujun >= 0 AndAlso CInt(k.Nyujun) <> Nyujun Then Continue For
                     r.ExistKanten = True
                     For Each id As String In ids
@@ -267,9 +267,9 @@ Namespace ComClass
         End Function
 
         ''' <summary>学級の各児童の集計に学級平均を入れた結果（平均は得点・到達率のある児童だけ）</summary>
-        Friend Function ClassAverage(ByVal ClassId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, Optional ByVal TangenCds As ICollection(Of String) = Nothing, Optional ByVal Nyujun As Integer = -1) As JD_RESULT
-            Dim all As JD_RESULT = Calc("", Gaki, SubjectCd, TangenCd, KantenCd, TangenCds, Nyujun)
-            all.SetAverage(Jidos(ClassId).Select(Function(j) Calc(j.JidoId, Gaki, SubjectCd, TangenCd, KantenCd, TangenCds, Nyujun)).ToList)
+        Friend Function ClassAverage(ByVal ClassId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, Optional ByVal TangenCds As ICollection(Of String) = Nothing, Optional ByVal Nyujun As Integer = -1, Optional ByVal blnChild As Boolean = True) As JD_RESULT
+            Dim all As JD_RESULT = Calc("", Gaki, SubjectCd, TangenCd, KantenCd, TangenCds, Nyujun, blnChild)
+            all.SetAverage(Jidos(ClassId).Select(Function(j) Calc(j.JidoId, Gaki, SubjectCd, TangenCd, KantenCd, TangenCds, Nyujun, blnChild)).ToList)
             Return all
         End Function
 
@@ -339,9 +339,16 @@ Namespace ComClass
             Return ClassAverage(_ClassId, Gaki, SubjectCd, TangenCd, KantenCd, Nothing, Nyujun)
         End Function
 
-        ''' <summary>学期・教科・観点の学級平均（全単元。TokutenAvg と 学級全体の到達率 BaseTotatuRitu）</summary>
+        ''' <summary>児童の、学期・教科の観点の集計（全単元のその観点だけ。子の観点（領域）は数えない）</summary>
+        Public Function 観点別集計(ByVal CL As CL, ByVal JidoId As String, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal KantenCd As Integer) As JD_RESULT
+            Use(CL)
+            Return Calc(JidoId, Gaki, SubjectCd, "", KantenCd, Nothing, -1, False)
+        End Function
+
+        ''' <summary>学期・教科・観点の学級平均（全単元のその観点だけ、子の観点（領域）は数えない。TokutenAvg と 学級全体の到達率 BaseTotatuRitu）</summary>
         Public Function 観点別学級平均(ByVal CL As CL, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal KantenCd As Integer) As JD_RESULT
-            Return KantenClassAverage(CL, Gaki, SubjectCd, KantenCd, False)
+            Use(CL)
+            Return ClassAverage(_ClassId, Gaki, SubjectCd, "", KantenCd, Nothing, -1, False)
         End Function
 
         ''' <summary>教科の観点（単元の設定にある観点、コード順）</summary>

@@ -429,6 +429,23 @@ namespace CsTests
         }
 
         [Fact]
+        public void 一覧_観点別の知技の合計_到達率_クラス平均は知技の列だけで漢字と言葉を足さない()
+        {
+            // 単元別で 名簿1 に白いぼうしの知技 15・漢字 27、名簿2 に漢字 27 だけを入れる
+            var f = OpenKokugo(true);
+            var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            foreach (var c in new[] { new[] { 5, 2, 15 }, new[] { 5, 3, 27 }, new[] { 6, 3, 27 } })
+            {
+                s1.ActiveSheet.Cells[c[0], c[1]].Value = c[2].ToString();
+                Run(f, "FpSpread_CustomCellSet", s1, new ComSpread.CustomCellEventArgs(c[0], c[1]));
+            }
+            // 観点別：知技(11) のまとまりは 白いぼうし・合計・到達率(列 2～4、配点 20)
+            Get<ComControl.ComRadioButton>(f, "rdbKanten").Checked = true;
+            var s2 = Get<ComSpread.ComSpread>(f, "FpSpread2");
+            Assert.Equal(new[] { "15", "75", "", "", "15", "75" }, new[] { 4, 5, 3 }.SelectMany(r => new[] { 3, 4 }.Select(c => s2.ActiveSheet.Cells[r, c].Text)).ToArray());
+        }
+
+        [Fact]
         public void GetGoukeiCol_まとまりの合計と到達率の列を返す()
         {
             var f = Open<F_TokutenS>();
