@@ -312,7 +312,7 @@ CREATE TABLE IF NOT EXISTS M_SAIYO_MINI (
     MiniKbn INTEGER NOT NULL,
     SubjectCd INTEGER NOT NULL,
     SyuruiCd INTEGER,
-    JunkyoCd INTEGER,
+    JunkyoCd TEXT,
     HaneiFlg INTEGER,
     HaneiRitsu REAL,
     PerA REAL,

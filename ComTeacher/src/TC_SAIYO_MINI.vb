@@ -9,7 +9,7 @@ Partial Public Class TC_SAIYO_MINI
     Public Property MiniKbn As Integer
     Public Property SubjectCd As Integer
     Public Property SyuruiCd As Integer
-    Public Property JunkyoCd As Integer
+    Public Property JunkyoCd As String
     Public Property HaneiFlg As Integer
     Public Property HaneiRitsu As Decimal
     Public Property PerA As Decimal

@@ -222,6 +222,28 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 設定_保存した種類と教科書と基準で開き直し変えて保存できる()
+        For Each b In {70, 65}
+            Dim f = Open(New F_SetteiMini1())
+            Try
+                If b = 70 Then
+                    f.cmbSyurui.SelectedIndex = 1
+                    f.cmbTextBook.SelectedIndex = f.cmbTextBook.Items.Count - 1
+                Else
+                    Assert.Equal({"漢字ミニテスト", "東京書籍", "漢字ミニテスト１", "80", "70"}, {f.cmbSyurui.Text, f.cmbTextBook.Text, f.FpSpread1_Sheet1.Cells(1, 0).Text, f.numKijunA.Text, f.numKijunB.Text})
+                End If
+                f.numKijunB.Value = b
+                Invoke(f, "numKijunB_Validating", Nothing, New System.ComponentModel.CancelEventArgs)
+                Assert.True(CBool(Invoke(f, "OnCloseButton")))
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        Next
+        Assert.Equal("1,01,65", Scalar("SELECT SyuruiCd, JunkyoCd, PerB FROM M_SAIYO_MINI WHERE Gaki = 1 AND SubjectCd = 1"))
+    End Sub
+
+    <Fact>
     Public Sub 初期データの単元_教科書から作った漢字ミニテストの得点が相関シートの漢字に入る()
         Dim fs = Open(New F_SetteiMini1())
         Try
