@@ -342,9 +342,9 @@ Public Class F_GAKUSYU
         KantenCount = KantenList.Count
         For Each kanten As SY_KANTEN In KantenList
 
-            ' Viewpoints with code 5 or more never get a row. Every loop here filters on KantenCd
-            ' < 5, so this count must stay in step with those filters. Example: codes 0, 1, 2, 3,
-            ' 5 give 4 rows.
+            ' Only top viewpoints (PKantenCd equal to their own KantenCd) get a row. Every loop here
+            ' filters on PKantenCd = KantenCd, so this count must stay in step with those filters.
+            ' Example: codes 11, 12, 13 and 111 (PKantenCd 11) give 3 rows.
             If kanten.PKantenCd <> kanten.KantenCd Then
                 KantenCount -= 1
             End If
@@ -784,7 +784,7 @@ Public Class F_GAKUSYU
                     If kanten.PKantenCd = kanten.KantenCd Then
                         strHyoka = C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, SubjectCodeList(iSubjectPos), kanten.KantenCd, L_FX_HYOKA)
 
-                        ' Report fields are named by code + 1, so codes 0–4 fill Kanten1–Kanten5.
+                        ' Report fields are named by the code's last digit, so codes 11–15 fill Kanten1–Kanten5.
                         dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString) = strHyoka
 
                         ' Terms come from the SY_GAKI list for the current Gakisei rather than a

@@ -134,8 +134,8 @@ Public Class F_HYOKAHEN
     ''' </summary>
     ''' <remarks></remarks>
     Protected Overrides Sub ModuleInitialize()
-        ' The list order must follow the digit suffixes. KantenCd, the button digit and the save
-        ' loop all use the position in these lists as the viewpoint code.
+        ' The list order must follow the digit suffixes. The button digit and the save loop take the
+        ' position in these lists as viewpoint code position + 10; ProcSearch fills slot KantenCd Mod 10.
         L_EditBox = New List(Of ComControl.ComEdit)
         L_EditBox.Add(txtKanten0)
         L_EditBox.Add(txtKanten1)
