@@ -43,6 +43,16 @@ Public Class ComTokutenSyo
         Me.Controls.Add(pnl)
         Me.CancelButton = btnCancel
         AddHandler btnOK.Click, Sub() SaveData()
+        AddHandler grdTokuten.CellValidating, AddressOf grdTokuten_CellValidating
+    End Sub
+
+    ''' <summary>配点を超える得点は他の得点表と同じメッセージで断り、セルを元の値に戻す</summary>
+    Private Sub grdTokuten_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs)
+        Dim n As Integer
+        If e.ColumnIndex < 2 OrElse Not Integer.TryParse(CStr(e.FormattedValue), n) OrElse n <= _Syosetsu(e.ColumnIndex - 2).Haiten Then Return
+        MessageBox.Show(Me, "0～" & _Syosetsu(e.ColumnIndex - 2).Haiten & " の数字か「欠」を入力してください。", "入力エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        e.Cancel = True
+        grdTokuten.CancelEdit()
     End Sub
 
     ''' <summary>表を作る：行は児童、列は小設問（見出しに配点）</summary>

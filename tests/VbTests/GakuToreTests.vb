@@ -140,6 +140,33 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 小設問に配点を超える得点を入れるとメッセージを出し元の値に戻す()
+        Using f = Open()
+            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
+                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+                s.Show()
+                s.grdTokuten.Rows(0).Cells(2).Value = "45"
+                Dim titles As New List(Of String)
+                Dim t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each w In Application.OpenForms.OfType(Of Form).Where(Function(x) x.Modal).ToList
+                                           titles.Add(w.Text)
+                                           w.Close()
+                                       Next
+                                   End Sub
+                t.Start()
+                s.grdTokuten.CurrentCell = s.grdTokuten.Rows(0).Cells(2)
+                s.grdTokuten.BeginEdit(True)
+                s.grdTokuten.EditingControl.Text = "999"
+                s.grdTokuten.CurrentCell = s.grdTokuten.Rows(0).Cells(3)
+                t.Stop()
+                Assert.Equal({"入力エラー"}, titles)
+                Assert.Equal("45", CStr(s.grdTokuten.Rows(0).Cells(2).Value))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 診断シートの印刷は範囲外の児童を入れない()
         Using f = Open()
             Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
