@@ -814,8 +814,10 @@ namespace FarPoint.Win.Spread
                 int c0 = cb[ci], c1 = ci + 1 < cb.Count ? cb[ci + 1] : sheet.ColumnCount;
                 int r0 = rb[ri], r1 = ri + 1 < rb.Count ? rb[ri + 1] : sheet.RowCount;
                 var g = e.Graphics; float z = pi.ZoomFactor > 0 ? pi.ZoomFactor : 1f;
-                g.TranslateTransform(pi.Margin.Left, pi.Margin.Top + 20); g.ScaleTransform(z, z);
-                if (!string.IsNullOrEmpty(pi.Header)) g.DrawString(HeaderText(pi.Header, page + 1, cb.Count * rb.Count), Font, Brushes.Black, 0, -20 / z);
+                g.TranslateTransform(pi.Margin.Left, pi.Margin.Top + 20);
+                // the header sits in the unscaled 20 px kept above the grid, so it is drawn before the zoom
+                if (!string.IsNullOrEmpty(pi.Header)) g.DrawString(HeaderText(pi.Header, page + 1, cb.Count * rb.Count), Font, Brushes.Black, 0, -20);
+                g.ScaleTransform(z, z);
                 int y = 0;
                 for (int r = r0; r < r1; r++)
                 {

@@ -60,9 +60,11 @@ Public Class ClassHenseiTests
     ''' <summary>
     ''' 印刷・Excel のボタンを押し、出てくる画面を順に片付ける：F_PrintSettei は個人カード/成績一覧表を選んで OK、
     ''' 保存ダイアログは strFile、ComViewer は帳票を受け取って閉じる。ほかの画面（プレビュー・メッセージ）は題名を控えて閉じる。
+    ''' blnOnePage なら「１ページに収める」を選び、プレビューの 1 ページ目の絵を返す。
     ''' </summary>
-    Private Shared Function Drive(ByVal f As F_ClassHensei, ByVal strButton As String, ByVal blnKojin As Boolean, Optional ByVal strFile As String = "") As (Report As GrapeCity.ActiveReports.SectionReport, Titles As List(Of String))
+    Private Shared Function Drive(ByVal f As F_ClassHensei, ByVal strButton As String, ByVal blnKojin As Boolean, Optional ByVal strFile As String = "", Optional ByVal blnOnePage As Boolean = False) As (Report As GrapeCity.ActiveReports.SectionReport, Titles As List(Of String), Page As Bitmap)
         Dim rpt As GrapeCity.ActiveReports.SectionReport = Nothing
+        Dim page As Bitmap = Nothing
         Dim titles As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
         Dim before = Application.OpenForms.Cast(Of Form).ToList
@@ -71,6 +73,7 @@ Public Class ClassHenseiTests
                                    If TypeOf frm Is F_PrintSettei Then
                                        Dim p = DirectCast(frm, F_PrintSettei)
                                        If blnKojin Then p.rdbKojin.Checked = True Else p.rdbIchiran.Checked = True
+                                       If blnOnePage Then p.rdbBairitsu2.Checked = True
                                        GetType(ComControl.ComHimaSubFormA).GetMethod("btnOK_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, {p, EventArgs.Empty})
                                    ElseIf frm.Text = "保存先を指定してください" Then
                                        Dim cmb = frm.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control).Concat({c})).OfType(Of ComboBox).First(Function(c) c.Text.EndsWith(".xlsx"))
@@ -80,6 +83,7 @@ Public Class ClassHenseiTests
                                        rpt = CType(GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), GrapeCity.ActiveReports.SectionReport)
                                        frm.Close()
                                    Else
+                                       If frm.Text = "印刷プレビュー" Then page = New Bitmap(DirectCast(frm.Controls(0).Controls(0), PictureBox).Image)
                                        titles.Add(frm.Text)
                                        frm.Close()
                                    End If
@@ -88,7 +92,7 @@ Public Class ClassHenseiTests
         t.Start()
         Run(f, strButton)
         t.Stop()
-        Return (rpt, titles)
+        Return (rpt, titles, page)
     End Function
 
     <Fact>
@@ -136,6 +140,20 @@ Public Class ClassHenseiTests
             Assert.Equal({"2", "上田 健太", "4年1組", "6", "6", "3", "", "24", "12", "生活"},
                          {"Juni", "Name", "Class", "Hyoka1", "Hyoka7", "Hyotei1", "Hyoka5", "HyokaGokei", "HyoteiGokei", "SubjectNm5"}.Select(Function(c) r(c).ToString).ToArray)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub 一ページに収めて拡大した成績一覧表でも見出しは表に隠れない()
+        Dim page As Bitmap
+        Using f = OpenForm()
+            page = Drive(f, "OnPrintButton", False, blnOnePage:=True).Page
+            Assert.True(f.FpSpreadGak.ActiveSheet.PrintInfo.ZoomFactor > 1)
+        End Using
+        ' 上から最初の字（見出し）と表の上の罫線の間に空いた行がある（見出しの字が表に切られていない）
+        Dim ink = Function(y As Integer) Enumerable.Range(0, page.Width).Count(Function(x) page.GetPixel(x, y).GetBrightness < 0.5)
+        Dim top = Enumerable.Range(0, page.Height).First(Function(y) ink(y) > 0)
+        Dim grid = Enumerable.Range(top, page.Height - top).First(Function(y) ink(y) > 300)
+        Assert.Contains(0, Enumerable.Range(top, grid - top).Select(ink))
     End Sub
 
     <Fact>
