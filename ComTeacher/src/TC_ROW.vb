@@ -191,7 +191,7 @@ Public MustInherit Class LIST_TC_BASE(Of T As {TC_ROW, New})
             Dim want As Object = nameValues(i + 1)
             If IsAny(want) Then Continue For
             Dim have As Object = r.GetValue(CStr(nameValues(i)))
-            If TypeOf have Is String Then
+            If TypeOf have Is String OrElse (have Is Nothing AndAlso TypeOf want Is String) Then
                 If CStr(have) <> CStr(want) Then Return False
             ElseIf CDec(have) <> CDec(Convert.ToDecimal(want)) Then
                 Return False
