@@ -778,7 +778,7 @@ Public Class F_SetteiMini1
         ' The blank choice maps to "-1", the value used everywhere for no viewpoint. Points cells
         ' accept 0 to 999.
         strValue.Add("-1")
-        For Each SY_KANTEN As SY_KANTEN In ComDB.DBGlobal.G_SY.L_SY_KANTEN.FindTestKanten(G_SubjectCd)
+        For Each SY_KANTEN As SY_KANTEN In ComDB.DBGlobal.G_SY.L_SY_KANTEN.FindMiniKanten(G_SubjectCd)
             strText.Add(SY_KANTEN.KantenRkNm)
             strValue.Add(SY_KANTEN.KantenCd)
         Next

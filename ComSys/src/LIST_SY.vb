@@ -105,6 +105,13 @@ Public Class LIST_SY_KANTEN
     End Function
 
     ''' <summary>
+    ''' ミニテストの問題に付けられる観点（レーダーチャートの 1～3 と国語の漢字 5・言葉 6。言語 4 は漢字・言葉から作るので入れない）
+    ''' </summary>
+    Public Function FindMiniKanten(ByVal SubjectCd As Integer) As List(Of SY_KANTEN)
+        Return LIST.FindAll(Function(k) k.SubjectCd = SubjectCd AndAlso (k.OldFlg = 1 AndAlso k.KantenCd <= 3 OrElse k.OldFlg = 2))
+    End Function
+
+    ''' <summary>
     ''' 表示する観点の一覧。
     ''' 観点別=True は親観点、False は領域（領域の無い教科は親観点）。
     ''' 態度は 態度表示=True のときだけ入り、態度一括=True なら親観点ひとつ、False なら態度の領域（粘り強さ・自己調整）

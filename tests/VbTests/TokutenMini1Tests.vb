@@ -244,6 +244,33 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 設定_ミニテストの観点を名前で出し_選んだ観点を保存して開き直しても出す()
+        For Each n In {1, 2}
+            Dim f = Open(New F_SetteiMini1())
+            Try
+                If n = 1 Then
+                    f.cmbSyurui.SelectedIndex = 1
+                    f.cmbTextBook.SelectedIndex = f.cmbTextBook.Items.Count - 1
+                    Assert.Equal("漢字,10,言葉,10,,", Row(f.FpSpread1_Sheet1, 2, {1, 2, 3, 4, 5, 6}))
+                    For Each cv In {({5, "2"}), ({6, "10"})}
+                        f.FpSpread1_Sheet1.SetActiveCell(2, CInt(cv(0)))
+                        f.FpSpread1_Sheet1.Cells(2, CInt(cv(0))).Value = cv(1)
+                        Invoke(f, "FpSpread1_Validating", f.FpSpread1, New System.ComponentModel.CancelEventArgs)
+                    Next
+                    Assert.True(CBool(Invoke(f, "OnCloseButton")))
+                Else
+                    ' 開き直した列の並びは観点コード順
+                    Assert.Equal(New HashSet(Of String) From {"漢字,10", "言葉,10", "思判表,10"}, New HashSet(Of String)({1, 3, 5}.Select(Function(c) Row(f.FpSpread1_Sheet1, 2, {c, c + 1}))))
+                End If
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        Next
+        Assert.Equal("4,20|5,10|6,10|2,10", Scalar("SELECT KantenCd, Haiten FROM M_KANTEN_MINI WHERE TangenCd = 'M4010102' ORDER BY Nyujun"))
+    End Sub
+
+    <Fact>
     Public Sub 初期データの単元_教科書から作った漢字ミニテストの得点が相関シートの漢字に入る()
         Dim fs = Open(New F_SetteiMini1())
         Try
