@@ -696,6 +696,27 @@ Public Class ComHimaFormB
         If OnCloseButton() Then Me.Close()
     End Sub
 
+    ''' <summary>閉じるボックス(WM_SYSCOMMAND の SC_CLOSE)からの閉じる(その後の WM_CLOSE まで)</summary>
+    Private _閉じるボックス As Boolean
+
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H112 AndAlso (m.WParam.ToInt64 And &HFFF0) = &HF060 Then _閉じるボックス = True ' WM_SYSCOMMAND の SC_CLOSE(Mono はこの後で WM_CLOSE を送る)
+        Try
+            MyBase.WndProc(m)
+        Finally
+            If m.Msg = &H10 Then _閉じるボックス = False ' WM_CLOSE
+        End Try
+    End Sub
+
+    ''' <summary>閉じるボックスで閉じる時は戻るボタンと同じく OnCloseButton を通す(False で閉じない)。プログラムの Close では通さない</summary>
+    Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
+        If _閉じるボックス AndAlso Not e.Cancel AndAlso e.CloseReason = CloseReason.UserClosing Then
+            _閉じるボックス = False
+            e.Cancel = Not OnCloseButton()
+        End If
+        MyBase.OnFormClosing(e)
+    End Sub
+
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         If _キャンセルボタン種類 = キャンセル種類.上書きボタン Then btnClose_Click(sender, e) : Exit Sub ' 上書きは閉じる時と同じく画面の保存を通す
         If OnCancelButton() Then

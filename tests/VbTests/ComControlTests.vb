@@ -104,6 +104,24 @@ Public Class ComControlTests
         End Using
     End Sub
 
+    ''' <summary>閉じるボックスで閉じる：WM_SYSCOMMAND(SC_CLOSE) の後に WM_CLOSE</summary>
+    Friend Shared Sub CloseBox(ByVal f As Form)
+        GetType(Form).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Message.Create(f.Handle, &H112, New IntPtr(&HF060), IntPtr.Zero)})
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub 閉じるボックスはOnCloseButtonを一度通す_Falseなら閉じない_プログラムのCloseは通さない()
+        Using f = OpenForm()
+            f.CloseResult = False
+            CloseBox(f)
+            Assert.True(f.Visible AndAlso Not f.IsDisposed)
+            f.Close()
+            Assert.True(f.IsDisposed)
+            Assert.Equal(New String() {"Close"}, f.Log.Skip(2).ToArray)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub 児童リストの選択は児童IDを返す()
         Using lst As New ComListJido

@@ -165,6 +165,15 @@ Public Class SetteiSyoTests
     End Sub
 
     <Fact>
+    Public Sub 閉じるボックスで閉じても戻ると同じく保存()
+        Dim f = OpenForm(自作)
+        f.FpSpread1_Sheet1.Cells(2, COL_Haiten).Value = 10
+        ComControlTests.CloseBox(f)
+        Assert.True(f.IsDisposed)
+        Assert.Equal("1:12/20,2:11/10", DbRows())
+    End Sub
+
+    <Fact>
     Public Sub 教科や学期を変えても編集は記憶に残る_データベースはそのまま()
         Dim f = OpenForm(自作)
         f.FpSpread1_Sheet1.Cells(2, COL_Haiten).Value = 10
