@@ -235,7 +235,7 @@ namespace PRJ_Tokuten
             sheet.Reset();
             sheet.SheetName = "Sheet1";
             sheet.RowCount = rows;
-            sheet.ColumnCount = COL_JidoId + 1;
+            sheet.ColumnCount = COL_JidoId + 6;
             sheet.ColumnHeader.Visible = false;
             sheet.RowHeader.Visible = false;
             sheet.FrozenRowCount = ROW_Title2 + 1;
@@ -248,7 +248,7 @@ namespace PRJ_Tokuten
             sheet.Columns[COL_MeiboNo].Width = 35F;
             sheet.Columns[COL_JidoNm].Width = 130F;
             sheet.Columns[COL_Ketsu].Visible = false;
-            sheet.Columns[COL_JidoId].Visible = false;
+            for (int c = COL_JidoId; c < sheet.ColumnCount; c++) sheet.Columns[c].Visible = false;
             spd.LeaveCell += this.FpSpread_LeaveCell;
             spd.Validating += this.FpSpread_Validating;
             spd.CustomMantenSet += this.FpSpread_CustomMantenSet;

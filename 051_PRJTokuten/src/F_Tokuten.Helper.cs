@@ -52,7 +52,7 @@ namespace PRJ_Tokuten
         private const int COL_Goukei = 7;   // 合計
         private const int COL_Taido = 8;    // 態度
         private const int COL_Ketsu = 9;    // 欠席("1")
-        private const int COL_JidoId = 10;  // 児童ID
+        private const int COL_JidoId = 10;  // 児童ID(右の5列は見えない単元の観点コード。言語事項があるかを ControlGengo が見る)
 
         // Excel(テスト得点表【単元別】)
         private const int E_ROW_Title = 1;
@@ -325,7 +325,7 @@ namespace PRJ_Tokuten
                 var sheet = spd.ActiveSheet;
                 spd.HilightRows = ROW_Title2 + 1;
                 spd.HilightColumns = COL_JidoNm + 1;
-                sheet.Cells[0, 0, sheet.RowCount - 1, COL_JidoId].Value = null;
+                sheet.Cells[0, 0, sheet.RowCount - 1, sheet.ColumnCount - 1].Value = null;
                 sheet.Cells[0, 0, sheet.RowCount - 1, COL_JidoId].Tag = null;
                 sheet.Cells[0, 0, sheet.RowCount - 1, COL_JidoId].BackColor = Color.Empty;
                 sheet.Cells[0, 0, sheet.RowCount - 1, COL_JidoId].ForeColor = Color.Black;
@@ -408,6 +408,7 @@ namespace PRJ_Tokuten
                 for (int i = 0; i < 5; i++)
                 {
                     int col = COL_JidoNm + 1 + i;
+                    if (i < _TC_KANTEN.Count) sheet.Cells[ROW_Title2, COL_JidoId + 1 + i].Value = _TC_KANTEN[i].KantenCd;
                     if (i < lst.Count)
                     {
                         var kanten = lst[i];

@@ -216,6 +216,23 @@ namespace CsTests
         }
 
         [Fact]
+        public void 国語_漢字と言葉のある単元は言語事項を表示して入れた得点と知技の和を保存する()
+        {
+            OpenKokugo(false).Close(); // 白いぼうし：知技 20・漢字 30・言葉 20・思判表 30
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4010101");
+            var chk = Get<ComControl.ComCheckBox>(f, "chkGengo");
+            Assert.True(chk.Enabled);
+            chk.Checked = true;
+            var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            Enter(f, s1, 2, K1, "25");
+            Enter(f, s1, 2, K2, "15");
+            Assert.True((bool)Run(f, "OnCloseButton"));
+            var t = Query("SELECT KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE JidoId = 'J2026000001' AND Tokuten >= 0 ORDER BY KantenCd");
+            Assert.Equal(new[] { "11=40", "111=25", "112=15" }, t.Rows.Cast<DataRow>().Select(r => (string)r[0]));
+        }
+
+        [Fact]
         public void 印刷データは児童とクラス平均の行で_態度付きの帳票になる()
         {
             var f = Open<F_Tokuten>();
