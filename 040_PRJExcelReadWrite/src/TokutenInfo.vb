@@ -175,6 +175,9 @@ Public Class TokutenTangenDic
                     JD.SubjectCd = head.SubjectCd
                     JD.TangenCd = TAN.TangenCd
                     JD.RenNo = info.Data.RenNo
+                    '態度は得点入力（051・054）と同じく 主体的に学習に取り組む態度（13・51）の記録
+                    JD.PKantenCd = 13
+                    JD.CKantenCd = 51
                     If head.NyuryokuKbn <> 1 Then
                         JD.Hyoka = info.Hyoka
                     Else

@@ -135,6 +135,14 @@ Public Class ExcelReadWriteTests
         Assert.True(f.P_Result)
     End Sub
 
+    <Fact>
+    Public Sub 得点入力集計表の態度は得点入力と同じく主体的に学習に取り組む態度の記録になる()
+        Dim f = Open(F_ReadWriteSelect.Enumデータ区分.得点入力集計表)
+        '単元別：大きな数の態度は G 列
+        Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "G12", "A")), String.Join("/", _Texts))
+        Assert.True(f.P_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(1, "J2026000001", 3, 13).ExistKanten)
+    End Sub
+
     ''' <summary>学習のようすの項目（書式 T0001：算数の2観点、1学期と年間）と、補助簿のシートを作る単元（導入）</summary>
     Private Shared Sub 項目()
         Sql("INSERT INTO M_GAKUSYU_YOSU_SAVE VALUES ('T0001',4,1,3,11,'算数','','知識・技能','',1,1,1,1),('T0001',4,1,3,12,'算数','','思考・判断・表現','',1,2,1,1)," &
