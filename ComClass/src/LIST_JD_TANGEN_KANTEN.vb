@@ -46,7 +46,7 @@ Namespace ComClass
         End Sub
 
         ''' <summary>
-        ''' 小設問の得点（JD_TOKUTEN_SYO）を 入力順・観点ごとに合計して、単元のテスト得点にする。
+        ''' 小設問の得点（JD_TOKUTEN_SYO）を 入力順・観点ごとに合計して、単元のテスト得点（その入力順の単元の観点の行）にする。
         ''' 単元の状態（TC_TANGEN.Status）が Status のときだけ書く。得点の無い小設問は数えない。
         ''' </summary>
         Public Sub FromSyosetsumon_Edlog(ByVal TCN As Object, ByVal CL As CL, ByVal JidoId As String, ByVal TangenCd As String,
@@ -57,16 +57,20 @@ Namespace ComClass
             Dim Gaki As Integer = CL.TangenGaki(TCN, SubjectCd, TangenCd)
             Dim tg As Object = CL.FindTangen(TCN, Gaki, SubjectCd, TangenCd)
             If tg IsNot Nothing AndAlso CInt(tg.Status) <> Status Then Exit Sub
+            Dim ks As List(Of Object) = If(tg Is Nothing, New List(Of Object), CL.L_JD_TANGEN_KANTEN.Kantens(tg, SubjectCd))
             For Each g In lst.GroupBy(Function(s) New With {Key s.NyuJun, Key s.PKantenCd})
                 Dim scored = g.Where(Function(s) s.Tokuten >= 0).ToList
-                Dim t As JD_TEST = FindData(Gaki, JidoId, SubjectCd, TangenCd, Status, g.Key.NyuJun, g.Key.PKantenCd)
+                ' 入力順に単元の観点があればその観点の行（国語の漢字・言葉の問題は 知技 でなく 漢字・言葉 の行）
+                Dim k As Object = ks.FirstOrDefault(Function(o) CInt(o.Nyujun) = g.Key.NyuJun)
+                Dim KantenCd As Integer = If(k Is Nothing, g.Key.PKantenCd, CInt(k.KantenCd))
+                Dim t As JD_TEST = FindData(Gaki, JidoId, SubjectCd, TangenCd, Status, g.Key.NyuJun, KantenCd)
                 t.JidoId = JidoId
                 t.Gaki = Gaki
                 t.SubjectCd = SubjectCd
                 t.TangenCd = TangenCd
                 t.Status = Status
                 t.Nyujun = g.Key.NyuJun
-                t.KantenCd = g.Key.PKantenCd
+                t.KantenCd = KantenCd
                 t.Tokuten = If(scored.Count = 0, -1, scored.Sum(Function(s) s.Tokuten))
                 t.Ketsu = If(g.All(Function(s) s.Ketsu = 1), 1, 0)
                 SetData(t)

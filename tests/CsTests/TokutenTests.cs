@@ -325,6 +325,30 @@ namespace CsTests
         }
 
         [Fact]
+        public void 小設問_国語の漢字と言葉の問題の和はその単元の漢字と言葉の列に出る()
+        {
+            OpenKokugo(false).Close(); // 白いぼうし：知技・漢字・言葉・思判表。小設問 1 は漢字(20点)、2 は言葉(20点)
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4010101");
+            Get<ComControl.ComCheckBox>(f, "chkGengo").Checked = true;
+            var timer = new WinForms.Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dlg = WinForms.Application.OpenForms.OfType<PRJ_GAKURYOKUTORE.ComTokutenSyo>().FirstOrDefault();
+                if (dlg == null) return;
+                timer.Stop();
+                var grd = Get<WinForms.DataGridView>(dlg, "grdTokuten");
+                grd.Rows[0].Cells[2].Value = "15";
+                grd.Rows[0].Cells[3].Value = "10";
+                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
+            };
+            timer.Start();
+            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+            var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            Assert.Equal(new[] { "15", "10" }, new[] { K1, K2 }.Select(c => s1.ActiveSheet.Cells[2, c].Text));
+        }
+
+        [Fact]
         public void CLIP取込み_学校コードの列があっても得点が入り_他の単元の行は捨てる()
         {
             var f = Open<F_Tokuten>();
