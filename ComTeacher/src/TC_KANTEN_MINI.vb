@@ -38,10 +38,10 @@ Partial Public Class LIST_TC_KANTEN_MINI
     End Sub
 
     ''' <summary>
-    ''' 条件に合う行（省略・空文字・-1 は条件なし）
+    ''' 条件に合う行（省略・空文字・-1 は条件なし）。入順 Nyujun の順
     ''' </summary>
     Public Function FindList(Optional ByVal MiniKbn As Integer = -1, Optional ByVal TangenCd As String = Nothing, Optional ByVal KantenCd As Integer = -1) As List(Of TC_KANTEN_MINI)
-        Return Pick("MiniKbn", MiniKbn, "TangenCd", TangenCd, "KantenCd", KantenCd)
+        Return Pick("MiniKbn", MiniKbn, "TangenCd", TangenCd, "KantenCd", KantenCd).OrderBy(Function(k) k.Nyujun).ToList
     End Function
 
     ''' <summary>

@@ -259,8 +259,8 @@ Public Class TokutenMini1Tests
                     Next
                     Assert.True(CBool(Invoke(f, "OnCloseButton")))
                 Else
-                    ' 開き直した列の並びは観点コード順
-                    Assert.Equal(New HashSet(Of String) From {"漢字,10", "言葉,10", "思判表,10"}, New HashSet(Of String)({1, 3, 5}.Select(Function(c) Row(f.FpSpread1_Sheet1, 2, {c, c + 1}))))
+                    ' 開き直しても入れた順（入順）
+                    Assert.Equal("漢字,10,言葉,10,思判表,10", Row(f.FpSpread1_Sheet1, 2, {1, 2, 3, 4, 5, 6}))
                 End If
             Finally
                 f.Close()
