@@ -193,6 +193,7 @@ Public Class TokutenMini1Tests
             f.cmbSyurui.SelectedIndex = 1
             f.cmbTextBook.SelectedIndex = f.cmbTextBook.Items.Count - 1
             Assert.Equal({"漢字ミニテスト１", "漢字ミニテスト２"}, {f.FpSpread1_Sheet1.Cells(1, 0).Text, f.FpSpread1_Sheet1.Cells(2, 0).Text})
+            Assert.Equal("単元,観点,配点,観点,配点,観点,配点", Row(f.FpSpread1_Sheet1, 0, {0, 1, 2, 3, 4, 5, 6}))
             f.FpSpread1_Sheet1.SetActiveCell(2, 0)
             Invoke(f, "btnUp_Click", Nothing, EventArgs.Empty)
             f.numKijunB.Value = 90
