@@ -170,6 +170,7 @@ Public Class TokutenMini1Tests
         Try
             f.cmbTangen.SelectedIndex = 0
             Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,", Row(f.FpSpread1_Sheet1, 0, {2, 3, 4, 5}))
+            Assert.Equal({"名前", "False"}, {f.FpSpread1_Sheet1.Cells(0, 0).Text, f.FpSpread1_Sheet1.Columns(6).Visible.ToString})
             Enter(f, 2, 2, 10)
             Enter(f, 3, 2, "欠")
             Assert.Equal({"1,青木 一郎,10,5,9,24", "2,井上 さくら,欠,欠,欠,欠"}, {Row(f.FpSpread1_Sheet1, 2, {0, 1, 2, 3, 4, 5}), Row(f.FpSpread1_Sheet1, 3, {0, 1, 2, 3, 4, 5})})
