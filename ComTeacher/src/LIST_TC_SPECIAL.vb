@@ -518,14 +518,15 @@ Partial Public Class LIST_TC_KANTEN_MINI
     End Function
 
     ''' <summary>
-    ''' ミニテストの配点の合計（単元が空なら学期・種類・教科の全単元、KantenCd = -1 は全観点）。ByRef で配点と到達の合計を返す。
+    ''' ミニテストの配点の合計（単元が空なら学期・種類・教科の全単元、KantenCd = -1 は全観点。観点4（言語）は漢字・言葉の合計なので全観点には足さない）。ByRef で配点と到達の合計を返す。
     ''' </summary>
     Public Sub GetHaitenTotal(ByVal TCN As TCN, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer,
                               ByRef HaitenTotal As Integer, ByRef TotatsuTotal As Integer)
         HaitenTotal = 0
         TotatsuTotal = 0
+        Dim tangens As New HashSet(Of String)(TCN.TC.L_TC_TANGEN_MINI.FindList(TCN.Nen, Gaki, MiniKbn, SubjectCd).Select(Function(t) t.TangenCd))
         For Each k As TC_KANTEN_MINI In FindList(MiniKbn, TangenCd, KantenCd)
-            If k.DelFlg = 1 OrElse k.Haiten <= 0 Then Continue For
+            If k.DelFlg = 1 OrElse k.Haiten <= 0 OrElse Not tangens.Contains(k.TangenCd) OrElse (KantenCd = -1 AndAlso k.KantenCd = 4) Then Continue For
             HaitenTotal += k.Haiten
         Next
     End Sub

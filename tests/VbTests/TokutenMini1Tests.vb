@@ -305,6 +305,28 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 集計表_学期の配点は選んだ学期と教科の単元だけで言語を重ねない()
+        Dim fs = Open(New F_SetteiMini1())
+        Try
+            fs.cmbSyurui.SelectedIndex = 1
+            fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
+            Assert.True(CBool(Invoke(fs, "OnCloseButton")))
+        Finally
+            fs.Close()
+            fs.Dispose()
+        End Try
+        Dim f = Open(New F_SyukeiMin1())
+        Try
+            Dim sh = f.FpSpread1_Sheet1
+            ' K1 の 50、漢字ミニテスト１の 30、２の 20（算数の S1 と言語の行は足さない）
+            Assert.Equal("100", sh.Cells(3, Enumerable.Range(0, sh.ColumnCount).First(Function(c) sh.Cells(2, c).Text = "総計")).Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 集計表_ABC表示と印刷とExcel()
         clsGlobal.G_SubjectCd = 3
         Dim f = Open(New F_TokutenMini1())
