@@ -170,6 +170,7 @@ Public Class TokutenMini1Tests
         Try
             f.cmbTangen.SelectedIndex = 0
             Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,", Row(f.FpSpread1_Sheet1, 0, {2, 3, 4, 5}))
+            Assert.Equal({"名前", "False"}, {f.FpSpread1_Sheet1.Cells(0, 0).Text, f.FpSpread1_Sheet1.Columns(6).Visible.ToString})
             Enter(f, 2, 2, 10)
             Enter(f, 3, 2, "欠")
             Assert.Equal({"1,青木 一郎,10,5,9,24", "2,井上 さくら,欠,欠,欠,欠"}, {Row(f.FpSpread1_Sheet1, 2, {0, 1, 2, 3, 4, 5}), Row(f.FpSpread1_Sheet1, 3, {0, 1, 2, 3, 4, 5})})
@@ -193,6 +194,7 @@ Public Class TokutenMini1Tests
             f.cmbSyurui.SelectedIndex = 1
             f.cmbTextBook.SelectedIndex = f.cmbTextBook.Items.Count - 1
             Assert.Equal({"漢字ミニテスト１", "漢字ミニテスト２"}, {f.FpSpread1_Sheet1.Cells(1, 0).Text, f.FpSpread1_Sheet1.Cells(2, 0).Text})
+            Assert.Equal("単元,観点,配点,観点,配点,観点,配点", Row(f.FpSpread1_Sheet1, 0, {0, 1, 2, 3, 4, 5, 6}))
             f.FpSpread1_Sheet1.SetActiveCell(2, 0)
             Invoke(f, "btnUp_Click", Nothing, EventArgs.Empty)
             f.numKijunB.Value = 90
@@ -259,8 +261,8 @@ Public Class TokutenMini1Tests
                     Next
                     Assert.True(CBool(Invoke(f, "OnCloseButton")))
                 Else
-                    ' 開き直した列の並びは観点コード順
-                    Assert.Equal(New HashSet(Of String) From {"漢字,10", "言葉,10", "思判表,10"}, New HashSet(Of String)({1, 3, 5}.Select(Function(c) Row(f.FpSpread1_Sheet1, 2, {c, c + 1}))))
+                    ' 開き直しても入れた順（入順）
+                    Assert.Equal("漢字,10,言葉,10,思判表,10", Row(f.FpSpread1_Sheet1, 2, {1, 2, 3, 4, 5, 6}))
                 End If
             Finally
                 f.Close()
@@ -299,6 +301,28 @@ Public Class TokutenMini1Tests
         Finally
             s.Close()
             s.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 集計表_学期の配点は選んだ学期と教科の単元だけで言語を重ねない()
+        Dim fs = Open(New F_SetteiMini1())
+        Try
+            fs.cmbSyurui.SelectedIndex = 1
+            fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
+            Assert.True(CBool(Invoke(fs, "OnCloseButton")))
+        Finally
+            fs.Close()
+            fs.Dispose()
+        End Try
+        Dim f = Open(New F_SyukeiMin1())
+        Try
+            Dim sh = f.FpSpread1_Sheet1
+            ' K1 の 50、漢字ミニテスト１の 30、２の 20（算数の S1 と言語の行は足さない）
+            Assert.Equal("100", sh.Cells(3, Enumerable.Range(0, sh.ColumnCount).First(Function(c) sh.Cells(2, c).Text = "総計")).Text)
+        Finally
+            f.Close()
+            f.Dispose()
         End Try
     End Sub
 
