@@ -393,6 +393,18 @@ Public Class ComHimaClassCombo
         SetList(lst, Nothing, Nothing, strSelected)
     End Sub
 
+    ''' <summary>学級の無い一覧で先頭(0)を選んでも無選択のまま(045 のクラスごとは投稿の無い時も先頭を選ぶ)</summary>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Overrides Property SelectedIndex As Integer
+        Get
+            Return MyBase.SelectedIndex
+        End Get
+        Set(value As Integer)
+            If value = 0 AndAlso Me.Items.Count = 0 Then Return
+            MyBase.SelectedIndex = value
+        End Set
+    End Property
+
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property SelectedValue As String
         Get

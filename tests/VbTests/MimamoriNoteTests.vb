@@ -201,4 +201,15 @@ Public Class MimamoriNoteTests
             Assert.Equal({"4年1組", "n1", "鈴木先生"}, {sh.GetRow(2).GetCell(1).StringCellValue, sh.GetRow(2).GetCell(5).StringCellValue, sh.GetRow(2).GetCell(7).StringCellValue})
         End Using
     End Sub
+
+    <Fact>
+    Public Sub 投稿の無いときのクラスごとは空の一覧で開く()
+        Using f As New F_Class With {.P_DB = New ComLib.DB.clsDB, .P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_Filter = New Boolean(9) {}}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(-1, f.cmbClass.SelectedIndex)
+            Assert.Equal("絞り込みは行っていません。", f.ToolTip1.GetToolTip(f.btnFilter))
+            Assert.Empty(f.TokoPanel1.Controls.OfType(Of TokoItem))
+        End Using
+    End Sub
 End Class
