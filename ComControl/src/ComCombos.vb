@@ -379,6 +379,11 @@ End Class
 Public Class ComHimaClassCombo
     Inherits ComHimaCombobox
 
+    Public Sub New()
+        MyBase.New()
+        Me.FormattingEnabled = True ' OnFormat(学級の行の「n年k組」)を通す
+    End Sub
+
     ''' <summary>組を足す(空は 全て)</summary>
     Public Sub AddKumi(ByVal kumi As String)
         Me.Items.Add(New ComItem(kumi, If(String.IsNullOrEmpty(kumi), "全て", kumi & "組")))

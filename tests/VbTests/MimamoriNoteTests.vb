@@ -212,4 +212,14 @@ Public Class MimamoriNoteTests
             Assert.Empty(f.TokoPanel1.Controls.OfType(Of TokoItem))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub クラスごとの学級は年と組で出す()
+        AddNote(1, Date.Today, "0000000000")
+        Using f As New F_Class With {.P_DB = New ComLib.DB.clsDB, .P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_Filter = New Boolean(9) {}}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal("4年1組", f.cmbClass.Text)
+        End Using
+    End Sub
 End Class
