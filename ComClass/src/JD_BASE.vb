@@ -364,12 +364,12 @@ Namespace ComClass
             クラス
             ''' <summary>児童 Value の投稿</summary>
             児童
-            ''' <summary>タグの絞り込みだけ</summary>
-            Tag指定
             ''' <summary>児童 Value の投稿（タグで絞る）</summary>
             直接指定
             ''' <summary>学級 Value の児童の投稿（タグは見ない）</summary>
             自動
+            ''' <summary>タグの絞り込みだけ（全件と同じ。045 の一覧はこれで最後の投稿 No を覚える）</summary>
+            Tag指定 = 全件
         End Enum
 
         Public Sub New()

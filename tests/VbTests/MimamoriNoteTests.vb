@@ -222,4 +222,21 @@ Public Class MimamoriNoteTests
             Assert.Equal("4年1組", f.cmbClass.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub 最新の投稿は前回閉じたときの最後の投稿から出す()
+        AddNote(1, Date.Today, "0000000000")
+        AddNote(2, Date.Today, "0000000000")
+        Dim strLastNo As String
+        Using f = Open()
+            Run(f, "btnClose_Click", Nothing, EventArgs.Empty)
+            strLastNo = f.P_LAST_NO
+        End Using
+        AddNote(3, Date.Today, "0000000000")
+        Using f As New F_MimamoriNote With {.P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_LAST_NO = strLastNo}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal({"n3", "n2"}, Items(f).Select(Function(i) i.Contents.Comment))
+        End Using
+    End Sub
 End Class
