@@ -379,6 +379,11 @@ End Class
 Public Class ComHimaClassCombo
     Inherits ComHimaCombobox
 
+    Public Sub New()
+        MyBase.New()
+        Me.FormattingEnabled = True ' OnFormat(学級の行の「n年k組」)を通す
+    End Sub
+
     ''' <summary>組を足す(空は 全て)</summary>
     Public Sub AddKumi(ByVal kumi As String)
         Me.Items.Add(New ComItem(kumi, If(String.IsNullOrEmpty(kumi), "全て", kumi & "組")))
@@ -392,6 +397,18 @@ Public Class ComHimaClassCombo
         Next
         SetList(lst, Nothing, Nothing, strSelected)
     End Sub
+
+    ''' <summary>学級の無い一覧で先頭(0)を選んでも無選択のまま(045 のクラスごとは投稿の無い時も先頭を選ぶ)</summary>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+    Public Overrides Property SelectedIndex As Integer
+        Get
+            Return MyBase.SelectedIndex
+        End Get
+        Set(value As Integer)
+            If value = 0 AndAlso Me.Items.Count = 0 Then Return
+            MyBase.SelectedIndex = value
+        End Set
+    End Property
 
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Shadows Property SelectedValue As String

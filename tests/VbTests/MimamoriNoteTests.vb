@@ -201,4 +201,42 @@ Public Class MimamoriNoteTests
             Assert.Equal({"4年1組", "n1", "鈴木先生"}, {sh.GetRow(2).GetCell(1).StringCellValue, sh.GetRow(2).GetCell(5).StringCellValue, sh.GetRow(2).GetCell(7).StringCellValue})
         End Using
     End Sub
+
+    <Fact>
+    Public Sub 投稿の無いときのクラスごとは空の一覧で開く()
+        Using f As New F_Class With {.P_DB = New ComLib.DB.clsDB, .P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_Filter = New Boolean(9) {}}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal(-1, f.cmbClass.SelectedIndex)
+            Assert.Equal("絞り込みは行っていません。", f.ToolTip1.GetToolTip(f.btnFilter))
+            Assert.Empty(f.TokoPanel1.Controls.OfType(Of TokoItem))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub クラスごとの学級は年と組で出す()
+        AddNote(1, Date.Today, "0000000000")
+        Using f As New F_Class With {.P_DB = New ComLib.DB.clsDB, .P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_Filter = New Boolean(9) {}}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal("4年1組", f.cmbClass.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 最新の投稿は前回閉じたときの最後の投稿から出す()
+        AddNote(1, Date.Today, "0000000000")
+        AddNote(2, Date.Today, "0000000000")
+        Dim strLastNo As String
+        Using f = Open()
+            Run(f, "btnClose_Click", Nothing, EventArgs.Empty)
+            strLastNo = f.P_LAST_NO
+        End Using
+        AddNote(3, Date.Today, "0000000000")
+        Using f As New F_MimamoriNote With {.P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_LAST_NO = strLastNo}
+            f.Show()
+            Application.DoEvents()
+            Assert.Equal({"n3", "n2"}, Items(f).Select(Function(i) i.Contents.Comment))
+        End Using
+    End Sub
 End Class
