@@ -334,8 +334,9 @@ namespace PRJ_Tel
             {
                 lstJido.lstAddRow(tmp.ItemVal, tmp.ItemTxt);
             }
-            // Only Text is cleared. ItemVal and ItemTxt stay on the label, but ProcExecute and
-            // placement test Text, so the slot counts as empty.
+            // The slot is emptied as lstJido_DragDrop does, so print and Excel find no pupil in it.
+            mlblSeitoSelectControl.ItemVal = "";
+            mlblSeitoSelectControl.ItemTxt = "";
             mlblSeitoSelectControl.Text = "";
         }
 

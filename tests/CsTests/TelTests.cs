@@ -195,6 +195,21 @@ namespace CsTests
         }
 
         [Fact]
+        public void 戻した枠の番号はExcelに書かない()
+        {
+            using (var f = OpenForm())
+            {
+                Place(f, "上田 健太", 7);
+                Run(f, "btnUndoSel_Click", f, EventArgs.Empty);
+                string file = Path.Combine(_Dir, "undo.xlsx");
+                File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "電話連絡網.xlsx"), file);
+                Run(f, "MakeExcelFile", file, 2);
+                using (var fs = File.OpenRead(file))
+                    Assert.Equal("", new XSSFWorkbook(fs).GetSheetAt(0).GetRow(4)?.GetCell(7)?.StringCellValue ?? "");
+            }
+        }
+
+        [Fact]
         public void 印刷は選んだ番号で両方ならR_2Tel()
         {
             using (var f = OpenForm())
