@@ -52,7 +52,8 @@ Partial Public Class F_JidouFamily
                 ' = 男 and "2" = 女. Reordering the combo items changes what is saved.
                 .Sex = cmbSex.SelectedIndex + 1
             Else
-                .Sex = String.Empty
+                ' No selection is stored as 0 (Sex is a number; an empty text cannot be stored).
+                .Sex = 0
             End If
             .FName = txtSeitoNameF.Text
             .Seinen = clsUtil.gfncNullDefInt(txtBirthdayY.text)

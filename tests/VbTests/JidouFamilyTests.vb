@@ -60,6 +60,19 @@ Public Class JidouFamilyTests
     End Sub
 
     <Fact>
+    Public Sub クリアはカードを空にし閉じると空のまま保存する()
+        Dim strId As String
+        Using f = Open(New F_JidouFamily)
+            strId = f.lstJido.SelectedValue
+            f.txtTel.Text = "03-1111-2222"
+            Run(f, "btnClear_Click", f.btnClear, EventArgs.Empty)
+            Assert.Equal(-1, f.cmbSex.SelectedIndex)
+            Assert.True(CBool(Run(f, "OnCloseButton")))
+        End Using
+        Assert.Equal({"", "0"}, {DbValue("Tel", strId).ToString, DbValue("Sex", strId).ToString})
+    End Sub
+
+    <Fact>
     Public Sub 選んだ画像は閉じる時にseitoへ年度_学年_組_番号の名で写す()
         Dim strSrc As String = IO.Path.Combine(Path.P_TemporaryPath, "face.gif")
         Using bmp As New Bitmap(8, 8)
