@@ -379,7 +379,7 @@ Public Class F_JidouFamilyL
             ' S01 is written by SetDefault. "2" means down; any other value, including a missing
             ' one, means right.
             If .S01 = "2" Then
-                Me.rdbCursor2.Select()
+                Me.rdbCursor2.Checked = True
             Else
                 Me.rdbCursor1.Select()
             End If

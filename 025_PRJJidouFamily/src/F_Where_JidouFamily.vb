@@ -43,7 +43,7 @@ Public Class F_Where_JidouFamily
         ' contact list, so a missing or other value falls back to the basic list.
         With DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(Me.Name)
             If .S01 = "2" Then
-                Me.rdoList2.Select()
+                Me.rdoList2.Checked = True
             Else
                 Me.rdoList1.Select()
             End If

@@ -73,6 +73,21 @@ Public Class JidouFamilyTests
     End Sub
 
     <Fact>
+    Public Sub 出力するリストと一覧のカーソルの方向は前回の選択で開く()
+        Using w = Open(New F_Where_JidouFamily)
+            w.rdoList2.Checked = True
+            Run(w, "OnOkButton")
+        End Using
+        Using f = Open(New F_JidouFamilyL)
+            f.rdbCursor2.Checked = True
+            Run(f, "OnCloseButton")
+        End Using
+        Using w = Open(New F_Where_JidouFamily), f = Open(New F_JidouFamilyL)
+            Assert.Equal({True, True}, {w.rdoList2.Checked, f.rdbCursor2.Checked})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 選んだ画像は閉じる時にseitoへ年度_学年_組_番号の名で写す()
         Dim strSrc As String = IO.Path.Combine(Path.P_TemporaryPath, "face.gif")
         Using bmp As New Bitmap(8, 8)
