@@ -204,13 +204,18 @@ Namespace ComClass
         End Sub
 
         ''' <summary>
-        ''' 学期 Gaki の月別出欠（D_SYUSSEKI_M）を合計して、その学期の出欠欄へ入れる。
+        ''' 学期 Gaki の月別出欠（D_SYUSSEKI_M）を合計して、その学期の出欠欄へ入れる。先生（TC）の出欠の入力方法が
+        ''' 学期別（M_SENSEI_FNC の Syuseki = 0）なら、学期別出欠（D_SYUSSEKI_S）の行を使う。
         ''' 出席しなければならない日数 = 授業日数 - 出停・忌引、出席日数 = それ - 欠席（病気+事故）。
-        ''' 月別の記録が無ければ何もしない。
+        ''' 記録が無ければ何もしない。
         ''' </summary>
         Public Sub CalcSyusekiVal(ByVal TC As Object, ByVal CL As CL, ByVal Gaki As Integer, ByVal JidoId As String)
             If CL Is Nothing OrElse CL.L_JD_SYUSSEKI_M Is Nothing Then Exit Sub
             Dim lst = CL.L_JD_SYUSSEKI_M.LIST.Where(Function(m) m.JidoId = JidoId AndAlso m.Gaki = Gaki).ToList
+            If TC IsNot Nothing AndAlso TC.L_TC_FNC.FindData(ComShare.GL.clsGlobal.G_TeacherId, ComShare.GL.clsGlobal.G_Nen).Syuseki = 0 Then
+                lst = CL.L_JD_SYUSSEKI_S.LIST.Where(Function(s) s.JidoId = JidoId AndAlso s.Gaki = Gaki).Select(Function(s) New JD_SYUSSEKI_M With {
+                    .Jnichi = s.Jnichi, .Teishi = s.Teishi, .Kibiki = s.Kibiki, .Byouki = s.Byouki, .Jiko = s.Jiko}).ToList
+            End If
             If lst.Count = 0 Then Exit Sub
             Dim info As JD_INFO = FindData(Gaki, JidoId)
             info.JidoId = JidoId

@@ -128,6 +128,25 @@ namespace CsTests
             finally { f.Close(); f.Dispose(); }
         }
 
+        /// <summary>出欠を学期別に入れる先生（M_SENSEI_FNC の Syuseki 0）：学期別の出欠（D_SYUSSEKI_S）が様式1の学期の出欠の欄に出る</summary>
+        [Fact]
+        public void 出欠_学期別の出欠が学期の欄に出る()
+        {
+            DBGlobal.G_DB.Connect();
+            DBGlobal.G_DB.Execute("INSERT INTO D_SYUSSEKI_S VALUES ('J2026000001', 1, 70, 1, 0, 2, 0, 1, 0)");
+            DBGlobal.G_DB.DisConnect();
+            var f = Open(1, "外国語活動形式", "1");
+            try
+            {
+                using (var dt = (System.Data.DataTable)typeof(F_Sido).GetMethod("GetPrintData1", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(f, new object[] { false }))
+                {
+                    Assert.Equal("70", dt.Rows[0]["Jnichi_1"]);
+                    Assert.Equal("67", dt.Rows[0]["Syuseki_1"]);
+                }
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
         private static int PrintedPages(F_Sido f, string s04, string s05)
         {
             typeof(F_Sido).GetField("_TC_PRINT_DEFAULT", BindingFlags.NonPublic | BindingFlags.Instance)
