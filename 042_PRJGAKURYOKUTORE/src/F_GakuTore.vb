@@ -1623,7 +1623,7 @@ Public Class F_GakuTore
             XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(1, 22)).Attr.HorizontalAlignment = ExcelCreator.HorizontalAlignment.Right
 
             ' This order fixes the header blocks: subject i fills columns i*4+3 to i*4+6. That
-            ' gives 国語 3–6, 生活 7–10, 算数 11–14 and 音楽 15–18, and columns 19–22 hold the all-subject
+            ' gives 国語 3–6, 社会 7–10, 算数 11–14 and 理科 15–18, and columns 19–22 hold the all-subject
             ' totals.
             Dim aryPrintSubjects() As Integer = { _
              CInt(clsCst.教科コード.国語科.ToID()), _
@@ -1721,8 +1721,8 @@ Public Class F_GakuTore
                 XlsCreator1.Cell(ComShare.clsUtil.ExlR1C1ToA1(rowindex, 2)).Value = row("strName")
 
                 Dim colIndex As Integer
-                ' GetPrintData numbers the subjects 国語, 算数, 生活, 音楽 as 1 to 4, which differs from
-                ' the header order above. This table sends 算数 (2) to column 11 and 生活 (3) to
+                ' GetPrintData numbers the subjects 国語, 算数, 社会, 理科 as 1 to 4, which differs from
+                ' the header order above. This table sends 算数 (2) to column 11 and 社会 (3) to
                 ' column 7, so each subject's data lands under its own header block. If either
                 ' subject order changes, this table must change with it.
                 For j As Integer = 1 To 4

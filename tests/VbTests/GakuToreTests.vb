@@ -117,6 +117,17 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 印刷データの2つめからの教科は算数_社会_理科()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_GAKUTORE VALUES ('J2026000001',2,'G4020',0,0,10,5,15,15,0),('J2026000001',3,'G4030',0,0,20,10,30,30,0),('J2026000001',4,'G4040',0,0,30,15,45,45,0)")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = Open()
+            Dim dt As DataTable = Run(f, "GetPrintData")
+            Assert.Equal({"20", "10", "30"}, {dt.Rows(0)("intTokuten12"), dt.Rows(0)("intTokuten13"), dt.Rows(0)("intTokuten14")})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 小設問で入力にすると合計を保存し得点表は両方とも読取専用()
         Using f = Open()
             Enter(f, f.FpSpread1, 2, 2, "50")
