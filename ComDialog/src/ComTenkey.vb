@@ -94,7 +94,7 @@ Public Class ComTenkey
             spd.CustomSetNextCell(spd.EnterKeyAction, r, c, True, True)
         ElseIf Not sheet.Cells(r, c).Locked Then
             Dim strNow As String = If(strKey = "C", String.Empty, Convert.ToString(sheet.Cells(r, c).Value) & strKey)
-            sheet.Cells(r, c).Value = If(strNow = String.Empty, Nothing, CObj(strNow))
+            spd.SetValue(r, c, If(strNow = String.Empty, Nothing, CObj(strNow)))
         End If
         SetKantenTokuten(spd)
         spd.Focus()

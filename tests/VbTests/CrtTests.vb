@@ -165,6 +165,19 @@ Public Class CrtTests
     End Sub
 
     <Fact>
+    Public Sub テンキーの3は観点評価のセルにAを入れる()
+        Using f = Open()
+            Run(f, "OnTenkeyButton")
+            Dim tk = CType(GetType(F_Crt).GetProperty("_ComTenkey", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), ComDialog.ComTenkey)
+            f.FpSpread1_Sheet1.SetActiveCell(3, 3)
+            tk.Controls.OfType(Of ComControl.ComButton).First(Function(b) b.Text = "3").PerformClick()
+            Run(f, "FpSpread_Validating", f.FpSpread1, New ComponentModel.CancelEventArgs)
+            Assert.Equal("A", Crt(f, "J2026000002", 1).Hyoka)
+            tk.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub クリアを確かめると学級の教科の得点をすべて消す()
         Using f = Open()
             Run(f, "btnClear_Click", f.btnClear, EventArgs.Empty)
