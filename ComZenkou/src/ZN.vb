@@ -107,12 +107,13 @@ Namespace ComZenkou
             Return r
         End Function
 
-        ''' <summary>学期・教科の単元にある観点（コード順）と 99（総合）</summary>
+        ''' <summary>学期・教科の単元にある観点（コード順、領域 111 などはその親の観点 11 も）と 99（総合）</summary>
         Friend Shared Function Kantens(ByVal T As LIST_JD_TANGEN_KANTEN, ByVal Gaki As Integer, ByVal SubjectCd As Integer) As List(Of Integer)
             Dim s As New SortedSet(Of Integer)
             For Each tg In T.Tangens(Gaki, SubjectCd)
                 For Each k In T.Kantens(tg, SubjectCd)
                     s.Add(CInt(k.KantenCd))
+                    If CInt(k.KantenCd) >= 100 Then s.Add(ComShare.clsUtil.GetPKanten(CInt(k.KantenCd)))
                 Next
             Next
             If s.Count > 0 Then s.Add(LIST_JD_TANGEN_KANTEN.C_全観点)

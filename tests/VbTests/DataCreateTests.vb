@@ -116,6 +116,21 @@ Public Class DataCreateTests
     End Sub
 
     <Fact>
+    Public Sub 領域の観点の単元は親の観点にも集計する()
+        ComDB.DBGlobal.G_DB.Connect()
+        For Each strSql In {"INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,1,'4010101','白いぼうし',0,0,0,1,'',0,50,1)",
+                            "INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES ('T0001',4,1,1,'4010101',1,111,20,20), ('T0001',4,1,1,'4010101',2,123,30,30)",
+                            "INSERT INTO D_TOKUTEN (JidoId,Gaki,SubjectCd,TangenCd,Status,Nyujun,KantenCd,Tokuten,Ketsu) VALUES ('J2026000001',1,1,'4010101',0,1,111,15,0), ('J2026000001',1,1,'4010101',0,2,123,21,0)"}
+            ComDB.DBGlobal.G_DB.Execute(strSql)
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        DataCreate(0)
+        Dim strSql2 As String = "SELECT Totatsu FROM {0} WHERE Nen = 4 AND Gaki = 1 AND SubjectCd = 1 AND KantenCd = {1}"
+        Assert.Equal({75, 70, 75, 70}, {Count(Path.P_ManagementPass, String.Format(strSql2, "D_NEN_SEISEKI", 11)), Count(Path.P_ManagementPass, String.Format(strSql2, "D_NEN_SEISEKI", 12)),
+                                        Count(Path.P_ManagementPass, String.Format(strSql2, "D_CLASS_KANTEN", 11) & " AND Kumi = '1'"), Count(Path.P_ManagementPass, String.Format(strSql2, "D_CLASS_KANTEN", 12) & " AND Kumi = '1'")})
+    End Sub
+
+    <Fact>
     Public Sub 学期制は閉じると0_1_2で残り開き直すと同じ所を選びほかの値は3学期制()
         Dim strSql As String = "SELECT Gakisei FROM M_SENSEI WHERE TeacherId = '" & clsGlobal.G_TeacherId & "'"
         For intGakisei As Integer = 0 To 2
