@@ -783,11 +783,10 @@ Public Class F_TOKUTENCLASS
                     L_TC_KANTEN = C_TCN.L_TC_KANTEN.FindList( _
                                G_Gaki, _
                                G_SubjectCd, _
-                               _TC_TANGEN.TangenCd, _
-                               syko.KantenCd)
+                               _TC_TANGEN.TangenCd).FindAll(Function(k) k.KantenCd = syko.KantenCd OrElse GetPKanten(k.KantenCd) = syko.KantenCd)
 
                     ' A viewpoint gets a column only if the unit has at least one TC_KANTEN row
-                    ' for it.
+                    ' for it (for a top viewpoint, also a row of one of its areas, e.g. 111 for 11).
                     If L_TC_KANTEN.Count > 0 Then
                         L_SYKO_KANTEN.Add(syko)
                     End If

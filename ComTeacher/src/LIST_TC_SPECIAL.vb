@@ -265,10 +265,10 @@ Partial Public Class LIST_TC_KANTEN
     End Function
 
     ''' <summary>
-    ''' 単元のひとつの観点の配点（小数を含む HaitenEx の合計）
+    ''' 単元のひとつの観点の配点（小数を含む HaitenEx の合計。親観点 11 などはその領域 111 などの配点も足す）
     ''' </summary>
     Public Function HaitenTotalEx(ByVal Tangen As TC_TANGEN, ByVal KantenCd As Integer) As Decimal
-        Return FindList(Tangen.Gaki, Tangen.SubjectCd, Tangen.TangenCd, KantenCd).Sum(Function(k) Math.Max(k.HaitenEx, 0D))
+        Return FindList(Tangen.Gaki, Tangen.SubjectCd, Tangen.TangenCd).Where(Function(k) k.KantenCd = KantenCd OrElse KantenCd >= 10 AndAlso ComShare.clsUtil.GetPKanten(k.KantenCd) = KantenCd).Sum(Function(k) Math.Max(k.HaitenEx, 0D))
     End Function
 
     ''' <summary>

@@ -119,6 +119,21 @@ Public Class TokutenClassTests
     End Sub
 
     <Fact>
+    Public Sub 観点別表示は領域の観点だけの単元も親の観点の列にまとめる()
+        ComDB.DBGlobal.G_DB.Connect()
+        For Each strSql In {"INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,1,'4010101','白いぼうし',0,0,0,1,'',0,70,1)",
+                            "INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES ('T0001',4,1,1,'4010101',1,111,20,20), ('T0001',4,1,1,'4010101',2,112,20,20), ('T0001',4,1,1,'4010101',3,123,30,30)",
+                            "INSERT INTO D_TOKUTEN (JidoId,Gaki,SubjectCd,TangenCd,Status,Nyujun,KantenCd,Tokuten,Ketsu) VALUES ('J2026000001',1,1,'4010101',0,1,111,18,0), ('J2026000001',1,1,'4010101',0,2,112,16,0), ('J2026000001',1,1,'4010101',0,3,123,25,0)"}
+            ComDB.DBGlobal.G_DB.Execute(strSql)
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        clsGlobal.G_SubjectCd = 1
+        Using f = OpenForm()
+            Assert.Equal({"知識・技能", "思考・判断・表現", "40", "30", "34", "25"}, {Txt(f, 1, 0, 3), Txt(f, 1, 0, 4), Txt(f, 2, 0, 3), Txt(f, 2, 0, 4), Txt(f, 4, 0, 3), Txt(f, 4, 0, 4)})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 並べ替えと態度の表示を切り替える()
         Using f = OpenForm()
             f.rdbSort2.Checked = True
