@@ -1449,10 +1449,6 @@ Public Class F_SINDANTATSU
                 .ColumnDelete(COL_HAITEN, 5)
             Else
                 '評価のみ
-                .ColumnDelete(COL_TOTATSU1, 2)
-                If chkMokuhyo.Checked = False Then
-                    .ColumnDelete(COL_TOKUTEN2, 1)
-                End If
                 If chkMokuhyo.Checked = False Then
                     .ColumnDelete(COL_TOTATSU2, 1)
                 End If

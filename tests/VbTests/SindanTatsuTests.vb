@@ -299,6 +299,10 @@ Public Class SindanTatsuTests
         Using fs As New IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
             Dim wb As New NPOI.XSSF.UserModel.XSSFWorkbook(fs)
             Assert.Equal({"1青木 一郎", "2井上 さくら"}, Enumerable.Range(0, wb.NumberOfSheets).Select(Function(i) wb.GetSheetName(i)).ToArray)
+            ' 素点と観点別：到達率の列と観点別到達率（知技・思判表）の列が残る
+            Dim sh = wb.GetSheetAt(0)
+            Assert.Equal({"到達率", "観点別到達率"}, {sh.GetRow(3).GetCell(2).ToString, sh.GetRow(3).GetCell(3).ToString})
+            Assert.Equal({"大きな数", "75", "90", "60"}, {0, 2, 3, 4}.Select(Function(c) sh.GetRow(5).GetCell(c).ToString).ToArray)
         End Using
     End Sub
 
