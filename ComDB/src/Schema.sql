@@ -806,7 +806,7 @@ INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,Kanten
  ('T0001',4,1,3,'4030101',1,11,50,50),('T0001',4,1,3,'4030101',2,12,50,50),
  ('T0001',4,1,3,'4030102',1,11,60,60),('T0001',4,1,3,'4030102',2,12,40,40);
 INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES
- ('T0001',4,3,'4030101',-1,1,'主体的に学習に取り組む態度',1,0,1);
+ ('T0001',4,3,'4030101',13,1,'主体的に学習に取り組む態度',1,0,1);
 INSERT INTO M_SAIYO VALUES ('T0001',4,1,3,0,10,10,6,3,0,0,1.0,0,0.0,0,0,0,0);
 -- ==== END StarterData ====
 

@@ -42,7 +42,7 @@ namespace CsTests
             tcn.L_TC_TANGEN.SetData(new TC_TANGEN { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 3, TangenCd = "4030102", TangenNm = "折れ線グラフ", HyojiFlg = 1, Nerai = "", Sort = 2 });
             foreach (var k in new[] { new[] { 1, 1, 11, 50 }, new[] { 1, 2, 12, 50 }, new[] { 2, 1, 11, 60 }, new[] { 2, 2, 12, 40 } })
                 tcn.L_TC_KANTEN.SetData(new TC_KANTEN { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 3, TangenCd = "403010" + k[0], Nyujun = k[1], KantenCd = k[2], Haiten = k[3], HaitenEx = k[3] });
-            tcn.L_TC_TANGEN_HOJO.SetData(new TC_TANGEN_HOJO { TeacherId = "T0001", Nen = 4, SubjectCd = 3, TangenCd = "4030101", KantenCd = -1, RenNo = 1, Komoku = "態度", UseTest = 1 });
+            tcn.L_TC_TANGEN_HOJO.SetData(new TC_TANGEN_HOJO { TeacherId = "T0001", Nen = 4, SubjectCd = 3, TangenCd = "4030101", KantenCd = 13, RenNo = 1, Komoku = "態度", UseTest = 1 });
             tcn.L_TC_SAIYO.SetData(new TC_SAIYO { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 3, NyuryokuKbn = 0, Manten = 10, KanA = 10, KanB = 6, KanC = 3 });
             tcn.L_TC_TANGEN.updateM_TANGEN();
             tcn.L_TC_KANTEN.updateM_TANGEN_KANTEN();

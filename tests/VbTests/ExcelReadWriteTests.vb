@@ -181,6 +181,13 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
+    Public Sub 補助簿のテストの態度は主体的に学習に取り組む態度の記録になる()
+        Dim f = Open(F_ReadWriteSelect.Enumデータ区分.補助簿)
+        Assert.True(RoundTrip(f, Sub(p) Edit(p, 0, "D6", "A")), String.Join("/", _Texts))
+        Assert.True(f.P_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(1, "J2026000001", 3, 13).ExistKanten)
+    End Sub
+
+    <Fact>
     Public Sub 補助簿のファイルは得点入力集計表として読まない()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.補助簿)
         Dim path As String = IO.Path.Combine(_Dir, "h.xlsx")
