@@ -77,24 +77,24 @@ Namespace ComClass
         End Function
 
         ''' <summary>
-        ''' 付いているチェックポイントの番号を「,」区切りで返す（例 "1,3"）。
+        ''' 付いているチェックポイントの名前（prmCheckPoints の CPNm）を一行ずつ返す（セルは複数行）。
         ''' </summary>
         Public Function GetCheckPointString(ByVal prmCheckPoints As Object) As String
             Dim lst As New List(Of String)
-            For i As Integer = 1 To 10
-                If GetCheckPointValue(i) Then lst.Add(i.ToString)
+            For Each cp As ComTeacher.TC_DOTOKU_CHECKPOINT In prmCheckPoints.LIST
+                If GetCheckPointValue(cp.RenNo) Then lst.Add(cp.CPNm)
             Next
-            Return String.Join(",", lst)
+            Return String.Join(vbCrLf, lst)
         End Function
 
         ''' <summary>
-        ''' GetCheckPointString の形（「,」区切りの番号）から CheckPoint を作り直す。
+        ''' GetCheckPointString の形（一行ずつの名前）から CheckPoint を作り直す。
         ''' </summary>
         Public Sub SetCheckPointValue(ByVal prmCheckPoints As Object, ByVal prmValue As String)
             Dim c As Char() = "0000000000".ToCharArray
-            For Each s As String In If(prmValue, "").Split(","c, "、"c, " "c)
-                Dim n As Integer
-                If Integer.TryParse(s, n) AndAlso n >= 1 AndAlso n <= 10 Then c(n - 1) = "1"c
+            Dim names As String() = If(prmValue, "").Split({vbCrLf, vbLf}, StringSplitOptions.None)
+            For Each cp As ComTeacher.TC_DOTOKU_CHECKPOINT In prmCheckPoints.LIST
+                If cp.RenNo >= 1 AndAlso cp.RenNo <= 10 AndAlso names.Contains(cp.CPNm) Then c(cp.RenNo - 1) = "1"c
             Next
             CheckPoint = New String(c)
         End Sub

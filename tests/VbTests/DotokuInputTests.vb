@@ -325,4 +325,17 @@ Public Class DotokuInputTests
         Assert.Equal("0000000000", Scalar("SELECT DISTINCT CheckPoint FROM D_DOTOKU_HOJOBO"))
         Assert.Equal("", Scalar("SELECT IFNULL(Memo, '') FROM D_DOTOKU_MEMO WHERE Memo <> ''"))
     End Sub
+
+    <Fact>
+    Public Sub 見取りのセルは付いたチェックポイントの名前を出しアンドゥで戻す()
+        教材を設定()
+        Dim f = OpenInput()
+        Dim h = CType(f.FpSpread1_Sheet1.Cells(3, 2).Tag, ComClass.JD_DOTOKU_HOJOBO)
+        h.SetCheckPointValue(1, True)
+        h.SetCheckPointValue(3, True)
+        GetType(F_DotokuInput).GetMethod("JidoHojoboSet", BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(Integer)}, Nothing).Invoke(f, {2})
+        Assert.Equal("自分のよさに気付く" & vbCrLf & "きまりを守る", f.FpSpread1_Sheet1.Cells(3, 2).Text)
+        Invoke(f, "FpSpread1_UndoRedo", 3, 2, "相手の気持ちを考える")
+        Assert.Equal("0100000000", h.CheckPoint)
+    End Sub
 End Class
