@@ -61,6 +61,13 @@ Public Class GakuToreTests
         End Try
     End Function
 
+    ''' <summary>学力調査トレーニングが集計・分析の画面に渡す単元と小設問と教科の一覧</summary>
+    Private Shared Sub HandOn(ByVal f As F_GakuTore, ByVal d As Form)
+        For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE", "L_FX_GAKUTORE_SUBJECT"}
+            d.GetType().GetProperty(n).SetValue(d, GetType(F_GakuTore).GetField(If(n = "L_FX_GAKUTORE_SUBJECT", "L_FX_GAKUTOFRE_SUBJECT", n), BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
+        Next
+    End Sub
+
     <Fact>
     Public Sub 開くと名簿25までは左26からは右に配点を見出しに出す()
         Using f = Open()
@@ -181,10 +188,7 @@ Public Class GakuToreTests
     Public Sub 診断シートの印刷は範囲外の児童を入れない()
         Using f = Open()
             Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
-                For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE"}
-                    GetType(F_GakuBunseki).GetProperty(n).SetValue(b, GetType(F_GakuTore).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                Next
-                b.L_FX_GAKUTORE_SUBJECT = GetType(F_GakuTore).GetField("L_FX_GAKUTOFRE_SUBJECT", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                HandOn(f, b)
                 b.Show()
                 Application.DoEvents()
                 Using w As New F_GakuWhere
@@ -204,10 +208,7 @@ Public Class GakuToreTests
     Public Sub 得点集計表は学級の児童を並べる()
         Using f = Open()
             Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
-                For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE"}
-                    GetType(F_GakuSyukei).GetProperty(n).SetValue(t, GetType(F_GakuTore).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                Next
-                t.L_FX_GAKUTORE_SUBJECT = GetType(F_GakuTore).GetField("L_FX_GAKUTOFRE_SUBJECT", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                HandOn(f, t)
                 t.Show()
                 Application.DoEvents()
                 Assert.Contains("青木 一郎", Enumerable.Range(0, t.FpSpread1_Sheet1.RowCount).Select(Function(r) t.FpSpread1_Sheet1.Cells(r, 1).Text))
@@ -264,10 +265,7 @@ Public Class GakuToreTests
             Enter(f, f.FpSpread1, 2, 2, "50") : Enter(f, f.FpSpread1, 2, 3, "30")
             Enter(f, f.FpSpread1, 3, 2, "50") : Enter(f, f.FpSpread1, 3, 3, "35")
             Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
-                For Each n In {"L_FX_SYOSETSUMON_GAKUTORE", "L_FX_TANGEN_GAKUTORE"}
-                    GetType(F_GakuSyukei).GetProperty(n).SetValue(t, GetType(F_GakuTore).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
-                Next
-                t.L_FX_GAKUTORE_SUBJECT = GetType(F_GakuTore).GetField("L_FX_GAKUTOFRE_SUBJECT", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                HandOn(f, t)
                 t.Show()
                 Application.DoEvents()
                 Dim sh = t.FpSpread1_Sheet1

@@ -156,6 +156,19 @@ Public Class TokutenMini1Tests
         Return String.Join(",", cols.Select(Function(c) sh.Cells(r, c).Text))
     End Function
 
+    ''' <summary>形成プリント設定で 漢字ミニテスト と最後の教科書を選び、戻るで保存する</summary>
+    Private Shared Sub 教科書の漢字ミニテストを設定する()
+        Dim fs = Open(New F_SetteiMini1())
+        Try
+            fs.cmbSyurui.SelectedIndex = 1
+            fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
+            Assert.True(CBool(Invoke(fs, "OnCloseButton")))
+        Finally
+            fs.Close()
+            fs.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>得点の入力（名簿1～3の 漢字/言葉…の5観点のうち1列目・2列目）と検証</summary>
     Private Shared Sub Enter(ByVal f As F_TokutenMini1, ByVal r As Integer, ByVal c As Integer, ByVal v As Object)
         f.FpSpread1_Sheet1.SetActiveCell(r, c)
@@ -274,15 +287,7 @@ Public Class TokutenMini1Tests
 
     <Fact>
     Public Sub 初期データの単元_教科書から作った漢字ミニテストの得点が相関シートの漢字に入る()
-        Dim fs = Open(New F_SetteiMini1())
-        Try
-            fs.cmbSyurui.SelectedIndex = 1
-            fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
-            Assert.True(CBool(Invoke(fs, "OnCloseButton")))
-        Finally
-            fs.Close()
-            fs.Dispose()
-        End Try
+        教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_TokutenMini1())
         Try
             f.cmbTangen.SelectedIndex = f.cmbTangen.FindString("漢字ミニテスト１")
@@ -306,15 +311,7 @@ Public Class TokutenMini1Tests
 
     <Fact>
     Public Sub 集計表_学期の配点は選んだ学期と教科の単元だけで言語を重ねない()
-        Dim fs = Open(New F_SetteiMini1())
-        Try
-            fs.cmbSyurui.SelectedIndex = 1
-            fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
-            Assert.True(CBool(Invoke(fs, "OnCloseButton")))
-        Finally
-            fs.Close()
-            fs.Dispose()
-        End Try
+        教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_SyukeiMin1())
         Try
             Dim sh = f.FpSpread1_Sheet1
