@@ -114,10 +114,11 @@ Public Class LIST_SY_KANTEN
     ''' <summary>
     ''' 表示する観点の一覧。
     ''' 観点別=True は親観点、False は領域（領域の無い教科は親観点）。
-    ''' 態度は 態度表示=True のときだけ入り、態度一括=True なら親観点ひとつ、False なら態度の領域（粘り強さ・自己調整）
+    ''' 態度は 態度表示=True のときだけ入り、態度一括=True なら親観点ひとつ、False なら態度の領域（粘り強さ・自己調整）。
+    ''' 国語の漢字の読み・書き（ZC.KT）は漢字テストの種類で、領域には入らない（017 は FindData でコードから引く）
     ''' </summary>
     Public Function GetKantenList(ByVal SubjectCd As Integer, ByVal 観点別 As Boolean, ByVal 態度一括 As Boolean, Optional ByVal 態度表示 As Boolean = False) As List(Of SY_KANTEN)
-        Dim lstAll As List(Of SY_KANTEN) = FindList(SubjectCd)
+        Dim lstAll As List(Of SY_KANTEN) = FindList(SubjectCd).FindAll(Function(k) k.KantenCd <> ComShare.ZC.KT.漢字読み AndAlso k.KantenCd <> ComShare.ZC.KT.漢字書き)
         Dim lst As List(Of SY_KANTEN) = PickLevel(lstAll.FindAll(Function(k) Not k.Is態度), 観点別)
         If 態度表示 Then
             lst.AddRange(PickLevel(lstAll.FindAll(Function(k) k.Is態度), 態度一括))

@@ -144,7 +144,7 @@ Public Class DatabaseTests
 
         ' 観点別は親観点、領域別は子、態度は表示するときだけ（一括か２領域か）
         Assert.Equal({11, 12}, SY.L_SY_KANTEN.GetKantenList(算数, True, True).Select(Function(k) k.KantenCd).ToArray())
-        Assert.Equal({111, 112, 113, 114, 121, 122, 123, 131, 132}, SY.L_SY_KANTEN.GetKantenList(国語, False, False, True).Select(Function(k) k.KantenCd).ToArray())
+        Assert.Equal({111, 112, 121, 122, 123, 131, 132}, SY.L_SY_KANTEN.GetKantenList(国語, False, False, True).Select(Function(k) k.KantenCd).ToArray())
         Assert.Equal({11, 12, 13}, SY.L_SY_KANTEN.GetKantenRyoiki(算数, False).Select(Function(k) k.KantenCd).ToArray())
         Assert.True(SY.L_SY_KANTEN.FindData(国語, 13).Is態度)
         Assert.Equal(4, SY.L_SY_KANTEN.FindOldKanten(国語).Count)

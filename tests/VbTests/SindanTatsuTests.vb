@@ -306,4 +306,28 @@ Public Class SindanTatsuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 国語の評価領域別は知技漢言_話聞_書_読の5領域を画面とExcelに出す()
+        ComDB.DBGlobal.G_DB.Connect()
+        For Each strSql In {"INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,1,'4010101','白いぼうし',0,0,0,1,'',0,100,1)",
+                            "INSERT INTO M_TANGEN_KANTEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,Nyujun,KantenCd,Haiten,HaitenEx) VALUES ('T0001',4,1,1,'4010101',1,111,20,20), ('T0001',4,1,1,'4010101',2,112,20,20), ('T0001',4,1,1,'4010101',3,121,20,20), ('T0001',4,1,1,'4010101',4,122,20,20), ('T0001',4,1,1,'4010101',5,123,20,20)",
+                            "INSERT INTO D_TOKUTEN (JidoId,Gaki,SubjectCd,TangenCd,Status,Nyujun,KantenCd,Tokuten,Ketsu) VALUES ('J2026000001',1,1,'4010101',0,1,111,18,0), ('J2026000001',1,1,'4010101',0,2,112,16,0), ('J2026000001',1,1,'4010101',0,3,121,10,0), ('J2026000001',1,1,'4010101',0,4,122,12,0), ('J2026000001',1,1,'4010101',0,5,123,20,0)"}
+            ComDB.DBGlobal.G_DB.Execute(strSql)
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        clsGlobal.G_SubjectCd = 1
+        Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "ryoiki.xlsx")
+        Using f = OpenForm()
+            f.rdbKanten2.Checked = True
+            Assert.Equal({"知技(漢)", "知技(言)", "話聞", "書", "読"}, Row(f, 1, 12, 13, 14, 15, 16))
+            Assert.Equal({"90", "80", "50", "60", "100"}, Row(f, 2, 12, 13, 14, 15, 16))
+            WhileModal(Of F_SINDANWHERE)(Sub() Run(f, "OnExcelButton"), Sub(w) OkWhere(w), strFile)
+        End Using
+        Using fs As New IO.FileStream(strFile, IO.FileMode.Open, IO.FileAccess.Read)
+            Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
+            Assert.Equal({"知技(漢)", "知技(言)", "話聞", "書", "読"}, {3, 4, 5, 6, 7}.Select(Function(c) sh.GetRow(4).GetCell(c).ToString).ToArray)
+            Assert.Equal({"白いぼうし", "90", "80", "50", "60", "100"}, {0, 3, 4, 5, 6, 7}.Select(Function(c) sh.GetRow(5).GetCell(c).ToString).ToArray)
+        End Using
+    End Sub
+
 End Class
