@@ -46,10 +46,10 @@ Public Class ComTokutenSyo
         AddHandler grdTokuten.CellValidating, AddressOf grdTokuten_CellValidating
     End Sub
 
-    ''' <summary>配点を超える得点は他の得点表と同じメッセージで断り、セルを元の値に戻す</summary>
+    ''' <summary>空・「欠」・0～配点のほかは他の得点表と同じメッセージで断り、セルを元の値に戻す</summary>
     Private Sub grdTokuten_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs)
-        Dim n As Integer
-        If e.ColumnIndex < 2 OrElse Not Integer.TryParse(CStr(e.FormattedValue), n) OrElse n <= _Syosetsu(e.ColumnIndex - 2).Haiten Then Return
+        Dim n As Integer, v As String = CStr(e.FormattedValue)
+        If e.ColumnIndex < 2 OrElse v = "" OrElse v = "欠" OrElse (Integer.TryParse(v, n) AndAlso n >= 0 AndAlso n <= _Syosetsu(e.ColumnIndex - 2).Haiten) Then Return
         MessageBox.Show(Me, "0～" & _Syosetsu(e.ColumnIndex - 2).Haiten & " の数字か「欠」を入力してください。", "入力エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         e.Cancel = True
         grdTokuten.CancelEdit()
@@ -72,7 +72,7 @@ Public Class ComTokutenSyo
             Dim vals As New List(Of Object) From {jd.MeiboNo, jd.Name}
             For Each s In _Syosetsu
                 Dim t As JD_TOKUTEN_SYO = C_CL.L_JD_TOKUTEN_SYO.FindData(jd.JidoId, TGKbn, SubjectCd, TangenCd, s.RenNo)
-                vals.Add(If(t.Tokuten >= 0, CObj(t.Tokuten), ""))
+                vals.Add(If(t.Ketsu = 1, "欠", If(t.Tokuten >= 0, CObj(t.Tokuten), "")))
             Next
             grdTokuten.Rows.Add(vals.ToArray)
             grdTokuten.Rows(grdTokuten.Rows.Count - 1).Tag = jd.JidoId
@@ -101,8 +101,9 @@ Public Class ComTokutenSyo
                 t.JidoId = id : t.TGKbn = TGKbn : t.SubjectCd = SubjectCd : t.TangenCd = TangenCd : t.RenNo = s.RenNo
                 t.CKantenCd = s.KantenCd : t.PKantenCd = ComShare.clsUtil.GetPKanten(s.KantenCd) : t.NyuJun = If(TGKbn = 0, i + 1, s.NyuJun)
                 t.Tokuten = ToTokuten(r.Cells(i + 2).Value, s.Haiten)
-                ' 空は行を消す。記号は CLIP取込みと同じ（満点 ○、0 点 ×、ほか △）
-                t.DelFlg = If(t.Tokuten < 0, 1, 0) : t.Hyoka = If(t.Tokuten = s.Haiten, "○", If(t.Tokuten = 0, "×", "△"))
+                t.Ketsu = If(CStr(r.Cells(i + 2).Value) = "欠", 1, 0)
+                ' 空は行を消し、「欠」は欠席（Ketsu 1）の行にする。記号は CLIP取込みと同じ（満点 ○、0 点 ×、ほか △）
+                t.DelFlg = If(t.Tokuten < 0 AndAlso t.Ketsu = 0, 1, 0) : t.Hyoka = If(t.Ketsu = 1, "欠", If(t.Tokuten = s.Haiten, "○", If(t.Tokuten = 0, "×", "△")))
                 If Not C_CL.L_JD_TOKUTEN_SYO.LIST.Contains(t) Then C_CL.L_JD_TOKUTEN_SYO.LIST.Add(t)
                 If t.Tokuten < 0 Then Continue For
                 Dim k As Integer = If(t.PKantenCd <> 0, t.PKantenCd, s.KantenCd)

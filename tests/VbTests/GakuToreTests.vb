@@ -158,7 +158,7 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
-    Public Sub 小設問に配点を超える得点を入れるとメッセージを出し元の値に戻す()
+    Public Sub 小設問に空_欠_0から配点のほかを入れるとメッセージを出し元の値に戻す()
         Using f = Open()
             Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
                                                .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
@@ -173,13 +173,32 @@ Public Class GakuToreTests
                                        Next
                                    End Sub
                 t.Start()
-                s.grdTokuten.CurrentCell = s.grdTokuten.Rows(0).Cells(2)
-                s.grdTokuten.BeginEdit(True)
-                s.grdTokuten.EditingControl.Text = "999"
-                s.grdTokuten.CurrentCell = s.grdTokuten.Rows(0).Cells(3)
+                For Each v In {"999", "abc", "-3"}
+                    s.grdTokuten.CurrentCell = s.grdTokuten.Rows(0).Cells(2)
+                    s.grdTokuten.BeginEdit(True)
+                    s.grdTokuten.EditingControl.Text = v
+                    s.grdTokuten.CurrentCell = s.grdTokuten.Rows(0).Cells(3)
+                Next
                 t.Stop()
-                Assert.Equal({"入力エラー"}, titles)
+                Assert.Equal({"入力エラー", "入力エラー", "入力エラー"}, titles)
                 Assert.Equal("45", CStr(s.grdTokuten.Rows(0).Cells(2).Value))
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 小設問に欠を入れると欠席として保存し開き直すと欠が出る()
+        Using f = Open()
+            Dim L = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = L, .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+                s.Show()
+                s.grdTokuten.Rows(0).Cells(2).Value = "欠"
+                s.SaveData()
+            End Using
+            Assert.Equal("1", CStr(Db("SELECT Ketsu FROM D_TOKUTEN_SYO WHERE JidoId='J2026000001' AND RenNo=1")))
+            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = L, .C_TCN = f.C_TCN, .C_CL = New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組, CType(0, ComShare.CS.clsCst.メニューNO)), .TangenCd = "G4010"}
+                s.Show()
+                Assert.Equal("欠", CStr(s.grdTokuten.Rows(0).Cells(2).Value))
             End Using
         End Using
     End Sub
