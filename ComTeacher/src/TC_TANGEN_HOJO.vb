@@ -42,10 +42,10 @@ Partial Public Class LIST_TC_TANGEN_HOJO
     End Sub
 
     ''' <summary>
-    ''' 条件に合う行（省略・空文字・-1 は条件なし）
+    ''' 条件に合う行（省略・空文字・-1 は条件なし）。教科・単元ごとに Sort の順
     ''' </summary>
     Public Function FindList(Optional ByVal SubjectCd As Integer = -1, Optional ByVal TangenCd As String = Nothing, Optional ByVal KantenCd As Integer = -1, Optional ByVal RenNo As Integer = -1) As List(Of TC_TANGEN_HOJO)
-        Return Pick("SubjectCd", SubjectCd, "TangenCd", TangenCd, "KantenCd", KantenCd, "RenNo", RenNo)
+        Return Pick("SubjectCd", SubjectCd, "TangenCd", TangenCd, "KantenCd", KantenCd, "RenNo", RenNo).OrderBy(Function(h) h.SubjectCd).ThenBy(Function(h) h.TangenCd, StringComparer.Ordinal).ThenBy(Function(h) h.Sort).ToList
     End Function
 
     ''' <summary>

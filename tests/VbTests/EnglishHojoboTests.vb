@@ -275,6 +275,21 @@ Public Class EnglishHojoboTests
     End Sub
 
     <Fact>
+    Public Sub 表に入れた評価項目は開き直しても入れた順に出す()
+        Dim f = OpenSettei()
+        Ctl(Of ComboBox)(f, "cmbTangen").SelectedIndex = 0
+        Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "FpSpread1").ActiveSheet
+        sh.Cells(1, 0).Value = 11 : sh.Cells(1, 1).Value = "英語で挨拶できる"
+        sh.Cells(2, 0).Value = 13 : sh.Cells(2, 1).Value = "学び方を振り返る"
+        sh.Cells(3, 0).Value = 12 : sh.Cells(3, 1).Value = "気持ちを伝える"
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Dim g = OpenSettei()
+        Ctl(Of ComboBox)(g, "cmbTangen").SelectedIndex = 0
+        sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(g, "FpSpread1").ActiveSheet
+        Assert.Equal({"英語で挨拶できる", "学び方を振り返る", "気持ちを伝える"}, {sh.Cells(1, 1).Text, sh.Cells(2, 1).Text, sh.Cells(3, 1).Text})
+    End Sub
+
+    <Fact>
     Public Sub Excelは題名を最初の単元の上にだけ書く()
         Sql("INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,14,'4140102','Colors',0,0,0,1,'',0,100,2)")
         Sql("INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES ('T0001',4,14,'4140101',11,2,'英語で挨拶する',1,0,0),('T0001',4,14,'4140102',11,2,'色を言う',1,0,0)")
