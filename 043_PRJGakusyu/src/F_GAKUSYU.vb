@@ -801,7 +801,7 @@ Public Class F_GAKUSYU
                                 Select Case Hyoka.Hyoka
                                     Case "A"
                                         ' The field name is built from viewpoint, mark and term.
-                                        ' Example: code 2 with "B" in term 1 gives "Kanten3Deki1".
+                                        ' Example: code 12 with "B" in term 1 gives "Kanten2Deki1".
                                         ' Only terms 1–3 have columns, and a DataRow lookup by a
                                         ' missing column name throws.
                                         dtRow.Item("Kanten" & (kanten.KantenCd Mod 10).ToString & "Yoku" & gaki.Gaki.ToString) = TEXT_HYOKA

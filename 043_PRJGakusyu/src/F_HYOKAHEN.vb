@@ -178,7 +178,7 @@ Public Class F_HYOKAHEN
 
         Dim listM_SYKanten As List(Of ComSys.SY_KANTEN) = DBGlobal.G_SY.L_SY_KANTEN.FindList(GL.G_SubjectCd)
         For Each masterinf As ComSys.SY_KANTEN In listM_SYKanten
-            ' Only top viewpoints (PKantenCd = KantenCd, codes 11-15) get a box: slot KantenCd Mod 10.
+            ' Only top viewpoints (PKantenCd = KantenCd, codes 11-13) get a box: slot KantenCd Mod 10 (1-3).
             If masterinf.PKantenCd = masterinf.KantenCd Then
                 L_Label(masterinf.KantenCd Mod 10).Text = masterinf.KantenNm
                 L_EditBox(masterinf.KantenCd Mod 10).Enabled = True
