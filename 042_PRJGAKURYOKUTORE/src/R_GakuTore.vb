@@ -45,6 +45,10 @@ Public Class R_GakuTore
         Next
         Me.PageSettings.Orientation = GrapeCity.ActiveReports.Document.Section.PageOrientation.Landscape
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
+        Me.PageSettings.PaperWidth = 8.267717!
+        Me.PageSettings.PaperHeight = 11.69291!
+        Me.PageSettings.Margins.Left = 0.5!
+        Me.PageSettings.Margins.Right = 0.4!
         Me.PrintWidth = 10.7!
         Me.Sections.Add(PageHeader)
         Me.Sections.Add(Detail)
