@@ -349,7 +349,40 @@ Public Class ComHimaFormB
     Protected Overridable Function OnCancelButton() As Boolean
         Return True
     End Function
+    ''' <summary>印刷ボタン(既定: 見えている画面を A4 1 枚に縮めて ComViewer で見せる。縦 は縦向き、ほかは横向き)</summary>
     Protected Overridable Sub OnPrintButton()
+        Dim blnTate As Boolean = _印刷ボタン = 印刷種類.縦
+        Dim rpt As New GrapeCity.ActiveReports.SectionReport
+        Dim page As New GrapeCity.ActiveReports.Document.Section.Page With {.Width = If(blnTate, 8.27F, 11.69F), .Height = If(blnTate, 11.69F, 8.27F)}
+        rpt.Document.Pages.Add(page)
+        rpt.Document.Printer.Landscape = Not blnTate
+        Using bmp As New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height), g As Graphics = Graphics.FromImage(page.Image)
+            Using gb As Graphics = Graphics.FromImage(bmp), pea As New PaintEventArgs(gb, Me.ClientRectangle)
+                Me.OnPaintBackground(pea) ' フォームは枠を除いて描く
+                Me.OnPaint(pea)
+                子を重ねる(Me, gb)
+            End Using
+            Dim sngZoom As Single = Math.Min((page.Image.Width - 80) / bmp.Width, (page.Image.Height - 80) / bmp.Height)
+            g.DrawImage(bmp, 40, 40, bmp.Width * sngZoom, bmp.Height * sngZoom)
+        End Using
+        Using frm As New ComReport.ComViewer With {.Title = Me.Text, .Report = rpt, .RunFlg = False}
+            frm.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>見えている子コントロールを奥から順に描いて重ねる(Mono の DrawToBitmap は子を描かないので一つずつ)</summary>
+    Private Shared Sub 子を重ねる(ByVal c As Control, ByVal g As Graphics)
+        For i As Integer = c.Controls.Count - 1 To 0 Step -1
+            Dim child As Control = c.Controls(i)
+            If Not child.Visible OrElse child.Width <= 0 OrElse child.Height <= 0 Then Continue For
+            Using bmp As New Bitmap(child.Width, child.Height)
+                child.DrawToBitmap(bmp, New Rectangle(Point.Empty, child.Size))
+                Using gc As Graphics = Graphics.FromImage(bmp)
+                    子を重ねる(child, gc)
+                End Using
+                g.DrawImageUnscaled(bmp, child.Location)
+            End Using
+        Next
     End Sub
     Protected Overridable Sub OnExcelButton()
     End Sub

@@ -123,6 +123,30 @@ Public Class ComControlTests
     End Sub
 
     <Fact>
+    Public Sub 印刷処理の無い画面の印刷ボタンは画面をA4縦の1ページにしてプレビューに出す()
+        Using f = OpenForm()
+            f.印刷ボタン = ComHimaFormB.印刷種類.縦
+            Dim red As New Panel With {.BackColor = Color.Red, .Location = New Point(370, 300), .Size = New Size(400, 100)}
+            f.Controls.Add(red)
+            red.BringToFront()
+            Dim doc As GrapeCity.ActiveReports.Document.SectionDocument = Nothing
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each v In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
+                                       doc = v.Viewer.Document
+                                       v.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            GetType(ComHimaFormB).GetMethod("btnPrint_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            t.Stop()
+            Dim page = doc.Pages.Single
+            Assert.True(page.Width < page.Height)
+            Assert.Contains(Color.Red.ToArgb, Enumerable.Range(0, page.Image.Height \ 4).Select(Function(y) page.Image.GetPixel(page.Image.Width \ 2, y * 4).ToArgb))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 児童リストの選択は児童IDを返す()
         Using lst As New ComListJido
             lst.lstAddRow("J02", " 2  佐藤")
