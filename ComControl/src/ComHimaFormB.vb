@@ -712,10 +712,30 @@ Public Class ComHimaFormB
     Protected Overrides Sub OnFormClosing(e As FormClosingEventArgs)
         If _閉じるボックス AndAlso Not e.Cancel AndAlso e.CloseReason = CloseReason.UserClosing Then
             _閉じるボックス = False
-            e.Cancel = Not OnCloseButton()
+            e.Cancel = Not 一覧の入力を終える() OrElse Not OnCloseButton()
         End If
         MyBase.OnFormClosing(e)
     End Sub
+
+    ''' <summary>
+    ''' 一覧のセルの入力中なら、戻るのクリックで一覧からフォーカスが移る時と同じく入力を終える(値をセルに入れ、一覧の Change で検査する)。
+    ''' 閉じるボックスではフォーカスが移らない。Change で元の値に戻された(誤りで断られた)時は False
+    ''' </summary>
+    Private Function 一覧の入力を終える() As Boolean
+        Dim ctl As Control = ActiveControl
+        While ctl IsNot Nothing AndAlso Not TypeOf ctl Is FarPoint.Win.Spread.FpSpread
+            ctl = ctl.Parent
+        End While
+        Dim spd As FarPoint.Win.Spread.FpSpread = DirectCast(ctl, FarPoint.Win.Spread.FpSpread)
+        If spd Is Nothing OrElse Not spd.EditMode Then Return True
+        Dim cell As FarPoint.Win.Spread.Cell = spd.ActiveSheet.ActiveCell
+        Dim before As Object = cell.Value, 断られた As Boolean
+        Dim h As FarPoint.Win.Spread.ChangeEventHandler = Sub(s, a) 断られた = Equals(cell.Value, before)
+        AddHandler spd.Change, h
+        spd.StopCellEditing()
+        RemoveHandler spd.Change, h
+        Return Not 断られた
+    End Function
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
         If _キャンセルボタン種類 = キャンセル種類.上書きボタン Then btnClose_Click(sender, e) : Exit Sub ' 上書きは閉じる時と同じく画面の保存を通す

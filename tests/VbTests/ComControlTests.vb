@@ -123,6 +123,25 @@ Public Class ComControlTests
     End Sub
 
     <Fact>
+    Public Sub 閉じるボックスは一覧の入力中のセルを戻ると同じく確定してからOnCloseButtonを通す_誤りなら閉じない()
+        Using f = OpenForm()
+            Dim sp As New ComSpread.ComSpread
+            sp.Sheets.Add(New FarPoint.Win.Spread.SheetView With {.RowCount = 1, .ColumnCount = 1})
+            sp.ActiveSheet.Cells(0, 0).CellType = New ComSpread.CustomTokutenCellType With {.Manten = 20, .MessageType = ComSpread.CustomTokutenCellType.得点メッセージタイプ.なし}
+            AddHandler sp.Change, Sub(s, e) f.Log.Add("Change:" & sp.ActiveSheet.Cells(0, 0).Text)
+            f.Controls.Add(sp)
+            For Each typed In {"25", "12"}
+                sp.Focus()
+                sp.EditMode = True
+                sp.EditingControl.Text = typed
+                CloseBox(f)
+            Next
+            Assert.True(f.IsDisposed)
+            Assert.Equal(New String() {"Change:", "Change:12", "Close"}, f.Log.Skip(2).ToArray) ' 25 は断られて空に戻り、閉じない
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 児童リストの選択は児童IDを返す()
         Using lst As New ComListJido
             lst.lstAddRow("J02", " 2  佐藤")
