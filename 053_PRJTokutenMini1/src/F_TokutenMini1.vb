@@ -659,9 +659,14 @@ Public Class F_TokutenMini1
                 FpSpread2_Sheet1.Cells(FpSpread2_Sheet1.RowCount - 1, intCol).ForeColor = Color.Black
             End If
 
-            ' The 配点 total is a plain sum; for example, 10 + 10 + 20 gives 40. With no viewpoints
-            ' the cell is left blank instead of 0.
-            intHaiten += TC_KANTEN_MINI.Haiten
+            ' The 配点 total adds the viewpoints a student's total adds (SetJidoTokuten): for 国語,
+            ' not KantenCd 5 and 6 when Gengo is 0, and not KantenCd 4 (the sum of 5 and 6)
+            ' otherwise. Example: 言語 25, 漢字 15 and 言葉 10 give 25. With no viewpoints the cell
+            ' is left blank instead of 0.
+            If G_SubjectCd.ToString() <> ComShare.CS.clsCst.教科コード.国語.ToID() OrElse
+               If(_TC_TANGEN_MINI.Gengo = 0, TC_KANTEN_MINI.KantenCd <> 5 AndAlso TC_KANTEN_MINI.KantenCd <> 6, TC_KANTEN_MINI.KantenCd <> 4) Then
+                intHaiten += TC_KANTEN_MINI.Haiten
+            End If
             blnKantenExist = True
 
             intCol += 1

@@ -7,8 +7,21 @@ Partial Public Class TC_KANTEN_MINI
     Public Property MiniKbn As Integer
     Public Property TangenCd As String
     Public Property Nyujun As Integer
+    ''' <summary>観点（キーの列。変えたときのために表の行の観点も持つ）</summary>
     Public Property KantenCd As Integer
+        Get
+            Return _KantenCd
+        End Get
+        Set(ByVal value As Integer)
+            If Not 表のKantenCd.HasValue Then 表のKantenCd = value
+            _KantenCd = value
+        End Set
+    End Property
     Public Property Haiten As Integer
+
+    Private _KantenCd As Integer
+    ''' <summary>表の行の観点（初めに入れた値。書いた後は書いた値）</summary>
+    Friend 表のKantenCd As Integer?
 
     Friend Overrides ReadOnly Property TableName As String
         Get
@@ -52,10 +65,18 @@ Partial Public Class LIST_TC_KANTEN_MINI
     End Function
 
     ''' <summary>
-    ''' 一覧を M_KANTEN_MINI へ書く（DelFlg = 1 は削除、ほかは更新し、無ければ追加）
+    ''' 一覧を M_KANTEN_MINI へ書く（DelFlg = 1 は削除、ほかは更新し、無ければ追加）。
+    ''' 観点を変えた行は、キーが変わるので表の元の観点の行を先に消す
     ''' </summary>
     Public Sub updateM_KANTEN_MINI(Optional ByVal DB As ComLib.DB.clsDB = Nothing)
+        For Each k As TC_KANTEN_MINI In LIST.Where(Function(r) r.表のKantenCd.HasValue AndAlso r.表のKantenCd.Value <> r.KantenCd).ToList
+            Dim old As TC_KANTEN_MINI = k.Copy(Of TC_KANTEN_MINI)()
+            old.KantenCd = k.表のKantenCd.Value
+            old.DelFlg = 1
+            old.Save(If(DB, _DB))
+        Next
         SaveAll(DB)
+        LIST.ForEach(Sub(k) k.表のKantenCd = k.KantenCd)
     End Sub
 
 End Class

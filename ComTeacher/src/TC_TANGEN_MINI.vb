@@ -48,10 +48,15 @@ Partial Public Class LIST_TC_TANGEN_MINI
     End Function
 
     ''' <summary>
-    ''' キーの行。無いときは Nothing
+    ''' キーの行。無いときは列が空（文字列は空、数値は -1）の新しい行（一覧には入れない）
     ''' </summary>
     Public Function FindData(ByVal Nen As Integer, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String) As TC_TANGEN_MINI
-        Return FindFirst("Nen", Nen, "Gaki", Gaki, "MiniKbn", MiniKbn, "SubjectCd", SubjectCd, "TangenCd", TangenCd)
+        Dim r As TC_TANGEN_MINI = FindFirst("Nen", Nen, "Gaki", Gaki, "MiniKbn", MiniKbn, "SubjectCd", SubjectCd, "TangenCd", TangenCd)
+        If r Is Nothing Then
+            r = New TC_TANGEN_MINI
+            r.ClearValues()
+        End If
+        Return r
     End Function
 
     ''' <summary>

@@ -169,6 +169,31 @@ Public Class TokutenMini1Tests
         End Try
     End Sub
 
+    ''' <summary>形成プリント設定の表のセルに入れる（観点の列は観点コード）</summary>
+    Private Shared Sub 設定に入れる(ByVal f As F_SetteiMini1, ByVal r As Integer, ByVal c As Integer, ByVal v As String)
+        f.FpSpread1_Sheet1.SetActiveCell(r, c)
+        f.FpSpread1_Sheet1.Cells(r, c).Value = v
+        Invoke(f, "FpSpread1_Validating", f.FpSpread1, New System.ComponentModel.CancelEventArgs)
+    End Sub
+
+    ''' <summary>漢字ミニテストを設定し、形成プリント設定で act の後に戻るで保存、先生のデータを読み直して開いた設定の r 行（単元・観点・配点）</summary>
+    Private Shared Function 設定を変えて開き直した行(ByVal act As Action(Of F_SetteiMini1), ByVal r As Integer) As String
+        教科書の漢字ミニテストを設定する()
+        For Each n In {1, 2}
+            If n = 2 Then Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+            Dim f = Open(New F_SetteiMini1())
+            Try
+                If n = 2 Then Return Row(f.FpSpread1_Sheet1, r, {0, 1, 2, 3, 4, 5, 6})
+                act(f)
+                Assert.True(CBool(Invoke(f, "OnCloseButton")))
+            Finally
+                f.Close()
+                f.Dispose()
+            End Try
+        Next
+        Return Nothing
+    End Function
+
     ''' <summary>得点の入力（名簿1～3の 漢字/言葉…の5観点のうち1列目・2列目）と検証</summary>
     Private Shared Sub Enter(ByVal f As F_TokutenMini1, ByVal r As Integer, ByVal c As Integer, ByVal v As Object)
         f.FpSpread1_Sheet1.SetActiveCell(r, c)
@@ -283,6 +308,37 @@ Public Class TokutenMini1Tests
             End Try
         Next
         Assert.Equal("4,20|5,10|6,10|2,10", Scalar("SELECT KantenCd, Haiten FROM M_KANTEN_MINI WHERE TangenCd = 'M4010102' ORDER BY Nyujun"))
+    End Sub
+
+    <Fact>
+    Public Sub 設定_対の観点を変えると元の観点の行を置き換え_開き直しても対と配点はそのまま()
+        ' 漢字ミニテスト２の 漢字 → 技能（観点 3）
+        Assert.Equal("漢字ミニテスト２,技能,10,言葉,10,,", 設定を変えて開き直した行(Sub(f) 設定に入れる(f, 2, 1, "3"), 2))
+    End Sub
+
+    <Fact>
+    Public Sub 設定_空いた行に入れた自作の単元を観点と配点ごと保存し_開き直しても出す()
+        Assert.Equal("ことばテスト,言葉,30,漢字,20,,", 設定を変えて開き直した行(Sub(f)
+                                                                   For Each cv In {({0, "ことばテスト"}), ({1, "6"}), ({2, "30"}), ({3, "5"}), ({4, "20"})}
+                                                                       設定に入れる(f, 3, CInt(cv(0)), CStr(cv(1)))
+                                                                   Next
+                                                               End Sub, 3))
+    End Sub
+
+    <Fact>
+    Public Sub 得点入力_漢字ミニテストの配点の合計は児童の合計と同じく言語を重ねない()
+        教科書の漢字ミニテストを設定する()
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = f.cmbTangen.FindString("漢字ミニテスト２")
+            Enter(f, 2, 3, 6)
+            Enter(f, 2, 4, 7)
+            ' 言語 20（漢字・言葉の合計）・漢字 10・言葉 10：配点の合計も児童の合計（6 + 7）も言語を足さない
+            Assert.Equal({"20,10,10,20", "13"}, {Row(f.FpSpread1_Sheet1, 1, {2, 3, 4, 5}), f.FpSpread1_Sheet1.Cells(2, 5).Text})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
     End Sub
 
     <Fact>
