@@ -691,9 +691,9 @@ Public Class F_JidouFamilyL
                     udtNewFamily = New JidouFamilyStruct
                     udtNewFamily.Syuseki = CStr(intSyuseki)
                     udtNewFamily.SeitoName = JD_CLS.Name
-                    udtNewFamily.intBirthdayY = clsUtil.gfncEmptyCnvInt(JD_CLS.Seinen)
-                    udtNewFamily.intBirthdayM = clsUtil.gfncEmptyCnvInt(JD_CLS.Seituki)
-                    udtNewFamily.intBirthdayD = clsUtil.gfncEmptyCnvInt(JD_CLS.Seihi)
+                    udtNewFamily.intBirthdayY = If(JD_CLS.Seinen > 0, CStr(JD_CLS.Seinen), "")
+                    udtNewFamily.intBirthdayM = If(JD_CLS.Seituki > 0, CStr(JD_CLS.Seituki), "")
+                    udtNewFamily.intBirthdayD = If(JD_CLS.Seihi > 0, CStr(JD_CLS.Seihi), "")
                     udtNewFamily.Post = JD_CLS.Yubin
                     udtNewFamily.Addr = JD_CLS.Adre
                     udtNewFamily.Tel = JD_CLS.Tel

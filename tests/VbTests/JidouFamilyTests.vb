@@ -146,6 +146,14 @@ Public Class JidouFamilyTests
     End Sub
 
     <Fact>
+    Public Sub 一覧は誕生日の無い児童の年月日を空で出す()
+        Using f = Open(New F_JidouFamilyL)
+            Dim sh = f.FpSpread1_Sheet1
+            Assert.Equal({"", "", ""}, {sh.Cells(2, 2).Text, sh.Cells(2, 3).Text, sh.Cells(2, 4).Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷は基本情報の2帳票か緊急連絡先をビューアに出す()
         Dim titles As New List(Of String)
         Dim pages As New List(Of Integer)
