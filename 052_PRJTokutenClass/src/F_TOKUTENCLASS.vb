@@ -488,7 +488,7 @@ Public Class F_TOKUTENCLASS
                 L_JIDO_SORT = New List(Of JIDO_SORT)
                 For Each C_JD_BASE In C_CL.L_JD_BASE.FindList(C_TC_CLASS.ClassId)
                     '児童マスタを取り出し
-                    Dim C_TC_CLASS2 As TC_CLASS = DBGlobal.G_TC.L_TC_CLASS.FindData(G_TeacherId, C_JD_BASE.ClassIdJido)
+                    Dim C_TC_CLASS2 As TC_CLASS = DBGlobal.G_TC.L_TC_CLASS.FindData(G_TeacherId, C_JD_BASE.ClassId)
                     JD = C_CL.L_JD_TANGEN_KANTEN.GetTangenInfo(C_CL, _
                                                                C_JD_BASE.JidoId, _
                                                                G_Gaki, _
@@ -576,7 +576,7 @@ Public Class F_TOKUTENCLASS
                 L_JIDO_SORT = New List(Of JIDO_SORT)
                 For Each C_JD_BASE In C_CL.L_JD_BASE.FindList(C_TC_CLASS.ClassId)
                     '児童マスタを取り出し
-                    Dim C_TC_CLASS2 As TC_CLASS = DBGlobal.G_TC.L_TC_CLASS.FindData(G_TeacherId, C_JD_BASE.ClassIdJido)
+                    Dim C_TC_CLASS2 As TC_CLASS = DBGlobal.G_TC.L_TC_CLASS.FindData(G_TeacherId, C_JD_BASE.ClassId)
 
                     Dim data As JIDO_SORT
                     data.JidoId = C_JD_BASE.JidoId

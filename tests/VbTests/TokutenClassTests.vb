@@ -134,6 +134,21 @@ Public Class TokutenClassTests
     End Sub
 
     <Fact>
+    Public Sub 少人数クラスの組は児童の本籍学級の組()
+        ComDB.DBGlobal.G_DB.Connect()
+        For Each strSql In {"INSERT INTO M_CLASS (ClassId,TeacherId,Nendo,Nen,Kumi,ClassKbn,ClassNo,SubjectCd,Biko) VALUES ('M2026040301','T0001',2026,4,'算数A',3,1,3,'')",
+                            "INSERT INTO D_JIDO_CLASS (JidoId,ClassIdJido,MeiboNo,SyusekiNo,ZasekiIti) SELECT JidoId,'M2026040301',MeiboNo,MeiboNo,0 FROM D_JIDO_CLASS WHERE MeiboNo = 2"}
+            ComDB.DBGlobal.G_DB.Execute(strSql)
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Menu.Start.SelectTeacher(先生, 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData(先生, "M2026040301"))
+        Using f = OpenForm()
+            Assert.Equal({"1,2,井上 さくら,45,45,90", "2,2,鈴木 花,20,30,50"}, Rows(f, 0, 2))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 並べ替えと態度の表示を切り替える()
         Using f = OpenForm()
             f.rdbSort2.Checked = True
