@@ -255,8 +255,6 @@ Public Class F_SyukeiMin2
             Call SetKanten()
             Call SetHaiten()
 
-            Call SetClassAverage()
-
             '反映フラグが立っているかを調べる
             _HaneiFlag = False
             _HaitenGokei = 0
@@ -299,6 +297,9 @@ Public Class F_SyukeiMin2
             Else
                 lblKansan.Visible = False
             End If
+
+            ' The class average is converted like the pupils' print scores, so it runs after the flag is set.
+            Call SetClassAverage()
         End If
 
         ' This runs for every reason, so a sort change rewrites the pupil rows over the existing
@@ -541,7 +542,7 @@ Public Class F_SyukeiMin2
 
             ' Row 4 is ROW_Average. The average row fills only offsets +0 to +3, so its grade
             ' columns stay empty.
-            SetCellValue(4, AddCol, JD_RESULTTotal.TokutenAvgEx)       '平均
+            SetCellValue(4, AddCol, Kansan(JD_RESULTTotal.TokutenAvgEx))       '平均
             SetCellValue(4, AddCol + 2, JD_RESULTJD.TotatuRitu)      '到達率(Jido)
 
             Dim JD_RESULTTangen As ComClass.JD_RESULT
@@ -570,7 +571,7 @@ Public Class F_SyukeiMin2
             Dim prmKanten_Id As Integer = CInt(FpSpread1_Sheet1.Cells(ROW_Kanten, AddCol).Tag)
             Dim JD_RESULTTotal As ComClass.JD_RESULT
             JD_RESULTTotal = C_CL.L_JD_TOKUTEN_MINI.GetGakiKantenTotal(prmJidoId, GL.clsGlobal.G_Gaki, 1, GL.clsGlobal.G_SubjectCd, prmKanten_Id)
-            Call SetCellValue(intRow, AddCol, JD_RESULTTotal.TokutenEx)       '得点 
+            Call SetCellValue(intRow, AddCol, Kansan(JD_RESULTTotal.TokutenEx))       '得点 
 
             Call SetCellValue(intRow, AddCol + 2, JD_RESULTTotal.TotatuRitu)      '到達率
 
@@ -679,6 +680,14 @@ Public Class F_SyukeiMin2
             FpSpread1_Sheet1.Cells(intRow, intCol).Value = clsUtil.gfncEmptyCnvInt(CInt(Value))
         End If
     End Sub
+#End Region
+
+#Region "Kansan(プリント得点の換算)"
+    ''' <summary>反映するとき、プリントの得点を配点合計 _HaitenGokei 点から _HaitenRitu 点へ換算する（値の無い -1 はそのまま）</summary>
+    Private Function Kansan(ByVal Value As Decimal) As Decimal
+        If Not _HaneiFlag OrElse _HaitenGokei <= 0 OrElse Value < 0 Then Return Value
+        Return Math.Round(Value * _HaitenRitu / _HaitenGokei, MidpointRounding.AwayFromZero)
+    End Function
 #End Region
 
 #Region "ProcPrint(印刷処理)"

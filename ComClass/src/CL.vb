@@ -54,6 +54,8 @@ Namespace ComClass
         Public Property L_JD_DOTOKU_MEMO As New LIST_JD_DOTOKU_MEMO
         Public Property L_JD_SYUSSEKI_M As New LIST_JD_SYUSSEKI_M
         Public Property L_JD_SYUSSEKI_S As New LIST_JD_SYUSSEKI_S
+        ''' <summary>MiniTestHanei を呼んだ（学級を読み直したら入れ直す）</summary>
+        Private _MiniTestHanei As Boolean
 
         ''' <summary>
         ''' 先生の学級一覧だけを読む（学級は LoadData で読む）。
@@ -121,14 +123,50 @@ Namespace ComClass
             End If
             ' 少人数クラスの設定：児童は ClassId に少人数クラス、ClassIdJido に本籍学級を持つ
             If MenuNo = ComShare.CS.clsCst.メニューNO.MY_設定 Then L_JD_BASE.少人数に読み替える(ClassId)
+            If _MiniTestHanei Then MiniTestHanei()
         End Sub
 
         ''' <summary>
-        ''' ミニテストの得点を読み直して、評価の画面が最新のミニテストを使うようにする。
+        ''' ミニテストの得点を読み直し、学期・教科ごとのミニテストの単元（LIST_TC_TANGEN.MiniTestCd）を TCN の単元・観点と L_JD_TEST に入れて、
+        ''' 評価の画面がテストの単元と同じに数えるようにする（一覧にだけ置き、テーブルには書かない。学級を読み直しても入れ直す）。
+        ''' 観点の配点と児童の得点は形成プリント設定の換算（GetHaitenTotal）による。採用 TC_SAIYO_MINI が反映しない学期は単元を入れず、入れた単元には削除の印（DelFlg = 1）を付けて数えない。
         ''' </summary>
         Public Sub MiniTestHanei()
             If String.IsNullOrEmpty(ClassId) Then Exit Sub
             L_JD_TOKUTEN_MINI = New LIST_JD_TOKUTEN_MINI(DB, Me, ClassId)
+            _MiniTestHanei = True
+            If TCN Is Nothing Then Exit Sub
+            Const mini As Integer = ComShare.CS.clsCst.ミニテスト区分.ミニテスト
+            For Each s As ComTeacher.TC_SAIYO_MINI In TCN.L_TC_SAIYO_MINI.FindList(-1, mini, -1)
+                Dim g As Integer = s.Gaki, subj As Integer = s.SubjectCd, cd As String = ComTeacher.LIST_TC_TANGEN.MiniTestCd(g, mini, subj)
+                Dim haiten As Integer, kansan As Integer
+                TC.L_TC_KANTEN_MINI.GetHaitenTotal(TCN, g, mini, subj, "", -1, haiten, kansan)
+                Dim tg As ComTeacher.TC_TANGEN = TCN.L_TC_TANGEN.FindData(g, subj, cd)
+                If tg Is Nothing AndAlso s.HaneiFlg = 1 AndAlso haiten > 0 Then
+                    tg = New ComTeacher.TC_TANGEN With {.TeacherId = TCN.TeacherId, .Nen = TCN.Nen, .Gaki = g, .SubjectCd = subj, .TangenCd = cd, .HyojiFlg = 1, .Sort = 999,
+                                                        .TangenNm = SY.L_SY_MINI.LIST.Where(Function(m) m.SyuruiCd = s.SyuruiCd).Select(Function(m) m.SyuruiNm).FirstOrDefault}
+                    TCN.L_TC_TANGEN.LIST.Add(tg)
+                End If
+                If tg Is Nothing Then Continue For
+                tg.BaseHaitenGoukei = kansan
+                tg.DelFlg = If(s.HaneiFlg = 1 AndAlso haiten > 0, 0, 1)
+                TCN.L_TC_KANTEN.LIST.RemoveAll(Function(k) k.Gaki = g AndAlso k.SubjectCd = subj AndAlso k.TangenCd = cd)
+                L_JD_TEST.LIST.RemoveAll(Function(t) t.Gaki = g AndAlso t.SubjectCd = subj AndAlso t.TangenCd = cd)
+                If haiten <= 0 Then Continue For
+                Dim nyujun As Integer = 0
+                For Each k As Integer In TCN.PickupPrintTestKanten(g, mini, subj, 0).Where(Function(x) x <> 4)
+                    Dim kh As Integer, kk As Integer
+                    TC.L_TC_KANTEN_MINI.GetHaitenTotal(TCN, g, mini, subj, "", k, kh, kk)
+                    nyujun += 1
+                    Dim kanten As Integer = LIST_JD_TANGEN_KANTEN.C_ミニテスト観点(k + 1)
+                    TCN.L_TC_KANTEN.LIST.Add(New ComTeacher.TC_KANTEN With {.TeacherId = TCN.TeacherId, .Nen = TCN.Nen, .Gaki = g, .SubjectCd = subj, .TangenCd = cd, .Nyujun = nyujun, .KantenCd = kanten, .Haiten = kk, .HaitenEx = kk})
+                    For Each j As JD_BASE In L_JD_BASE.FindList(ClassId)
+                        Dim r As JD_RESULT = L_JD_TOKUTEN_MINI.GetGakiKantenTotal(j.JidoId, g, mini, subj, k)
+                        L_JD_TEST.LIST.Add(New JD_TEST With {.JidoId = j.JidoId, .Gaki = g, .SubjectCd = subj, .TangenCd = cd, .Nyujun = nyujun, .KantenCd = kanten, .Ketsu = r.Ketsu,
+                                                             .Tokuten = If(r.Tokuten < 0, -1, CInt(Math.Round(r.Tokuten * kansan / haiten, MidpointRounding.AwayFromZero)))})
+                    Next
+                Next
+            Next
         End Sub
 
         ''' <summary>

@@ -128,6 +128,8 @@ Namespace ComClass
         Public Const C_学年 As Integer = 9
         Friend Const C_RitsuA As Integer = 80
         Friend Const C_RitsuB As Integer = 50
+        ''' <summary>ミニテストの観点（-1 全観点、1 関意態・2 思判表・3 技能・4 言語・5 漢字・6 言葉）に当たるテストの観点（添字は観点 + 1）</summary>
+        Friend Shared ReadOnly C_ミニテスト観点 As Integer() = {C_全観点, 0, 13, 12, 11, 11, 111, 112}
 
         Public Property P_SY_SUBJECT As ComSys.LIST_SY_SUBJECT
         Public Property P_SY_GAKI As ComSys.LIST_SY_GAKI
@@ -282,7 +284,7 @@ Namespace ComClass
             Use(CL)
             Dim r As JD_RESULT = Calc(JidoId, Gaki, SubjectCd, "", KantenCd)
             ' ミニテストの観点（-1 全観点、1 関意態・2 思判表・3 技能・4 言語・5 漢字・6 言葉）の観点がテストに無ければ、名前の合うテストの観点で読む
-            If Not r.ExistKanten AndAlso (KantenCd = -1 OrElse (KantenCd >= 1 AndAlso KantenCd <= 6)) Then r = Calc(JidoId, Gaki, SubjectCd, "", {C_全観点, 0, 13, 12, 11, 11, 111, 112}(KantenCd + 1))
+            If Not r.ExistKanten AndAlso (KantenCd = -1 OrElse (KantenCd >= 1 AndAlso KantenCd <= 6)) Then r = Calc(JidoId, Gaki, SubjectCd, "", C_ミニテスト観点(KantenCd + 1))
             Return r
         End Function
 

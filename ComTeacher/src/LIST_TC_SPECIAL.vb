@@ -167,10 +167,15 @@ Partial Public Class LIST_TC_TANGEN
     End Function
 
     ''' <summary>
-    ''' ミニテストの単元（単元区分 = 区分）
+    ''' 学期・教科のミニテストの単元（CL.MiniTestHanei が一覧にだけ入れる単元。反映しないときの削除の印 DelFlg = 1 のものも）
     ''' </summary>
     Public Function PickupMiniTest(ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer) As List(Of TC_TANGEN)
-        Return PickupTangen(Nothing, Gaki, SubjectCd).Where(Function(t) t.TangenKbn = MiniKbn).ToList
+        Return FindList(Gaki, SubjectCd, MiniTestCd(Gaki, MiniKbn, SubjectCd))
+    End Function
+
+    ''' <summary>学期・教科のミニテストの単元のコード（"3" と種類で "31" から始まる）</summary>
+    Public Shared Function MiniTestCd(ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer) As String
+        Return "3" & MiniKbn & SubjectCd.ToString("00") & Gaki
     End Function
 
     ''' <summary>
@@ -518,29 +523,36 @@ Partial Public Class LIST_TC_KANTEN_MINI
     End Function
 
     ''' <summary>
-    ''' ミニテストの配点の合計（単元が空なら学期・種類・教科の全単元、KantenCd = -1 は全観点。観点4（言語）は漢字・言葉の合計なので全観点には足さない）。ByRef で配点と到達の合計を返す。
+    ''' ミニテストの配点の合計（単元が空なら学期・種類・教科の全単元、KantenCd = -1 は全観点。観点4（言語）は漢字・言葉の合計なので全観点には足さない）。
+    ''' ByRef で配点の合計と換算した配点（学期の TC_SAIYO_MINI が反映 HaneiFlg = 1 なら学期の配点合計を HaneiRitsu 点とした割合、反映しなければ配点の合計のまま）を返す。
     ''' </summary>
     Public Sub GetHaitenTotal(ByVal TCN As TCN, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer,
                               ByRef HaitenTotal As Integer, ByRef TotatsuTotal As Integer)
-        HaitenTotal = 0
-        TotatsuTotal = 0
+        HaitenTotal = HaitenSum(TCN, Gaki, MiniKbn, SubjectCd, TangenCd, KantenCd)
+        TotatsuTotal = HaitenTotal
+        Dim s As TC_SAIYO_MINI = TCN.L_TC_SAIYO_MINI.FindData(Gaki, MiniKbn, SubjectCd)
+        Dim all As Integer = HaitenSum(TCN, Gaki, MiniKbn, SubjectCd, String.Empty, -1)
+        If s.HaneiFlg = 1 AndAlso all > 0 Then TotatsuTotal = CInt(Math.Round(s.HaneiRitsu * HaitenTotal / all, MidpointRounding.AwayFromZero))
+    End Sub
+
+    Private Function HaitenSum(ByVal TCN As TCN, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As Integer
         Dim tangens As New HashSet(Of String)(TCN.TC.L_TC_TANGEN_MINI.FindList(TCN.Nen, Gaki, MiniKbn, SubjectCd).Select(Function(t) t.TangenCd))
+        Dim total As Integer = 0
         For Each k As TC_KANTEN_MINI In FindList(MiniKbn, TangenCd, KantenCd)
             If k.DelFlg = 1 OrElse k.Haiten <= 0 OrElse Not tangens.Contains(k.TangenCd) OrElse (KantenCd = -1 AndAlso k.KantenCd = 4) Then Continue For
-            HaitenTotal += k.Haiten
+            total += k.Haiten
         Next
-    End Sub
+        Return total
+    End Function
 End Class
 
 Partial Public Class LIST_TC_SAIYO_MINI
     ''' <summary>
-    ''' 反映しない行の率を 0 にし、反映する行の A/B の率が未設定（-1）なら 80 / 50 にする
+    ''' 反映する行の A/B の率が未設定（-1）なら 80 / 50 にする（換算の点 HaneiRitsu は反映しない間も残す）
     ''' </summary>
     Public Sub SetOmomiRitu()
         For Each s As TC_SAIYO_MINI In LIST
-            If s.HaneiFlg <> 1 Then
-                s.HaneiRitsu = 0D
-            Else
+            If s.HaneiFlg = 1 Then
                 If s.PerA < 0 Then s.PerA = 80D
                 If s.PerB < 0 Then s.PerB = 50D
             End If

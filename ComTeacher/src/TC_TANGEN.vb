@@ -60,10 +60,13 @@ Partial Public Class LIST_TC_TANGEN
     End Function
 
     ''' <summary>
-    ''' 一覧を M_TANGEN へ書く（DelFlg = 1 は削除、ほかは更新し、無ければ追加）
+    ''' 一覧を M_TANGEN へ書く（DelFlg = 1 は削除、ほかは更新し、無ければ追加）。ミニテストの単元（MiniTestCd）は一覧にだけ置くので書かない
     ''' </summary>
     Public Sub updateM_TANGEN(Optional ByVal DB As ComLib.DB.clsDB = Nothing)
+        Dim mini As List(Of TC_TANGEN) = LIST.Where(Function(t) t.TangenCd = MiniTestCd(t.Gaki, ComShare.CS.clsCst.ミニテスト区分.ミニテスト, t.SubjectCd)).ToList
+        LIST.RemoveAll(AddressOf mini.Contains)
         SaveAll(DB)
+        LIST.AddRange(mini)
     End Sub
 
 End Class

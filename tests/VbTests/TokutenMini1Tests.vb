@@ -324,6 +324,56 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点集計表_反映すると配点と得点を換算し_反映しなければ配点のまま()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        db.Execute("INSERT INTO M_SAIYO_MINI VALUES ('T0001',4,1,1,1,1,'01',1,100,80,50)")
+        db.DisConnect(True)
+        Dim f = Open(New F_SyukeiMin2())
+        Try
+            Dim sh = f.FpSpread1_Sheet1
+            ' K1 の配点合計 50 を 100 に：学期 100・漢字（5番目のブロック）20、青木の総計 24 → 48
+            Assert.Equal({"100", "20", "48"}, {sh.Cells(3, 2).Text, sh.Cells(3, 26).Text, sh.Cells(5, 2).Text})
+            Assert.Contains("配点合計50点を100点に", f.lblKansan.Text)
+            f.C_TCN.L_TC_SAIYO_MINI.FindData(1, 1, 1).HaneiFlg = 0
+            Invoke(f, "ProcSearch", ComControl.ComHimaFormB.画面表示理由.通常, New Object() {})
+            Assert.Equal({"50", "10", "24", "False"}, {sh.Cells(3, 2).Text, sh.Cells(3, 26).Text, sh.Cells(5, 2).Text, f.lblKansan.Visible.ToString})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 評価_反映すると換算したプリントの得点を学期の単元として数え_反映しなければ数えず換算の点は残す()
+        Dim seen As New List(Of String)
+        For Each hanei In {True, False}
+            Dim fs = Open(New F_SetteiMini1())
+            Try
+                If hanei Then
+                    fs.cmbSyurui.SelectedIndex = 1
+                    fs.cmbTextBook.SelectedIndex = fs.cmbTextBook.Items.Count - 1
+                    fs.numRitsu.Value = 100
+                    Invoke(fs, "numRitsu_Validating", Nothing, New System.ComponentModel.CancelEventArgs)
+                End If
+                fs.chkHanei.Checked = hanei
+                ' 学期を替える前と同じ保存をしてから閉じる
+                Assert.True(CBool(Invoke(fs, "UpdateMiniTest")) AndAlso CBool(Invoke(fs, "OnCloseButton")))
+            Finally
+                fs.Close()
+                fs.Dispose()
+            End Try
+            Using h = Open(New PRJ_HyoteiHen.F_HyoteiHen())
+                ' 国語 知識・技能の充足率
+                seen.Add(h.FpSpread1.ActiveSheet.Cells(2, 2).Text)
+            End Using
+        Next
+        ' 青木の知識・技能：プリントの技能 7・漢字 9・言葉 0 を配点 技能 20・漢字 30・言葉 30 で 20%（配点合計 100 を 100 点に換算）。テストには無い
+        Assert.Equal({"20", ""}, seen)
+        Assert.Equal("0,100", Scalar("SELECT HaneiFlg, HaneiRitsu FROM M_SAIYO_MINI WHERE Gaki = 1 AND SubjectCd = 1"))
+    End Sub
+
+    <Fact>
     Public Sub 集計表_ABC表示と印刷とExcel()
         clsGlobal.G_SubjectCd = 3
         Dim f = Open(New F_TokutenMini1())
