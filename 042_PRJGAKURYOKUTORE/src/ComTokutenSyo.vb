@@ -113,7 +113,8 @@ Public Class ComTokutenSyo
             If chkSyosetsu.Checked Then
                 Dim g As JD_GAKUTORE = C_CL.L_JD_GAKUTORE.FindData(id, SubjectCd, TangenCd, 1)
                 g.JidoId = id : g.SubjectCd = SubjectCd : g.TangenCd = TangenCd : g.Status = 1 : g.Syosetsu = 1
-                g.TokutenA = a : g.TokutenB = b : g.Ketsu = 0 : g.DelFlg = 0
+                ' 小設問がすべて「欠」の児童は、得点表で「欠」を入れたときと同じく欠席の行（Ketsu 1）にする
+                g.TokutenA = a : g.TokutenB = b : g.Ketsu = If(_Syosetsu.Count > 0 AndAlso r.Cells.Cast(Of DataGridViewCell).Skip(2).All(Function(c) CStr(c.Value) = "欠"), 1, 0) : g.DelFlg = 0
                 g.SetGokeiAndTotatsuRitu(hA, hB)
                 If Not C_CL.L_JD_GAKUTORE.LIST.Contains(g) Then C_CL.L_JD_GAKUTORE.LIST.Add(g)
             End If

@@ -204,6 +204,25 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 小設問がすべて欠の児童は欠として保存し得点表に欠を出す()
+        Using f = Open()
+            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
+                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+                s.Show()
+                s.grdTokuten.Rows(0).Cells(2).Value = "欠" : s.grdTokuten.Rows(0).Cells(3).Value = "欠"
+                s.grdTokuten.Rows(1).Cells(2).Value = "欠" : s.grdTokuten.Rows(1).Cells(3).Value = "25"
+                s.chkSyosetsu.Checked = True
+                s.SaveData()
+            End Using
+            Assert.Equal("1", CStr(Db("SELECT Ketsu FROM D_GAKUTORE WHERE JidoId='J2026000001' AND Status=1")))
+            f.C_TCN.L_TC_SYOSETSU_GAKUTORE.Reset()
+            Run(f, "ProcSearch", ComControl.ComHimaFormB.画面表示理由.再表示, New Object() {})
+            Assert.Equal("欠,欠,欠,欠", Row(f.FpSpread1, 2, 2, 3, 4, 5))
+            Assert.Equal(",25,25", Row(f.FpSpread1, 3, 2, 3, 4))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 診断シートの印刷は範囲外の児童を入れない()
         Using f = Open()
             Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
