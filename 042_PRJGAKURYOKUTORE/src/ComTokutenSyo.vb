@@ -6,7 +6,8 @@ Imports ComTeacher
 ''' 小設問の得点入力（児童別）。児童ごとに単元の小設問（FX_SYOSETSUMON_GAKUTORE）の得点を入れ（配点まで）、
 ''' 「小設問で入力する」で TC_SYOSETSU_GAKUTORE.Status = 1。OK で D_TOKUTEN_SYO と状態を書き、
 ''' 状態 1 なら問題A・B（各部の観点の小設問の合計）を D_GAKUTORE（Status 1）へ書く。
-''' 得点入力（TGKbn 1）からは P_Syosetsu の小設問を入れ、OK では書かない（得点入力を閉じるときに書く）。
+''' 得点入力（TGKbn 1）からは P_Syosetsu の小設問を入れ、「集計結果をテスト得点入力に反映する。」で単元の Status = 1。
+''' OK では書かない（得点入力を閉じるときに書く）。
 ''' </summary>
 Public Class ComTokutenSyo
     Inherits Form
@@ -60,8 +61,8 @@ Public Class ComTokutenSyo
         MyBase.OnLoad(e)
         Dim SubjectCd As Integer = ComShare.GL.clsGlobal.G_SubjectCd
         _Syosetsu = If(P_Syosetsu?.Cast(Of Object), L_FX_SYOSETSUMON_GAKUTORE.LIST.Where(Function(s) s.TangenCd = TangenCd).OrderBy(Function(s) s.RenNo)).ToList
-        chkSyosetsu.Checked = TGKbn = 0 AndAlso C_TCN.L_TC_SYOSETSU_GAKUTORE.FindData(SubjectCd, TangenCd).Status = 1
-        chkSyosetsu.Visible = TGKbn = 0
+        chkSyosetsu.Checked = If(TGKbn = 0, C_TCN.L_TC_SYOSETSU_GAKUTORE.FindData(SubjectCd, TangenCd).Status, Tangen().Status) = 1
+        If TGKbn <> 0 Then chkSyosetsu.Text = "集計結果をテスト得点入力に反映する。"
         grdTokuten.Columns.Add("colNo", "番")
         grdTokuten.Columns.Add("colName", "氏名")
         grdTokuten.Columns(0).ReadOnly = True : grdTokuten.Columns(1).ReadOnly = True
@@ -78,6 +79,11 @@ Public Class ComTokutenSyo
             grdTokuten.Rows(grdTokuten.Rows.Count - 1).Tag = jd.JidoId
         Next
     End Sub
+
+    ''' <summary>得点入力の単元（M_TANGEN。Status 1 は小設問の集計をテスト得点にする）</summary>
+    Private Function Tangen() As TC_TANGEN
+        Return C_TCN.L_TC_TANGEN.FindData(ComShare.GL.clsGlobal.G_Gaki, ComShare.GL.clsGlobal.G_SubjectCd, TangenCd)
+    End Function
 
     ''' <summary>得点は 0～配点の整数（空は未入力）</summary>
     Friend Shared Function ToTokuten(ByVal v As Object, ByVal Haiten As Integer) As Integer
@@ -110,7 +116,7 @@ Public Class ComTokutenSyo
                 If k = kA Then a = Math.Max(a, 0) + t.Tokuten
                 If k = kB Then b = Math.Max(b, 0) + t.Tokuten
             Next
-            If chkSyosetsu.Checked Then
+            If TGKbn = 0 AndAlso chkSyosetsu.Checked Then
                 Dim g As JD_GAKUTORE = C_CL.L_JD_GAKUTORE.FindData(id, SubjectCd, TangenCd, 1)
                 g.JidoId = id : g.SubjectCd = SubjectCd : g.TangenCd = TangenCd : g.Status = 1 : g.Syosetsu = 1
                 g.TokutenA = a : g.TokutenB = b : g.Ketsu = 0 : g.DelFlg = 0
@@ -119,6 +125,7 @@ Public Class ComTokutenSyo
             End If
         Next
         If TGKbn <> 0 Then
+            Tangen().Status = If(chkSyosetsu.Checked, 1, 0)
             Me.DialogResult = DialogResult.OK
             Exit Sub
         End If

@@ -289,11 +289,6 @@ namespace CsTests
         [Fact]
         public void 小設問_3人の得点の観点ごとの和が観点の列に出て_閉じると小設問と得点を保存する()
         {
-            // 小設問から入れる単元(状態 1)：S-P表が選べる単元
-            var db = new ComLib.DB.clsDB();
-            db.Connect(ComShare.GL.Path.P_CURRENTDB, false);
-            db.Execute("UPDATE M_TANGEN SET Status = 1 WHERE TangenCd = '4030101'");
-            db.DisConnect();
             var f = Open<F_Tokuten>();
             SelectTangen(f, "4030101");
             var timer = new WinForms.Timer { Interval = 200 };
@@ -303,6 +298,8 @@ namespace CsTests
                 if (dlg == null) return;
                 timer.Stop();
                 var grd = Get<WinForms.DataGridView>(dlg, "grdTokuten");
+                // 「集計結果をテスト得点入力に反映する。」で小設問から入れる単元(状態 1)：S-P表が選べる単元
+                Get<WinForms.CheckBox>(dlg, "chkSyosetsu").Checked = true;
                 foreach (var v in new[] { new[] { 0, 40, 30 }, new[] { 1, 50, 0 }, new[] { 2, 20, -1 } })
                 {
                     grd.Rows[v[0]].Cells[2].Value = v[1].ToString();
@@ -322,6 +319,35 @@ namespace CsTests
             Assert.Equal(new[] { "J2026000001:1=40△", "J2026000001:2=30△", "J2026000002:1=50○", "J2026000002:2=0×", "J2026000003:1=20△" }, syo);
             var test = Query("SELECT JidoId || ':' || KantenCd || '=' || Tokuten FROM D_TOKUTEN WHERE TangenCd = '4030101' AND Status = 1 AND Tokuten >= 0 ORDER BY JidoId, KantenCd").Rows.Cast<DataRow>().Select(r => (string)r[0]);
             Assert.Equal(new[] { "J2026000001:11=40", "J2026000001:12=30", "J2026000002:11=50", "J2026000002:12=0", "J2026000003:11=20" }, test);
+            Assert.Equal(1L, Query("SELECT Status FROM M_TANGEN WHERE TangenCd = '4030101'").Rows[0][0]);
+        }
+
+        [Fact]
+        public void 小設問_集計結果の反映を外すと単元は得点を直に入れる状態に戻る()
+        {
+            var db = new ComLib.DB.clsDB();
+            db.Connect(ComShare.GL.Path.P_CURRENTDB, false);
+            db.Execute("UPDATE M_TANGEN SET Status = 1 WHERE TangenCd = '4030101'");
+            db.DisConnect();
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4030101");
+            bool? blnChecked = null;
+            var timer = new WinForms.Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dlg = WinForms.Application.OpenForms.OfType<PRJ_GAKURYOKUTORE.ComTokutenSyo>().FirstOrDefault();
+                if (dlg == null) return;
+                timer.Stop();
+                var chk = Get<WinForms.CheckBox>(dlg, "chkSyosetsu");
+                blnChecked = chk.Visible && chk.Checked;
+                chk.Checked = false;
+                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
+            };
+            timer.Start();
+            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+            Assert.True((bool)Run(f, "OnCloseButton"));
+            Assert.True(blnChecked);
+            Assert.Equal(0L, Query("SELECT Status FROM M_TANGEN WHERE TangenCd = '4030101'").Rows[0][0]);
         }
 
         [Fact]
