@@ -72,6 +72,8 @@ INSERT INTO S_KANTEN SELECT S.SubjectCd, K.* FROM S_SUBJECT S, (
  UNION ALL SELECT 3,'技能','技能','技能',0,3,0,1,0,3
  UNION ALL SELECT 4,'知識・理解','知理','知識・理解',0,4,0,1,0,4
 ) K WHERE S.SubjectCd IN (1, 2, 3, 4);
+-- 国語の４観点目は言語（053 のミニテストの観点 4 は漢字 5・言葉 6 の合計）
+UPDATE S_KANTEN SET KantenNm = '言語', KantenRkNm = '言語', KantenSeiNm = '言語についての知識・理解・技能' WHERE SubjectCd = 1 AND KantenCd = 4;
 -- 総合の観点小（038 評価項目の一括設定・設定の読込が使う 4=知識・技能、5=思考・判断・表現、6=態度。観点の一覧には出さない）
 INSERT INTO S_KANTEN VALUES
  (13,4,'知識・技能','知技','知識・技能',0,4,0,1,0,4),

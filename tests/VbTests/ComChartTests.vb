@@ -145,7 +145,7 @@ Public Class ComChartTests
                                                             .Padding = New Padding(6, 30, 6, 6), .Size = New Size(220, 200)}
             Dim names As List(Of String) = Nothing, cls As List(Of Integer) = Nothing, nen As List(Of Integer) = Nothing
             chart.GetChartData(2026, 4, "1", 1, 国語, names, cls, nen)
-            Assert.Equal({"関心・意欲・態度", "思考・判断・表現", "技能", "知識・理解"}, names)
+            Assert.Equal({"関心・意欲・態度", "思考・判断・表現", "技能", "言語"}, names)
             Assert.Equal({100, 80, 60, 20}, cls)
             Assert.Equal({100, 80, 60, 20}, nen)       ' 学年（学級1つ）
 

@@ -74,7 +74,7 @@ Public Class CrtTests
     <Fact>
     Public Sub 学級を開くと名簿25までは左26からは右に観点と得点と平均を並べる()
         Using f = Open()
-            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,知識・理解", Row(f.FpSpread1, 0, 2, 4, 6, 8))
+            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,言語", Row(f.FpSpread1, 0, 2, 4, 6, 8))
             Assert.Equal("1,青木 一郎,80,A,60,B,70,C,90,A,300,3", Row(f.FpSpread1, 2, 0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11))
             Assert.Equal("3,上田 健太,,", Row(f.FpSpread1, 4, 0, 1, 2, 10))
             Assert.Equal("25,転出 太郎", Row(f.FpSpread1, 26, 0, 1))

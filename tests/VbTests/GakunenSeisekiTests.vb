@@ -104,7 +104,7 @@ Public Class GakunenSeisekiTests
             Assert.True(外国語あり())
             cmbNendo.SelectedValue = 2019
             Assert.False(f.外国語表示 Or 外国語あり())
-            Dim names = {"関心・意欲・態度", "思考・判断・表現", "技能", "知識・理解"}
+            Dim names = {"関心・意欲・態度", "思考・判断・表現", "技能", "言語"}
             Dim sh = f.FpSpread1_Sheet1
             Assert.Equal(names, {sh.Cells(2, 0).Value, sh.Cells(3, 0).Value, sh.Cells(4, 0).Value, sh.Cells(5, 0).Value})
             Assert.Equal(50, sh.Cells(3, 6).Value)

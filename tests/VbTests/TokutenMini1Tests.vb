@@ -334,7 +334,7 @@ Public Class TokutenMini1Tests
             Enter(f, 2, 3, 6)
             Enter(f, 2, 4, 7)
             ' 言語 20（漢字・言葉の合計）・漢字 10・言葉 10：配点の合計も児童の合計（6 + 7）も言語を足さない
-            Assert.Equal({"20,10,10,20", "13"}, {Row(f.FpSpread1_Sheet1, 1, {2, 3, 4, 5}), f.FpSpread1_Sheet1.Cells(2, 5).Text})
+            Assert.Equal({"言語,漢字,言葉", "20,10,10,20", "13"}, {Row(f.FpSpread1_Sheet1, 0, {2, 3, 4}), Row(f.FpSpread1_Sheet1, 1, {2, 3, 4, 5}), f.FpSpread1_Sheet1.Cells(2, 5).Text})
         Finally
             f.Close()
             f.Dispose()
