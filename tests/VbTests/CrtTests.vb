@@ -207,6 +207,15 @@ Public Class CrtTests
     End Sub
 
     <Fact>
+    Public Sub 教科コンボは学級と学期のコンボに重ならずに見える()
+        Using f = Open()
+            Dim 位置 = Function(strName As String) f.Controls.Find(strName, True)(0).Bounds
+            Assert.False(位置("cmbSubject").IntersectsWith(位置("cmbClass")))
+            Assert.False(位置("cmbSubject").IntersectsWith(位置("cmbGaki")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 教科を変えると保存して表示フラグは教科ごとに選ぶ()
         Using f = Open()
             Enter(f, f.FpSpread1, 4, 2, "55")
