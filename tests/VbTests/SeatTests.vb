@@ -138,6 +138,25 @@ Public Class SeatTests
     End Sub
 
     <Fact>
+    Public Sub 学級を切り替えると切り替えた学級の児童を一覧と机に出す()
+        Seed()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Execute("INSERT INTO M_CLASS (ClassId, TeacherId, Nendo, Nen, Kumi, ClassKbn, ClassNo, SubjectCd, Biko) VALUES ('C2026040102', 'T0001', 2026, 4, '2', 1, 2, 0, '')")
+        db.Execute("INSERT INTO D_JIDO (JidoId, Nendo, ClassId, Name, FName, Sex, TenFlg) VALUES ('J2026000011', 2026, 'C2026040102', '佐藤 一', 'さとう はじめ', 1, 0)")
+        db.Execute("INSERT INTO D_JIDO_CLASS (JidoId, ClassIdJido, MeiboNo, SyusekiNo, ZasekiIti) VALUES ('J2026000011', 'C2026040102', 1, 1, 0)")
+        Dim z As New LIST_JD_ZASEKI(db)
+        z.SetData(New JD_ZASEKI With {.ClassId = "C2026040102", .Haiti = 2, .TukueTate = 7, .TukueYoko = 7, .KyoTak = 2, .KyotakuIti = 2})
+        z.updateM_ZASEKI()
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.FindData("T0001", 組))
+        Using f = Open()
+            f.SelectClass("C2026040102")
+            Assert.Equal({"J2026000011"}, ListIds(f))
+            Assert.Equal("", f.Tuk_2.Tag)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub マウスを押した位置からドラッグが始まる()
         Seed()
         Using f = Open()
