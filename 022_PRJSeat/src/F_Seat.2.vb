@@ -58,7 +58,8 @@ Partial Public Class F_Seat
 
     '面談データ読込み後
     Protected Overrides Sub OnPostClassDataReload()
-        ' 基底は学級を切り替えた時だけ、_LoadFlag を立てたままここを呼ぶ（初期表示では呼ばない）
+        '初期表示時は、Indexchangedでは動作しない
+        If _LoadFlag = True Then Return
 
         Try
             'クラスの値がない場合は処理しない

@@ -608,6 +608,7 @@ Public Class ComHimaFormB
         _LoadFlag = True
         Try
             apply()
+            _LoadFlag = False ' OnPost… は初期表示と分けて _LoadFlag を下ろして呼ぶ(画面は要るとき自分で立て、OnFinish… で下ろす)
             post()
         Finally
             _LoadFlag = False
