@@ -177,7 +177,7 @@ namespace FarPoint.Win.Spread
             public ISheetSelectionModel Selection { get { return this; } }
             int ISheetSelectionModel.AnchorRow { get { return sheet.selections.Count > 0 ? sheet.selections[sheet.selections.Count - 1].Row : sheet.activeRow; } }
             int ISheetSelectionModel.AnchorColumn { get { return sheet.selections.Count > 0 ? sheet.selections[sheet.selections.Count - 1].Column : sheet.activeCol; } }
-            int ISheetSelectionModel.LeadRow { get { return sheet.activeRow; } }
+            int ISheetSelectionModel.LeadRow { get { var l = sheet.selections.LastOrDefault(); return l == null ? sheet.activeRow : l.Row < 0 ? l.Row : l.Row + Math.Max(l.RowCount, 1) - 1; } }
             int ISheetSelectionModel.LeadColumn { get { return sheet.activeCol; } }
         }
 

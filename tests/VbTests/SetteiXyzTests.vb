@@ -170,6 +170,19 @@ Public Class SetteiXyzTests
     End Sub
 
     <Fact>
+    Public Sub 下ボタンを続けて押すと続けて下がる()
+        Dim f = OpenForm()
+        組を作る(f, 1)
+        Drag(f, f.FpSpread1, f.FpSpread2, 0, 1, 2, 3)
+        f.FpSpread2_Sheet1.SetActiveCell(1, 0)                          ' 1行目をクリック
+        f.FpSpread2_Sheet1.ClearSelection()
+        Run(f, "btnUpDown_Click", f.btnDown, EventArgs.Empty)
+        Run(f, "btnUpDown_Click", f.btnDown, EventArgs.Empty)
+        Assert.Equal({"井上 さくら", "上田 健太", "青木 一郎"}, Col(f.FpSpread2, 2))
+        Assert.Empty(_Msgs)
+    End Sub
+
+    <Fact>
     Public Sub 組編集の入力チェック()
         Dim f = OpenForm()
         Using dlg As New F_SETTEIXYZ_NAME With {.F_SETTEIXYZ = f, .C_TCN = f.C_TCN}
