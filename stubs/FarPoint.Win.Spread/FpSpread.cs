@@ -581,7 +581,7 @@ namespace FarPoint.Win.Spread
             if (ce.Cancel || e.Button != MouseButtons.Left) return;
             if (colHdr || rowHdr) return;
             if ((ModifierKeys & Keys.Shift) != 0 && s.OperationMode != OperationMode.SingleSelect && s.OperationMode != OperationMode.RowMode) { Extend(r, c); return; }
-            if (MoveActive(r, c) || (r == s.ActiveRowIndex && c == s.ActiveColumnIndex)) { s.ClearSelection(); if (s.OperationMode == OperationMode.RowMode || s.OperationMode == OperationMode.SingleSelect) s.AddSelection(r, -1, 1, -1); anchorRow = r; anchorCol = c; dragging = true; }
+            if (MoveActive(r, c) || (r == s.ActiveRowIndex && c == s.ActiveColumnIndex)) { s.ClearSelection(); if (s.OperationMode == OperationMode.RowMode || s.OperationMode == OperationMode.SingleSelect || s.OperationMode == OperationMode.ExtendedSelect || s.OperationMode == OperationMode.MultiSelect) s.AddSelection(r, -1, 1, -1); anchorRow = r; anchorCol = c; dragging = true; }
         }
         protected override void OnMouseMove(MouseEventArgs e)
         {

@@ -213,7 +213,7 @@ namespace FarPoint.Win.Spread
         }
         public void RemoveSelection(int row, int column, int rowCount, int columnCount)
         {
-            selections.RemoveAll(s => s.Row == row && s.Column == column && s.RowCount == rowCount && s.ColumnCount == columnCount); Changed();
+            selections.RemoveAll(s => s.Row == row && s.RowCount == rowCount && (s.Column < 0 || s.Column == column && s.ColumnCount == columnCount)); Changed();
         }
         public void ClearSelection() { selections.Clear(); Changed(); }
         public CellRange[] GetSelections() { return selections.ToArray(); }

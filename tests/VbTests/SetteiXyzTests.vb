@@ -65,9 +65,9 @@ Public Class SetteiXyzTests
         Run(f, "cmbClassRenNo_CustomSelectedIndexChanged", f.cmbClassRenNo, EventArgs.Empty)
     End Sub
 
-    ''' <summary>シート from の行 rows を選んで、シート to の行 toRow へドラッグする</summary>
+    ''' <summary>シート from の行 rows（無ければ選んである行）を、シート to の行 toRow へドラッグする</summary>
     Private Shared Sub Drag(ByVal f As F_SETTEIXYZ, ByVal from As ComSpread.ComSpread, ByVal [to] As ComSpread.ComSpread, ByVal toRow As Integer, ParamArray rows() As Integer)
-        from.ActiveSheet.ClearSelection()
+        If rows.Length > 0 Then from.ActiveSheet.ClearSelection()       ' 行の指定が無ければ画面で選んだまま
         For Each r In rows
             from.ActiveSheet.AddSelection(r, 0, 1, 8)
         Next
@@ -77,6 +77,14 @@ Public Class SetteiXyzTests
             If [to].GetCellFromPixel(0, 0, 5, y).Row = toRow Then pt = [to].PointToScreen(New Point(5, y + 2)) : Exit For
         Next
         Run(f, "FpSpread_DragDrop", [to], New DragEventArgs(Nothing, 0, pt.X, pt.Y, DragDropEffects.Move, DragDropEffects.Move))
+    End Sub
+
+    ''' <summary>シートの行 row をマウスでクリックする（押して離す）</summary>
+    Private Shared Sub 行をクリック(ByVal fp As ComSpread.ComSpread, ByVal row As Integer)
+        Dim y As Integer = Enumerable.Range(0, fp.Height).First(Function(py) fp.GetCellFromPixel(0, 0, 60, py).Row = row) + 2
+        For Each m In {"OnMouseDown", "OnMouseUp"}
+            GetType(Control).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fp, {New MouseEventArgs(MouseButtons.Left, 1, 60, y, 0)})
+        Next
     End Sub
 
     ''' <summary>シートの列（名前 2・出席番号 1）を並べる</summary>
@@ -174,12 +182,20 @@ Public Class SetteiXyzTests
         Dim f = OpenForm()
         組を作る(f, 1)
         Drag(f, f.FpSpread1, f.FpSpread2, 0, 1, 2, 3)
-        f.FpSpread2_Sheet1.SetActiveCell(1, 0)                          ' 1行目をクリック
-        f.FpSpread2_Sheet1.ClearSelection()
+        行をクリック(f.FpSpread2, 1)
         Run(f, "btnUpDown_Click", f.btnDown, EventArgs.Empty)
         Run(f, "btnUpDown_Click", f.btnDown, EventArgs.Empty)
         Assert.Equal({"井上 さくら", "上田 健太", "青木 一郎"}, Col(f.FpSpread2, 2))
         Assert.Empty(_Msgs)
+    End Sub
+
+    <Fact>
+    Public Sub クリックした児童をドラッグで右へ移す()
+        Dim f = OpenForm()
+        組を作る(f, 1)
+        行をクリック(f.FpSpread1, 2)
+        Drag(f, f.FpSpread1, f.FpSpread2, 0)
+        Assert.Equal({"井上 さくら"}, Col(f.FpSpread2, 2))
     End Sub
 
     <Fact>
