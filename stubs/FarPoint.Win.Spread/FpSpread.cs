@@ -366,6 +366,8 @@ namespace FarPoint.Win.Spread
         public void StopCellEditing() { EndEdit(true); }
         public void CancelCellEditing() { EndEdit(false); }
         internal void EndEditForMove() { if (EditMode && !endingEdit) EndEdit(true); }
+        /// <summary>A locked cell of a protected sheet can't be edited: its edit (begun before it was locked) is dropped.</summary>
+        internal void CellsLocked(SheetView s, int r, int c, int r2, int c2) { if (s == ActiveSheet && editor != null && editRow >= r && editRow <= r2 && editCol >= c && editCol <= c2) CancelCellEditing(); }
         private void EndEdit(bool commit)
         {
             if (editor == null || endingEdit) return;

@@ -396,7 +396,7 @@ namespace FarPoint.Win.Spread
             }
         }
         public object Tag { get { var d = D; return d == null ? null : d.Tag; } set { Each(d => d.Tag = value); } }
-        public bool Locked { get { return s.EffLocked(r, c); } set { Each(d => d.Style.locked = value); } }
+        public bool Locked { get { return s.EffLocked(r, c); } set { Each(d => d.Style.locked = value); if (value && s.Protect && s.Owner != null) s.Owner.CellsLocked(s, r, c, r2, c2); } }
         public bool TabStop { get { return s.EffTabStop(r, c); } set { Each(d => d.Style.tabStop = value); } }
         public bool CanFocus { get { return s.EffCanFocus(r, c); } set { Each(d => d.CanFocus = value); } }
         public Color BackColor { get { return s.EffBackColor(r, c); } set { Each(d => d.Style.backColor = value); } }
@@ -521,7 +521,7 @@ namespace FarPoint.Win.Spread
         internal ColumnHeader(SheetView sheet) { s = sheet; }
         public bool Visible { get { return visible; } set { visible = value; s.Changed(); } }
         public int RowCount { get { return rowCount; } set { rowCount = Math.Max(0, value); s.Changed(); } }
-        internal int Height { get { return visible ? 20 * Math.Max(1, rowCount) : 0; } }
+        internal int Height { get { return visible ? 20 * rowCount : 0; } }
     }
 
     public class RowHeader
@@ -531,7 +531,7 @@ namespace FarPoint.Win.Spread
         public bool Visible { get { return visible; } set { visible = value; s.Changed(); } }
         public int ColumnCount { get { return colCount; } set { colCount = Math.Max(0, value); s.Changed(); } }
         public HeaderColumns Columns { get; }
-        internal int Width { get { return visible ? Columns.Default.Width * Math.Max(1, colCount) : 0; } }
+        internal int Width { get { return visible ? Columns.Default.Width * colCount : 0; } }
         public class HeaderColumns
         {
             public HeaderColumns() { Default = new HeaderColumn(); }

@@ -159,6 +159,19 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
+    Public Sub エラー一覧は見出しのシートを左上の隅に編集枠なしで出す()
+        Using f As New F_ErrorList(F_ErrorList.Enum起動モード.通常, New List(Of Object()) From {New Object() {"得点", 12, "D", "誤り"}})
+            f.Show(_Owner)
+            Application.DoEvents()
+            Dim es = f.Controls.OfType(Of ErrorSpread).First
+            Assert.Null(es.EditingControl)
+            Dim hit = es.GetCellFromPixel(0, 0, 3, 3)
+            Assert.Equal({0, 0}, {hit.Row, hit.Column})
+            Assert.Equal("シート", es.ActiveSheet.Cells(hit.Row, hit.Column).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 得点入力集計表の書出は得点の欄に配点までか欠の入力規則を付ける()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.得点入力集計表)
         Dim path As String = IO.Path.Combine(_Dir, "v.xlsx")
