@@ -166,5 +166,7 @@ namespace PRJ_Sido
         private GrapeCity.ActiveReports.SectionReportModel.Line _Line35;
         private GrapeCity.ActiveReports.SectionReportModel.PageFooter _PageFooter;
         private GrapeCity.ActiveReports.SectionReportModel.PageHeader _PageHeader;
+        // 外国語活動（3年・4年）
+        private GrapeCity.ActiveReports.SectionReportModel.Label Label184, Label187, Label188, Label191, Label194, Label195, Label198, Label201, Label202;
     }
 }

@@ -114,6 +114,25 @@ namespace CsTests
             finally { timer.Stop(); timer.Dispose(); f.Close(); f.Dispose(); ComShare.GL.clsGlobal.G_Gaki = 1; }
         }
 
+        /// <summary>外国語活動（F_English の学年の活動・観点・評価）が標準の様式1（学年の欄）・様式2（4年の欄）のプレビューに出る</summary>
+        [Theory]
+        [InlineData(1, "9")]
+        [InlineData(2, "4")]
+        public void 外国語活動_標準の様式1と様式2に出る(int yousiki, string col)
+        {
+            var f = Open(yousiki, "外国語活動形式", "1");
+            try
+            {
+                var info = f.C_CL.L_JD_INFO.FindData(9, "J2026000001");
+                info.JidoId = "J2026000001"; info.Gaki = 9; info.GKatsudo = "英語で挨拶9"; info.GKanten = "関心"; info.GHyouka = "積極的";
+                f.C_CL.L_JD_INFO.SetData(info);
+                Call(f, "ProcSearch");
+                var detail = ((SectionReport)Member(f, "_PreviewArpt")).Sections["Detail"].Controls;
+                Assert.Equal(new[] { "英語で挨拶9", "関心", "積極的" }, new[] { "GKatsudo_", "GKanten_", "GHyouka_" }.Select(n => detail.OfType<Label>().Single(c => c.DataField == n + col).Text));
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
         /// <summary>印刷：クラス全員（S01 = 0）を流し、S04（表）・S05（裏）が "1" のページだけが ComViewer に残る</summary>
         [Fact]
         public void 印刷_表裏の選択でページが残る()
