@@ -531,6 +531,10 @@ Public Class ComHimaFormB
         cmbGaki.Visible = UseGakiCombo()
         If G_SY IsNot Nothing Then SetGakiItems() ' 隠した学期コンボもメニューの学期を持つ(画面が cmbGaki を読む)
         cmbSubject.Visible = 教科コンボ使用
+        ' 画面のデザインが学級・学期コンボの位置に置いた教科コンボは、その右へ並べる
+        For Each cmb As Control In {If(学級コンボ使用 AndAlso Not 全校管理, cmbClass, Nothing), If(UseGakiCombo(), cmbGaki, Nothing)}
+            If 教科コンボ使用 AndAlso cmb IsNot Nothing AndAlso cmbSubject.Bounds.IntersectsWith(cmb.Bounds) Then cmbSubject.Left = cmb.Right + 20
+        Next
         If cmbSubject.Visible Then ChangeSubject()
     End Sub
 
