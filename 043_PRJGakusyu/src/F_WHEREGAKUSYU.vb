@@ -198,9 +198,8 @@ Public Class F_WHEREGAKUSYU
             chkSubject7.Checked = False
             chkSubject8.Checked = False
             chkSubject9.Checked = False
-            ' Non-head teachers start with every subject cleared and disabled. Only subjects that
-            ' match an assigned code are enabled again. If none match, OK cannot pass the subject
-            ' check.
+            ' Non-head teachers start with every subject cleared and disabled. Only subjects the
+            ' teacher takes are enabled again.
             chkSubject1.Enabled = False
             chkSubject2.Enabled = False
             chkSubject3.Enabled = False
@@ -216,8 +215,8 @@ Public Class F_WHEREGAKUSYU
             If CDbl(G_ClassKbn.ToString) <> 2 Then
                 Dim LIST As List(Of ComTeacher.TC_SENKA)
 
-                ' Subject assignments for the current grade.
-                LIST = G_TC.L_TC_SENKA.FindList(G_Nen, -1)
+                ' 先生がこの学年で受け持つ教科（画面の CheckSubject と同じ CheckSenkaSubject。担当教科の登録が無い担任はすべて）
+                LIST = G_SY.L_SY_SUBJECT.LIST.Where(Function(s) G_TC.CheckSenkaSubject(s.SubjectCd)).Select(Function(s) New ComTeacher.TC_SENKA With {.SubjectCd = s.SubjectCd}).ToList
                 For Each DT As ComTeacher.TC_SENKA In LIST
                     Dim intKyouka As Integer
 

@@ -160,6 +160,20 @@ Public Class GakusyuTests
     End Sub
 
     <Fact>
+    Public Sub 担当教科の登録が無い担任は印刷の教科をどれも選べる()
+        Using f = Open()
+            Dim blnAll As Boolean = False
+            Dim tm = OkWhenOpen(Of F_WHEREGAKUSYU)(Sub(d)
+                                                        blnAll = Enumerable.Range(1, 9).Select(Function(i) CType(d.Controls.Find("chkSubject" & i, True)(0), CheckBox)).All(Function(c) c.Enabled AndAlso c.Checked)
+                                                        教科だけ(d, 1)
+                                                    End Sub)
+            Run(f, "OnPrintButton")
+            tm.Stop()
+            Assert.True(blnAll)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷は児童の範囲と選んだ教科の行を出し選ばない学期は出さない()
         Using f = Open()
             f.lstJido.SelectedValue = _Ids(0)
