@@ -104,6 +104,17 @@ Public Class EnglishHojoboTests
     End Function
 
     <Fact>
+    Public Sub 評価基準の設定は学期ごとにＡとＢの見出しを出し観点コードの列を隠す()
+        Using f = Menu.F_Menu.外国語補助簿の画面(New F_Setteiritsu())
+            f.Show()
+            Application.DoEvents()
+            Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "FpSpread1").ActiveSheet
+            Assert.Equal({"Ａ", "Ｂ", "Ａ", "Ｂ", "Ａ", "Ｂ"}, Enumerable.Range(1, 6).Select(Function(c) sh.Cells(1, c).Text).ToArray)
+            Assert.False(sh.Columns(7).Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 採用の無い学期は素点5_3_1で開き閉じるとM_SAIYOに書く()
         Dim f = OpenSettei()
         Assert.Equal({5D, 3D, 1D}, {Ctl(Of ComControl.ComNumber)(f, "numA").Value, Ctl(Of ComControl.ComNumber)(f, "numB").Value, Ctl(Of ComControl.ComNumber)(f, "numC").Value})
