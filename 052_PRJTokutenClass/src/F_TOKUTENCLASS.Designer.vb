@@ -267,7 +267,7 @@ Partial Class F_TOKUTENCLASS
         InputMap2.Parent.Put(New FarPoint.Win.Spread.Keystroke(System.Windows.Forms.Keys.Down, System.Windows.Forms.Keys.Alt), FarPoint.Win.Spread.SpreadActions.ComboShowList)
         InputMap2.Parent.Put(New FarPoint.Win.Spread.Keystroke(System.Windows.Forms.Keys.Up, System.Windows.Forms.Keys.Alt), FarPoint.Win.Spread.SpreadActions.ComboShowList)
         Me.FpSpread1.SetInputMap(FarPoint.Win.Spread.InputMapMode.WhenAncestorOfFocused, FarPoint.Win.Spread.OperationMode.Normal, InputMap2)
-        Me.FpSpread1.SetViewportLeftColumn(0, 0, 57)
+        Me.FpSpread1.SetViewportLeftColumn(0, 0, 0)
         Me.FpSpread1.SetViewportTopRow(0, 0, 4)
         Me.FpSpread1.SetActiveViewport(0, -1, 0)
         '

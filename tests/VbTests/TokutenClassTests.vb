@@ -119,6 +119,13 @@ Public Class TokutenClassTests
     End Sub
 
     <Fact>
+    Public Sub 開くと最初の学級の組と番号と名前から見える()
+        Using f = OpenForm()
+            Assert.Equal(0, f.FpSpread1.GetViewportLeftColumn(0))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 観点別表示は領域の観点だけの単元も親の観点の列にまとめる()
         ComDB.DBGlobal.G_DB.Connect()
         For Each strSql In {"INSERT INTO M_TANGEN (TeacherId,Nen,Gaki,SubjectCd,TangenCd,TangenNm,TangenKbn,JisakuFlg,Status,HyojiFlg,Nerai,Gengo,BaseHaitenGoukei,Sort) VALUES ('T0001',4,1,1,'4010101','白いぼうし',0,0,0,1,'',0,70,1)",
