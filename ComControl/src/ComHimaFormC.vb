@@ -52,6 +52,13 @@ Public Class ComHimaFormC
         _UndoRedo.Leave(ctl, after)
     End Sub
 
+    ''' <summary>元に戻す/やり直しの記録（UNDOREDO使用の画面だけ。表(ComSpread)のセルの変更もここへ記録する）</summary>
+    Public ReadOnly Property UndoRedo As ComUndoRedo.UndoRedoManager
+        Get
+            Return _UndoRedo
+        End Get
+    End Property
+
     ''' <summary>すべての記録を消す</summary>
     Public Sub AllClearUndoRedo()
         If _UndoRedo IsNot Nothing Then _UndoRedo.AllClear()

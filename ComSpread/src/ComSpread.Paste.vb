@@ -97,10 +97,17 @@ Partial Public Class ComSpread
     ''' <summary>セルの変更を元に戻す記録に加える</summary>
     Private Sub AddUndo(ByVal r As Integer, ByVal c As Integer, ByVal before As Object, ByVal after As Object)
         If Object.Equals(If(before, "").ToString(), If(after, "").ToString()) Then Return
+        If FormUndoRedo() IsNot Nothing Then FormUndoRedo().SetAfter(Me, before, after, r, c) : Return
         _UndoList.Cleanup(False)
         _UndoList.RemoveAll(Function(rec) rec.Undo)
         _UndoList.Add(New UndoRedoRecord() With {.Control = Me, .Row = r, .Col = c, .Before = before, .After = after})
     End Sub
+
+    ''' <summary>画面の元に戻す/やり直しの記録（UNDOREDO使用の ComHimaFormC の UndoRedo。画面のボタンと同じ記録を使う）</summary>
+    Private Function FormUndoRedo() As UndoRedoManager
+        Dim p = If(FindForm() Is Nothing, Nothing, FindForm().GetType().GetProperty("UndoRedo", GetType(UndoRedoManager)))
+        Return If(p Is Nothing, Nothing, CType(p.GetValue(FindForm()), UndoRedoManager))
+    End Function
 
     ''' <summary>元に戻す・やり直しで値を書き戻す（UndoRedoList から呼ばれる）。CustomUndoRedo を起こす</summary>
     Public Sub Undo(ByVal intRow As Integer, ByVal intCol As Integer, ByVal objValue As Object)

@@ -349,9 +349,9 @@ Partial Public Class ComSpread
             Case "CustomSimpleActionNextRight" : MoveBy(RightKeyAction, strAction)
             Case "CustomUndoAction", "Undo"
                 If EditMode Then CancelCellEditing()
-                _UndoList.Undo(Nothing, Nothing, Nothing)
+                If FormUndoRedo() IsNot Nothing Then FormUndoRedo().Undo() Else _UndoList.Undo(Nothing, Nothing, Nothing)
             Case "Redo"
-                _UndoList.Redo(Nothing, Nothing, Nothing)
+                If FormUndoRedo() IsNot Nothing Then FormUndoRedo().Redo() Else _UndoList.Redo(Nothing, Nothing, Nothing)
             Case "ClipboardPasteAll", "ClipboardPasteValues"
                 ClipboardPaste()
             Case "ClipboardCut", "ClipboardCutDataOnly"

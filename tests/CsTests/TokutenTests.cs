@@ -189,6 +189,28 @@ namespace CsTests
         }
 
         [Fact]
+        public void 入れた得点は元に戻すボタンで戻りやり直しで戻る()
+        {
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4030101");
+            var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            var undo = f.Controls.Find("btnUndo", true)[0];
+            var redo = f.Controls.Find("btnRedo", true)[0];
+            Action<WinForms.Control> click = b => typeof(WinForms.Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(b, new object[] { EventArgs.Empty });
+            s1.ActiveSheet.SetActiveCell(2, 2);
+            s1.EditMode = true;
+            s1.EditingControl.Text = "45";
+            s1.StopCellEditing();
+            Assert.True(undo.Enabled);
+            click(undo);
+            Assert.Equal("", s1.ActiveSheet.Cells[2, 2].Text);
+            Assert.True(redo.Enabled);
+            click(redo);
+            Assert.Equal("45", s1.ActiveSheet.Cells[2, 2].Text);
+            f.Close();
+        }
+
+        [Fact]
         public void 閉じると得点_態度_単元の設定_画面の初期値が保存される()
         {
             var f = Open<F_Tokuten>();
