@@ -744,7 +744,7 @@ namespace FarPoint.Win.Spread
                 sf.LineAlignment = va == CellVerticalAlignment.Top ? StringAlignment.Near : va == CellVerticalAlignment.Bottom ? StringAlignment.Far : StringAlignment.Center;
                 if (!wrap && !vertical) sf.FormatFlags |= StringFormatFlags.NoWrap;
                 sf.Trimming = StringTrimming.None;
-                if (vertical) text = string.Join("\n", text.ToCharArray()); // top-down: one character a line (libgdiplus draws no DirectionVertical text)
+                if (vertical) text = string.Join("\n", text.Replace("\r", "").Replace("\n", "").ToCharArray()); // top-down: one character a line, the text's own line breaks no extra lines (libgdiplus draws no DirectionVertical text)
                 Color fore = s.EffForeColor(r, c); if (fore.IsEmpty) fore = Color.Black;
                 using (var b = new SolidBrush(fore)) g.DrawString(text, s.EffFont(r, c), b, inner, sf);
             }

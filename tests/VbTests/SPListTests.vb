@@ -191,6 +191,22 @@ Public Class SPListTests
     End Sub
 
     <Fact>
+    Public Sub 得点の縦書きの見出しは見出し4行の中に上下に描く()
+        Using f = OpenForm()
+            Dim sp = f.sprList
+            Using bmp As New Bitmap(sp.Width, sp.Height)
+                sp.DrawToBitmap(bmp, New Rectangle(0, 0, sp.Width, sp.Height))
+                ' 得点の列（2）の見出し（行 0～3）の枠の内側で、黒い点のある y
+                Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 40).Column = 2).ToList
+                Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0), y).Row >= 0 AndAlso sp.GetCellFromPixel(0, 0, xs(0), y).Row <= 3).ToList
+                Dim dark = ys.Skip(3).Take(ys.Count - 6).Where(Function(y) xs.Skip(3).Take(xs.Count - 6).Any(Function(x) bmp.GetPixel(x, y).GetBrightness < 0.3)).ToList
+                Dim mid As Integer = (ys.First + ys.Last) \ 2
+                Assert.Equal({True, True}, {dark.Any(Function(y) y < mid - 4), dark.Any(Function(y) y > mid + 4)})
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 列番号をA1形式にする()
         Using f As New F_SP()
             Assert.Equal({"H6", "BO1", "A6:BO9", "Z1", "AA1"}, {Run(f, "fncR1ToA1", 6, 8, 0, 0), Run(f, "fncR1ToA1", 1, 67, 0, 0), Run(f, "fncR1ToA1", 6, 1, 9, 67), Run(f, "fncR1ToA1", 1, 26, 0, 0), Run(f, "fncR1ToA1", 1, 27, 0, 0)})
