@@ -36,6 +36,8 @@ Public Class R_SP
     Private WithEvents ReportFooter As New ReportFooter With {.Name = "ReportFooter", .Height = H_ROW * 4}
     Private WithEvents PageFooter As New PageFooter With {.Name = "PageFooter", .Height = 0.2!}
     Private _HeaderData As DsSP.W_SyosetsuDataTable
+    ''' <summary>Ｓ－Ｐ表の曲線：設問 1 列の幅、明細の行番号、前の児童の正答数（無ければ -1）、P 曲線の横線を引いたか</summary>
+    Private _W As Single = W_Q_MAX, _Row As Integer, _PreSeito As Integer, _PFlg As Boolean
 
     Public Sub New()
         MyBase.New()
@@ -64,6 +66,10 @@ Public Class R_SP
         Me.Sections.Add(Detail)
         Me.Sections.Add(ReportFooter)
         Me.Sections.Add(PageFooter)
+        For Each strLine As String In {"lnSV", "lnSH", "lnPH", "lnPV"}
+            Detail.Controls.Add(New Line With {.Name = strLine, .LineWeight = 2, .LineColor = If(strLine.StartsWith("lnS"), Color.Red, Color.Blue), .LineStyle = If(strLine.StartsWith("lnS"), LineStyle.Solid, LineStyle.Dot)})
+        Next
+        ReportFooter.Controls.Add(New Line With {.Name = "lnSH", .LineWeight = 2, .LineColor = Color.Red})
     End Sub
 
     ''' <summary>
@@ -77,6 +83,7 @@ Public Class R_SP
             _HeaderData = value
             Dim intCnt As Integer = value.Rows.Count
             Dim w As Single = If(intCnt = 0, W_Q_MAX, Math.Min(W_Q_MAX, (PRINT_W - X_Q) / intCnt))
+            _W = w
             For i As Integer = 0 To intCnt - 1
                 Dim Row As DsSP.W_SyosetsuRow = value(i)
                 Dim x As Single = X_Q + i * w
@@ -104,6 +111,50 @@ Public Class R_SP
         For i As Integer = 0 To 3
             DirectCast(ReportFooter.Controls("txtAvg" & i), TextBox).Text = strAvg(i)
         Next
+        ' S 曲線の終わり：最後の児童の正答数の列まで表の下に
+        ReportFooter.Controls("lnSH").Visible = (SetViewKbn = 1 AndAlso _PreSeito > 0)
+        If ReportFooter.Controls("lnSH").Visible Then SetLine(ReportFooter, "lnSH", X_Q, 0, X_Q + _PreSeito * _W, 0)
+    End Sub
+
+    Private Sub R_SP_ReportStart(sender As Object, e As EventArgs) Handles Me.ReportStart
+        _Row = 0 : _PreSeito = -1 : _PFlg = False
+    End Sub
+
+    ''' <summary>
+    ''' Ｓ－Ｐ表の曲線を Excel 出力（F_SP.DrawSPline）と同じく引く。S 曲線（赤の実線）は児童の正答数の列の右と、前の児童と
+    ''' 違うときの上。P 曲線（青の点線）は正答人数がこの行番号の設問の上と、その左の設問の右
+    ''' </summary>
+    Private Sub Detail_Format(sender As Object, e As EventArgs) Handles Detail.Format
+        For Each ln As Line In Detail.Controls.OfType(Of Line)
+            ln.Visible = False
+        Next
+        If SetViewKbn <> 1 OrElse _HeaderData Is Nothing Then Return
+        For i As Integer = _HeaderData.Count - 1 To 0 Step -1
+            If _HeaderData(i).IsbytSeininNull OrElse _HeaderData(i).bytSeinin < _Row Then Continue For
+            If _HeaderData(i).bytSeinin > _Row Then
+                If _PFlg Then SetLine(Detail, "lnPV", X_Q + (i + 1) * _W, 0, X_Q + (i + 1) * _W, H_ROW)
+                Exit For
+            End If
+            SetLine(Detail, "lnPH", X_Q + i * _W, 0, If(Detail.Controls("lnPH").Visible, DirectCast(Detail.Controls("lnPH"), Line).X2, X_Q + (i + 1) * _W), 0)
+            _PFlg = True
+        Next
+        Dim strSeito As String = DirectCast(Detail.Controls("txtbytSeito"), TextBox).Text
+        If strSeito = "" Then
+            If _PreSeito > 0 Then SetLine(Detail, "lnSH", X_Q, 0, X_Q + _PreSeito * _W, 0)
+            _PreSeito = -1
+        Else
+            Dim n As Integer = CInt(strSeito)
+            SetLine(Detail, "lnSV", X_Q + n * _W, 0, X_Q + n * _W, H_ROW)
+            If _PreSeito > 0 AndAlso n <> _PreSeito Then SetLine(Detail, "lnSH", X_Q + n * _W, 0, X_Q + _PreSeito * _W, 0)
+            _PreSeito = If(n = 0, -1, n)
+        End If
+        _Row += 1
+    End Sub
+
+    Private Shared Sub SetLine(ByVal Sec As Section, ByVal strName As String, ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single)
+        With DirectCast(Sec.Controls(strName), Line)
+            .X1 = x1 : .Y1 = y1 : .X2 = x2 : .Y2 = y2 : .Visible = True
+        End With
     End Sub
 
     ''' <summary>表の1マス</summary>

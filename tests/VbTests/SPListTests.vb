@@ -137,6 +137,29 @@ Public Class SPListTests
     End Sub
 
     <Fact>
+    Public Sub SP表の印刷プレビューに赤いS曲線と青いP曲線()
+        Using f = OpenForm(True)
+            Dim blnRed As Boolean = False, blnBlue As Boolean = False
+            Dim t = Closer(Sub(frm)
+                               If TypeOf frm Is ComReport.ComViewer Then
+                                   Dim bmp = CType(GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), R_SP).Document.Pages(0).Image
+                                   For y As Integer = 0 To bmp.Height - 1
+                                       For x As Integer = 0 To bmp.Width - 1
+                                           Dim c = bmp.GetPixel(x, y)
+                                           blnRed = blnRed OrElse (c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
+                                           blnBlue = blnBlue OrElse (c.B > 200 AndAlso c.R < 80 AndAlso c.G < 80)
+                                       Next
+                                   Next
+                               End If
+                               frm.Close()
+                           End Sub)
+            Run(f, "OnPrintButton")
+            t.Stop()
+            Assert.Equal({True, True}, {blnRed, blnBlue})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExcelのSP表は見出しと児童を書き赤いS曲線と青い点線のP曲線を引く()
         Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "sp.xlsx")
         Dim t = Closer(Sub(frm)
