@@ -421,6 +421,9 @@ namespace FarPoint.Win.Spread
         }
         private int FrozenRows { get { var s = ActiveSheet; return Math.Min(s.FrozenRowCount, s.RowCount); } }
         private int FrozenCols { get { var s = ActiveSheet; return Math.Min(s.FrozenColumnCount, s.ColumnCount); } }
+        /// <summary>Trailing frozen rows (FrozenTrailingRowCount) stay at the bottom of the view when the rows overflow it; the scrolling rows end above them.</summary>
+        private int TrailRows { get { var s = ActiveSheet; return Math.Max(0, Math.Min(s.FrozenTrailingRowCount, s.RowCount - FrozenRows)); } }
+        private int ScrollBottom { get { return TrailRows == 0 ? DataArea.Bottom : RowY(ActiveSheet.RowCount - TrailRows); } }
         /// <summary>Left edge of column c on screen (frozen columns stay, the rest scroll).</summary>
         private int ColX(int c)
         {
@@ -438,7 +441,9 @@ namespace FarPoint.Win.Spread
             for (int i = 0; i < fr; i++) y += RowH(i);
             int tr = Math.Max(topRow, fr);
             if (r >= tr) for (int i = tr; i < r; i++) y += RowH(i); else for (int i = r; i < tr; i++) y -= RowH(i);
-            return y;
+            if (r < ActiveSheet.RowCount - TrailRows) return y;
+            int pin = DataArea.Bottom; for (int i = r; i < ActiveSheet.RowCount; i++) pin -= RowH(i);
+            return Math.Min(y, pin);
         }
         /// <summary>Screen rectangle of a cell, or of the whole span it anchors.</summary>
         internal Rectangle CellBounds(int r, int c)
@@ -453,8 +458,8 @@ namespace FarPoint.Win.Spread
         }
         private int VisibleRowCount()
         {
-            var s = ActiveSheet; int y = RowY(Math.Max(topRow, FrozenRows)), n = 0, bottom = DataArea.Bottom;
-            for (int r = Math.Max(topRow, FrozenRows); r < s.RowCount && y < bottom; r++) { y += RowH(r); if (y <= bottom) n++; }
+            var s = ActiveSheet; int y = RowY(Math.Max(topRow, FrozenRows)), n = 0, bottom = ScrollBottom;
+            for (int r = Math.Max(topRow, FrozenRows); r < s.RowCount - TrailRows && y < bottom; r++) { y += RowH(r); if (y <= bottom) n++; }
             return n;
         }
         private void UpdateScrollBars()
@@ -472,7 +477,7 @@ namespace FarPoint.Win.Spread
                 int sbw = SystemInformation.VerticalScrollBarWidth, sbh = SystemInformation.HorizontalScrollBarHeight;
                 VerticalScrollBar.Bounds = new Rectangle(ClientSize.Width - sbw, 0, sbw, ClientSize.Height - (h ? sbh : 0));
                 HorizontalScrollBar.Bounds = new Rectangle(0, ClientSize.Height - sbh, ClientSize.Width - (v ? sbw : 0), sbh);
-                VerticalScrollBar.Minimum = FrozenRows; VerticalScrollBar.Maximum = Math.Max(FrozenRows, s.RowCount - 1);
+                VerticalScrollBar.Minimum = FrozenRows; VerticalScrollBar.Maximum = Math.Max(FrozenRows, s.RowCount - 1 - TrailRows);
                 VerticalScrollBar.LargeChange = Math.Max(1, VisibleRowCount()); VerticalScrollBar.SmallChange = 1;
                 VerticalScrollBar.Value = Math.Max(VerticalScrollBar.Minimum, Math.Min(topRow, VerticalScrollBar.Maximum));
                 HorizontalScrollBar.Minimum = FrozenCols; HorizontalScrollBar.Maximum = Math.Max(FrozenCols, s.ColumnCount - 1);
@@ -484,7 +489,7 @@ namespace FarPoint.Win.Spread
         private void SetTopRow(int row, bool user)
         {
             var s = ActiveSheet; if (s == null) return;
-            row = Math.Max(FrozenRows, Math.Min(row, Math.Max(FrozenRows, s.RowCount - 1)));
+            row = Math.Max(FrozenRows, Math.Min(row, Math.Max(FrozenRows, s.RowCount - 1 - TrailRows)));
             if (row == topRow) return;
             int old = topRow; topRow = row; PlaceEditor(); layoutDirty = true; Invalidate();
             if (user) TopChange?.Invoke(this, new TopChangeEventArgs(0, old, row));
@@ -511,7 +516,7 @@ namespace FarPoint.Win.Spread
             if (r >= FrozenRows)
             {
                 if (r < topRow) SetTopRow(r, true);
-                else while (topRow < r && RowY(r) + RowH(r) > area.Bottom) SetTopRow(NextVisible(topRow, true), true);
+                else while (topRow < r && r < ActiveSheet.RowCount - TrailRows && RowY(r) + RowH(r) > ScrollBottom) SetTopRow(NextVisible(topRow, true), true);
             }
             if (c >= FrozenCols)
             {
@@ -536,8 +541,8 @@ namespace FarPoint.Win.Spread
         public int GetViewportLeftColumn(int columnViewportIndex) { return Math.Max(leftCol, FrozenCols); }
         public int GetViewportBottomRow(int rowViewportIndex)
         {
-            var s = ActiveSheet; int last = Math.Max(topRow, FrozenRows), bottom = DataArea.Bottom;
-            for (int r = last; r < s.RowCount; r++) { if (RowY(r) + RowH(r) > bottom) break; last = r; }
+            var s = ActiveSheet; int last = Math.Max(topRow, FrozenRows), bottom = ScrollBottom;
+            for (int r = last; r < s.RowCount - TrailRows; r++) { if (RowY(r) + RowH(r) > bottom) break; last = r; }
             return last;
         }
         /// <summary>The cell under a point of the control (Row/Column -1 outside the cells).</summary>
@@ -553,8 +558,9 @@ namespace FarPoint.Win.Spread
             for (int r = 0; r < s.RowCount; r++)
             {
                 if (r >= FrozenRows && r < topRow) continue;
-                int ry = RowY(r); if (ry > area.Bottom) break;
-                if (y >= ry && y < ry + RowH(r) && (r < FrozenRows || y >= RowY(FrozenRows))) { row = r; break; }
+                bool trail = r >= s.RowCount - TrailRows;
+                int ry = RowY(r); if (ry > area.Bottom) { if (TrailRows == 0 || trail) break; r = s.RowCount - TrailRows - 1; continue; }
+                if (y >= ry && y < ry + RowH(r) && (r < FrozenRows || y >= RowY(FrozenRows)) && (trail || r < FrozenRows || y < ScrollBottom)) { row = r; break; }
             }
             for (int c = 0; c < s.ColumnCount; c++)
             {
@@ -627,12 +633,15 @@ namespace FarPoint.Win.Spread
             var area = DataArea;
             int fx = ColX(FrozenCols), fy = RowY(FrozenRows);
             var rowsFrozen = Enumerable.Range(0, FrozenRows).ToList();
-            var rowsScroll = new List<int>(); for (int r = topRow; r < s.RowCount && RowY(r) < area.Bottom; r++) rowsScroll.Add(r);
+            var rowsScroll = new List<int>(); for (int r = topRow; r < s.RowCount - TrailRows && RowY(r) < ScrollBottom; r++) rowsScroll.Add(r);
+            var rowsTrail = Enumerable.Range(s.RowCount - TrailRows, TrailRows).ToList(); int sb = ScrollBottom;
             var colsFrozen = Enumerable.Range(0, FrozenCols).ToList();
             var colsScroll = new List<int>(); for (int c = leftCol; c < s.ColumnCount && ColX(c) < area.Right; c++) colsScroll.Add(c);
             var quads = new[] {
-                Tuple.Create(rowsScroll, colsScroll, Rectangle.FromLTRB(fx, fy, area.Right, area.Bottom)),
-                Tuple.Create(rowsScroll, colsFrozen, Rectangle.FromLTRB(HeaderWidth, fy, fx, area.Bottom)),
+                Tuple.Create(rowsScroll, colsScroll, Rectangle.FromLTRB(fx, fy, area.Right, sb)),
+                Tuple.Create(rowsScroll, colsFrozen, Rectangle.FromLTRB(HeaderWidth, fy, fx, sb)),
+                Tuple.Create(rowsTrail, colsScroll, Rectangle.FromLTRB(fx, sb, area.Right, area.Bottom)),
+                Tuple.Create(rowsTrail, colsFrozen, Rectangle.FromLTRB(HeaderWidth, sb, fx, area.Bottom)),
                 Tuple.Create(rowsFrozen, colsScroll, Rectangle.FromLTRB(fx, HeaderHeight, area.Right, fy)),
                 Tuple.Create(rowsFrozen, colsFrozen, Rectangle.FromLTRB(HeaderWidth, HeaderHeight, fx, fy)) };
             foreach (var q in quads)
@@ -653,7 +662,7 @@ namespace FarPoint.Win.Spread
                 foreach (var d in drawn) PaintBorder(g, s.EffBorder(d.Item1, d.Item2), d.Item3);
                 g.ResetClip();
             }
-            PaintHeaders(g, s, area, rowsFrozen.Concat(rowsScroll).ToList(), colsFrozen.Concat(colsScroll).ToList());
+            PaintHeaders(g, s, area, rowsFrozen.Concat(rowsScroll).Concat(rowsTrail).ToList(), colsFrozen.Concat(colsScroll).ToList());
             if (s.RowCount > 0 && s.ColumnCount > 0 && Focused || ContainsFocus)
             {
                 var rc = CellBounds(s.ActiveRowIndex, s.ActiveColumnIndex);

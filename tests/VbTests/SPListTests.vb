@@ -214,6 +214,16 @@ Public Class SPListTests
     End Sub
 
     <Fact>
+    Public Sub 平均など下の4行は表の下に止めて見せる()
+        Using f = OpenForm()
+            Dim sp = f.sprList
+            Dim bottom As Integer = Enumerable.Range(0, sp.Height).Last(Function(y) sp.GetCellFromPixel(0, 0, 5, y).Row >= 0)
+            Assert.Equal({f.sprList_Sheet1.RowCount - 1, f.sprList_Sheet1.RowCount - 4}, {sp.GetCellFromPixel(0, 0, 5, bottom).Row, sp.GetCellFromPixel(0, 0, 5, bottom - 3 * 17).Row})
+            Assert.Equal("平 均 点", f.sprList_Sheet1.Cells(sp.GetCellFromPixel(0, 0, 5, bottom - 3 * 17).Row, 0).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 得点の縦書きの見出しは見出し4行の中に上下に描く()
         Using f = OpenForm()
             Dim sp = f.sprList
