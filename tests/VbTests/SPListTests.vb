@@ -137,6 +137,29 @@ Public Class SPListTests
     End Sub
 
     <Fact>
+    Public Sub SP表の印刷プレビューに赤いS曲線と青いP曲線()
+        Using f = OpenForm(True)
+            Dim blnRed As Boolean = False, blnBlue As Boolean = False
+            Dim t = Closer(Sub(frm)
+                               If TypeOf frm Is ComReport.ComViewer Then
+                                   Dim bmp = CType(GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), R_SP).Document.Pages(0).Image
+                                   For y As Integer = 0 To bmp.Height - 1
+                                       For x As Integer = 0 To bmp.Width - 1
+                                           Dim c = bmp.GetPixel(x, y)
+                                           blnRed = blnRed OrElse (c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
+                                           blnBlue = blnBlue OrElse (c.B > 200 AndAlso c.R < 80 AndAlso c.G < 80)
+                                       Next
+                                   Next
+                               End If
+                               frm.Close()
+                           End Sub)
+            Run(f, "OnPrintButton")
+            t.Stop()
+            Assert.Equal({True, True}, {blnRed, blnBlue})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExcelのSP表は見出しと児童を書き赤いS曲線と青い点線のP曲線を引く()
         Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "sp.xlsx")
         Dim t = Closer(Sub(frm)
@@ -187,6 +210,32 @@ Public Class SPListTests
             Application.DoEvents()
             f.cmbTangenCd.SelectedItem = f.cmbTangenCd.Items.Cast(Of ComTeacher.TC_TANGEN).First(Function(x) x.TangenCd = "4030101")
             Assert.Equal({"100", "大きな数の読み方,数の仕組みを説明する"}, {f.txtScore.Text, Txt(f, 2, 7, 2)})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 平均など下の4行は表の下に止めて見せる()
+        Using f = OpenForm()
+            Dim sp = f.sprList
+            Dim bottom As Integer = Enumerable.Range(0, sp.Height).Last(Function(y) sp.GetCellFromPixel(0, 0, 5, y).Row >= 0)
+            Assert.Equal({f.sprList_Sheet1.RowCount - 1, f.sprList_Sheet1.RowCount - 4}, {sp.GetCellFromPixel(0, 0, 5, bottom).Row, sp.GetCellFromPixel(0, 0, 5, bottom - 3 * 17).Row})
+            Assert.Equal("平 均 点", f.sprList_Sheet1.Cells(sp.GetCellFromPixel(0, 0, 5, bottom - 3 * 17).Row, 0).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 得点の縦書きの見出しは見出し4行の中に上下に描く()
+        Using f = OpenForm()
+            Dim sp = f.sprList
+            Using bmp As New Bitmap(sp.Width, sp.Height)
+                sp.DrawToBitmap(bmp, New Rectangle(0, 0, sp.Width, sp.Height))
+                ' 得点の列（2）の見出し（行 0～3）の枠の内側で、黒い点のある y
+                Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 40).Column = 2).ToList
+                Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0), y).Row >= 0 AndAlso sp.GetCellFromPixel(0, 0, xs(0), y).Row <= 3).ToList
+                Dim dark = ys.Skip(3).Take(ys.Count - 6).Where(Function(y) xs.Skip(3).Take(xs.Count - 6).Any(Function(x) bmp.GetPixel(x, y).GetBrightness < 0.3)).ToList
+                Dim mid As Integer = (ys.First + ys.Last) \ 2
+                Assert.Equal({True, True}, {dark.Any(Function(y) y < mid - 4), dark.Any(Function(y) y > mid + 4)})
+            End Using
         End Using
     End Sub
 
