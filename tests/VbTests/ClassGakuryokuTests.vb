@@ -60,19 +60,19 @@ Public Class ClassGakuryokuTests
         Return GetType(F_ClassGakuryoku).GetMethod(strName, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, args)
     End Function
 
-    ''' <summary>印刷ボタンで開いたビューアの帳票の型名（ビューアはすぐ閉じる）</summary>
-    Private Shared Function PrintedReport(ByVal f As F_ClassGakuryoku) As String
-        Dim strType As String = Nothing
+    ''' <summary>印刷ボタンで開いたビューアの帳票（実行済み、ビューアはすぐ閉じる）</summary>
+    Private Shared Function PrintedReport(ByVal f As F_ClassGakuryoku) As GrapeCity.ActiveReports.SectionReport
+        Dim rpt As GrapeCity.ActiveReports.SectionReport = Nothing
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each w In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
-                                   strType = GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w).GetType.Name : w.Close()
+                                   rpt = GetType(ComReport.ComViewer).GetField("_Report", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w) : w.Close()
                                Next
                            End Sub
         t.Start()
         Run(f, "OnPrintButton")
         t.Stop()
-        Return strType
+        Return rpt
     End Function
 
     <Fact>
@@ -123,9 +123,23 @@ Public Class ClassGakuryokuTests
             Dim rpt As New R_ClassGakuryoku2020 With {.DataSource = dt}
             rpt.Run()
             Assert.Single(rpt.Document.Pages)
-            Assert.Equal("R_ClassGakuryoku2020", PrintedReport(f))
+            Assert.Equal("R_ClassGakuryoku2020", PrintedReport(f).GetType.Name)
             Combo(f, "cmbNendo").SelectedValue = 2019
-            Assert.Equal("R_ClassGakuryoku", PrintedReport(f))
+            Assert.Equal("R_ClassGakuryoku", PrintedReport(f).GetType.Name)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 印刷の見出しは画面の列見出し()
+        Using f = OpenForm()
+            '画面の見出し（2020 年度からはチャートの列なし）がページヘッダに並ぶ
+            Dim heads = Function(r As GrapeCity.ActiveReports.SectionReport) r.Sections.OfType(Of GrapeCity.ActiveReports.SectionReportModel.PageHeader).Single.Controls.OfType(Of GrapeCity.ActiveReports.SectionReportModel.Label).Select(Function(c) c.Text).ToHashSet
+            Dim strHeads() As String = {"組", "単元名", "単元の到達率(%)", "クラス", "学年", "観点", "評価", "観点の到達率(%)"}
+            Dim h2020 = heads(PrintedReport(f))
+            Assert.Superset(strHeads.ToHashSet, h2020)
+            Assert.DoesNotContain("観点別チャート", h2020)
+            Combo(f, "cmbNendo").SelectedValue = 2019
+            Assert.Superset(strHeads.Append("観点別チャート").ToHashSet, heads(PrintedReport(f)))
         End Using
     End Sub
 
