@@ -270,7 +270,7 @@ Public Class ComHimaFormB
         End Get
         Set(value As クローズ種類)
             _戻るボタン = value
-            If btnClose IsNot Nothing Then btnClose.ImageName = CloseImageName(value)
+            If btnClose IsNot Nothing AndAlso CloseImageName(value) IsNot Nothing Then btnClose.ImageName = CloseImageName(value)
         End Set
     End Property
     Public Property 印刷ボタン As 印刷種類
@@ -315,7 +315,7 @@ Public Class ComHimaFormB
         btnTenkey = New ComHimaButton With {.Name = "btnTenkey", .ImageName = "テンキー", .Location = New Point(720, 7), .Size = New Size(120, 36), .Visible = False}
         btnSyoken = New ComHimaButton With {.Name = "btnSyoken", .ImageName = "所見一覧出力", .Location = New Point(590, 7), .Size = New Size(120, 36), .Visible = False}
         btnCancel = New ComHimaButton With {.Name = "btnCancel", .ImageName = "キャンセル", .Location = New Point(854, 12), .Size = New Size(130, 40), .Visible = False}
-        btnClose = New ComHimaButton With {.Name = "btnClose", .ImageName = CloseImageName(_戻るボタン), .Location = New Point(989, 12), .Size = New Size(140, 40)}
+        btnClose = New ComHimaButton With {.Name = "btnClose", .ImageName = If(CloseImageName(_戻るボタン), "メニューに戻る"), .Location = New Point(989, 12), .Size = New Size(140, 40)}
         pnlBase.Controls.Add(pnlFill)
         pnlBase.Controls.AddRange(pics)
         pnlBase.Controls.AddRange(New Control() {cmbNendo, cmbNen, cmbKumi, cmbClass, cmbGaki, cmbSubject, btnPrint, btnExcel, btnTenkey, btnSyoken})
@@ -328,9 +328,11 @@ Public Class ComHimaFormB
                 Return "メニューに戻る"
             Case クローズ種類.キャンセル, クローズ種類.キャンセルのみ
                 Return "キャンセル"
+            Case クローズ種類.戻る, クローズ種類.閉じる
+                Return kind.ToString
             Case Else
-                '名前の無い値（画面表示理由の値が渡されたときなど）は「戻る」
-                Return If(IsNumeric(kind.ToString), "戻る", kind.ToString)
+                '名前の無い値（画面表示理由の値が渡されたときなど）は「戻る」。ほかの種類（通常・確認有…）は閉じ方で、絵は画面のデザインのまま（Nothing）
+                Return If(IsNumeric(kind.ToString), "戻る", Nothing)
         End Select
     End Function
 
@@ -465,7 +467,7 @@ Public Class ComHimaFormB
         btnTenkey.Visible = テンキー使用
         btnSyoken.Visible = 所見一覧出力ボタン
         btnCancel.Visible = キャンセルボタン
-        btnClose.ImageName = If(IsSubDialog AndAlso _戻るボタン = クローズ種類.メニューに戻る, "閉じる", CloseImageName(_戻るボタン))
+        btnClose.ImageName = If(IsSubDialog AndAlso _戻るボタン = クローズ種類.メニューに戻る, "閉じる", If(CloseImageName(_戻るボタン), btnClose.ImageName))
         Dim blnFrame As Boolean = Not 全面使用 AndAlso _教科フレーム <> 教科フレーム種類.なし AndAlso _教科フレーム <> 教科フレーム種類.無 AndAlso _教科フレーム <> 教科フレーム種類.使用しない
         For Each pic As ComHimaPicture In SubjectFrames()
             pic.Visible = blnFrame

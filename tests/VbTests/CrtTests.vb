@@ -72,6 +72,13 @@ Public Class CrtTests
     End Function
 
     <Fact>
+    Public Sub 戻るボタンは画面のデザインが付けた絵のまま()
+        Using f = Open()
+            Assert.Equal("メニューに戻る", f.btnClose.ImageName) ' デザインは 戻るボタン = 通常 の前に ImageName を付ける
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 学級を開くと名簿25までは左26からは右に観点と得点と平均を並べる()
         Using f = Open()
             Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,言語", Row(f.FpSpread1, 0, 2, 4, 6, 8))
