@@ -270,7 +270,7 @@ Public Class ComHimaFormB
         End Get
         Set(value As クローズ種類)
             _戻るボタン = value
-            If btnClose IsNot Nothing Then btnClose.ImageName = CloseImageName(value)
+            If btnClose IsNot Nothing Then btnClose.ImageName = CloseImageName(value, btnClose.ImageName)
         End Set
     End Property
     Public Property 印刷ボタン As 印刷種類
@@ -322,15 +322,15 @@ Public Class ComHimaFormB
         Me.Controls.AddRange(New Control() {pnlBase, btnCancel, btnClose})
     End Sub
 
-    Private Shared Function CloseImageName(ByVal kind As クローズ種類) As String
+    Private Shared Function CloseImageName(ByVal kind As クローズ種類, Optional ByVal strNow As String = "戻る") As String
         Select Case kind
             Case クローズ種類.メニューに戻る, クローズ種類.Menu, クローズ種類.メニュー, クローズ種類.メニューへ
                 Return "メニューに戻る"
             Case クローズ種類.キャンセル, クローズ種類.キャンセルのみ
                 Return "キャンセル"
             Case Else
-                '名前の無い値（画面表示理由の値が渡されたときなど）は「戻る」
-                Return If(IsNumeric(kind.ToString), "戻る", kind.ToString)
+                '名前の無い値（画面表示理由の値が渡されたときなど）は「戻る」、ボタン画像の無い名前（共通選択など）は画面が付けた画像のまま
+                Return If(IsNumeric(kind.ToString), "戻る", If(ComImage.GetImage(kind.ToString) Is Nothing, strNow, kind.ToString))
         End Select
     End Function
 
@@ -465,7 +465,7 @@ Public Class ComHimaFormB
         btnTenkey.Visible = テンキー使用
         btnSyoken.Visible = 所見一覧出力ボタン
         btnCancel.Visible = キャンセルボタン
-        btnClose.ImageName = If(IsSubDialog AndAlso _戻るボタン = クローズ種類.メニューに戻る, "閉じる", CloseImageName(_戻るボタン))
+        btnClose.ImageName = If(IsSubDialog AndAlso _戻るボタン = クローズ種類.メニューに戻る, "閉じる", CloseImageName(_戻るボタン, btnClose.ImageName))
         Dim blnFrame As Boolean = Not 全面使用 AndAlso _教科フレーム <> 教科フレーム種類.なし AndAlso _教科フレーム <> 教科フレーム種類.無 AndAlso _教科フレーム <> 教科フレーム種類.使用しない
         For Each pic As ComHimaPicture In SubjectFrames()
             pic.Visible = blnFrame

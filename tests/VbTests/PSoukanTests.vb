@@ -110,6 +110,13 @@ Public Class PSoukanTests
     End Sub
 
     <Fact>
+    Public Sub 右上の戻るボタンは画面が決めたメニューに戻るの名前を出す()
+        Using f = OpenForm()
+            Assert.Equal("メニューに戻る", CType(f.Controls.Find("btnClose", True)(0), ComControl.ComHimaButton).ImageName)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷は選んだ種類の帳票を児童ごとの頁で出す()
         Using f = OpenForm()
             Dim rep As GrapeCity.ActiveReports.SectionReport = Nothing, pages As Integer = 0
