@@ -115,6 +115,13 @@ Public Class SyokenTests
     End Sub
 
     <Fact>
+    Public Sub 保存して閉じる右上のボタンはキャンセルでなくメニューに戻ると出す()
+        Using f = Open(Of F_Syoken)()
+            Assert.Equal("メニューに戻る", f.btnClose.ImageName)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub クリアは選んだ児童の三学期分を空にして保存する()
         Seed(0, 1, "学習", "生活")
         Seed(0, 3, "学習3", "生活3")
