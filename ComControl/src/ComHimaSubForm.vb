@@ -270,6 +270,7 @@ Public Class ComHimaSubFormP
 
     Public Sub New()
         MyBase.New()
+        Me.TitleString = "印刷の設定" ' 出力(Excel)では画面が「出力の設定」にする
         pnlJido = New ComHimaSubPanel With {.Name = "pnlJido", .Title = "印刷範囲の指定", .Location = New Point(4, 183), .Size = New Size(437, 149)}
         rdbDisp1 = New ComRadioButton With {.Name = "rdbDisp1", .Text = "選択中の児童のみ", .AutoSize = True, .Location = New Point(20, 40), .Checked = True}
         rdbDisp2 = New ComRadioButton With {.Name = "rdbDisp2", .Text = "出席番号", .AutoSize = True, .Location = New Point(20, 80)}

@@ -263,6 +263,17 @@ Public Class SyokenTests
         Assert.Contains("表から印刷", Cells(strFile)(0))
     End Sub
 
+    <Fact>
+    Public Sub 一覧の印刷の条件画面は印刷の設定と題を出す()
+        Dim strTitle As String = Nothing
+        Using f = Open(Of F_SyokenL)()
+            Dim tm = OkWhenOpen(Of F_WhereI)(Sub(d) strTitle = d.Text)
+            Run(f, "OnPrintButton")
+            tm.Stop()
+        End Using
+        Assert.Equal("印刷の設定", strTitle)
+    End Sub
+
     ''' <summary>SyokenPrintData（学期 1、名簿 lo～hi）</summary>
     Private Shared Function PrintData(ByVal lo As Integer, ByVal hi As Integer) As SyokenPrintData
         Dim cl = Saved()
