@@ -42,6 +42,11 @@ Partial Public Class F_NyugakunenSeiseki
         Call ProcSearch(画面表示理由.成績公表への設定)
     End Sub
 
+    ''' <summary>年度コンボは学級の入学年度（年度 - 学年 + 1）を出す（列は入学年度 + 学年 - 1 の年度を読む）</summary>
+    Protected Overrides Function 全校年度(ByVal nendo As Integer, ByVal nen As Integer) As Integer
+        Return nendo - nen + 1
+    End Function
+
     Protected Overrides Sub ModuleInitialize()
         '学期等の設定（「前期、後期、学年、総合」などの文字の設定）
         Call SetGakiName()

@@ -396,6 +396,10 @@ Public Class ComHimaFormB
     Protected Overridable Function GetTenkey() As Form
         Return Nothing
     End Function
+    ''' <summary>全校の年度コンボに出す年（学級の年度・学年から。入学年度別の画面は入学年度にする）</summary>
+    Protected Overridable Function 全校年度(ByVal nendo As Integer, ByVal nen As Integer) As Integer
+        Return nendo
+    End Function
     ''' <summary>全校管理で C_ZN を作る</summary>
     Protected Overridable Sub MakeupSeisekiSuii()
     End Sub
@@ -519,7 +523,7 @@ Public Class ComHimaFormB
             cmbNen.Visible = 全校学年コンボ使用
             cmbKumi.Visible = 全校組コンボ使用
             Dim lst = C_ZN.L_ZN_CLASS.LIST
-            cmbNendo.SetItems(lst.Select(Function(x) CInt(x.Nendo)).Distinct.OrderBy(Function(x) x), Function(x) x.ToString & "年度", clsGlobal.G_Nendo)
+            cmbNendo.SetItems(lst.Select(Function(x) 全校年度(CInt(x.Nendo), CInt(x.Nen))).Distinct.OrderBy(Function(x) x), Function(x) x.ToString & "年度", 全校年度(clsGlobal.G_Nendo, clsGlobal.G_Nen))
             SetNenItems()
             SetKumiItems()
         End If

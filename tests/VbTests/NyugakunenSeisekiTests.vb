@@ -84,6 +84,22 @@ Public Class NyugakunenSeisekiTests
     End Sub
 
     <Fact>
+    Public Sub 年度の一覧は学級の入学年度で2021年度の2年の成績を入学2020年の2年に出す()
+        Dim zn As New ComZenkou.ZN()
+        zn.L_ZN_CLASS.SetData(New ComZenkou.ZN_CLASS With {.Nendo = 2021, .Nen = 2, .Kumi = "1", .GakiSei = 0})
+        zn.L_ZN_CLASS.updateM_CLASS()
+        zn.DB.DisConnect()
+        Dim intNen As Integer = clsGlobal.G_Nen
+        clsGlobal.G_Nendo = 2021 : clsGlobal.G_Nen = 2
+        Using f = OpenForm()
+            Dim cmb = CType(f.Controls.Find("cmbNendo", True)(0), ComboBox)
+            clsGlobal.G_Nen = intNen
+            Assert.Equal({"2020年度"}, cmb.Items.Cast(Of Object).Select(Function(o) cmb.GetItemText(o)))
+            Assert.Equal(90, f.FpSpread1_Sheet1.Cells(3, 8).Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 空の観点の行は何も出さない()
         Using f = OpenForm()
             Dim sh = f.FpSpread1_Sheet1
