@@ -115,6 +115,13 @@ Public Class SyokenTests
     End Sub
 
     <Fact>
+    Public Sub 保存して閉じる右上のボタンはキャンセルでなくメニューに戻ると出す()
+        Using f = Open(Of F_Syoken)()
+            Assert.Equal("メニューに戻る", f.btnClose.ImageName)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub クリアは選んだ児童の三学期分を空にして保存する()
         Seed(0, 1, "学習", "生活")
         Seed(0, 3, "学習3", "生活3")
@@ -254,6 +261,17 @@ Public Class SyokenTests
             tm.Stop()
         End Using
         Assert.Contains("表から印刷", Cells(strFile)(0))
+    End Sub
+
+    <Fact>
+    Public Sub 一覧の印刷の条件画面は印刷の設定と題を出す()
+        Dim strTitle As String = Nothing
+        Using f = Open(Of F_SyokenL)()
+            Dim tm = OkWhenOpen(Of F_WhereI)(Sub(d) strTitle = d.Text)
+            Run(f, "OnPrintButton")
+            tm.Stop()
+        End Using
+        Assert.Equal("印刷の設定", strTitle)
     End Sub
 
     ''' <summary>SyokenPrintData（学期 1、名簿 lo～hi）</summary>
