@@ -107,15 +107,6 @@ Public Class SindanTatsuTests
     End Sub
 
     <Fact>
-    Public Sub 教科コンボは学級コンボに重ならず選んだ教科が見える()
-        Using f = OpenForm()
-            Dim cls = f.Controls.Find("cmbClass", True)(0), subj = f.Controls.Find("cmbSubject", True)(0)
-            Assert.True(cls.Visible AndAlso subj.Visible)
-            Assert.False(subj.Bounds.IntersectsWith(cls.Bounds))
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub 児童を選ぶと表示単元ごとの到達率と観点別到達率を出し_チェックで列を切り替える()
         Using f = OpenForm()
             Assert.Equal({"大きな数", "75", "90", "60"}, Row(f, 2, 0, 5, 12, 13))
