@@ -406,7 +406,7 @@ Public Class F_GAKUSYU
                     C_TCN.L_TC_HYOKA.GetKantenHyoka(C_TCN, intSubject, kanten.KantenCd, L_FX_HYOKA)
 
                     '1学期
-                    If kanten.KantenCd = 0 Then
+                    If kanten.Is態度 Then
                         Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(1, lstJido.SelectedValue, subject.SubjectCd, kanten.KantenCd)
                     Else
                         Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lstJido.SelectedValue, 1, subject.SubjectCd, kanten.KantenCd, False)
@@ -426,7 +426,7 @@ Public Class F_GAKUSYU
                     End If
 
                     '2学期
-                    If kanten.KantenCd = 0 Then
+                    If kanten.Is態度 Then
                         Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(2, lstJido.SelectedValue, subject.SubjectCd, kanten.KantenCd)
                     Else
                         Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lstJido.SelectedValue, 2, subject.SubjectCd, kanten.KantenCd, False)
@@ -446,7 +446,7 @@ Public Class F_GAKUSYU
                     '３学期
                     If G_TC.D_TC_INFO.Gakisei = 0 Then
 
-                        If kanten.KantenCd = 0 Then
+                        If kanten.Is態度 Then
                             Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(3, lstJido.SelectedValue, subject.SubjectCd, kanten.KantenCd)
                         Else
                             Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lstJido.SelectedValue, 3, subject.SubjectCd, kanten.KantenCd, False)
@@ -466,7 +466,7 @@ Public Class F_GAKUSYU
                     End If
                     ' Term number 9 reads the annual evaluation. It is shown with ◎/○/△ in one
                     ' column instead of a mark in one of three columns.
-                    If kanten.KantenCd = 0 Then
+                    If kanten.Is態度 Then
                         Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(9, lstJido.SelectedValue, subject.SubjectCd, kanten.KantenCd)
                     Else
                         Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, lstJido.SelectedValue, 9, subject.SubjectCd, kanten.KantenCd, False)
@@ -791,7 +791,7 @@ Public Class F_GAKUSYU
                         ' fixed 1–3.
                         For Each gaki As ComSys.SY_GAKI In G_SY.L_SY_GAKI.FindList(G_TC.D_TC_INFO.Gakisei)
 
-                            If kanten.KantenCd = 0 Then
+                            If kanten.Is態度 Then
                                 Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(gaki.Gaki, Jido.JidoId, SubjectCodeList(iSubjectPos), kanten.KantenCd)
                             Else
                                 Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, Jido.JidoId, gaki.Gaki, SubjectCodeList(iSubjectPos), kanten.KantenCd, False)
@@ -813,7 +813,7 @@ Public Class F_GAKUSYU
                             End If
                         Next gaki
 
-                        If kanten.KantenCd = 0 Then
+                        If kanten.Is態度 Then
                             Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(9, Jido.JidoId, SubjectCodeList(iSubjectPos), kanten.KantenCd)
                         Else
                             Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, Jido.JidoId, 9, SubjectCodeList(iSubjectPos), kanten.KantenCd, False)
@@ -1124,7 +1124,7 @@ Public Class F_GAKUSYU
 
                             ' The evaluation is read even for terms that are not printed. Only the
                             ' write and the column step depend on GakiPrint.
-                            If kanten.KantenCd = 0 Then
+                            If kanten.Is態度 Then
                                 Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(1, CL_JD_BASE.JidoId, subject, kanten.KantenCd)
                             Else
                                 Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, CL_JD_BASE.JidoId, 1, subject, kanten.KantenCd, False)
@@ -1150,7 +1150,7 @@ Public Class F_GAKUSYU
                             End If
 
 
-                            If kanten.KantenCd = 0 Then
+                            If kanten.Is態度 Then
                                 Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(2, CL_JD_BASE.JidoId, subject, kanten.KantenCd)
                             Else
                                 Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, CL_JD_BASE.JidoId, 2, subject, kanten.KantenCd, False)
@@ -1173,7 +1173,7 @@ Public Class F_GAKUSYU
                             End If
 
                             If G_TC.D_TC_INFO.Gakisei = 0 Then
-                                If kanten.KantenCd = 0 Then
+                                If kanten.Is態度 Then
                                     Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(3, CL_JD_BASE.JidoId, subject, kanten.KantenCd)
                                 Else
                                     Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, CL_JD_BASE.JidoId, 3, subject, kanten.KantenCd, False)
@@ -1195,7 +1195,7 @@ Public Class F_GAKUSYU
                                     Col += 3
                                 End If
                             End If
-                            If kanten.KantenCd = 0 Then
+                            If kanten.Is態度 Then
                                 Hyoka = C_CL.L_JD_TOKUTEN_HOJO.GetHyokaValue(9, CL_JD_BASE.JidoId, subject, kanten.KantenCd)
                             Else
                                 Hyoka = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, CL_JD_BASE.JidoId, 9, subject, kanten.KantenCd, False)

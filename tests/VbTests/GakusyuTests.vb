@@ -7,7 +7,7 @@ Imports PRJ_Gakusyu
 
 ''' <summary>
 ''' 043 学習の記録（F_GAKUSYU・F_HYOKAHEN・F_WHEREGAKUSYU・R_Gakusyu）。初期データ（先生 T0001・4年1組・児童5人、教科ごとの３観点 11～13 と 国語4年の文言）の一時データベースに、
-''' 国語 1学期 の単元 K1（観点 11～13 配点25）と児童1 の得点（100%・60%・20%）を入れる。
+''' 国語 1学期 の単元 K1（観点 11～13 配点25）と児童1 の得点（100%・60%・20%）を入れる（態度 13 の評価は補助簿から取り、得点は使わない）。
 ''' </summary>
 Public Class GakusyuTests
     Implements IDisposable
@@ -106,10 +106,23 @@ Public Class GakusyuTests
             Assert.Equal("言葉の特徴や使い方、漢字について理解し使っている。", Cell(f, 2, 1))
             f.lstJido.SelectedValue = _Ids(0)
             Assert.Equal({"○", "", "", ""}, {Cell(f, 2, 2), Cell(f, 2, 3), Cell(f, 2, 4), Cell(f, 2, 5)})
-            Assert.Equal({"", "○", "○"}, {Cell(f, 3, 2), Cell(f, 3, 3), Cell(f, 4, 4)})
+            Assert.Equal({"", "○", ""}, {Cell(f, 3, 2), Cell(f, 3, 3), Cell(f, 4, 4)})
             f.lstJido.SelectedValue = _Ids(1)
             Assert.Equal("", Cell(f, 2, 2))
             Assert.Equal({2 + 12, 3}, {f.FpSpread1_Sheet1.RowCount, f.FpSpread1_Sheet1.Cells(2, 0).RowSpan})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 態度は得点入力の補助簿の評価を出す()
+        Dim cl As New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組, ComShare.CS.clsCst.メニューNO.学習の記録)
+        Dim h As JD_TOKUTEN_HOJO = cl.L_JD_TOKUTEN_HOJO.FindData(1, _Ids(1), 国語, "K1", 1)
+        h.JidoId = _Ids(1) : h.SubjectCd = 国語 : h.TangenCd = "K1" : h.RenNo = 1 : h.PKantenCd = 13 : h.CKantenCd = 51 : h.Hyoka = "A"
+        cl.L_JD_TOKUTEN_HOJO.SetData(h)
+        cl.L_JD_TOKUTEN_HOJO.updateD_TOKUTEN_HOJO()
+        Using f = Open()
+            f.lstJido.SelectedValue = _Ids(1)
+            Assert.Equal({"○", "", ""}, {Cell(f, 4, 2), Cell(f, 4, 3), Cell(f, 4, 4)})
         End Using
     End Sub
 
@@ -198,7 +211,7 @@ Public Class GakusyuTests
                                                     End Sub)
             Run(f, "OnPrintButton")
             tm.Stop()
-            Assert.Equal({"1", "○", "○", "○"}, {CStr(Rows.Rows(0)("Syuseki")), CStr(Rows.Rows(0)("Kanten1Yoku1")), CStr(Rows.Rows(0)("Kanten2Deki1")), CStr(Rows.Rows(0)("Kanten3Mou1"))})
+            Assert.Equal({"1", "○", "○"}, {CStr(Rows.Rows(0)("Syuseki")), CStr(Rows.Rows(0)("Kanten1Yoku1")), CStr(Rows.Rows(0)("Kanten2Deki1"))})
             Assert.Equal("国語", CType(Printed.txtSubject, GrapeCity.ActiveReports.SectionReportModel.Label).Text)
         End Using
     End Sub
