@@ -262,15 +262,22 @@ Public Class F_Menu
         Dim login = TryCast(cmbTeacher.SelectedItem, ComSys.SY_LOGIN)
         If login Is Nothing Then Return
         Start.SelectTeacher(login.TeacherId, CInt(numNendo.Value), Math.Max(login.Nen, 1), clsGlobal.G_Gaki)
-        Dim intGaki As Integer = clsGlobal.G_Gaki
-        cmbGaki.Items.Clear()
-        cmbGaki.Items.AddRange(ComDB.DBGlobal.G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei).ToArray())
-        cmbGaki.SelectedItem = ComDB.DBGlobal.G_SY.L_SY_GAKI.FindData(ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei, intGaki)
+        SetGakiItems()
         cmbClass.Items.Clear()
         For Each cls As ComTeacher.TC_CLASS In ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST
             cmbClass.Items.Add(cls)
         Next
         If cmbClass.Items.Count > 0 Then cmbClass.SelectedIndex = 0
+    End Sub
+
+    ''' <summary>
+    ''' 学期の一覧：先生の学期制（M_SENSEI の Gakisei）の学期。先生を選んだ時と、画面（学期制を変える 037 など）が閉じた時に作る
+    ''' </summary>
+    Private Sub SetGakiItems()
+        Dim intGaki As Integer = clsGlobal.G_Gaki
+        cmbGaki.Items.Clear()
+        cmbGaki.Items.AddRange(ComDB.DBGlobal.G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei).ToArray())
+        cmbGaki.SelectedItem = ComDB.DBGlobal.G_SY.L_SY_GAKI.FindData(ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei, intGaki)
     End Sub
 
     Private Sub cmbClass_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbClass.SelectedIndexChanged
@@ -298,6 +305,7 @@ Public Class F_Menu
             If frm Is Nothing Then Return ' 自分で表示した（または開けなかった）画面
             frm.ShowDialog(Me)
         End Using
+        SetGakiItems()
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click

@@ -27,4 +27,29 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 全校成績データで学期制を変えて閉じるとメニューの学期は新しい学期制の学期になる()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "start" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Try
+            Using frm As New Menu.F_Menu
+                frm.Show()
+                frm.lvwMenu.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "全校成績データの作成・更新").Selected = True
+                Dim t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each f In Application.OpenForms.OfType(Of PRJ_DataCreate.F_DataCreate).ToList
+                                           f.rdbGaki2.Checked = True ' 2学期制（前期・後期）を選んで閉じる
+                                           ComControlTests.CloseBox(f)
+                                       Next
+                                   End Sub
+                t.Start()
+                frm.btnOpen.PerformClick()
+                t.Stop()
+                Assert.Equal(New String() {"前期", "後期", "学年"}, frm.cmbGaki.Items.Cast(Of ComSys.SY_GAKI).Select(Function(g) g.NmGaki).ToArray)
+            End Using
+        Finally
+            ComDB.DBGlobal.G_DB.DisConnect()
+        End Try
+    End Sub
+
 End Class
