@@ -471,12 +471,32 @@ Public Class ComHimaFormB
         btnTenkey.Visible = テンキー使用
         btnSyoken.Visible = 所見一覧出力ボタン
         btnCancel.Visible = キャンセルボタン
+        重なる部品の左へ(btnPrint, btnExcel) ' 通知表の印刷の広いボタンは Excel ボタンの位置も覆うので、Excel ボタンの方を寄せる
+        重なる部品の左へ(btnExcel, Nothing)
         btnClose.ImageName = If(IsSubDialog AndAlso _戻るボタン = クローズ種類.メニューに戻る, "閉じる", If(CloseImageName(_戻るボタン), btnClose.ImageName))
         Dim blnFrame As Boolean = Not 全面使用 AndAlso _教科フレーム <> 教科フレーム種類.なし AndAlso _教科フレーム <> 教科フレーム種類.無 AndAlso _教科フレーム <> 教科フレーム種類.使用しない
         For Each pic As ComHimaPicture In SubjectFrames()
             pic.Visible = blnFrame
         Next
     End Sub
+
+    ''' <summary>
+    ''' ボタンが上段の見えている部品(画面デザイナーが置いたボタンやフォーム上の元に戻す/やり直しなど。except は除く)と重なる間、その左へ寄せる
+    ''' </summary>
+    Private Sub 重なる部品の左へ(ByVal btn As Control, ByVal except As Control)
+        If Not btn.Visible Then Exit Sub
+        Dim 部品 = Me.Controls.Cast(Of Control).Concat(pnlBase.Controls.Cast(Of Control)).Where(Function(c) c.Visible AndAlso c IsNot btn AndAlso c IsNot except AndAlso c IsNot pnlBase AndAlso Not TypeOf c Is ComHimaPicture).ToList
+        Dim o As Control = 部品.FirstOrDefault(Function(c) 画面上(c).IntersectsWith(画面上(btn)))
+        While o IsNot Nothing AndAlso btn.Left > 0
+            btn.Left -= 画面上(btn).Right - 画面上(o).Left + 16
+            o = 部品.FirstOrDefault(Function(c) 画面上(c).IntersectsWith(画面上(btn)))
+        End While
+    End Sub
+
+    ''' <summary>フォーム上の位置</summary>
+    Private Function 画面上(ByVal c As Control) As Rectangle
+        Return If(c.Parent Is pnlBase, New Rectangle(c.Left + pnlBase.Left, c.Top + pnlBase.Top, c.Width, c.Height), c.Bounds)
+    End Function
 
     Private Function SubjectFrames() As ComHimaPicture()
         Return New ComHimaPicture() {picSubject1, picSubject2, picSubject3, picSubject4, picSubject5, picSubject6, picSubject7, picSubject8, picSubject9}
@@ -806,7 +826,7 @@ Public Class ComHimaFormB
 
 #Region "子コントロール"
     ''' <summary>
-    ''' 画面デザイナーは基底の部品(pnlUndoRedo・cmbClass・btnTenkey など)をフォーム直下として並び順を付けるが、
+    ''' 画面デザイナーは基底の部品(cmbClass・btnTenkey など)をフォーム直下として並び順を付けるが、
     ''' ここではパネルの中に置いているので、その部品はいる親の中で並び順を付ける
     ''' </summary>
     Protected Overrides Function CreateControlsInstance() As Control.ControlCollection

@@ -23,11 +23,13 @@ Public Class ComHimaFormC
         MyBase.New()
         pnlRight = New ComHimaSubPanel With {.Name = "pnlRight", .Location = New Point(940, 50), .Size = New Size(170, 558), .BackColor = Color.White, .ArrangeType = ComHimaSubPanel.整列.縦}
         pnlFill.Size = New Size(920, 558)
-        pnlUndoRedo = New Panel With {.Name = "pnlUndoRedo", .Location = New Point(580, 7), .Size = New Size(130, 38), .Visible = False}
-        btnUndo = New ComHimaButton With {.Name = "btnUndo", .ImageName = "元に戻す", .Location = New Point(0, 0), .Size = New Size(64, 36), .Enabled = False}
-        btnRedo = New ComHimaButton With {.Name = "btnRedo", .ImageName = "やり直し", .Location = New Point(66, 0), .Size = New Size(64, 36), .Enabled = False}
+        ' 画面デザイナーは pnlUndoRedo をフォーム直下に置き、フォームの座標(上段の右、(932, 65) や (1043, 67)。幅は右の「語尾の変換」やフォームの端までの 88)で位置を付けるので、フォームに置く
+        pnlUndoRedo = New Panel With {.Name = "pnlUndoRedo", .Location = New Point(591, 69), .Size = New Size(88, 38), .Visible = False}
+        btnUndo = New ComHimaButton With {.Name = "btnUndo", .ImageName = "元に戻す", .Location = New Point(0, 0), .Size = New Size(43, 36), .Enabled = False}
+        btnRedo = New ComHimaButton With {.Name = "btnRedo", .ImageName = "やり直し", .Location = New Point(45, 0), .Size = New Size(43, 36), .Enabled = False}
         pnlUndoRedo.Controls.AddRange(New Control() {btnUndo, btnRedo})
-        pnlBase.Controls.AddRange(New Control() {pnlRight, pnlUndoRedo})
+        pnlBase.Controls.Add(pnlRight)
+        Me.Controls.Add(pnlUndoRedo)
     End Sub
 
     Protected Overrides Sub OnLoad(e As EventArgs)
@@ -35,6 +37,7 @@ Public Class ComHimaFormC
             _UndoRedo = New ComUndoRedo.UndoRedoManager(学期コンボ種類 <> 学期種類.なし, 教科コンボ使用, 学級コンボ使用,
                                                         UNDOREDO対象コンボ, Nothing, UNDOREDO児童リスト, Nothing)
             pnlUndoRedo.Visible = True
+            pnlUndoRedo.BringToFront() ' デザイナーが後から pnlBase を前に出しても隠れないように
         End If
         MyBase.OnLoad(e)
     End Sub

@@ -176,4 +176,19 @@ Public Class ComControlTests
             Assert.Equal(0, lst.SelectedIndex)
         End Using
     End Sub
+
+    ''' <summary>画面の部品(名前)が互いに重ならず、どれもその真ん中で一番手前に見える(押せる)</summary>
+    Friend Shared Sub 重ならずに見える(ByVal f As Form, ByVal ParamArray names() As String)
+        Dim ctls = names.Select(Function(n) f.Controls.Find(n, True).Single).Where(Function(c) c.Visible).ToList
+        Dim 枠 = Function(c As Control) f.RectangleToClient(c.RectangleToScreen(c.ClientRectangle))
+        For Each c In ctls
+            Assert.Empty(ctls.Where(Function(o) o IsNot c AndAlso 枠(o).IntersectsWith(枠(c))).Select(Function(o) c.Name & "/" & o.Name))
+            Dim pt As Point = f.PointToScreen(New Point(枠(c).Left + c.Width \ 2, 枠(c).Top + c.Height \ 2))
+            Dim top As Control = f
+            While top.GetChildAtPoint(top.PointToClient(pt), GetChildAtPointSkip.Invisible) IsNot Nothing
+                top = top.GetChildAtPoint(top.PointToClient(pt), GetChildAtPointSkip.Invisible)
+            End While
+            Assert.Equal(c.Name, top.Name)
+        Next
+    End Sub
 End Class

@@ -115,6 +115,16 @@ Public Class EnglishHojoboTests
     End Sub
 
     <Fact>
+    Public Sub 評価基準の設定の通知表の印刷とExcelは重ならずに押せる()
+        Using f = Menu.F_Menu.外国語補助簿の画面(New F_Setteiritsu())
+            f.Show()
+            Application.DoEvents()
+            ComControlTests.重ならずに見える(f, "btnPrint", "btnExcel")
+            Assert.True(f.Controls.Find("btnExcel", True)(0).Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 採用の無い学期は素点5_3_1で開き閉じるとM_SAIYOに書く()
         Dim f = OpenSettei()
         Assert.Equal({5D, 3D, 1D}, {Ctl(Of ComControl.ComNumber)(f, "numA").Value, Ctl(Of ComControl.ComNumber)(f, "numB").Value, Ctl(Of ComControl.ComNumber)(f, "numC").Value})

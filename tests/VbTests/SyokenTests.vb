@@ -231,6 +231,14 @@ Public Class SyokenTests
     End Sub
 
     <Fact>
+    Public Sub 印刷_Excel_語尾の変換_元に戻す_やり直しは重ならずに押せる()
+        Using f = Open(Of F_SyokenL)()
+            ComControlTests.重ならずに見える(f, "btnPrint", "btnExcel", "btnWordChanged", "btnUndo", "btnRedo")
+            Assert.Equal(4, {"btnPrint", "btnExcel", "btnUndo", "btnRedo"}.Count(Function(n) f.Controls.Find(n, True)(0).Visible))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 語尾変換は選択中の児童だけ_全児童なら全員を変える()
         Seed(0, 1, "できました。", "")
         Seed(1, 1, "できました。", "います。")
