@@ -634,7 +634,6 @@ Public Class ComHimaFormB
         _LoadFlag = True
         Try
             apply()
-            _LoadFlag = False ' OnPost… は初期表示と分けて _LoadFlag を下ろして呼ぶ(画面は要るとき自分で立て、OnFinish… で下ろす)
             post()
         Finally
             _LoadFlag = False
@@ -670,7 +669,10 @@ Public Class ComHimaFormB
                                            clsGlobal.G_ClassId = strClassId
                                            ReloadClassData()
                                        End Sub,
-                                       AddressOf OnPostClassDataReload, AddressOf OnFinishClassChanged)
+                                       Sub()
+                                           _LoadFlag = False ' 学級の読み直し後は初期表示と分けて _LoadFlag を下ろして呼ぶ(022・018 は立っていれば初期表示として飛ばす)
+                                           OnPostClassDataReload()
+                                       End Sub, AddressOf OnFinishClassChanged)
         RestoreCombo(cmbClass, clsGlobal.G_ClassId)
         Return ok
     End Function
