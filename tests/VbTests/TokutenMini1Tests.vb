@@ -326,6 +326,23 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 設定_学期を替えて戻っても元の学期の設定を消さない()
+        教科書の漢字ミニテストを設定する()
+        Dim f = Open(New F_SetteiMini1())
+        Try
+            f.SelectGaki(2)
+            Assert.Equal("", f.FpSpread1_Sheet1.Cells(1, 0).Text)
+            f.SelectGaki(1)
+            Assert.Equal({"漢字ミニテスト", "漢字ミニテスト１"}, {f.cmbSyurui.Text, f.FpSpread1_Sheet1.Cells(1, 0).Text})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Assert.Empty(_Msgs)
+        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM M_TANGEN_MINI WHERE TangenCd LIKE 'M40101%'"))
+    End Sub
+
+    <Fact>
     Public Sub 得点入力_漢字ミニテストの配点の合計は児童の合計と同じく言語を重ねない()
         教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_TokutenMini1())
