@@ -308,7 +308,10 @@ Namespace ComClass
             ElseIf rows.Any(Function(x) x.Ketsu = 1) Then
                 r.Ketsu = 1
             End If
-            r.Calc(LIST_JD_TANGEN_KANTEN.C_RitsuA, LIST_JD_TANGEN_KANTEN.C_RitsuB)
+            ' 評価は学期のミニテストの設定（形成プリント設定の Ａ・Ｂ の率）で分ける（設定が無ければ 80 / 50）
+            Dim s As ComTeacher.TC_SAIYO_MINI = If(_CL Is Nothing OrElse _CL.TCN Is Nothing, Nothing, _CL.TCN.L_TC_SAIYO_MINI.FindData(Gaki, MiniKbn, SubjectCd))
+            If s IsNot Nothing AndAlso (String.IsNullOrEmpty(s.TeacherId) OrElse s.PerA < 0 OrElse s.PerB < 0) Then s = Nothing
+            r.Calc(If(s Is Nothing, LIST_JD_TANGEN_KANTEN.C_RitsuA, CInt(s.PerA)), If(s Is Nothing, LIST_JD_TANGEN_KANTEN.C_RitsuB, CInt(s.PerB)))
             Return r
         End Function
 

@@ -397,6 +397,24 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 集計表_ABCは形成プリント設定のAとBの率で分ける()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        db.Execute("INSERT INTO M_SAIYO_MINI VALUES ('T0001',4,1,1,1,1,'01',0,100,80,60)")
+        db.DisConnect(True)
+        Dim f = Open(New F_SyukeiMin1())
+        Try
+            f.rdbDisp2.Checked = True
+            Dim sh = f.FpSpread1_Sheet1
+            ' 青木の K1 の2番目の観点（思考・判断・表現）は 5/10 = 50%：B は 60% 以上なので C
+            Assert.Equal("C", sh.Cells(5, 3).Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 得点集計表_反映すると配点と得点を換算し_反映しなければ配点のまま()
         Dim db = ComDB.DBGlobal.G_DB
         db.Connect()
