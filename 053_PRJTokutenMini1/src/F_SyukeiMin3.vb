@@ -761,8 +761,8 @@ Public Class F_SyukeiMin3
                                     End If
                                 End If
 
-                                Dim JD_GAKKI_ResultInfo As JD_RESULT = C_CL.L_JD_TOKUTEN_MINI.GetGakiKantenTotal(objJido.JidoId, G_Gaki, ミニテスト区分.ミニテスト, Subject, KANTEN_CD_LIST(i))
-                                Dim JD_TESUTO_ResultInfo As JD_RESULT = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, objJido.JidoId, G_Gaki, Subject, KANTEN_CD_LIST(i), False)
+                                Dim JD_GAKKI_ResultInfo As JD_RESULT = C_CL.L_JD_TOKUTEN_MINI.GetGakiKantenTotal(objJido.JidoId, G_Gaki, ミニテスト区分.ミニテスト, Subject, If(KANTEN_CD_LIST(i) = 9, -1, KANTEN_CD_LIST(i)))
+                                Dim JD_TESUTO_ResultInfo As JD_RESULT = C_CL.L_JD_TANGEN_KANTEN.PickupKanten(C_CL, objJido.JidoId, G_Gaki, Subject, If(KANTEN_CD_LIST(i) = 9, -1, KANTEN_CD_LIST(i)), False)
 
                                 'プリント
                                 If JD_GAKKI_ResultInfo.TotatuRitu <> -1 Then

@@ -511,6 +511,23 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 相関_Excelの学期の行は画面の学期と同じ到達率()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim screen = String.Join(",", {"Print6", "Test6"}.Select(Function(k) f.Controls.Find("lblKokugo" & k, True)(0).Text))
+            Auto(Sub() Invoke(f, "OnExcelButton"), {1, 1})
+            Using fs = IO.File.OpenRead(_Save)
+                Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
+                ' 国語の学期は 24 行目（H:観点 I:プリント J:テスト）
+                Assert.Equal("学期," & screen, String.Join(",", {7, 8, 9}.Select(Function(c) sh.GetRow(23).GetCell(c).ToString)))
+            End Using
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 相関_印刷は出席番号の範囲の児童を1人1ページ_Excelは観点数でひな形を選び児童ごとのシート()
         Dim f = Open(New F_SyukeiMin3())
         Try
