@@ -511,6 +511,24 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 相関_レーダーチャートの設定は観点を名前で出す()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim seen As String = Nothing
+            f.chkGengo.Checked = True
+            Auto(Sub() Invoke(f, "btnChartSettei_Click", Nothing, EventArgs.Empty), onDialog:=Function(d)
+                                                                                              seen = String.Join(",", AllControls(d).OfType(Of CheckBox).Select(Function(c) c.Text))
+                                                                                              d.Close()
+                                                                                              Return True
+                                                                                          End Function)
+            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,言語", seen)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 相関_Excelの学期の行は画面の学期と同じ到達率()
         Dim f = Open(New F_SyukeiMin3())
         Try
