@@ -326,6 +326,23 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 設定_学期を替えて戻っても元の学期の設定を消さない()
+        教科書の漢字ミニテストを設定する()
+        Dim f = Open(New F_SetteiMini1())
+        Try
+            f.SelectGaki(2)
+            Assert.Equal("", f.FpSpread1_Sheet1.Cells(1, 0).Text)
+            f.SelectGaki(1)
+            Assert.Equal({"漢字ミニテスト", "漢字ミニテスト１"}, {f.cmbSyurui.Text, f.FpSpread1_Sheet1.Cells(1, 0).Text})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Assert.Empty(_Msgs)
+        Assert.Equal("2", Scalar("SELECT COUNT(*) FROM M_TANGEN_MINI WHERE TangenCd LIKE 'M40101%'"))
+    End Sub
+
+    <Fact>
     Public Sub 得点入力_漢字ミニテストの配点の合計は児童の合計と同じく言語を重ねない()
         教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_TokutenMini1())
@@ -373,6 +390,24 @@ Public Class TokutenMini1Tests
             Dim sh = f.FpSpread1_Sheet1
             ' K1 の 50、漢字ミニテスト１の 30、２の 20（算数の S1 と言語の行は足さない）
             Assert.Equal("100", sh.Cells(3, Enumerable.Range(0, sh.ColumnCount).First(Function(c) sh.Cells(2, c).Text = "総計")).Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 集計表_ABCは形成プリント設定のAとBの率で分ける()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        db.Execute("INSERT INTO M_SAIYO_MINI VALUES ('T0001',4,1,1,1,1,'01',0,100,80,60)")
+        db.DisConnect(True)
+        Dim f = Open(New F_SyukeiMin1())
+        Try
+            f.rdbDisp2.Checked = True
+            Dim sh = f.FpSpread1_Sheet1
+            ' 青木の K1 の2番目の観点（思考・判断・表現）は 5/10 = 50%：B は 60% 以上なので C
+            Assert.Equal("C", sh.Cells(5, 3).Text)
         Finally
             f.Close()
             f.Dispose()
@@ -469,6 +504,41 @@ Public Class TokutenMini1Tests
             Assert.Equal({1, 2, 3, 5, 6, 9}, CType(Invoke(f, "GetKokugoKanten", fnc), Integer()))
             CType(Field(f, "_lstJido"), ComControl.ComListJido).SelectedIndex = 1
             Assert.Equal("60/40/↓", String.Join("/", {"Print1", "Test1", "Soukan1"}.Select(Function(k) lbl("lblKokugo" & k).Text)))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 相関_レーダーチャートの設定は観点を名前で出す()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim seen As String = Nothing
+            f.chkGengo.Checked = True
+            Auto(Sub() Invoke(f, "btnChartSettei_Click", Nothing, EventArgs.Empty), onDialog:=Function(d)
+                                                                                              seen = String.Join(",", AllControls(d).OfType(Of CheckBox).Select(Function(c) c.Text))
+                                                                                              d.Close()
+                                                                                              Return True
+                                                                                          End Function)
+            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,言語", seen)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 相関_Excelの学期の行は画面の学期と同じ到達率()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim screen = String.Join(",", {"Print6", "Test6"}.Select(Function(k) f.Controls.Find("lblKokugo" & k, True)(0).Text))
+            Auto(Sub() Invoke(f, "OnExcelButton"), {1, 1})
+            Using fs = IO.File.OpenRead(_Save)
+                Dim sh = New NPOI.XSSF.UserModel.XSSFWorkbook(fs).GetSheetAt(0)
+                ' 国語の学期は 24 行目（H:観点 I:プリント J:テスト）
+                Assert.Equal("学期," & screen, String.Join(",", {7, 8, 9}.Select(Function(c) sh.GetRow(23).GetCell(c).ToString)))
+            End Using
         Finally
             f.Close()
             f.Dispose()
