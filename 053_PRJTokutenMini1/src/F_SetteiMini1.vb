@@ -234,8 +234,6 @@ Public Class F_SetteiMini1
     ''' the new subject.
     ''' </summary>
     Protected Overrides Sub OnPostSubjectChanged()
-        ' 種類のコンボを詰め直す間は選択の変更（前の設定の破棄）を起こさない
-        _LoadFlag = True
         _SY_MINI = Nothing
         _SY_JUNKYO = Nothing
         DBGlobal.G_SY.SetMiniTestCombo(cmbSyurui)
@@ -296,8 +294,6 @@ Public Class F_SetteiMini1
     End Function
 
     Protected Overrides Sub OnPostGakiChanged()
-        ' 種類のコンボを詰め直す間は選択の変更（前の設定の破棄）を起こさない
-        _LoadFlag = True
         _SY_MINI = Nothing
         _SY_JUNKYO = Nothing
         DBGlobal.G_SY.SetMiniTestCombo(cmbSyurui)
