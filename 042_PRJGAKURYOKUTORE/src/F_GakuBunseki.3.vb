@@ -230,13 +230,13 @@ Partial Public Class F_GakuBunseki
                 For intC As Integer = 0 To 3
                     Select Case intC
                         Case 0
-                            intSubjectCd = CInt(CS.InputCharTypeExtend.ToID(clsCst.教科コード.総合))        ' intSubjectCd = 99
+                            intSubjectCd = CInt(CS.InputCharTypeExtend.ToID(clsCst.教科コード.総合))        ' intSubjectCd = 3（算数）
                         Case 1
                             intSubjectCd = CInt(CS.InputCharTypeExtend.ToID(clsCst.教科コード.国語))        ' intSubjectCd = 1
                         Case 2
                             intSubjectCd = CInt(CS.InputCharTypeExtend.ToID(clsCst.教科コード.社会))        ' intSubjectCd = 2
                         Case 3
-                            intSubjectCd = CInt(CS.InputCharTypeExtend.ToID(clsCst.教科コード.理科))        ' intSubjectCd = 3
+                            intSubjectCd = CInt(CS.InputCharTypeExtend.ToID(clsCst.教科コード.理科))        ' intSubjectCd = 4
                     End Select
 
                     '印字行の作成

@@ -243,6 +243,25 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 診断シートの印刷は画面の4教科で算数の得点も出す()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_GAKUTORE VALUES ('J2026000001',3,'G4030',0,0,30,15,45,45,0)")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = Open()
+            Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                HandOn(f, b)
+                b.Show()
+                Application.DoEvents()
+                Using w As New F_GakuWhere
+                    Dim r1 = CType(Run(b, "GetPrintData", w), DataTable).Rows.Cast(Of DataRow).Where(Function(r) CStr(r("strJidoId")) = "J2026000001").ToList
+                    Assert.Equal({"算数", "国語", "社会", "理科"}, r1.Select(Function(r) CStr(r("strSubjectNm"))).ToArray)
+                    Assert.Equal("45", CStr(r1(0)("strKojin_A")))
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 得点集計表は学級の児童を並べる()
         Using f = Open()
             Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}

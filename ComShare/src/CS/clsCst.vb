@@ -71,8 +71,8 @@ Namespace CS
             特別の教科道徳 = 18
             国語チェックプリント = 21
             算数チェックプリント = 23
-            ''' <summary>全教科の総合</summary>
-            総合 = 99
+            ''' <summary>042 学力調査トレーニング 診断シートが 総合 と呼ぶ教科（算数：評価領域を出す教科）</summary>
+            総合 = 3
         End Enum
 #End Region
 
