@@ -534,6 +534,17 @@ Public Class F_GakuTore
 
 #End Region
 
+#Region "元に戻す・やり直し"
+    ''' <summary>元に戻す・やり直しで書き戻した行の合計・到達率と学級平均を出し直す（セルを離れたときと同じ）</summary>
+    Private Sub FpSpread1_CustomUndoRedo(intRow As Integer, intCol As Integer, strValue As String) Handles FpSpread1.CustomUndoRedo
+        FpSpread_LeaveCell(FpSpread1, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, intRow, intCol, intRow, intCol))
+    End Sub
+
+    Private Sub FpSpread2_CustomUndoRedo(intRow As Integer, intCol As Integer, strValue As String) Handles FpSpread2.CustomUndoRedo
+        FpSpread_LeaveCell(FpSpread2, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, intRow, intCol, intRow, intCol))
+    End Sub
+#End Region
+
 #Region "スプレッドバリデート処理"
 
     '********************************************************************************

@@ -262,6 +262,20 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 元に戻すと合計と到達率も戻る()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            f.FpSpread1.ActiveSheet.SetActiveCell(2, 3)
+            f.FpSpread1.ActiveSheet.Cells(2, 3).Value = "30"
+            f.UndoRedo.SetAfter(f.FpSpread1, Nothing, "30", 2, 3)
+            Run(f, "FpSpread_LeaveCell", f.FpSpread1, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, 2, 3, 3, 3))
+            Assert.Equal("80,80", Row(f.FpSpread1, 2, 4, 5))
+            f.UndoRedo.Undo()
+            Assert.Equal(",50,50", Row(f.FpSpread1, 2, 3, 4, 5))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 得点集計表は学級の児童を並べる()
         Using f = Open()
             Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
