@@ -79,6 +79,16 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 開くと合計と到達率まで表に収まる()
+        Using f = Open()
+            For Each sp As ComSpread.ComSpread In {f.FpSpread1, f.FpSpread2}
+                Dim w As Single = Enumerable.Range(0, 6).Sum(Function(c) sp.ActiveSheet.Columns(c).Width)
+                Assert.True(w <= sp.ClientSize.Width - SystemInformation.VerticalScrollBarWidth, w.ToString())
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 配点の無い問題Bは入力できない()
         Dim fix As New ComLib.DB.clsDB
         fix.Connect(Path.P_FixPass, False)
