@@ -30,8 +30,8 @@ Public Class ComTokutenSyo
 
     Friend grdTokuten As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .RowHeadersVisible = False}
     Friend chkSyosetsu As New CheckBox With {.Text = "小設問で入力する", .AutoSize = True, .Left = 8, .Top = 10}
-    Friend btnOK As New Button With {.Text = "OK", .Left = 400, .Top = 6, .DialogResult = DialogResult.None}
-    Friend btnCancel As New Button With {.Text = "キャンセル", .Left = 490, .Top = 6, .Width = 100, .DialogResult = DialogResult.Cancel}
+    Friend btnOK As New Button With {.Text = "OK", .Left = 400, .Top = 3, .Height = 30, .DialogResult = DialogResult.None}
+    Friend btnCancel As New Button With {.Text = "キャンセル", .Left = 490, .Top = 3, .Width = 100, .Height = 30, .DialogResult = DialogResult.Cancel}
     Private _Syosetsu As List(Of Object)
 
     Public Sub New()

@@ -168,6 +168,16 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 小設問入力のOKとキャンセルは文字が入る高さ()
+        Using d As New ComTokutenSyo
+            For Each n In {"btnOK", "btnCancel"}
+                Dim b = CType(GetType(ComTokutenSyo).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Button)
+                Assert.True(b.Height - 8 >= TextRenderer.MeasureText(b.Text, b.Font).Height, n)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 小設問に空_欠_0から配点のほかを入れるとメッセージを出し元の値に戻す()
         Using f = Open()
             Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
