@@ -89,6 +89,18 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 縦書きの見出しＡ問題から到達率までが見出し行に収まる()
+        Using f = Open()
+            Dim sh = f.FpSpread1.ActiveSheet
+            For c As Integer = 2 To 5
+                Dim s As String = sh.Cells(0, c).Text
+                Dim h As Integer = s.Length * sh.Cells(0, c).Font.Height
+                Assert.True(h <= sh.Rows(0).Height, s & " " & h)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 配点の無い問題Bは入力できない()
         Dim fix As New ComLib.DB.clsDB
         fix.Connect(Path.P_FixPass, False)
