@@ -79,6 +79,28 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 開くと合計と到達率まで表に収まる()
+        Using f = Open()
+            For Each sp As ComSpread.ComSpread In {f.FpSpread1, f.FpSpread2}
+                Dim w As Single = Enumerable.Range(0, 6).Sum(Function(c) sp.ActiveSheet.Columns(c).Width)
+                Assert.True(w <= sp.ClientSize.Width - SystemInformation.VerticalScrollBarWidth, w.ToString())
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 縦書きの見出しＡ問題から到達率までが見出し行に収まる()
+        Using f = Open()
+            Dim sh = f.FpSpread1.ActiveSheet
+            For c As Integer = 2 To 5
+                Dim s As String = sh.Cells(0, c).Text
+                Dim h As Integer = s.Length * sh.Cells(0, c).Font.Height
+                Assert.True(h <= sh.Rows(0).Height, s & " " & h)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 配点の無い問題Bは入力できない()
         Dim fix As New ComLib.DB.clsDB
         fix.Connect(Path.P_FixPass, False)
@@ -154,6 +176,16 @@ Public Class GakuToreTests
             Assert.True(f.FpSpread1.ActiveSheet.Cells(2, 2).Locked And f.FpSpread1.ActiveSheet.Cells(2, 3).Locked)
             '集計は単元のいまの入力状況（小設問）の行だけ
             Assert.Equal(85, f.C_CL.L_JD_GAKUTORE.GetSubjectTotal(f.C_TCN, Nothing, "J2026000001", 国語).Tokuten)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 小設問入力のOKとキャンセルは文字が入る高さ()
+        Using d As New ComTokutenSyo
+            For Each n In {"btnOK", "btnCancel"}
+                Dim b = CType(GetType(ComTokutenSyo).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d), Button)
+                Assert.True(b.Height - 8 >= TextRenderer.MeasureText(b.Text, b.Font).Height, n)
+            Next
         End Using
     End Sub
 
@@ -239,6 +271,39 @@ Public Class GakuToreTests
                     Assert.Equal({"J2026000002", "J2026000003"}, dt.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("strJidoId"))).Distinct.ToArray)
                 End Using
             End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 診断シートの印刷は画面の4教科で算数の得点も出す()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_GAKUTORE VALUES ('J2026000001',3,'G4030',0,0,30,15,45,45,0)")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = Open()
+            Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                HandOn(f, b)
+                b.Show()
+                Application.DoEvents()
+                Using w As New F_GakuWhere
+                    Dim r1 = CType(Run(b, "GetPrintData", w), DataTable).Rows.Cast(Of DataRow).Where(Function(r) CStr(r("strJidoId")) = "J2026000001").ToList
+                    Assert.Equal({"算数", "国語", "社会", "理科"}, r1.Select(Function(r) CStr(r("strSubjectNm"))).ToArray)
+                    Assert.Equal("45", CStr(r1(0)("strKojin_A")))
+                End Using
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 元に戻すと合計と到達率も戻る()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            f.FpSpread1.ActiveSheet.SetActiveCell(2, 3)
+            f.FpSpread1.ActiveSheet.Cells(2, 3).Value = "30"
+            f.UndoRedo.SetAfter(f.FpSpread1, Nothing, "30", 2, 3)
+            Run(f, "FpSpread_LeaveCell", f.FpSpread1, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, 2, 3, 3, 3))
+            Assert.Equal("80,80", Row(f.FpSpread1, 2, 4, 5))
+            f.UndoRedo.Undo()
+            Assert.Equal(",50,50", Row(f.FpSpread1, 2, 3, 4, 5))
         End Using
     End Sub
 
