@@ -308,17 +308,29 @@ namespace CsTests
             Assert.Equal(new[] { -10, 0 }, lst);
         }
 
-        [Fact]
-        public void 小設問_3人の得点の観点ごとの和が観点の列に出て_閉じると小設問と得点を保存する()
+        /// <summary>得点入力の 小設問 を押し、開いた小設問入力で act をしてから OK を押す</summary>
+        private static void 小設問で(F_Tokuten f, Action<PRJ_GAKURYOKUTORE.ComTokutenSyo> act)
         {
-            var f = Open<F_Tokuten>();
-            SelectTangen(f, "4030101");
             var timer = new WinForms.Timer { Interval = 200 };
             timer.Tick += (s, e) =>
             {
                 var dlg = WinForms.Application.OpenForms.OfType<PRJ_GAKURYOKUTORE.ComTokutenSyo>().FirstOrDefault();
                 if (dlg == null) return;
                 timer.Stop();
+                act(dlg);
+                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
+            };
+            timer.Start();
+            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+        }
+
+        [Fact]
+        public void 小設問_3人の得点の観点ごとの和が観点の列に出て_閉じると小設問と得点を保存する()
+        {
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4030101");
+            小設問で(f, dlg =>
+            {
                 var grd = Get<WinForms.DataGridView>(dlg, "grdTokuten");
                 // 「集計結果をテスト得点入力に反映する。」で小設問から入れる単元(状態 1)：S-P表が選べる単元
                 Get<WinForms.CheckBox>(dlg, "chkSyosetsu").Checked = true;
@@ -327,10 +339,7 @@ namespace CsTests
                     grd.Rows[v[0]].Cells[2].Value = v[1].ToString();
                     if (v[2] >= 0) grd.Rows[v[0]].Cells[3].Value = v[2].ToString();
                 }
-                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
-            };
-            timer.Start();
-            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+            });
 
             var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
             Assert.Equal(new[] { "40,30,70", "50,0,50", "20,,20", ",," }, Enumerable.Range(2, 4).Select(r => string.Join(",", new[] { K1, K2, GOUKEI }.Select(c => s1.ActiveSheet.Cells[r, c].Text))).ToArray());
@@ -354,19 +363,12 @@ namespace CsTests
             var f = Open<F_Tokuten>();
             SelectTangen(f, "4030101");
             bool? blnChecked = null;
-            var timer = new WinForms.Timer { Interval = 200 };
-            timer.Tick += (s, e) =>
+            小設問で(f, dlg =>
             {
-                var dlg = WinForms.Application.OpenForms.OfType<PRJ_GAKURYOKUTORE.ComTokutenSyo>().FirstOrDefault();
-                if (dlg == null) return;
-                timer.Stop();
                 var chk = Get<WinForms.CheckBox>(dlg, "chkSyosetsu");
                 blnChecked = chk.Visible && chk.Checked;
                 chk.Checked = false;
-                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
-            };
-            timer.Start();
-            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+            });
             Assert.True((bool)Run(f, "OnCloseButton"));
             Assert.True(blnChecked);
             Assert.Equal(0L, Query("SELECT Status FROM M_TANGEN WHERE TangenCd = '4030101'").Rows[0][0]);
@@ -379,19 +381,12 @@ namespace CsTests
             var f = Open<F_Tokuten>();
             SelectTangen(f, "4010101");
             Get<ComControl.ComCheckBox>(f, "chkGengo").Checked = true;
-            var timer = new WinForms.Timer { Interval = 200 };
-            timer.Tick += (s, e) =>
+            小設問で(f, dlg =>
             {
-                var dlg = WinForms.Application.OpenForms.OfType<PRJ_GAKURYOKUTORE.ComTokutenSyo>().FirstOrDefault();
-                if (dlg == null) return;
-                timer.Stop();
                 var grd = Get<WinForms.DataGridView>(dlg, "grdTokuten");
                 grd.Rows[0].Cells[2].Value = "15";
                 grd.Rows[0].Cells[3].Value = "10";
-                Get<WinForms.Button>(dlg, "btnOK").PerformClick();
-            };
-            timer.Start();
-            Run(f, "btnSyosetsu_Click", f, EventArgs.Empty);
+            });
             var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
             Assert.Equal(new[] { "15", "10" }, new[] { K1, K2 }.Select(c => s1.ActiveSheet.Cells[2, c].Text));
         }

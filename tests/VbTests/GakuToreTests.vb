@@ -68,6 +68,12 @@ Public Class GakuToreTests
         Next
     End Sub
 
+    ''' <summary>学力調査トレーニングの単元 G4010 の小設問入力（cl を省くと画面の学級）</summary>
+    Private Shared Function 小設問入力(ByVal f As F_GakuTore, Optional ByVal cl As CL = Nothing) As ComTokutenSyo
+        Return New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
+                                       .C_TCN = f.C_TCN, .C_CL = If(cl, f.C_CL), .TangenCd = "G4010"}
+    End Function
+
     <Fact>
     Public Sub 開くと名簿25までは左26からは右に配点を見出しに出す()
         Using f = Open()
@@ -160,8 +166,7 @@ Public Class GakuToreTests
     Public Sub 小設問で入力にすると合計を保存し得点表は両方とも読取専用()
         Using f = Open()
             Enter(f, f.FpSpread1, 2, 2, "50")
-            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
-                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+            Using s = 小設問入力(f)
                 s.Show()
                 s.grdTokuten.Rows(0).Cells(2).Value = "70"
                 s.grdTokuten.Rows(0).Cells(3).Value = "25"
@@ -192,8 +197,7 @@ Public Class GakuToreTests
     <Fact>
     Public Sub 小設問に空_欠_0から配点のほかを入れるとメッセージを出し元の値に戻す()
         Using f = Open()
-            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
-                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+            Using s = 小設問入力(f)
                 s.Show()
                 s.grdTokuten.Rows(0).Cells(2).Value = "45"
                 Dim titles As New List(Of String)
@@ -221,14 +225,13 @@ Public Class GakuToreTests
     <Fact>
     Public Sub 小設問に欠を入れると欠席として保存し開き直すと欠が出る()
         Using f = Open()
-            Dim L = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = L, .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+            Using s = 小設問入力(f)
                 s.Show()
                 s.grdTokuten.Rows(0).Cells(2).Value = "欠"
                 s.SaveData()
             End Using
             Assert.Equal("1", CStr(Db("SELECT Ketsu FROM D_TOKUTEN_SYO WHERE JidoId='J2026000001' AND RenNo=1")))
-            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = L, .C_TCN = f.C_TCN, .C_CL = New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組, CType(0, ComShare.CS.clsCst.メニューNO)), .TangenCd = "G4010"}
+            Using s = 小設問入力(f, New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組, CType(0, ComShare.CS.clsCst.メニューNO)))
                 s.Show()
                 Assert.Equal("欠", CStr(s.grdTokuten.Rows(0).Cells(2).Value))
             End Using
@@ -238,8 +241,7 @@ Public Class GakuToreTests
     <Fact>
     Public Sub 小設問がすべて欠の児童は欠として保存し得点表に欠を出す()
         Using f = Open()
-            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
-                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+            Using s = 小設問入力(f)
                 s.Show()
                 s.grdTokuten.Rows(0).Cells(2).Value = "欠" : s.grdTokuten.Rows(0).Cells(3).Value = "欠"
                 s.grdTokuten.Rows(1).Cells(2).Value = "欠" : s.grdTokuten.Rows(1).Cells(3).Value = "25"
@@ -345,8 +347,7 @@ Public Class GakuToreTests
         Using f = Open()
             Enter(f, f.FpSpread1, 2, 2, "50")
             Run(f, "UpdateJD_GAKUTORE")
-            Using s As New ComTokutenSyo With {.L_FX_SYOSETSUMON_GAKUTORE = GetType(F_GakuTore).GetField("L_FX_SYOSETSUMON_GAKUTORE", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f),
-                                               .C_TCN = f.C_TCN, .C_CL = f.C_CL, .TangenCd = "G4010"}
+            Using s = 小設問入力(f)
                 s.Show()
                 s.grdTokuten.Rows(0).Cells(2).Value = "45"
                 s.chkSyosetsu.Checked = True
