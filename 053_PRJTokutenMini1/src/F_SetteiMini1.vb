@@ -964,6 +964,7 @@ Public Class F_SetteiMini1
                 tck.MiniKbn = 1
                 tck.DelFlg = 0
                 tck.Nyujun = -1
+                tck.KantenCd = -1
 
                 DBGlobal.G_TC.L_TC_KANTEN_MINI.LIST.Add(tck)
 

@@ -116,7 +116,6 @@ Public Class ComSetRaderChart
     End Function
 
     Protected Overrides Sub ModuleInitialize()
-        chkCrt(3).Visible = Not UseGengo
         If G_TC Is Nothing Then Exit Sub
         For i As Integer = 0 To 3 ' 観点1～4 は観点コード 1～4（関心・意欲・態度、思考・判断・表現、技能、言語）
             chkCrt(i).Text = G_SY.L_SY_KANTEN.FindData(1, i + 1).KantenNm

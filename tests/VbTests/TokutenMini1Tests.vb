@@ -207,7 +207,7 @@ Public Class TokutenMini1Tests
         Dim f = Open(New F_TokutenMini1())
         Try
             f.cmbTangen.SelectedIndex = 0
-            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,", Row(f.FpSpread1_Sheet1, 0, {2, 3, 4, 5}))
+            Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,合計", Row(f.FpSpread1_Sheet1, 0, {2, 3, 4, 5}))
             Assert.Equal({"名前", "False"}, {f.FpSpread1_Sheet1.Cells(0, 0).Text, f.FpSpread1_Sheet1.Columns(6).Visible.ToString})
             Enter(f, 2, 2, 10)
             Enter(f, 3, 2, "欠")
@@ -323,6 +323,21 @@ Public Class TokutenMini1Tests
                                                                        設定に入れる(f, 3, CInt(cv(0)), CStr(cv(1)))
                                                                    Next
                                                                End Sub, 3))
+    End Sub
+
+    <Fact>
+    Public Sub 設定_観点を選ばずに入れた配点は観点を求めて保存しない()
+        教科書の漢字ミニテストを設定する()
+        Dim f = Open(New F_SetteiMini1())
+        Try
+            設定に入れる(f, 2, 6, "10")
+            Assert.False(CBool(Invoke(f, "OnCloseButton")))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Assert.Equal({"観点を選択してください。"}, _Msgs)
+        Assert.Equal("4,20|5,10|6,10", Scalar("SELECT KantenCd, Haiten FROM M_KANTEN_MINI WHERE TangenCd = 'M4010102' ORDER BY Nyujun"))
     End Sub
 
     <Fact>
