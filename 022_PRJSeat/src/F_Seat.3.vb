@@ -410,6 +410,7 @@ Partial Public Class F_Seat
 
             Me.lstJidou.DataSource = Nothing
             Me.lstJidou.DrawMode = DrawMode.OwnerDrawFixed
+            Me.lstJidou.ItemHeight = Me.lstJidou.Font.Height ' 行の高さは字体の高さ(デザイナーの 16 は ＭＳ ゴシック 12pt の高さで、ここの字体では名前が切れる)
 
 
             Dim dt As New System.Data.DataTable

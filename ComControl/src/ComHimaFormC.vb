@@ -21,8 +21,9 @@ Public Class ComHimaFormC
 
     Public Sub New()
         MyBase.New()
-        pnlRight = New ComHimaSubPanel With {.Name = "pnlRight", .Location = New Point(940, 50), .Size = New Size(170, 558), .BackColor = Color.White, .ArrangeType = ComHimaSubPanel.整列.縦}
-        pnlFill.Size = New Size(920, 558)
+        ' 画面デザイナーは pnlRight に幅 212 のパネル(ボタンは x 14・幅 185)を置き、pnlFill の中身は x 884 までに置く
+        pnlRight = New ComHimaSubPanel With {.Name = "pnlRight", .Location = New Point(898, 50), .Size = New Size(212, 558), .BackColor = Color.White, .ArrangeType = ComHimaSubPanel.整列.縦}
+        pnlFill.Size = New Size(884, 558)
         ' 画面デザイナーは pnlUndoRedo をフォーム直下に置き、フォームの座標(上段の右、(932, 65) や (1043, 67)。幅は右の「語尾の変換」やフォームの端までの 88)で位置を付けるので、フォームに置く
         pnlUndoRedo = New Panel With {.Name = "pnlUndoRedo", .Location = New Point(591, 69), .Size = New Size(88, 38), .Visible = False}
         btnUndo = New ComHimaButton With {.Name = "btnUndo", .ImageName = "元に戻す", .Location = New Point(0, 0), .Size = New Size(43, 36), .Enabled = False}

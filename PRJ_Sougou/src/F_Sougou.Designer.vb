@@ -42,7 +42,7 @@ Partial Class F_Sougou
         '
         Me.pnlEdit.Location = New System.Drawing.Point(210, 0)
         Me.pnlEdit.Name = "pnlEdit"
-        Me.pnlEdit.Size = New System.Drawing.Size(700, 550)
+        Me.pnlEdit.Size = New System.Drawing.Size(674, 550)
         Me.pnlEdit.TabIndex = 1
         '
         'pnlFill

@@ -177,6 +177,15 @@ Public Class ComControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 右パネルは画面デザイナーの幅212のパネルを切らずに入れpnlFillと重ならない()
+        Using f As New PRJ_GAKURYOKUTORE.F_GakuTore
+            Dim 右 = f.Controls.Find("pnlRight", True).Single
+            Assert.True(右.ClientRectangle.Contains(f.Controls.Find("ComHimaSubPanel1", True).Single.Bounds)) ' 入力方法の説明(幅212)
+            Assert.False(右.Bounds.IntersectsWith(f.Controls.Find("pnlFill", True).Single.Bounds))
+        End Using
+    End Sub
+
     ''' <summary>画面の部品(名前)が互いに重ならず、どれもその真ん中で一番手前に見える(押せる)</summary>
     Friend Shared Sub 重ならずに見える(ByVal f As Form, ByVal ParamArray names() As String)
         Dim ctls = names.Select(Function(n) f.Controls.Find(n, True).Single).Where(Function(c) c.Visible).ToList

@@ -121,6 +121,14 @@ Public Class SeatTests
     End Sub
 
     <Fact>
+    Public Sub 児童一覧の行は名前の字の高さがある()
+        Seed()
+        Using f = Open(), g = f.lstJidou.CreateGraphics
+            Assert.True(f.lstJidou.GetItemRectangle(0).Height >= g.MeasureString(f.lstJidou.GetItemText(f.lstJidou.Items(0)), f.lstJidou.Font).Height)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 一覧から机へ_机から机へは入れ替え_机から一覧へは席なし()
         Seed()
         Using f = Open()
