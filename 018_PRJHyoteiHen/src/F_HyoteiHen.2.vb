@@ -271,6 +271,15 @@ Partial Public Class F_HyoteiHen
 
     End Sub
 
+    ''' <summary>元に戻す・やり直しで書き戻したセルも、離れたときと同じく評価を書き、自動評定なら評定を出し直す</summary>
+    Private Sub FpSpread1_CustomUndoRedo(intRow As Integer, intCol As Integer, strValue As String) Handles FpSpread1.CustomUndoRedo
+        FpSpread_LeaveCell(FpSpread1, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, intRow, intCol, intRow, intCol))
+    End Sub
+
+    Private Sub FpSpread2_CustomUndoRedo(intRow As Integer, intCol As Integer, strValue As String) Handles FpSpread2.CustomUndoRedo
+        FpSpread_LeaveCell(FpSpread2, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, intRow, intCol, intRow, intCol))
+    End Sub
+
     '''-------------------------------------------------------------------------------
     ''' <summary>
     '''     FpSpread_Validating : 値チェック時処理

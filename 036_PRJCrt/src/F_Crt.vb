@@ -176,6 +176,13 @@ Public Class F_Crt
         SetJidoTokuten(FpSpread, e.Row)
         SetClassAverage()
     End Sub
+    ''' <summary>元に戻す・やり直しで書き戻したセルも、離れたときと同じく学級のデータへ書き、行と学級平均を出し直す</summary>
+    Private Sub FpSpread1_CustomUndoRedo(intRow As Integer, intCol As Integer, strValue As String) Handles FpSpread1.CustomUndoRedo
+        FpSpread_LeaveCell(FpSpread1, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, intRow, intCol, intRow, intCol))
+    End Sub
+    Private Sub FpSpread2_CustomUndoRedo(intRow As Integer, intCol As Integer, strValue As String) Handles FpSpread2.CustomUndoRedo
+        FpSpread_LeaveCell(FpSpread2, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, intRow, intCol, intRow, intCol))
+    End Sub
     ''' <summary>
     ''' A value rejected by CheckValue cancels validation and keeps focus in the grid. Otherwise the
     ''' same write-back as LeaveCell runs, and the keypad is refreshed.

@@ -255,6 +255,8 @@ namespace PRJ_Tokuten
             spd.CustomKessekiSet += this.FpSpread_CustomKessekiSet;
             spd.PasteCheck += this.FpSpread_PasteCheck;
             spd.PasteItemExec += this.FpSpread_PasteItemExec;
+            // 元に戻す・やり直しで書き戻したセルも、離れたときと同じく合計と平均を出し直す
+            spd.CustomUndoRedo += (intRow, intCol, strValue) => this.FpSpread_LeaveCell(spd, new FarPoint.Win.Spread.LeaveCellEventArgs(null, intRow, intCol, intRow, intCol));
         }
 
         #endregion

@@ -189,24 +189,29 @@ namespace CsTests
         }
 
         [Fact]
-        public void 入れた得点は元に戻すボタンで戻りやり直しで戻る()
+        public void 入れた得点は元に戻すボタンで戻りやり直しで戻り_合計とクラス平均も従う()
         {
             var f = Open<F_Tokuten>();
             SelectTangen(f, "4030101");
             var s1 = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            var s2 = Get<ComSpread.ComSpread>(f, "FpSpread2");
+            var avg = s2.ActiveSheet.RowCount - 1;
             var undo = f.Controls.Find("btnUndo", true)[0];
             var redo = f.Controls.Find("btnRedo", true)[0];
             Action<WinForms.Control> click = b => typeof(WinForms.Control).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(b, new object[] { EventArgs.Empty });
+            Func<string> shown = () => s1.ActiveSheet.Cells[2, K1].Text + "," + s1.ActiveSheet.Cells[2, GOUKEI].Text + "," + s2.ActiveSheet.Cells[avg, K1].Text + "," + s2.ActiveSheet.Cells[avg, GOUKEI].Text;
             s1.ActiveSheet.SetActiveCell(2, 2);
             s1.EditMode = true;
             s1.EditingControl.Text = "45";
             s1.StopCellEditing();
+            Run(f, "FpSpread_Validating", s1, new CancelEventArgs());
+            Assert.Equal("45,45,45,45", shown());
             Assert.True(undo.Enabled);
             click(undo);
-            Assert.Equal("", s1.ActiveSheet.Cells[2, 2].Text);
+            Assert.Equal(",,,", shown());
             Assert.True(redo.Enabled);
             click(redo);
-            Assert.Equal("45", s1.ActiveSheet.Cells[2, 2].Text);
+            Assert.Equal("45,45,45,45", shown());
             f.Close();
         }
 
