@@ -52,7 +52,7 @@ Public Class R_SP
             Detail.Controls.Add(Cell("txt" & strFields(i), strFields(i), "", x, 0, sngW(i), H_ROW))
             x += sngW(i)
         Next
-        Dim strFoots() As String = {"平均", "正答数", "通過率", "誤答数"}
+        Dim strFoots() As String = {"平均点", "正答人数", "通過率", "誤答人数"}
         For i As Integer = 0 To 3
             ReportFooter.Controls.Add(Cell("lblFoot" & i, Nothing, strFoots(i), 0, H_ROW * i, 1.3!, H_ROW))
         Next
@@ -61,6 +61,8 @@ Public Class R_SP
         Next
         Me.PageSettings.Orientation = GrapeCity.ActiveReports.Document.Section.PageOrientation.Landscape
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
+        Me.PageSettings.Margins.Left = 0.4!
+        Me.PageSettings.Margins.Right = 0.4!
         Me.PrintWidth = PRINT_W
         Me.Sections.Add(PageHeader)
         Me.Sections.Add(Detail)

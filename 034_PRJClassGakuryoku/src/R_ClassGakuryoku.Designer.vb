@@ -34,6 +34,7 @@ Partial Public Class R_ClassGakuryoku
         Me.Detail.Height = TOP_TABLE + H_ROW * 10 + 0.2!
         Me.Sections.Add(Me.PageHeader)
         Me.Sections.Add(Me.Detail)
+        Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
         Me.PageSettings.Orientation = GrapeCity.ActiveReports.Document.Section.PageOrientation.Landscape
         Me.PageSettings.Margins.Left = 0.4!
         Me.PageSettings.Margins.Right = 0.4!

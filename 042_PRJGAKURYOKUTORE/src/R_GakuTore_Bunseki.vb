@@ -21,8 +21,8 @@ Public Class R_GakuTore_Bunseki
     Public Sub New()
         MyBase.New()
         GroupHeader1.Controls.Add(New Label With {.Name = "lblTitle", .Text = "学力調査トレーニング　診断シート", .Left = 0, .Top = 0, .Width = 4, .Height = 0.3!, .Style = "font-size: 14pt; font-weight: bold"})
-        GroupHeader1.Controls.Add(New TextBox With {.Name = "txtSeito", .DataField = "strSeito", .Left = 4.2!, .Top = 0.05!, .Width = 2.5!, .Height = 0.25!})
-        GroupHeader1.Controls.Add(New TextBox With {.Name = "txtOutputDate", .DataField = "strOutputDate", .Left = 6.8!, .Top = 0.05!, .Width = 1.2!, .Height = 0.25!, .Style = "text-align: right"})
+        GroupHeader1.Controls.Add(New TextBox With {.Name = "txtSeito", .DataField = "strSeito", .Left = 4.2!, .Top = 0.05!, .Width = 1.9!, .Height = 0.25!})
+        GroupHeader1.Controls.Add(New TextBox With {.Name = "txtOutputDate", .DataField = "strOutputDate", .Left = 6.1!, .Top = 0.05!, .Width = 1.5!, .Height = 0.25!, .Style = "text-align: right"})
         Detail.Controls.Add(Cell("txtSubjectNm", "strSubjectNm", "", 0, 0, 0.6!, H_ROW))
         Detail.Controls.Add(lblMondai)
         Detail.Controls.Add(lblMTotatsu)
@@ -47,7 +47,9 @@ Public Class R_GakuTore_Bunseki
             Next
         Next
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
-        Me.PrintWidth = 8.0!
+        Me.PageSettings.Margins.Left = 0.3!
+        Me.PageSettings.Margins.Right = 0.3!
+        Me.PrintWidth = 7.6!
         Me.Sections.Add(GroupHeader1)
         Me.Sections.Add(Detail)
         Me.Sections.Add(GroupFooter1)

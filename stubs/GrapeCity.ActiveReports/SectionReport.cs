@@ -27,7 +27,13 @@ namespace GrapeCity.ActiveReports
         public bool DefaultPaperSize { get; set; } = true;
         public float PaperWidth { get; set; } = 8.5f;
         public float PaperHeight { get; set; } = 11f;
-        public PaperKind PaperKind { get; set; } = PaperKind.Letter;
+        private PaperKind _paperKind = PaperKind.Letter;
+        /// <summary>Setting A4 sets its size (8.27 x 11.69 in, turned at print time for landscape) as ActiveReports does.</summary>
+        public PaperKind PaperKind
+        {
+            get { return _paperKind; }
+            set { _paperKind = value; if (value == PaperKind.A4) { PaperWidth = 8.267717f; PaperHeight = 11.69291f; } }
+        }
     }
 
     /// <summary>A banded report.</summary>

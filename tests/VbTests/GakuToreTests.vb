@@ -296,6 +296,36 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 診断シートの印刷はA4で出力日がページの右端の内側に出る()
+        Using f = Open()
+            Using b As New F_GakuBunseki With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                HandOn(f, b)
+                b.Show()
+                Application.DoEvents()
+                Dim doc As GrapeCity.ActiveReports.Document.SectionDocument = Nothing
+                Dim t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each w In Application.OpenForms.OfType(Of F_GakuWhere).ToList
+                                           GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w.Controls.Find("btnOK", True)(0), {EventArgs.Empty})
+                                       Next
+                                       For Each v In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
+                                           doc = v.Viewer.Document : v.Close()
+                                       Next
+                                   End Sub
+                t.Start()
+                Run(b, "OnPrintButton")
+                t.Stop()
+                Dim page = doc.Pages(0)
+                Assert.Equal({8.27, 11.69}, {Math.Round(page.Width, 2), Math.Round(page.Height, 2)})
+                ' 題名の行（上余白 1 インチから 0.3 インチ）の右端の文字（出力日）が右余白に掛からない
+                Dim img = page.Image
+                Dim xs = From x In Enumerable.Range(0, img.Width) From y In Enumerable.Range(96, 29) Where img.GetPixel(x, y).GetBrightness < 0.5 Select x
+                Assert.InRange(xs.Max, 96 * 7, img.Width - 96 * 0.3)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 元に戻すと合計と到達率も戻る()
         Using f = Open()
             Enter(f, f.FpSpread1, 2, 2, "50")
