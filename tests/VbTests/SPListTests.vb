@@ -77,7 +77,7 @@ Public Class SPListTests
         Return String.Join(",", Enumerable.Range(c, n).Select(Function(i) f.sprList_Sheet1.Cells(r, i).Text))
     End Function
 
-    ''' <summary>下の4行（平均・正答数・通過率・誤答数）の列 c から n 列</summary>
+    ''' <summary>下の4行（平均点・正答人数・通過率・誤答人数）の列 c から n 列</summary>
     Private Shared Function Foot(ByVal f As F_SP, ByVal c As Integer, ByVal n As Integer) As String()
         Return Enumerable.Range(1, 4).Select(Function(k) Txt(f, f.sprList_Sheet1.RowCount - 5 + k, c, n)).ToArray
     End Function
