@@ -683,9 +683,9 @@ Public Class F_SyukeiMin2
 #End Region
 
 #Region "Kansan(プリント得点の換算)"
-    ''' <summary>反映するとき、プリントの得点を配点合計 _HaitenGokei 点から _HaitenRitu 点へ換算する（値の無い -1 はそのまま）</summary>
+    ''' <summary>反映するとき、プリントの得点を配点合計 _HaitenGokei 点から _HaitenRitu 点へ換算する（値の無い -1 はそのまま。学年（9）の得点は学期ごとに換算済み）</summary>
     Private Function Kansan(ByVal Value As Decimal) As Decimal
-        If Not _HaneiFlag OrElse _HaitenGokei <= 0 OrElse Value < 0 Then Return Value
+        If Not _HaneiFlag OrElse GL.clsGlobal.G_Gaki = 9 OrElse _HaitenGokei <= 0 OrElse Value < 0 Then Return Value
         Return Math.Round(Value * _HaitenRitu / _HaitenGokei, MidpointRounding.AwayFromZero)
     End Function
 #End Region

@@ -287,24 +287,27 @@ Namespace ComClass
             Return d
         End Function
 
-        ''' <summary>集計（児童 "" は学級全体、単元 "" は全単元、観点 -1 は全観点。観点4（言語）は他の観点の合計なので全観点には足さない）</summary>
+        ''' <summary>集計（児童 "" は学級全体、単元 "" は全単元、観点 -1 は全観点。観点4（言語）は他の観点の合計なので全観点には足さない）。
+        ''' 学期 9（学年）は全学期の得点と配点を、学期ごとにその学期の反映の設定で換算して足す（学期の集計は換算しない）</summary>
         Private Function Total(ByVal JidoId As String, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As JD_RESULT
             Dim r As New JD_RESULT
-            Dim rows = LIST.Where(Function(m) m.DelFlg <> 1 AndAlso m.Gaki = Gaki AndAlso m.MiniKbn = MiniKbn AndAlso m.SubjectCd = SubjectCd AndAlso
+            Dim rows = LIST.Where(Function(m) m.DelFlg <> 1 AndAlso (Gaki = LIST_JD_TANGEN_KANTEN.C_学年 OrElse m.Gaki = Gaki) AndAlso m.MiniKbn = MiniKbn AndAlso m.SubjectCd = SubjectCd AndAlso
                                       (JidoId = "" OrElse m.JidoId = JidoId) AndAlso (TangenCd = "" OrElse m.TangenCd = TangenCd) AndAlso
                                       If(KantenCd = -1, m.KantenCd <> 4, m.KantenCd = KantenCd)).ToList
             r.ExistKanten = rows.Count > 0
             Dim cache As New Dictionary(Of String, Dictionary(Of Integer, Integer))
-            Dim tokuten As Integer = 0, haiten As Integer = 0, scored As Boolean = False
+            Dim rate As New Dictionary(Of Integer, Decimal)
+            Dim tokuten As Decimal = 0, haiten As Decimal = 0, scored As Boolean = False
             For Each m In rows.Where(Function(x) x.Tokuten >= 0 AndAlso x.Ketsu <> 1)
                 If Not cache.ContainsKey(m.TangenCd) Then cache(m.TangenCd) = Haitens(MiniKbn, m.TangenCd)
-                tokuten += m.Tokuten
-                If cache(m.TangenCd).ContainsKey(m.KantenCd) Then haiten += cache(m.TangenCd)(m.KantenCd)
+                If Not rate.ContainsKey(m.Gaki) Then rate(m.Gaki) = Kansan(Gaki, m.Gaki, MiniKbn, SubjectCd)
+                tokuten += m.Tokuten * rate(m.Gaki)
+                If cache(m.TangenCd).ContainsKey(m.KantenCd) Then haiten += cache(m.TangenCd)(m.KantenCd) * rate(m.Gaki)
                 scored = True
             Next
             If scored Then
-                r.Tokuten = tokuten
-                r.Haiten = If(haiten > 0, haiten, -1)
+                r.Tokuten = CInt(Math.Round(tokuten, MidpointRounding.AwayFromZero))
+                r.Haiten = If(haiten > 0, CInt(Math.Round(haiten, MidpointRounding.AwayFromZero)), -1)
             ElseIf rows.Any(Function(x) x.Ketsu = 1) Then
                 r.Ketsu = 1
             End If
@@ -313,6 +316,14 @@ Namespace ComClass
             If s IsNot Nothing AndAlso (String.IsNullOrEmpty(s.TeacherId) OrElse s.PerA < 0 OrElse s.PerB < 0) Then s = Nothing
             r.Calc(If(s Is Nothing, LIST_JD_TANGEN_KANTEN.C_RitsuA, CInt(s.PerA)), If(s Is Nothing, LIST_JD_TANGEN_KANTEN.C_RitsuB, CInt(s.PerB)))
             Return r
+        End Function
+
+        ''' <summary>学年（9）の集計で学期 g の得点・配点に掛ける率（その学期の換算した配点合計 ÷ 配点合計、反映しなければ 1）。学期の集計は 1</summary>
+        Private Function Kansan(ByVal Gaki As Integer, ByVal g As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer) As Decimal
+            If Gaki <> LIST_JD_TANGEN_KANTEN.C_学年 OrElse _CL Is Nothing OrElse _CL.TCN Is Nothing Then Return 1D
+            Dim haiten As Integer, kansanHaiten As Integer
+            _CL.TC.L_TC_KANTEN_MINI.GetHaitenTotal(_CL.TCN, g, MiniKbn, SubjectCd, String.Empty, -1, haiten, kansanHaiten)
+            Return If(haiten > 0, CDec(kansanHaiten) / haiten, 1D)
         End Function
 
         Private Function Average(ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer) As JD_RESULT

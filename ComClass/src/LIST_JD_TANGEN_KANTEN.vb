@@ -333,10 +333,12 @@ Namespace ComClass
             Return ClassAverage(ClassId, Gaki, SubjectCd, TangenCd, KantenCd)
         End Function
 
-        ''' <summary>学期・教科・観点の学級平均（TokutenAvg / TokutenAvgEx / TotatsuAvg）</summary>
+        ''' <summary>学期・教科・観点の学級平均（TokutenAvg / TokutenAvgEx / TotatsuAvg）。ミニテストの観点は PickupKanten と同じく読み替える</summary>
         Public Function KantenClassAverage(ByVal CL As CL, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal KantenCd As Integer, Optional ByVal blnOption As Boolean = False) As JD_RESULT
             Use(CL)
-            Return ClassAverage(_ClassId, Gaki, SubjectCd, "", KantenCd)
+            Dim r As JD_RESULT = ClassAverage(_ClassId, Gaki, SubjectCd, "", KantenCd)
+            If Not r.ExistKanten AndAlso (KantenCd = -1 OrElse (KantenCd >= 1 AndAlso KantenCd <= 6)) Then r = ClassAverage(_ClassId, Gaki, SubjectCd, "", C_ミニテスト観点(KantenCd + 1))
+            Return r
         End Function
 
         ''' <summary>単元の観点（入力順 Nyujun・観点 KantenCd）の学級平均（TokutenAvg / TokutenAvgEx / TotatsuAvg）</summary>

@@ -270,18 +270,21 @@ Partial Public Class LIST_TC_KANTEN
     End Function
 
     ''' <summary>
-    ''' 単元のひとつの観点の配点（小数を含む HaitenEx の合計。親観点 11 などはその領域 111 などの配点も足す）
+    ''' 単元のひとつの観点の配点（小数を含む HaitenEx の合計。親観点 11 などはその領域 111 などの配点も足す。99 は全観点）
     ''' </summary>
     Public Function HaitenTotalEx(ByVal Tangen As TC_TANGEN, ByVal KantenCd As Integer) As Decimal
-        Return FindList(Tangen.Gaki, Tangen.SubjectCd, Tangen.TangenCd).Where(Function(k) k.KantenCd = KantenCd OrElse KantenCd >= 10 AndAlso ComShare.clsUtil.GetPKanten(k.KantenCd) = KantenCd).Sum(Function(k) Math.Max(k.HaitenEx, 0D))
+        Return FindList(Tangen.Gaki, Tangen.SubjectCd, Tangen.TangenCd).Where(Function(k) k.KantenCd = KantenCd OrElse KantenCd = 99 OrElse KantenCd >= 10 AndAlso ComShare.clsUtil.GetPKanten(k.KantenCd) = KantenCd).Sum(Function(k) Math.Max(k.HaitenEx, 0D))
     End Function
 
     ''' <summary>
-    ''' 学期・教科の単元（PickupTangen）のひとつの観点の配点の合計。RoundDown で各単元を切り捨てる。
+    ''' 学期（9 は全学期）・教科の単元（PickupTangen）のひとつの観点の配点の合計。RoundDown で各単元を切り捨てる。
+    ''' ミニテストの観点（-1 全観点、1～6）が単元に無ければ、名前の合うテストの観点（LIST_JD_TANGEN_KANTEN.C_ミニテスト観点 と同じ）で読む。
     ''' </summary>
     Public Function HaitenTotalEx(ByVal TCN As TCN, ByVal Gaki As Integer, ByVal SubjectCd As Integer, ByVal KantenCd As Integer, ByVal RoundDown As Boolean) As Decimal
         Dim total As Decimal = 0D
-        For Each t As TC_TANGEN In TCN.L_TC_TANGEN.PickupTangen(TCN, Gaki, SubjectCd)
+        Dim tangens As List(Of TC_TANGEN) = TCN.L_TC_TANGEN.PickupTangen(TCN, If(Gaki = 9, -1, Gaki), SubjectCd)
+        If (KantenCd = -1 OrElse (KantenCd >= 1 AndAlso KantenCd <= 6)) AndAlso Not tangens.Any(Function(t) HaitenTotalEx(t, KantenCd) > 0) Then KantenCd = {99, 0, 13, 12, 11, 11, 111, 112}(KantenCd + 1)
+        For Each t As TC_TANGEN In tangens
             Dim v As Decimal = HaitenTotalEx(t, KantenCd)
             total += If(RoundDown, Math.Floor(v), v)
         Next
@@ -470,12 +473,12 @@ Partial Public Class LIST_TC_TANGEN_MINI
     Friend Property KantenMini As LIST_TC_KANTEN_MINI
 
     ''' <summary>
-    ''' 学期・種類・教科のミニテストの全単元の観点（重複なし、観点コード順）。集計単位（観点単位・技能単位）によらず観点コードのまま。
+    ''' 学期（9 は全学期）・種類・教科のミニテストの全単元の観点（重複なし、観点コード順）。集計単位（観点単位・技能単位）によらず観点コードのまま。
     ''' </summary>
     Public Function GetAllKanten(ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal 集計単位 As Integer) As List(Of Integer)
         Dim result As New SortedSet(Of Integer)
         If KantenMini Is Nothing Then Return result.ToList
-        For Each t As TC_TANGEN_MINI In FindList(-1, Gaki, MiniKbn, SubjectCd)
+        For Each t As TC_TANGEN_MINI In FindList(-1, If(Gaki = 9, -1, Gaki), MiniKbn, SubjectCd)
             For Each k As TC_KANTEN_MINI In KantenMini.FindList(MiniKbn, t.TangenCd)
                 If k.DelFlg <> 1 AndAlso k.KantenCd > 0 Then result.Add(k.KantenCd)
             Next
@@ -523,11 +526,23 @@ Partial Public Class LIST_TC_KANTEN_MINI
     End Function
 
     ''' <summary>
-    ''' ミニテストの配点の合計（単元が空なら学期・種類・教科の全単元、KantenCd = -1 は全観点。観点4（言語）は漢字・言葉の合計なので全観点には足さない）。
+    ''' ミニテストの配点の合計（単元が空なら学期（9 は全学期）・種類・教科の全単元、KantenCd = -1 は全観点。観点4（言語）は漢字・言葉の合計なので全観点には足さない）。
     ''' ByRef で配点の合計と換算した配点（学期の TC_SAIYO_MINI が反映 HaneiFlg = 1 なら学期の配点合計を HaneiRitsu 点とした割合、反映しなければ配点の合計のまま）を返す。
     ''' </summary>
     Public Sub GetHaitenTotal(ByVal TCN As TCN, ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer,
                               ByRef HaitenTotal As Integer, ByRef TotatsuTotal As Integer)
+        If Gaki = 9 Then
+            ' 学年は学期ごとの配点の合計と、その学期の反映の設定で換算した配点を足す
+            HaitenTotal = 0
+            TotatsuTotal = 0
+            For Each g As Integer In TCN.TC.L_TC_TANGEN_MINI.FindList(TCN.Nen, -1, MiniKbn, SubjectCd).Select(Function(t) t.Gaki).Distinct.ToList
+                Dim h As Integer, t As Integer
+                GetHaitenTotal(TCN, g, MiniKbn, SubjectCd, TangenCd, KantenCd, h, t)
+                HaitenTotal += h
+                TotatsuTotal += t
+            Next
+            Return
+        End If
         HaitenTotal = HaitenSum(TCN, Gaki, MiniKbn, SubjectCd, TangenCd, KantenCd)
         TotatsuTotal = HaitenTotal
         Dim s As TC_SAIYO_MINI = TCN.L_TC_SAIYO_MINI.FindData(Gaki, MiniKbn, SubjectCd)

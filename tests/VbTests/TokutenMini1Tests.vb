@@ -436,6 +436,61 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点集計表_学期と言語のテストの配点と学級平均は単元の観点で読む()
+        教科書の漢字ミニテストを設定する()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        ' 白いぼうし：漢字読 50・漢字書 50、名簿 j は 10j 点ずつ
+        db.Execute("INSERT INTO M_TANGEN VALUES ('T0001',4,1,1,'T3','白いぼうし',1,0,0,1,'',0,100,2)")
+        db.Execute("INSERT INTO M_TANGEN_KANTEN VALUES ('T0001',4,1,1,'T3',1,113,50,50),('T0001',4,1,1,'T3',2,114,50,50)")
+        For j = 1 To 5
+            db.Execute(String.Format("INSERT INTO D_TOKUTEN VALUES ('J202600000{0}',1,1,'T3',0,1,113,{1},0),('J202600000{0}',1,1,'T3',0,2,114,{1},0)", j, j * 10))
+        Next
+        db.DisConnect(True)
+        Dim f = Open(New F_SyukeiMin2())
+        Try
+            Dim sh = f.FpSpread1_Sheet1
+            Dim c = Enumerable.Range(2, sh.ColumnCount - 2).First(Function(x) sh.Cells(0, x).Text = "言語")
+            ' 学期：T1 の 50 と白いぼうしの 100、平均 (124 + 300) / 5。言語：白いぼうしの 100、平均 60
+            Assert.Equal({"150", "85", "100", "60"}, {sh.Cells(3, 3).Text, sh.Cells(4, 3).Text, sh.Cells(3, c + 1).Text, sh.Cells(4, c + 1).Text})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 得点集計表と相関_学年は全学期のプリントを学期ごとの反映で換算して出す()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        ' 1学期は K1 の 50 点を 100 点に換算、2学期の K2（関心 10 点）は反映しない。青木は K1 24 点・K2 7 点
+        db.Execute("INSERT INTO M_SAIYO_MINI VALUES ('T0001',4,1,1,1,1,'01',1,100,80,50)")
+        db.Execute("INSERT INTO M_TANGEN_MINI VALUES ('T0001',4,2,1,1,'K2','国語プリント2',1,0)")
+        db.Execute("INSERT INTO M_KANTEN_MINI VALUES ('T0001',1,'K2',1,1,10)")
+        db.Execute("INSERT INTO D_TOKUTEN_MINI VALUES ('J2026000001',2,1,1,'K2',1,7,0)")
+        db.DisConnect(True)
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 9)
+        Dim f = Open(New F_SyukeiMin2())
+        Try
+            Dim sh = f.FpSpread1_Sheet1
+            ' 年間：配点 100 + 10、青木 48 + 7
+            Assert.Equal({"年間", "110", "55"}, {sh.Cells(0, 2).Text, sh.Cells(3, 2).Text, sh.Cells(5, 2).Text})
+            Assert.Contains("配点合計60点を110点に", f.lblKansan.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Dim s = Open(New F_SyukeiMin3())
+        Try
+            ' 年間のプリント 55 / 110
+            Assert.Equal("年間/50", String.Join("/", {"Kanten6", "Print6"}.Select(Function(k) s.Controls.Find("lblKokugo" & k, True)(0).Text)))
+        Finally
+            s.Close()
+            s.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 評価_反映すると換算したプリントの得点を学期の単元として数え_反映しなければ数えず換算の点は残す()
         Dim seen As New List(Of String)
         For Each hanei In {True, False}
