@@ -290,11 +290,13 @@ Namespace ComClass
                 If String.IsNullOrEmpty(c.TeacherId) AndAlso TC_INFO IsNot Nothing Then c.TeacherId = TC_INFO.TeacherId
             Next
             If Data Is Nothing Then
-                Save()
-            ElseIf Data.DelFlg = 1 Then
-                If String.IsNullOrEmpty(Data.ClassId) Then Exit Sub
-                ' 使わなくなった学級（少人数クラスの設定で外した組）は消す
-                Exec(DB, "DELETE FROM M_CLASS WHERE ClassId = @p0", Data.ClassId)
+                ' 外した組（DelFlg = 1）も消さずに書く（Save は DelFlg = 1 の行を消す）
+                For Each c As CL_INFO In LIST
+                    Exec(DB, LIST_JD_BASE.InsertSql(CL_INFO.C_TABLE, CL_INFO.C_COLUMNS), CL_INFO.C_COLUMNS.Select(Function(n) CallByName(c, n, CallType.Get)).ToArray)
+                Next
+            ElseIf Data.DelFlg = 1 AndAlso (String.IsNullOrEmpty(Data.ClassId) OrElse Data.ClassId Like "TmpClassId*") Then
+                ' まだ書いていない組を外したままなら書かない（書いた組は外しても DelFlg = 1 で名前ごと残す）
+                Exit Sub
             Else
                 ' 学級IDの無い学級や少人数クラスの設定で作った仮の学級（TmpClassId…）には本当の学級IDを付ける
                 If String.IsNullOrEmpty(Data.ClassId) OrElse Data.ClassId Like "TmpClassId*" Then

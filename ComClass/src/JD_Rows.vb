@@ -19,11 +19,11 @@ Partial Public Class CL_INFO
     Public Property AddFlg As Integer = 0
     ''' <summary>更新時に書き直す行なら1。</summary>
     Public Property ModFlg As Integer = 0
-    ''' <summary>更新時に削除する行なら1。</summary>
+    ''' <summary>使わなくなった学級（少人数クラスの設定で外した組）なら1。行は名前ごと残す。</summary>
     Public Property DelFlg As Integer = 0
     Friend Shared ReadOnly C_TABLE As String = "M_CLASS"
     Friend Shared ReadOnly C_KEYS As String() = {"ClassId"}
-    Friend Shared ReadOnly C_COLUMNS As String() = {"ClassId", "TeacherId", "Nendo", "Nen", "Kumi", "ClassKbn", "ClassNo", "SubjectCd", "Biko"}
+    Friend Shared ReadOnly C_COLUMNS As String() = {"ClassId", "TeacherId", "Nendo", "Nen", "Kumi", "ClassKbn", "ClassNo", "SubjectCd", "Biko", "DelFlg"}
 End Class
 
 ''' <summary>

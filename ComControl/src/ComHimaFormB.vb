@@ -552,7 +552,7 @@ Public Class ComHimaFormB
         If G_TC Is Nothing Then Exit Sub
         cmbClass.Visible = 学級コンボ使用 AndAlso Not 全校管理
         If cmbClass.Visible Then
-            cmbClass.SetClassItems(G_TC.L_TC_CLASS.LIST, clsGlobal.G_ClassId)
+            cmbClass.SetClassItems(G_TC.L_TC_CLASS.LIST.Where(Function(c) c.DelFlg <> 1), clsGlobal.G_ClassId) ' 外した少人数クラスは出さない
         End If
         cmbGaki.Visible = UseGakiCombo()
         If G_SY IsNot Nothing Then SetGakiItems() ' 隠した学期コンボもメニューの学期を持つ(画面が cmbGaki を読む)

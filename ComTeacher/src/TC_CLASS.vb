@@ -15,7 +15,7 @@ Public Class TC_CLASS
     Public Property SubjectCd As Integer = -1
     ''' <summary>児童の人数（D_JIDO_CLASS の行数）</summary>
     Public Property Ninzu As Integer
-    ''' <summary>削除の印（画面が付ける）</summary>
+    ''' <summary>外した少人数クラスなら1（M_CLASS の DelFlg）</summary>
     Public Property DelFlg As Integer
 
     ''' <summary>コンボの表示</summary>

@@ -264,7 +264,7 @@ Public Class F_Menu
         Start.SelectTeacher(login.TeacherId, CInt(numNendo.Value), Math.Max(login.Nen, 1), clsGlobal.G_Gaki)
         SetGakiItems()
         cmbClass.Items.Clear()
-        For Each cls As ComTeacher.TC_CLASS In ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST
+        For Each cls As ComTeacher.TC_CLASS In ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST.Where(Function(c) c.DelFlg <> 1) ' 外した少人数クラスは出さない
             cmbClass.Items.Add(cls)
         Next
         If cmbClass.Items.Count > 0 Then cmbClass.SelectedIndex = 0

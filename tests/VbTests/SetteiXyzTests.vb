@@ -49,14 +49,16 @@ Public Class SetteiXyzTests
         Return f
     End Function
 
-    ''' <summary>組編集の画面で連番 RenNo の組を入れて OK し、コンボのその組を選ぶ</summary>
-    Private Shared Sub 組を作る(ByVal f As F_SETTEIXYZ, ByVal RenNo As Integer)
+    ''' <summary>組編集の画面で連番 RenNo の組を入れて（名前があればその名前で、外す組があれば外して）OK し、コンボのその組を選ぶ</summary>
+    Private Shared Sub 組を作る(ByVal f As F_SETTEIXYZ, ByVal RenNo As Integer, Optional ByVal 名前 As String = Nothing, Optional ByVal 外す As Integer = 0)
         Dim h As EventHandler = Nothing
         h = Sub(s, e)
                 Dim dlg = Application.OpenForms.OfType(Of F_SETTEIXYZ_NAME).FirstOrDefault
                 If dlg Is Nothing Then Return
                 RemoveHandler Application.Idle, h
                 CType(dlg.Controls.Find("chkKumi" & RenNo, True)(0), CheckBox).Checked = True
+                If 名前 IsNot Nothing Then dlg.Controls.Find("txtKumi" & RenNo, True)(0).Text = 名前
+                If 外す > 0 Then CType(dlg.Controls.Find("chkKumi" & 外す, True)(0), CheckBox).Checked = False
                 GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg.Controls.Find("btnOK", True)(0), {EventArgs.Empty})
             End Sub
         AddHandler Application.Idle, h
@@ -245,6 +247,24 @@ Public Class SetteiXyzTests
         Run(g, "cmbClassRenNo_CustomSelectedIndexChanged", g.cmbClassRenNo, EventArgs.Empty)
         Assert.Equal({"江藤 美咲", "佐藤 一郎"}, Col(g.FpSpread2, 2))
         Assert.Equal(6, g.FpSpread1_Sheet1.RowCount - 1)
+    End Sub
+
+    <Fact>
+    Public Sub 外した組は名前を残し付け直すと同じ名前()
+        Dim 組名 = Function(g As F_SETTEIXYZ) g.cmbClassRenNo.Items.Cast(Of Object).Select(Function(o) CType(o, KeyValuePair(Of String, String)).Value).ToArray
+        Dim f = OpenForm()
+        組を作る(f, 1, "さくら")
+        Assert.True(CBool(Run(f, "OnCloseButton")))
+        f.Dispose()
+        f = OpenForm()
+        組を作る(f, 2, 外す:=1)
+        Assert.True(CBool(Run(f, "OnCloseButton")))
+        f.Dispose()
+        Assert.Equal(1, DbCount("SELECT COUNT(*) FROM M_CLASS WHERE ClassKbn = 3 AND Kumi = 'さくら' AND DelFlg = 1"))
+        f = OpenForm()
+        Assert.Equal({"2組"}, 組名(f))                                   ' 外した組はコンボに出ない
+        組を作る(f, 1)                                                   ' 付け直す
+        Assert.Equal({"さくら", "2組"}, 組名(f))
     End Sub
 
     <Fact>
