@@ -58,6 +58,20 @@ Public Class ComHimaButton
     Public Property MaximumCaptionSize As Single
     Public Property UseVisualStyleBackColor As Boolean
 
+    ''' <summary>
+    ''' マウスで押した時のフォーカスの移動が検証で止められた(フォーカスが来ない。一覧の入力の誤りなど)なら、.NET のボタンと同じく Click を起こさない。
+    ''' Mono の UserControl は起こし、検証のメッセージの間に離されたマウスを掴んだままになる
+    ''' </summary>
+    Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+        If Not Me.ContainsFocus Then Me.Capture = False
+        MyBase.OnMouseDown(e)
+    End Sub
+
+    Protected Overrides Sub OnClick(e As EventArgs)
+        If TypeOf e Is MouseEventArgs AndAlso Not Me.ContainsFocus Then Return
+        MyBase.OnClick(e)
+    End Sub
+
     Protected Overrides Sub OnMouseEnter(e As EventArgs)
         MyBase.OnMouseEnter(e)
         _Hover = True : Me.Invalidate()

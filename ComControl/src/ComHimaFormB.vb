@@ -783,7 +783,8 @@ Public Class ComHimaFormB
 
     ''' <summary>
     ''' 一覧のセルの入力中なら、戻るのクリックで一覧からフォーカスが移る時と同じく入力を終える(値をセルに入れ、一覧の Change で検査する)。
-    ''' 閉じるボックスではフォーカスが移らない。Change で元の値に戻された(誤りで断られた)時は False
+    ''' 閉じるボックスではフォーカスが移らない。Change で元の値に戻された(誤りで断られた)時は False。
+    ''' 終えた後は、Windows が閉じる前にするのと同じく一覧を検証する(Validating で行を写す画面がある。Mono が閉じる前に検証したのは編集中のコントロール)
     ''' </summary>
     Private Function 一覧の入力を終える() As Boolean
         Dim ctl As Control = ActiveControl
@@ -798,7 +799,7 @@ Public Class ComHimaFormB
         AddHandler spd.Change, h
         spd.StopCellEditing()
         RemoveHandler spd.Change, h
-        Return Not 断られた
+        Return Not 断られた AndAlso ValidateChildren()
     End Function
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click

@@ -368,9 +368,19 @@ namespace FarPoint.Win.Spread
         internal void EndEditForMove() { if (EditMode && !endingEdit) EndEdit(true); }
         /// <summary>A locked cell of a protected sheet can't be edited: its edit (begun before it was locked) is dropped.</summary>
         internal void CellsLocked(SheetView s, int r, int c, int r2, int c2) { if (s == ActiveSheet && editor != null && editRow >= r && editRow <= r2 && editCol >= c && editCol <= c2) CancelCellEditing(); }
-        private void EndEdit(bool commit)
+        /// <summary>Focus going from the grid to another control of the form ends the edit first, as the real grid ends it when its
+        /// editor loses the focus, before the grid's Leave and Validating and the clicked button's Click (Mono raises Leave and
+        /// Validating before the editor's LostFocus). A typed value that Change put back (refused) cancels the grid's Validating,
+        /// so the focus and the screen stay.</summary>
+        private bool leaveRefused;
+        protected override void OnEnter(EventArgs e) { leaveRefused = false; base.OnEnter(e); }
+        protected override void OnLeave(EventArgs e) { leaveRefused = !EndEdit(true, false); base.OnLeave(e); }
+        protected override void OnValidating(CancelEventArgs e) { if (leaveRefused) { leaveRefused = false; e.Cancel = true; } else base.OnValidating(e); }
+        /// <summary>False when Change put the cell back to its value before the edit (the typed value was refused).</summary>
+        private bool EndEdit(bool commit, bool refocus = true)
         {
-            if (editor == null || endingEdit) return;
+            if (editor == null || endingEdit) return true;
+            bool kept = true;
             endingEdit = true;
             try
             {
@@ -381,16 +391,18 @@ namespace FarPoint.Win.Spread
                     var cb = ed as ComboBox; var ct = cell.CellType as ComboBoxCellType;
                     if (cb != null && ct != null && cb.SelectedIndex >= 0) cell.Value = ct.ValueOf(cb.SelectedIndex);
                     else if (cell.Text != ed.Text) cell.Text = ed.Text;
-                    if (!Equals(Convert.ToString(before), Convert.ToString(cell.Value))) OnChange(new ChangeEventArgs(view, r, c));
+                    if (!Equals(Convert.ToString(before), Convert.ToString(cell.Value))) { OnChange(new ChangeEventArgs(view, r, c)); kept = !Equals(Convert.ToString(before), Convert.ToString(cell.Value)); }
                 }
                 bool hadFocus = ed.Focused;
                 editor = null; editRow = editCol = -1;
-                Controls.Remove(ed); ed.Dispose();
-                if (hadFocus) Focus();
+                Action remove = () => { Controls.Remove(ed); ed.Dispose(); };
+                if (hadFocus && !refocus) BeginInvokeSafe(remove); else remove(); // the focus going elsewhere leaves the editor first
+                if (hadFocus && refocus) Focus();
                 OnEditModeOff();
                 Invalidate();
             }
             finally { endingEdit = false; }
+            return kept;
         }
 
         protected override void OnKeyPress(KeyPressEventArgs e)

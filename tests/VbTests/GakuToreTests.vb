@@ -295,6 +295,45 @@ Public Class GakuToreTests
         End Using
     End Sub
 
+    ''' <summary>青木の問題Ａに打ち込んだまま（Enter も Tab も押さない）</summary>
+    Private Shared Sub 打ち込む(ByVal f As F_GakuTore, ByVal strText As String)
+        f.FpSpread1.Focus()
+        f.FpSpread1.ActiveSheet.SetActiveCell(2, 2)
+        f.FpSpread1.EditMode = True
+        f.FpSpread1.EditingControl.Text = strText
+    End Sub
+
+    ''' <summary>マウスでボタンの真ん中を押して離す（WM_LBUTTONDOWN・WM_LBUTTONUP）</summary>
+    Private Shared Sub マウスで押す(ByVal c As Control)
+        Dim wnd = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim pt As New IntPtr((c.Height \ 2) << 16 Or (c.Width \ 2))
+        wnd.Invoke(c, {Message.Create(c.Handle, &H201, New IntPtr(1), pt)})
+        wnd.Invoke(c, {Message.Create(c.Handle, &H202, IntPtr.Zero, pt)})
+    End Sub
+
+    <Fact>
+    Public Sub 打ち込んだままマウスで戻るを押すとセルを離れたように入れて保存し_配点を超えると閉じない()
+        Using f = Open()
+            打ち込む(f, "99")
+            マウスで押す(f.btnClose)
+            Assert.True(f.Visible)
+            打ち込む(f, "44")
+            マウスで押す(f.btnClose)
+            Assert.False(f.Visible)
+        End Using
+        Assert.Equal("44", CStr(Db("SELECT TokutenA FROM D_GAKUTORE WHERE JidoId='J2026000001' AND SubjectCd=1")))
+    End Sub
+
+    <Fact>
+    Public Sub 打ち込んだまま閉じるボックスで閉じてもセルを離れたように入れて保存する()
+        Using f = Open()
+            打ち込む(f, "44")
+            ComControlTests.CloseBox(f)
+            Assert.True(f.IsDisposed)
+        End Using
+        Assert.Equal("44", CStr(Db("SELECT TokutenA FROM D_GAKUTORE WHERE JidoId='J2026000001' AND SubjectCd=1")))
+    End Sub
+
     <Fact>
     Public Sub 元に戻すと合計と到達率も戻る()
         Using f = Open()
