@@ -239,7 +239,7 @@ namespace PRJ_Tokuten
             sheet.ColumnHeader.Visible = false;
             sheet.RowHeader.Visible = false;
             sheet.FrozenRowCount = ROW_Title2 + 1;
-            sheet.Rows[ROW_Title1].Height = 84F;
+            sheet.Rows[ROW_Title1].Height = 110F; // 縦書きの観点名（知識・技能（漢字） など9文字まで）が入る高さ
             sheet.Rows[ROW_Title2].Height = 18F;
             for (int r = ROW_Title2 + 1; r < rows; r++)
             {

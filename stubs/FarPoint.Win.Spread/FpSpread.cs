@@ -156,6 +156,8 @@ namespace FarPoint.Win.Spread
                 if (EditMode && editor is ComboBox && (k.KeyCode == Keys.Up || k.KeyCode == Keys.Down) && ((ComboBox)editor).DroppedDown) return base.ProcessCmdKey(ref msg, keyData);
                 if (PerformAction(action)) return true;
             }
+            // Ctrl+Z the maps leave to the editor: the typing began with a character put in by StartEdit, which Mono's TextBox can't undo; take the typing back to the cell's text
+            if (action == null && editor is TextBox && keyData == (Keys.Control | Keys.Z) && !((TextBox)editor).CanUndo) { editor.Text = ActiveSheet.Cells[editRow, editCol].Text; return true; }
             return base.ProcessCmdKey(ref msg, keyData);
         }
 
@@ -757,7 +759,18 @@ namespace FarPoint.Win.Spread
                 sf.Trimming = StringTrimming.None;
                 if (vertical) text = string.Join("\n", text.Replace("\r", "").Replace("\n", "").ToCharArray()); // top-down: one character a line, the text's own line breaks no extra lines (libgdiplus draws no DirectionVertical text)
                 Color fore = s.EffForeColor(r, c); if (fore.IsEmpty) fore = Color.Black;
-                using (var b = new SolidBrush(fore)) g.DrawString(text, s.EffFont(r, c), b, inner, sf);
+                var font = s.EffFont(r, c);
+                using (var b = new SolidBrush(fore))
+                    if (!vertical) g.DrawString(text, font, b, inner, sf);
+                    else
+                    {
+                        // top-down: one character an em apart (as the lines of ＭＳ ゴシック), not at the taller line spacing of the font Mono puts in its place
+                        string[] chars = text.Split('\n'); float lh = font.GetHeight(g), em = lh * font.FontFamily.GetEmHeight(font.Style) / font.FontFamily.GetLineSpacing(font.Style);
+                        float y = va == CellVerticalAlignment.Top ? inner.Top : va == CellVerticalAlignment.Bottom ? inner.Bottom - chars.Length * em : inner.Top + (inner.Height - chars.Length * em) / 2;
+                        var st = g.Save(); g.IntersectClip(inner);
+                        for (int i = 0; i < chars.Length; i++) g.DrawString(chars[i], font, b, new RectangleF(inner.X, y + i * em - (lh - em) / 2, inner.Width, lh), sf);
+                        g.Restore(st);
+                    }
             }
         }
         internal static void PaintBorder(Graphics g, Border border, Rectangle rc)

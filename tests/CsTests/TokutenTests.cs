@@ -216,6 +216,24 @@ namespace CsTests
         }
 
         [Fact]
+        public void 縦書きの観点名が見出し行で切れない()
+        {
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4030102");
+            var sp = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            using (var bmp = new System.Drawing.Bitmap(sp.Width, sp.Height))
+            {
+                sp.DrawToBitmap(bmp, new System.Drawing.Rectangle(0, 0, sp.Width, sp.Height));
+                // 思考・判断・表現（8文字）の見出しの枠の中で、黒い点のある一番下の y が枠の下端より上（切れた字は下端まで届く）
+                var xs = Enumerable.Range(0, sp.Width).Where(x => sp.GetCellFromPixel(0, 0, x, 5).Column == K2).ToList();
+                var ys = Enumerable.Range(0, sp.Height).Where(y => sp.GetCellFromPixel(0, 0, xs[0], y).Row == 0).ToList();
+                var ink = ys.Where(y => xs.Any(x => bmp.GetPixel(x, y).GetBrightness() < 0.5)).ToList();
+                Assert.True(ink.Max() < ys.Max() - 3, ink.Max() + " " + ys.Max());
+            }
+            f.Close();
+        }
+
+        [Fact]
         public void 閉じると得点_態度_単元の設定_画面の初期値が保存される()
         {
             var f = Open<F_Tokuten>();

@@ -226,6 +226,23 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点入力_入れかけの得点はCtrlZで取り消せる()
+        clsGlobal.G_SubjectCd = 3
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = 0
+            f.FpSpread1_Sheet1.SetActiveCell(2, 2)
+            Dim before = f.FpSpread1_Sheet1.Cells(2, 2).Text
+            Invoke(f.FpSpread1, "OnKeyPress", New KeyPressEventArgs("8"c))
+            Invoke(f.FpSpread1, "ProcessCmdKey", New Message, Keys.Control Or Keys.Z)
+            Assert.Equal(before, f.FpSpread1.EditingControl.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 設定_教科書から単元を作り並べ替えて基準を確かめ閉じると保存し入れ替えで保留する()
         Dim f = Open(New F_SetteiMini1())
         Try
