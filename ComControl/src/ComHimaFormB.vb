@@ -454,8 +454,9 @@ Public Class ComHimaFormB
             LoadData()
             SetCombos()
             ModuleInitialize()
-            If clsGlobal.G_Gaki = 9 AndAlso cmbGaki.SelectedIndex < 0 AndAlso G_SY IsNot Nothing AndAlso G_TC IsNot Nothing Then SetGakiItems() ' 学年(9)で開く画面(ModuleInitialize で 9 にする画面も)は 学年 を選べる
+            If clsGlobal.G_Gaki = 9 AndAlso cmbGaki.SelectedIndex < 0 AndAlso G_SY IsNot Nothing AndAlso G_TC IsNot Nothing Then SetGakiItems(True) ' ModuleInitialize で 学年(9) にする画面は 学年 を選べる
             btnSyoken.Visible = 所見一覧出力ボタン ' ModuleInitialize で変えた値も効かせる（F_Sido は担任でない先生で消す）
+            btnCancel.Visible = キャンセルボタン ' 同じく（F_Setteiritsu は ModuleInitialize で出す）
         Finally
             _LoadFlag = False
         End Try
@@ -562,10 +563,15 @@ Public Class ComHimaFormB
         If cmbSubject.Visible Then ChangeSubject()
     End Sub
 
-    ''' <summary>学期コンボ：学期制の学期(学年(9)で開いていれば 学年 も)を出し、G_Gaki を選ぶ</summary>
-    Private Sub SetGakiItems()
+    ''' <summary>
+    ''' 学期コンボ：学期制の学期を出し、G_Gaki を選ぶ。学年(9)で開いた時、学年 を出すのは 年間 を見せる画面（全学期・観点表付き、学期コンボを隠す画面、
+    ''' 学年も = ModuleInitialize で 9 にした画面）だけ。ほかの画面は 9 を 1学期 にして開く（F_TokutenMini1 が F_SyukeiMin2 から戻る時と同じ）
+    ''' </summary>
+    Private Sub SetGakiItems(Optional ByVal 学年も As Boolean = False)
         Dim gakiSei As Integer = If(全校管理, _MyGakiSei, G_TC.D_TC_INFO.Gakisei)
-        cmbGaki.SetList(G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = gakiSei AndAlso (g.Gaki <> 9 OrElse clsGlobal.G_Gaki = 9)), "NmGaki", "Gaki", clsGlobal.G_Gaki)
+        学年も = clsGlobal.G_Gaki = 9 AndAlso (学年も OrElse Not UseGakiCombo() OrElse _学期コンボ種類 = 学期種類.全学期 OrElse _学期コンボ種類 = 学期種類.観点表付き)
+        cmbGaki.SetList(G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = gakiSei AndAlso (g.Gaki <> 9 OrElse 学年も)), "NmGaki", "Gaki", clsGlobal.G_Gaki)
+        If clsGlobal.G_Gaki = 9 AndAlso Not 学年も AndAlso cmbGaki.SelectedIndex >= 0 Then clsGlobal.G_Gaki = CInt(cmbGaki.SelectedValue)
     End Sub
 
     Private Sub SetNenItems()

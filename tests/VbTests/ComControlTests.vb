@@ -166,6 +166,22 @@ Public Class ComControlTests
     End Sub
 
     <Fact>
+    Public Sub 学年で開くと年間の無い画面は1学期で開き_全学期の画面は学年で開く()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "ccg" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+        For Each k In {ComHimaFormB.学期種類.通常, ComHimaFormB.学期種類.全学期}
+            clsGlobal.G_Gaki = 9
+            Using f As New LogForm With {.教科コンボ使用 = False, .学級情報使用 = False, .学期コンボ種類 = k}
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal(If(k = ComHimaFormB.学期種類.通常, "1学期/1", "学年/9"), f.Controls.Find("cmbGaki", True)(0).Text & "/" & clsGlobal.G_Gaki)
+            End Using
+        Next
+        ComDB.DBGlobal.G_DB.DisConnect()
+    End Sub
+
+    <Fact>
     Public Sub 児童リストの選択は児童IDを返す()
         Using lst As New ComListJido
             lst.lstAddRow("J02", " 2  佐藤")

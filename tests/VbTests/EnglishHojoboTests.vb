@@ -133,6 +133,29 @@ Public Class EnglishHojoboTests
     End Sub
 
     <Fact>
+    Public Sub 学年で開いても1学期の素点5_3_1で開き戻るで閉じる()
+        clsGlobal.G_Gaki = 9 ' 学級編成サポートを閉じた後、メニューで 学年 を選んだ時も
+        Dim f = OpenSettei()
+        Assert.Equal({"1学期", "5", "3", "1"}, {Ctl(Of ComboBox)(f, "cmbGaki").Text, Ctl(Of Control)(f, "numA").Text, Ctl(Of Control)(f, "numB").Text, Ctl(Of Control)(f, "numC").Text})
+        Invoke(Ctl(Of Control)(f, "btnClose"), "OnClick", EventArgs.Empty)
+        Assert.True(f.IsDisposed)
+        Assert.Equal("5/3/1", Scalar("SELECT KanA || '/' || KanB || '/' || KanC FROM M_SAIYO WHERE SubjectCd = 14 AND Gaki = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub 評価基準の設定はキャンセルを出し入れた値を書かずに閉じる()
+        Dim f = Menu.F_Menu.外国語補助簿の画面(New F_Setteiritsu())
+        f.Show()
+        Application.DoEvents()
+        Dim btn = Ctl(Of Control)(f, "btnCancel")
+        Assert.True(btn.Visible)
+        Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "FpSpread1").ActiveSheet.Cells(2, 1).Value = 80
+        Invoke(btn, "OnClick", EventArgs.Empty)
+        Assert.True(f.IsDisposed)
+        Assert.Equal({"", "0"}, {String.Join("", _Texts), Scalar("SELECT COUNT(*) FROM M_SAIYO_KANTEN")})
+    End Sub
+
+    <Fact>
     Public Sub 学期コンボを出し学期を替えると前の学期の素点を書く()
         Dim f = OpenSettei()
         Dim cmb = Ctl(Of ComboBox)(f, "cmbGaki")
