@@ -60,15 +60,16 @@ Public Class ComHimaButton
 
     ''' <summary>
     ''' マウスで押した時のフォーカスの移動が検証で止められた(フォーカスが来ない。一覧の入力の誤りなど)なら、.NET のボタンと同じく Click を起こさない。
-    ''' Mono の UserControl は起こし、検証のメッセージの間に離されたマウスを掴んだままになる
+    ''' Mono の UserControl は起こし、検証のメッセージの間に離されたマウスを掴んだままになる。
+    ''' フォームのどこにもフォーカスが無い(ウィンドウマネージャの無い X では閉じたダイアログの持ち主が活性に戻らず、押してもフォーカスが来ない)のは止められたのではない
     ''' </summary>
     Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
-        If Not Me.ContainsFocus Then Me.Capture = False
+        If Not Me.ContainsFocus AndAlso Me.FindForm()?.ContainsFocus Then Me.Capture = False
         MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overrides Sub OnClick(e As EventArgs)
-        If TypeOf e Is MouseEventArgs AndAlso Not Me.ContainsFocus Then Return
+        If TypeOf e Is MouseEventArgs AndAlso Not Me.ContainsFocus AndAlso Me.FindForm()?.ContainsFocus Then Return
         MyBase.OnClick(e)
     End Sub
 

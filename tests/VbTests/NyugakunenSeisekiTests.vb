@@ -174,4 +174,16 @@ Public Class NyugakunenSeisekiTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ダイアログを閉じた後もマウスで戻るを押すと閉じる()
+        Using f = OpenForm()
+            Using d As New Form ' Excel の保存ダイアログや出力のメッセージのように、閉じても持ち主にフォーカスは戻らない
+                d.Show()
+                Application.DoEvents()
+            End Using
+            GakuToreTests.マウスで押す(f.btnClose)
+            Assert.False(f.Visible)
+        End Using
+    End Sub
+
 End Class
