@@ -557,8 +557,8 @@ Public Class ComHimaFormB
         cmbGaki.Visible = UseGakiCombo()
         If G_SY IsNot Nothing Then SetGakiItems() ' 隠した学期コンボもメニューの学期を持つ(画面が cmbGaki を読む)
         cmbSubject.Visible = 教科コンボ使用
-        ' 画面が教科コンボを学級コンボの位置に置いていれば、学級・学期のコンボの右へ出す(重なって教科名が隠れないように)
-        If cmbSubject.Visible AndAlso cmbClass.Visible AndAlso cmbSubject.Bounds.IntersectsWith(cmbClass.Bounds) Then cmbSubject.Left = Math.Max(cmbClass.Right, If(cmbGaki.Visible, cmbGaki.Right, 0)) + 16
+        ' 画面が教科コンボを学級・学期のコンボの位置に置いていれば、学級・学期のコンボの右へ出す(重なって教科名が隠れないように)
+        If cmbSubject.Visible AndAlso (cmbClass.Visible AndAlso cmbSubject.Bounds.IntersectsWith(cmbClass.Bounds) OrElse cmbGaki.Visible AndAlso cmbSubject.Bounds.IntersectsWith(cmbGaki.Bounds)) Then cmbSubject.Left = Math.Max(If(cmbClass.Visible, cmbClass.Right, 0), If(cmbGaki.Visible, cmbGaki.Right, 0)) + 16
         If cmbSubject.Visible Then ChangeSubject()
     End Sub
 

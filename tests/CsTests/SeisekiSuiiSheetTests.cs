@@ -223,5 +223,17 @@ namespace CsTests
                 }
             }
         }
+
+        [Fact]
+        public void 教科のコンボは学期のコンボに隠れず教科名が見える()
+        {
+            using (var f = OpenForm())
+            {
+                WinForms.Control gaki = Ctl(f, "cmbGaki"), subject = Ctl(f, "cmbSubject");
+                Assert.True(subject.Visible);
+                Assert.False(gaki.Visible && gaki.Bounds.IntersectsWith(subject.Bounds));
+                Assert.Equal("算数", subject.Text);
+            }
+        }
     }
 }
