@@ -503,7 +503,8 @@ Public Class ComHimaFormB
     End Function
 
     Private Shared Function IsNoneKind(ByVal kind As 印刷種類) As Boolean
-        Return kind = 印刷種類.なし OrElse kind = 印刷種類.印刷なし OrElse kind = 印刷種類.印刷不可 OrElse kind = 印刷種類.非表示
+        ' 全校印刷 は全校成績データを作る画面(037)のもので、印刷するものが無い
+        Return kind = 印刷種類.なし OrElse kind = 印刷種類.印刷なし OrElse kind = 印刷種類.印刷不可 OrElse kind = 印刷種類.非表示 OrElse kind = 印刷種類.全校印刷
     End Function
 
     Private Function UseGakiCombo() As Boolean

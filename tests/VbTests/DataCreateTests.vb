@@ -216,4 +216,13 @@ Public Class DataCreateTests
         Assert.Equal("old", IO.File.ReadAllText(strFile))
     End Sub
 
+    <Fact>
+    Public Sub 印刷するものの無い画面に印刷ボタンを出さない()
+        Using f As New F_DataCreate
+            f.Show()
+            Application.DoEvents()
+            Assert.False(f.Controls.Find("btnPrint", True)(0).Visible)
+        End Using
+    End Sub
+
 End Class
