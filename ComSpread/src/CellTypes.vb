@@ -11,6 +11,17 @@ Public Class CustomTextCellType
     Public Property NoContextMenu As Boolean
 End Class
 
+''' <summary>グラフセル：値（0～100 の率）を左から青い横棒で描く</summary>
+Public Class CustomGraphCellType
+    Inherits CustomTextCellType
+
+    Public Overrides Sub PaintCell(g As Graphics, r As Rectangle, appearance As FarPoint.Win.Spread.Appearance, value As Object, isSelected As Boolean, isLocked As Boolean, zoomFactor As Single)
+        Dim d As Double
+        If value Is Nothing OrElse Not Double.TryParse(value.ToString, d) Then Exit Sub
+        g.FillRectangle(Brushes.Blue, r.X, r.Y + r.Height \ 4, CInt(r.Width * Math.Max(0, Math.Min(100, d)) / 100), r.Height \ 2)
+    End Sub
+End Class
+
 ''' <summary>ComSpread 標準のコンボボックスセル</summary>
 Public Class CustomComboBoxCellType
     Inherits ComboBoxCellType

@@ -167,7 +167,7 @@ Partial Public Class ComSpread
     ''' <summary>グラフ表示用のセル（入力不可）にする</summary>
     Public Sub CustomCellSetGraph(ByVal intRow As Integer, ByVal intCol As Integer, ByVal intRow2 As Integer, ByVal intCol2 As Integer)
         Dim cell As Cell = ActiveSheet.Cells(intRow, intCol, intRow2, intCol2)
-        cell.CellType = New CustomTextCellType()
+        cell.CellType = New CustomGraphCellType()
         cell.Locked = True
         cell.TabStop = False
     End Sub

@@ -30,6 +30,9 @@ namespace FarPoint.Win.Spread.CellType
         public TextOrientation TextOrientation { get; set; }
         public bool WordWrap { get; set; }
         public bool Multiline { get; set; }
+        /// <summary>Paints the content of a cell of a type that draws itself (FarPoint's renderer); FpSpread paints the plain types itself and calls this where a type overrides it.</summary>
+        public virtual void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor) { }
+        internal bool PaintsItself { get { return GetType().GetMethod("PaintCell").DeclaringType != typeof(BaseCellType); } }
     }
 
     public class GeneralCellType : BaseCellType

@@ -748,6 +748,8 @@ namespace FarPoint.Win.Spread
             var data = s.Data(r, c, false); object value = data == null ? null : data.Value;
             var ct = s.EffCellType(r, c);
             var inner = Rectangle.Inflate(rc, -2, -1);
+            var own = ct as BaseCellType;
+            if (own != null && own.PaintsItself) { own.PaintCell(g, inner, new Appearance { BackColor = back, ForeColor = s.EffForeColor(r, c), Font = s.EffFont(r, c) }, value, false, s.EffLocked(r, c), 1f); return; }
             if (ct is CheckBoxCellType)
             {
                 var box = new Rectangle(inner.X + Math.Max(0, (inner.Width - 13) / 2), inner.Y + Math.Max(0, (inner.Height - 13) / 2), 13, 13);

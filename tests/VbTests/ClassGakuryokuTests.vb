@@ -188,4 +188,20 @@ Public Class ClassGakuryokuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub グラフの列は学級の到達率を横棒で描く()
+        Using f = OpenForm()
+            Dim sp = f.FpSpread2
+            Using bmp As New Bitmap(sp.Width, sp.Height)
+                sp.DrawToBitmap(bmp, New Rectangle(0, 0, sp.Width, sp.Height))
+                ' 単元1（学級 87）の行の、グラフの列（5）の内側で青い点のある x
+                Dim y As Integer = Enumerable.Range(0, sp.Height).First(Function(yy) sp.GetCellFromPixel(0, 0, 5, yy).Row = 3) + 10
+                Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, y).Column = 5).ToList
+                Dim blue = xs.Where(Function(x) bmp.GetPixel(x, y).B > 150 AndAlso bmp.GetPixel(x, y).R < 100).ToList
+                Assert.InRange(blue.Count, xs.Count * 0.8, xs.Count * 0.9)
+                Assert.Equal(xs.First + 2, blue.First)
+            End Using
+        End Using
+    End Sub
+
 End Class
