@@ -235,5 +235,24 @@ namespace CsTests
                 Assert.Equal("算数", subject.Text);
             }
         }
+
+        [Fact]
+        public void Excelの年間の行は値の下にどの学年かを出す()
+        {
+            string file = Path.Combine(_Dir, "out.xlsx");
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "個人別成績推移シート.xlsx"), file);
+            using (var f = OpenForm())
+            using (var only = new Where(f, true, 1, 99))
+            {
+                Run(f, "MakeExcelFile", file, only);
+            }
+            using (var fs = File.OpenRead(file))
+            {
+                var sh = new XSSFWorkbook(fs).GetSheetAt(0);
+                // 年間は学年ごとに D～I の1列ずつ（4年の 90 は G13）で、上の見出しの学年（D～F が1年）とは並びが違う
+                Assert.Equal(new[] { 76d, 90d }, new[] { 3, 6 }.Select(c => sh.GetRow(12).GetCell(c).NumericCellValue));
+                Assert.Equal(new[] { "１年", "４年", "６年" }, new[] { 3, 6, 8 }.Select(c => sh.GetRow(13).GetCell(c).StringCellValue));
+            }
+        }
     }
 }
