@@ -99,7 +99,8 @@ Public Class ComHimaButton
             rcText.Offset(0, CaptionOffsetY)
             Dim flg As TextFormatFlags = TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter Or TextFormatFlags.WordBreak
             If _CaptionPosition = ComHimaForm.enumPosition.BottonRight Then flg = TextFormatFlags.Right Or TextFormatFlags.Bottom
-            TextRenderer.DrawText(e.Graphics, strText, f, rcText, If(Me.Enabled, Me.ForeColor, Color.Gray), flg)
+            ' 白い文字は色の付いた画像の上に書くもの。代替の空画像（淡い地）の上では読めないので黒で描く
+            TextRenderer.DrawText(e.Graphics, strText, f, rcText, If(Not Me.Enabled, Color.Gray, If(Me.ForeColor.GetBrightness() > 0.9F, Color.Black, Me.ForeColor)), flg)
         End Using
     End Sub
 End Class

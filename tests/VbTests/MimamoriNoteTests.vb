@@ -224,6 +224,18 @@ Public Class MimamoriNoteTests
     End Sub
 
     <Fact>
+    Public Sub 選んだ児童の名前は名前のボタンに読める色で出る()
+        Using f = Open()
+            Run(f, "SetJidoInfo", _Jido)
+            Using bmp As New Bitmap(f.btnSelectJido.Width, f.btnSelectJido.Height)
+                f.btnSelectJido.DrawToBitmap(bmp, New Rectangle(Point.Empty, bmp.Size))
+                Dim dark = Enumerable.Range(0, bmp.Width * bmp.Height).Count(Function(i) bmp.GetPixel(i Mod bmp.Width, i \ bmp.Width).GetBrightness() < 0.3F)
+                Assert.True(dark > 20, dark.ToString)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 最新の投稿は前回閉じたときの最後の投稿から出す()
         AddNote(1, Date.Today, "0000000000")
         AddNote(2, Date.Today, "0000000000")
