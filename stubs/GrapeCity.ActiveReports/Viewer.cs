@@ -89,7 +89,7 @@ namespace GrapeCity.ActiveReports.Viewer.Win
             }
             _zoomBox.DropDownStyle = ComboBoxStyle.DropDown;
             _zoomBox.AutoSize = false;
-            _zoomBox.Width = 75;
+            _zoomBox.Width = 105;   // 「ページ全体」が切れない幅
             _zoomBox.Items.AddRange(ZoomTexts);
             _zoomBox.SelectedIndexChanged += (s, e) => { if (_zoomBox.SelectedIndex >= 0) ReportViewer.Zoom = ZoomValues[_zoomBox.SelectedIndex]; };
             Toolbar = new Toolbar(_strip);

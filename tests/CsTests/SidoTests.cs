@@ -80,6 +80,21 @@ namespace CsTests
             finally { f.Close(); f.Dispose(); }
         }
 
+        /// <summary>プレビューの表示倍率の欄は「ページ全体」「ページ幅」も切らずに出す</summary>
+        [Fact]
+        public void プレビューの表示倍率の欄は倍率の名前を切らずに出す()
+        {
+            var f = Open(2, "外国語活動形式", "");
+            try
+            {
+                var strip = ((WinForms.Control)Member(f, "rvwSido")).Controls.OfType<WinForms.ToolStrip>().Single();
+                var box = strip.Items.OfType<WinForms.ToolStripComboBox>().Single();
+                var need = box.Items.Cast<string>().Max(t => WinForms.TextRenderer.MeasureText(t, box.Font).Width) + WinForms.SystemInformation.VerticalScrollBarWidth + 4;
+                Assert.True(box.Width >= need, box.Width + " < " + need);
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
         /// <summary>メニューで学期「学年」を選び、評価・評定の編集（F_HyoteiHen）で入れた評価 A が様式2 のプレビューの年間の欄に出る</summary>
         [Fact]
         public void 評価の編集_学年で入れた評価が様式2に出る()
