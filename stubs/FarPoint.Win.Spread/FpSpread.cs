@@ -772,18 +772,32 @@ namespace FarPoint.Win.Spread
                 if (vertical) text = string.Join("\n", text.Replace("\r", "").Replace("\n", "").ToCharArray()); // top-down: one character a line, the text's own line breaks no extra lines (libgdiplus draws no DirectionVertical text)
                 Color fore = s.EffForeColor(r, c); if (fore.IsEmpty) fore = Color.Black;
                 var font = s.EffFont(r, c);
+                // wrapped text of more than one line: each line an em apart too, as top-down below
+                string[] chars = vertical ? text.Split('\n') : wrap ? WrapLines(g, text, font, inner.Width) : null;
                 using (var b = new SolidBrush(fore))
-                    if (!vertical) g.DrawString(text, font, b, inner, sf);
+                    if (chars == null || chars.Length < 2 && !vertical) g.DrawString(text, font, b, inner, sf);
                     else
                     {
                         // top-down: one character an em apart (as the lines of ＭＳ ゴシック), not at the taller line spacing of the font Mono puts in its place
-                        string[] chars = text.Split('\n'); float lh = font.GetHeight(g), em = lh * font.FontFamily.GetEmHeight(font.Style) / font.FontFamily.GetLineSpacing(font.Style);
+                        float lh = font.GetHeight(g), em = lh * font.FontFamily.GetEmHeight(font.Style) / font.FontFamily.GetLineSpacing(font.Style);
                         float y = va == CellVerticalAlignment.Top ? inner.Top : va == CellVerticalAlignment.Bottom ? inner.Bottom - chars.Length * em : inner.Top + (inner.Height - chars.Length * em) / 2;
                         var st = g.Save(); g.IntersectClip(inner);
                         for (int i = 0; i < chars.Length; i++) g.DrawString(chars[i], font, b, new RectangleF(inner.X, y + i * em - (lh - em) / 2, inner.Width, lh), sf);
                         g.Restore(st);
                     }
             }
+        }
+        /// <summary>The lines text breaks into in a width, a character at a time (its own line breaks kept).</summary>
+        private static string[] WrapLines(Graphics g, string text, Font font, int width)
+        {
+            var lines = new List<string>();
+            foreach (var para in text.Replace("\r", "").Split('\n'))
+            {
+                string cur = "";
+                foreach (char ch in para) { if (cur.Length > 0 && g.MeasureString(cur + ch, font).Width > width) { lines.Add(cur); cur = ""; } cur += ch; }
+                lines.Add(cur);
+            }
+            return lines.ToArray();
         }
         internal static void PaintBorder(Graphics g, Border border, Rectangle rc)
         {

@@ -330,4 +330,23 @@ Public Class SindanTatsuTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 二行に折り返す学習の目標は行の高さに収まる()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("UPDATE M_TANGEN SET Nerai = '億・兆の単位を知り、大きな数の表し方や仕組みを理解する。' WHERE TangenCd = '4030101'")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = OpenForm()
+            f.chkMokuhyo.Checked = True
+            Dim sp = f.FpSpread1
+            Using bmp As New Drawing.Bitmap(sp.Width, sp.Height)
+                sp.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, sp.Width, sp.Height))
+                ' ねらいの枠（2行目の単元）の中で、黒い点のある一番下の y が枠の下端から離れている（切れた2行目の字は下端まで届く）
+                Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 60).Column = 1).ToList
+                Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0) + 5, y).Row = 2).Skip(1).Reverse.Skip(1).ToList ' 罫線の行を除く
+                Dim ink = ys.Where(Function(y) xs.Skip(3).Take(xs.Count - 6).Any(Function(x) bmp.GetPixel(x, y).GetBrightness() < 0.5)).ToList
+                Assert.True(ink.Max() < ys.Max() - 1, ink.Max() & " in " & ys.Min() & "-" & ys.Max())
+            End Using
+        End Using
+    End Sub
+
 End Class
