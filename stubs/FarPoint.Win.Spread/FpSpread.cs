@@ -104,6 +104,7 @@ namespace FarPoint.Win.Spread
             set { int i = Sheets.IndexOf(value); if (i < 0) { Sheets.Add(value); i = Sheets.Count - 1; } ActiveSheetIndex = i; }
         }
         internal void SheetChanged(SheetView s) { if (s == ActiveSheet) { layoutDirty = true; Invalidate(); } }
+        internal void SheetReset(SheetView s) { if (s == ActiveSheet) topRow = leftCol = 0; } // SheetView.Reset はそのシートのビュー（先頭行・左端列）も初めに戻す
 
         // ---- events ----
         public event LeaveCellEventHandler LeaveCell;

@@ -70,6 +70,7 @@ namespace FarPoint.Win.Spread
             GrayAreaBackColor = SystemColors.ControlDark; LockBackColor = Color.Empty;
             HorizontalGridLine = new GridLine(GridLineType.Flat, Color.LightGray); VerticalGridLine = new GridLine(GridLineType.Flat, Color.LightGray);
             models = new DocumentModels(this); PrintInfo = new PrintInfo();
+            if (Owner != null) Owner.SheetReset(this);
             Changed();
         }
 

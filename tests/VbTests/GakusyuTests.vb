@@ -114,6 +114,14 @@ Public Class GakusyuTests
     End Sub
 
     <Fact>
+    Public Sub 学期名の見出し行が表の一番上に見える()
+        Using f = Open()
+            Assert.Equal(ComDB.DBGlobal.G_SY.L_SY_GAKI.FindData(ComDB.DBGlobal.G_TC.D_TC_INFO.Gakisei, 1).NmGaki, Cell(f, 0, 2))
+            Assert.Equal(0, f.FpSpread1.GetViewportTopRow(0))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 態度は得点入力の補助簿の評価を出す()
         Dim cl As New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組, ComShare.CS.clsCst.メニューNO.学習の記録)
         Dim h As JD_TOKUTEN_HOJO = cl.L_JD_TOKUTEN_HOJO.FindData(1, _Ids(1), 国語, "K1", 1)
