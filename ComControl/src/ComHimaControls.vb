@@ -68,9 +68,21 @@ Public Class ComHimaButton
     End Sub
 
     Protected Overrides Sub OnClick(e As EventArgs)
-        If TypeOf e Is MouseEventArgs AndAlso Not Me.ContainsFocus Then Return
+        If TypeOf e Is MouseEventArgs AndAlso Not Me.ContainsFocus AndAlso Not 選ばれた() Then Return
         MyBase.OnClick(e)
     End Sub
+
+    ''' <summary>
+    ''' フォームの ActiveControl がこのボタン(フォーカスの移動が検証で止められていない)。ダイアログが閉じた後、Mono はウィンドウマネージャの
+    ''' 無い X で元のフォームをアクティブにし直さず、押したボタンは選ばれても ContainsFocus にならない
+    ''' </summary>
+    Private Function 選ばれた() As Boolean
+        Dim c As Control = Me.FindForm()
+        While TypeOf c Is ContainerControl AndAlso c IsNot Me
+            c = DirectCast(c, ContainerControl).ActiveControl
+        End While
+        Return c Is Me
+    End Function
 
     Protected Overrides Sub OnMouseEnter(e As EventArgs)
         MyBase.OnMouseEnter(e)

@@ -304,7 +304,7 @@ Public Class GakuToreTests
     End Sub
 
     ''' <summary>マウスでボタンの真ん中を押して離す（WM_LBUTTONDOWN・WM_LBUTTONUP）</summary>
-    Private Shared Sub マウスで押す(ByVal c As Control)
+    Friend Shared Sub マウスで押す(ByVal c As Control)
         Dim wnd = GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance)
         Dim pt As New IntPtr((c.Height \ 2) << 16 Or (c.Width \ 2))
         wnd.Invoke(c, {Message.Create(c.Handle, &H201, New IntPtr(1), pt)})

@@ -146,6 +146,23 @@ Public Class JidouFamilyTests
     End Sub
 
     <Fact>
+    Public Sub 一覧表入力を閉じた後もマウスで戻るを押すと閉じる()
+        Using f = Open(New F_JidouFamily)
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each l In Application.OpenForms.OfType(Of F_JidouFamilyL).ToList
+                                       l.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            Run(f, "btnIchiranhyo_Click", f, EventArgs.Empty)
+            t.Stop()
+            GakuToreTests.マウスで押す(f.btnClose)
+            Assert.False(f.Visible)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 一覧は誕生日の無い児童の年月日を空で出す()
         Using f = Open(New F_JidouFamilyL)
             Dim sh = f.FpSpread1_Sheet1
