@@ -100,6 +100,7 @@ namespace GrapeCity.ActiveReports.Viewer.Win
             _scroll.Controls.Add(_view);
             _scroll.Resize += (s, e) => RefreshView();
             Controls.Add(_scroll);
+            _strip.Font = new Font(_strip.Font.FontFamily, 9f);   // Windows' toolbar (menu) font is 9pt; Mono's 11pt pushed the page count under ComViewer's 閉じる
             _strip.Dock = DockStyle.Top;
             Controls.Add(_strip);
         }

@@ -140,4 +140,19 @@ Public Class ComReportTests
             frm.Close()
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ComViewer_ThePageCountIsNotUnderTheCloseButton()
+        Dim rpt As New R_TestScore()
+        rpt.DataSource = Scores({"青木", 90})
+        Using frm As New ComReport.ComViewer()
+            frm.Report = rpt
+            frm.Show()
+            Application.DoEvents()
+            Dim lbl = frm.Viewer.Toolbar.ToolStrip.Items.OfType(Of ToolStripLabel).First(Function(i) i.Text.Contains("/"))
+            Dim btn = frm.Controls.OfType(Of Button).First
+            Assert.True(lbl.Bounds.Right <= btn.Left, lbl.Bounds.Right & " > " & btn.Left)
+            frm.Close()
+        End Using
+    End Sub
 End Class
