@@ -16,7 +16,7 @@ Partial Public Class R_Icon
     Friend Kyotak_R As Picture
 
     ''' <summary>
-    ''' 帳票の部品を作る。明細1つに座席 56 個（アイコン Tuk_n、番号 LblNo_n、名前 LblName_n）、
+    ''' 帳票の部品を作る。明細1つに座席 56 個（アイコン Tuk_n、番号 LblNo_n（アイコンの左の色の帯 1/6 の中）、名前 LblName_n）、
     ''' クラス名 LClass、教卓 Kyotak_L/C/R を置く。座席の位置・表示は F_Seat.PrintCreate が決める。
     ''' </summary>
     Private Sub InitializeComponent()
@@ -29,7 +29,7 @@ Partial Public Class R_Icon
         Dim ctls As New List(Of ARControl) From {Me.LClass, Me.Kyotak_L, Me.Kyotak_C, Me.Kyotak_R}
         For i As Integer = 1 To 56
             ctls.Add(New Picture() With {.Name = "Tuk_" & i, .Width = 1.0!, .Height = 0.31!})
-            ctls.Add(New Label() With {.Name = "LblNo_" & i, .Width = 0.2!, .Height = 0.18!, .ForeColor = Color.White, .Style = "font-size: 7pt; font-weight: bold; text-align: center"})
+            ctls.Add(New Label() With {.Name = "LblNo_" & i, .Width = 0.12!, .Height = 0.18!, .WordWrap = False, .ForeColor = Color.White, .Style = "font-size: 7pt; font-weight: bold; text-align: center"})
             ctls.Add(New Label() With {.Name = "LblName_" & i, .Width = 0.76!, .Height = 0.22!, .WordWrap = False})
         Next
         Me.Detail1.Controls.AddRange(ctls.ToArray)

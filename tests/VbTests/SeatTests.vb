@@ -237,6 +237,23 @@ Public Class SeatTests
     End Sub
 
     <Fact>
+    Public Sub 印刷のアイコンの出席番号はアイコンの色の帯に収まる()
+        Seed()
+        Using f = Open()
+            Dim tm = OkWhenOpen(Of F_Seat_Print)(Sub(d) d.rdbIcon.Checked = True)
+            Run(f, "OnPrintButton")
+            tm.Stop()
+            Dim r1 = Assert.IsType(Of R_Icon)(Printed)
+            Dim tuk = CType(r1.Detail1.Controls("Tuk_1"), GrapeCity.ActiveReports.SectionReportModel.Picture)
+            Dim no = r1.Detail1.Controls("LblNo_1")
+            Dim bmp = CType(tuk.Image, Bitmap)
+            Dim intBand = Enumerable.Range(0, bmp.Width).TakeWhile(Function(x) bmp.GetPixel(x, bmp.Height \ 2) = bmp.GetPixel(0, bmp.Height \ 2)).Count
+            Assert.InRange(no.Left, tuk.Left, tuk.Left + tuk.Width)
+            Assert.True(no.Left + no.Width <= tuk.Left + tuk.Width * intBand / bmp.Width, (no.Left + no.Width - tuk.Left) & " > " & (tuk.Width * intBand / bmp.Width))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Excelは罫線のひな形に席の番号と名前と教卓を書く()
         Seed()
         Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "seat.xlsx")
