@@ -14,7 +14,7 @@ namespace PRJ_Tel
     {
         private const float BOX_W = 1.25f;      // 枠の幅
         private const float NAME_H = 0.18f;     // 名前の高さ
-        private const float TEL_LINE_H = 0.15f; // 電話番号1行の高さ
+        private const float TEL_LINE_H = 0.16f; // 電話番号1行の高さ(8pt の行。0.15 では Noto の行で2行目が枠の下の線に掛かった)
         private const float X_LEAD = 0.5f;      // 枠02-06 の左
         private const float X_ROW = 2.3f;       // 12人の段の左
         private const float X_STEP = 1.4f;      // 12人の段の間隔

@@ -227,6 +227,17 @@ namespace CsTests
         }
 
         [Fact]
+        public void 自宅と緊急連絡先の2行は枠に収まり1ページに印刷する()
+        {
+            var rpt = new R_2Tel();
+            var tel = (GrapeCity.ActiveReports.SectionReportModel.TextBox)rpt.Sections["detail"].Controls["txtSeitoTel1"];
+            using (var bmp = new System.Drawing.Bitmap(1, 1))
+            using (var g = System.Drawing.Graphics.FromImage(bmp))
+                Assert.True(tel.Height >= 2 * tel.Font.GetHeight(g) / g.DpiY, tel.Height + " < 2 lines of " + tel.Font.GetHeight(g) / g.DpiY);
+            Assert.True(rpt.Sections["detail"].Height <= rpt.PageSettings.PaperWidth - rpt.PageSettings.Margins.Top - rpt.PageSettings.Margins.Bottom);
+        }
+
+        [Fact]
         public void 備考が300バイトを超えると印刷しない()
         {
             using (var f = OpenForm())
