@@ -87,9 +87,10 @@ namespace GrapeCity.ActiveReports.Viewer.Win
                 }
                 _strip.Items.Add(item);
             }
+            _strip.Font = new Font(_strip.Font.FontFamily, 9f);   // Windows' toolbar (menu) font is 9pt; Mono's 11pt pushed the page count under ComViewer's 閉じる
             _zoomBox.DropDownStyle = ComboBoxStyle.DropDown;
             _zoomBox.AutoSize = false;
-            _zoomBox.Width = 105;   // 「ページ全体」が切れない幅
+            _zoomBox.Width = System.Linq.Enumerable.Max(ZoomTexts, t => TextRenderer.MeasureText(t, _zoomBox.Font).Width) + SystemInformation.VerticalScrollBarWidth + 4;   // 「ページ全体」が切れない幅
             _zoomBox.Items.AddRange(ZoomTexts);
             _zoomBox.SelectedIndexChanged += (s, e) => { if (_zoomBox.SelectedIndex >= 0) ReportViewer.Zoom = ZoomValues[_zoomBox.SelectedIndex]; };
             Toolbar = new Toolbar(_strip);
@@ -100,7 +101,6 @@ namespace GrapeCity.ActiveReports.Viewer.Win
             _scroll.Controls.Add(_view);
             _scroll.Resize += (s, e) => RefreshView();
             Controls.Add(_scroll);
-            _strip.Font = new Font(_strip.Font.FontFamily, 9f);   // Windows' toolbar (menu) font is 9pt; Mono's 11pt pushed the page count under ComViewer's 閉じる
             _strip.Dock = DockStyle.Top;
             Controls.Add(_strip);
         }
