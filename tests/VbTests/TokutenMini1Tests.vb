@@ -447,6 +447,28 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 集計表_縦書きの観点名と児童の名前が切れない()
+        clsGlobal.G_SubjectCd = 3
+        Dim f = Open(New F_SyukeiMin1())
+        Try
+            Dim sp = f.FpSpread1
+            Using bmp As New Bitmap(sp.Width, sp.Height)
+                sp.DrawToBitmap(bmp, New Rectangle(0, 0, sp.Width, sp.Height))
+                ' S1 の2番目の観点 思考・判断・表現（8文字）の見出しの枠の内側（罫線を除く）で、黒い点のある一番下の y が枠の下端より上（切れた字は下端まで届く）
+                Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 45).Column = 3).ToList()
+                Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0), y).Row = 2).ToList()
+                Dim ink = ys.Take(ys.Count - 2).Where(Function(y) xs.Skip(2).Take(xs.Count - 4).Any(Function(x) bmp.GetPixel(x, y).GetBrightness() < 0.5)).ToList()
+                Assert.True(ink.Max() < ys.Max() - 5, ink.Max() & " " & ys.Max())
+            End Using
+            Dim nm = f.FpSpread1_Sheet1.Cells(6, 1)
+            Assert.True(TextRenderer.MeasureText(nm.Text, nm.Font).Width <= f.FpSpread1_Sheet1.Columns(1).Width, nm.Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 得点集計表_反映すると配点と得点を換算し_反映しなければ配点のまま()
         Dim db = ComDB.DBGlobal.G_DB
         db.Connect()
