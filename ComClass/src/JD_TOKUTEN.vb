@@ -302,7 +302,13 @@ Namespace ComClass
                 If Not cache.ContainsKey(m.TangenCd) Then cache(m.TangenCd) = Haitens(MiniKbn, m.TangenCd)
                 If Not rate.ContainsKey(m.Gaki) Then rate(m.Gaki) = Kansan(Gaki, m.Gaki, MiniKbn, SubjectCd)
                 tokuten += m.Tokuten * rate(m.Gaki)
-                If cache(m.TangenCd).ContainsKey(m.KantenCd) Then haiten += cache(m.TangenCd)(m.KantenCd) * rate(m.Gaki)
+                ' 言語（4）は入れた漢字・言葉（5・6）の合計なので、配点もその児童が入れた 5・6 の配点（入れていない方は数えない）
+                Dim parts = If(m.KantenCd = 4, LIST.Where(Function(x) x.DelFlg <> 1 AndAlso x.JidoId = m.JidoId AndAlso x.Gaki = m.Gaki AndAlso x.MiniKbn = m.MiniKbn AndAlso x.SubjectCd = m.SubjectCd AndAlso x.TangenCd = m.TangenCd AndAlso (x.KantenCd = 5 OrElse x.KantenCd = 6)).ToList, New List(Of JD_TOKUTEN_MINI))
+                If parts.Count > 0 Then
+                    haiten += parts.Where(Function(x) x.Tokuten >= 0 AndAlso x.Ketsu <> 1 AndAlso cache(m.TangenCd).ContainsKey(x.KantenCd)).Sum(Function(x) cache(m.TangenCd)(x.KantenCd)) * rate(m.Gaki)
+                ElseIf cache(m.TangenCd).ContainsKey(m.KantenCd) Then
+                    haiten += cache(m.TangenCd)(m.KantenCd) * rate(m.Gaki)
+                End If
                 scored = True
             Next
             If scored Then

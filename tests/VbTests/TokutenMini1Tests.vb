@@ -415,6 +415,29 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点集計表_言語の到達率は入れた漢字と言葉の配点で出す()
+        教科書の漢字ミニテストを設定する()
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = f.cmbTangen.FindString("漢字ミニテスト１")
+            Enter(f, 2, Enumerable.Range(2, 3).First(Function(x) f.FpSpread1_Sheet1.Cells(0, x).Text = "漢字"), 6)
+            Assert.True(CBool(Invoke(f, "OnCloseButton")))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Dim s = Open(New F_SyukeiMin2())
+        Try
+            Dim sh = s.FpSpread1_Sheet1
+            ' 青木の言語：漢字ミニテスト１の漢字 6/10（言葉は入れていない）で 60%（言語の配点 20 では 30%）
+            Assert.Equal("60", sh.Cells(5, Enumerable.Range(0, sh.ColumnCount).First(Function(c) sh.Cells(0, c).Text = "言語") + 2).Text)
+        Finally
+            s.Close()
+            s.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 集計表_学期の配点は選んだ学期と教科の単元だけで言語を重ねない()
         教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_SyukeiMin1())
