@@ -376,7 +376,11 @@ Partial Public Class ChartCreatror
         ElseIf Text = "　" Then
             Text = "Ａ"
         End If
-        Dim SizeF As SizeF = g.MeasureString(Text, Font, 1000, StringFormat.GenericTypographic)
+        ' 帳票用の画像（解像度 DpiX）では、libgdiplus はポイントの字を画像の解像度によらず 96 dpi で測るので、g の解像度のピクセルにした字で測る
+        Dim SizeF As SizeF
+        Using PixelFont As New Font(Font.FontFamily, Font.SizeInPoints * g.DpiY / 72, Font.Style, GraphicsUnit.Pixel)
+            SizeF = g.MeasureString(Text, PixelFont, 1000, StringFormat.GenericTypographic)
+        End Using
         g.TextRenderingHint = TextRenderingHint
 
         ' Sizes are rounded up to whole pixels, so a measured 7.2 counts as 8.

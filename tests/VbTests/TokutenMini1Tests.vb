@@ -678,6 +678,22 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 相関_印刷のチャートの観点名は枠に収まる()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim r = Assert.IsType(Of R_ChartGakki)(Auto(Sub() Invoke(f, "OnPrintButton"), {1, 1}))
+            Dim d = r.Sections.OfType(Of GrapeCity.ActiveReports.SectionReportModel.Detail).First()
+            ' 国語の一つ目の観点 関心・意欲・態度（横書き）：8pt の字の幅（インチ）が枠の幅に入る（96 dpi で測った枠では 関心・意欲・ で切れた）
+            Dim lbl = CType(d.Controls("lblKokugoTitle0"), GrapeCity.ActiveReports.SectionReportModel.Label)
+            Assert.Equal("関心・意欲・態度", lbl.Text)
+            Assert.True(TextRenderer.MeasureText(lbl.Text, lbl.Font).Width / 96.0! <= lbl.Width, lbl.Width.ToString)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 相関_印刷は出席番号の範囲の児童を1人1ページ_Excelは観点数でひな形を選び児童ごとのシート()
         Dim f = Open(New F_SyukeiMin3())
         Try
