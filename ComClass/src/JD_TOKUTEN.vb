@@ -598,8 +598,9 @@ Namespace ComClass
         Public Sub GetAllSubject(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal FX_SUBJECT As Object, ByVal JidoId As String,
                                  ByRef TokutenA As Integer, ByRef TokutenB As Integer, ByRef Goukei As Integer, ByRef Totatsu As Integer)
             Dim s = Scored(Rows(-1, JidoId, TCN))
-            TokutenA = If(s.Count = 0, -1, s.Where(Function(g) g.TokutenA >= 0).Sum(Function(g) g.TokutenA))
-            TokutenB = If(s.Count = 0, -1, s.Where(Function(g) g.TokutenB >= 0).Sum(Function(g) g.TokutenB))
+            ' どの教科にも入れていない問題（-1）は、0 でなく空のまま
+            TokutenA = If(Not s.Any(Function(g) g.TokutenA >= 0), -1, s.Where(Function(g) g.TokutenA >= 0).Sum(Function(g) g.TokutenA))
+            TokutenB = If(Not s.Any(Function(g) g.TokutenB >= 0), -1, s.Where(Function(g) g.TokutenB >= 0).Sum(Function(g) g.TokutenB))
             Goukei = If(s.Count = 0, -1, s.Sum(Function(g) g.Goukei))
             Totatsu = AvgInt(s.Where(Function(g) g.Totatsu >= 0).Select(Function(g) g.Totatsu))
         End Sub

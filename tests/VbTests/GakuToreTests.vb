@@ -152,6 +152,16 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 印刷データの全教科はどの教科にも入れていない問題Bを空にする()
+        Using f = Open()
+            Enter(f, f.FpSpread1, 2, 2, "50")
+            Run(f, "UpdateJD_GAKUTORE")
+            Dim dt As DataTable = Run(f, "GetPrintData")
+            Assert.Equal({"50", "", "50"}, {dt.Rows(0)("intTokuten19"), dt.Rows(0)("intTokuten29"), dt.Rows(0)("intGoukei9")})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷データの2つめからの教科は算数_社会_理科()
         ComDB.DBGlobal.G_DB.Connect()
         ComDB.DBGlobal.G_DB.Execute("INSERT INTO D_GAKUTORE VALUES ('J2026000001',2,'G4020',0,0,10,5,15,15,0),('J2026000001',3,'G4030',0,0,20,10,30,30,0),('J2026000001',4,'G4040',0,0,30,15,45,45,0)")
