@@ -302,7 +302,13 @@ Namespace ComClass
                 If Not cache.ContainsKey(m.TangenCd) Then cache(m.TangenCd) = Haitens(MiniKbn, m.TangenCd)
                 If Not rate.ContainsKey(m.Gaki) Then rate(m.Gaki) = Kansan(Gaki, m.Gaki, MiniKbn, SubjectCd)
                 tokuten += m.Tokuten * rate(m.Gaki)
-                If cache(m.TangenCd).ContainsKey(m.KantenCd) Then haiten += cache(m.TangenCd)(m.KantenCd) * rate(m.Gaki)
+                ' 言語（4）は入れた漢字・言葉（5・6）の合計なので、配点もその児童が入れた 5・6 の配点（入れていない方は数えない）
+                Dim parts = If(m.KantenCd = 4, LIST.Where(Function(x) x.DelFlg <> 1 AndAlso x.JidoId = m.JidoId AndAlso x.Gaki = m.Gaki AndAlso x.MiniKbn = m.MiniKbn AndAlso x.SubjectCd = m.SubjectCd AndAlso x.TangenCd = m.TangenCd AndAlso (x.KantenCd = 5 OrElse x.KantenCd = 6)).ToList, New List(Of JD_TOKUTEN_MINI))
+                If parts.Count > 0 Then
+                    haiten += parts.Where(Function(x) x.Tokuten >= 0 AndAlso x.Ketsu <> 1 AndAlso cache(m.TangenCd).ContainsKey(x.KantenCd)).Sum(Function(x) cache(m.TangenCd)(x.KantenCd)) * rate(m.Gaki)
+                ElseIf cache(m.TangenCd).ContainsKey(m.KantenCd) Then
+                    haiten += cache(m.TangenCd)(m.KantenCd) * rate(m.Gaki)
+                End If
                 scored = True
             Next
             If scored Then
@@ -592,8 +598,9 @@ Namespace ComClass
         Public Sub GetAllSubject(ByVal TCN As Object, ByVal L_FX_TANGEN As Object, ByVal FX_SUBJECT As Object, ByVal JidoId As String,
                                  ByRef TokutenA As Integer, ByRef TokutenB As Integer, ByRef Goukei As Integer, ByRef Totatsu As Integer)
             Dim s = Scored(Rows(-1, JidoId, TCN))
-            TokutenA = If(s.Count = 0, -1, s.Where(Function(g) g.TokutenA >= 0).Sum(Function(g) g.TokutenA))
-            TokutenB = If(s.Count = 0, -1, s.Where(Function(g) g.TokutenB >= 0).Sum(Function(g) g.TokutenB))
+            ' どの教科にも入れていない問題（-1）は、0 でなく空のまま
+            TokutenA = If(Not s.Any(Function(g) g.TokutenA >= 0), -1, s.Where(Function(g) g.TokutenA >= 0).Sum(Function(g) g.TokutenA))
+            TokutenB = If(Not s.Any(Function(g) g.TokutenB >= 0), -1, s.Where(Function(g) g.TokutenB >= 0).Sum(Function(g) g.TokutenB))
             Goukei = If(s.Count = 0, -1, s.Sum(Function(g) g.Goukei))
             Totatsu = AvgInt(s.Where(Function(g) g.Totatsu >= 0).Select(Function(g) g.Totatsu))
         End Sub

@@ -415,6 +415,29 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点集計表_言語の到達率は入れた漢字と言葉の配点で出す()
+        教科書の漢字ミニテストを設定する()
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = f.cmbTangen.FindString("漢字ミニテスト１")
+            Enter(f, 2, Enumerable.Range(2, 3).First(Function(x) f.FpSpread1_Sheet1.Cells(0, x).Text = "漢字"), 6)
+            Assert.True(CBool(Invoke(f, "OnCloseButton")))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Dim s = Open(New F_SyukeiMin2())
+        Try
+            Dim sh = s.FpSpread1_Sheet1
+            ' 青木の言語：漢字ミニテスト１の漢字 6/10（言葉は入れていない）で 60%（言語の配点 20 では 30%）
+            Assert.Equal("60", sh.Cells(5, Enumerable.Range(0, sh.ColumnCount).First(Function(c) sh.Cells(0, c).Text = "言語") + 2).Text)
+        Finally
+            s.Close()
+            s.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 集計表_学期の配点は選んだ学期と教科の単元だけで言語を重ねない()
         教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_SyukeiMin1())
@@ -440,6 +463,28 @@ Public Class TokutenMini1Tests
             Dim sh = f.FpSpread1_Sheet1
             ' 青木の K1 の2番目の観点（思考・判断・表現）は 5/10 = 50%：B は 60% 以上なので C
             Assert.Equal("C", sh.Cells(5, 3).Text)
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 集計表_縦書きの観点名と児童の名前が切れない()
+        clsGlobal.G_SubjectCd = 3
+        Dim f = Open(New F_SyukeiMin1())
+        Try
+            Dim sp = f.FpSpread1
+            Using bmp As New Bitmap(sp.Width, sp.Height)
+                sp.DrawToBitmap(bmp, New Rectangle(0, 0, sp.Width, sp.Height))
+                ' S1 の2番目の観点 思考・判断・表現（8文字）の見出しの枠の内側（罫線を除く）で、黒い点のある一番下の y が枠の下端より上（切れた字は下端まで届く）
+                Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 45).Column = 3).ToList()
+                Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0), y).Row = 2).ToList()
+                Dim ink = ys.Take(ys.Count - 2).Where(Function(y) xs.Skip(2).Take(xs.Count - 4).Any(Function(x) bmp.GetPixel(x, y).GetBrightness() < 0.5)).ToList()
+                Assert.True(ink.Max() < ys.Max() - 5, ink.Max() & " " & ys.Max())
+            End Using
+            Dim nm = f.FpSpread1_Sheet1.Cells(6, 1)
+            Assert.True(TextRenderer.MeasureText(nm.Text, nm.Font).Width <= f.FpSpread1_Sheet1.Columns(1).Width, nm.Text)
         Finally
             f.Close()
             f.Dispose()
@@ -626,6 +671,22 @@ Public Class TokutenMini1Tests
                 ' 国語の学期は 24 行目（H:観点 I:プリント J:テスト）
                 Assert.Equal("学期," & screen, String.Join(",", {7, 8, 9}.Select(Function(c) sh.GetRow(23).GetCell(c).ToString)))
             End Using
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 相関_印刷のチャートの観点名は枠に収まる()
+        Dim f = Open(New F_SyukeiMin3())
+        Try
+            Dim r = Assert.IsType(Of R_ChartGakki)(Auto(Sub() Invoke(f, "OnPrintButton"), {1, 1}))
+            Dim d = r.Sections.OfType(Of GrapeCity.ActiveReports.SectionReportModel.Detail).First()
+            ' 国語の一つ目の観点 関心・意欲・態度（横書き）：8pt の字の幅（インチ）が枠の幅に入る（96 dpi で測った枠では 関心・意欲・ で切れた）
+            Dim lbl = CType(d.Controls("lblKokugoTitle0"), GrapeCity.ActiveReports.SectionReportModel.Label)
+            Assert.Equal("関心・意欲・態度", lbl.Text)
+            Assert.True(TextRenderer.MeasureText(lbl.Text, lbl.Font).Width / 96.0! <= lbl.Width, lbl.Width.ToString)
         Finally
             f.Close()
             f.Dispose()
