@@ -103,14 +103,14 @@ CREATE TABLE S_MIMAMORI_TAG (
 );
 INSERT INTO S_MIMAMORI_TAG VALUES (1,'学習'), (2,'生活'), (3,'友人関係'), (4,'健康'), (5,'家庭');
 
--- 専科クラスの初期名称（ClassKbn は clsCst.クラス区分）
+-- 専科クラスの初期名称（ClassKbn は clsCst.クラス区分。画面は組名に「組」を付けて出すので名称に「組」を付けず、普通の学級の組 1～ と重ならない A～H）
 CREATE TABLE S_CLASS_SENKA (
     ClassKbn INTEGER NOT NULL,
     RenNo    INTEGER NOT NULL,
     ClassNm  TEXT    NOT NULL,
     PRIMARY KEY (ClassKbn, RenNo)
 );
-INSERT INTO S_CLASS_SENKA VALUES (3,1,'1組'), (3,2,'2組'), (3,3,'3組'), (3,4,'4組'), (3,5,'5組'), (3,6,'6組'), (3,7,'7組'), (3,8,'8組');
+INSERT INTO S_CLASS_SENKA VALUES (3,1,'A'), (3,2,'B'), (3,3,'C'), (3,4,'D'), (3,5,'E'), (3,6,'F'), (3,7,'G'), (3,8,'H');
 
 -- ミニテストの準拠教科書（99=共通）と種類
 CREATE TABLE S_JUNKYO (

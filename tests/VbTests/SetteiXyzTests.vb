@@ -108,7 +108,7 @@ Public Class SetteiXyzTests
         Dim f = OpenForm()
         Assert.Equal(8, f.FpSpread1_Sheet1.RowCount - 1)
         組を作る(f, 1)
-        Assert.Equal({"1組"}, f.cmbClassRenNo.Items.Cast(Of Object).Select(Function(o) CType(o, KeyValuePair(Of String, String)).Value).ToArray)
+        Assert.Equal({"A"}, f.cmbClassRenNo.Items.Cast(Of Object).Select(Function(o) CType(o, KeyValuePair(Of String, String)).Value).ToArray)
         Drag(f, f.FpSpread1, f.FpSpread2, 0, 1, 2)
         Assert.Equal({"青木 一郎", "井上 さくら"}, Col(f.FpSpread2, 2))
         Assert.Equal({"1", "2"}, Col(f.FpSpread2, 1))
@@ -211,7 +211,7 @@ Public Class SetteiXyzTests
             Assert.False(CBool(Run(dlg, "checkInputExecute")))          ' どの組も使わない
             chk(1).Checked = True
             chk(2).Checked = True
-            txt(2).Text = "1組"
+            txt(2).Text = "A"
             Assert.False(CBool(Run(dlg, "checkInputExecute")))          ' 使う組の名前が重なる
             chk(2).Checked = False
             Assert.True(CBool(Run(dlg, "checkInputExecute")))           ' 使わない組なら重なってよい
@@ -240,7 +240,7 @@ Public Class SetteiXyzTests
         Assert.True(CBool(Run(f, "OnCloseButton")))
         f.Dispose()
         Assert.Equal(0, DbCount("SELECT COUNT(*) FROM M_CLASS WHERE ClassId LIKE 'Tmp%'"))
-        Assert.Equal(2, DbCount("SELECT COUNT(*) FROM D_JIDO_CLASS J JOIN M_CLASS C ON C.ClassId = J.ClassIdJido WHERE C.ClassKbn = 3 AND C.SubjectCd = 3 AND C.Kumi = '1組'"))
+        Assert.Equal(2, DbCount("SELECT COUNT(*) FROM D_JIDO_CLASS J JOIN M_CLASS C ON C.ClassId = J.ClassIdJido WHERE C.ClassKbn = 3 AND C.SubjectCd = 3 AND C.Kumi = 'A'"))
         Assert.Equal(5, DbCount("SELECT COUNT(*) FROM D_JIDO_CLASS WHERE ClassIdJido = 'C2026040101' AND MeiboNo BETWEEN 1 AND 5"))   ' 本籍学級の番号はそのまま
         Dim g = OpenForm()
         g.cmbClassRenNo.SelectedValue = "1"
@@ -262,9 +262,9 @@ Public Class SetteiXyzTests
         f.Dispose()
         Assert.Equal(1, DbCount("SELECT COUNT(*) FROM M_CLASS WHERE ClassKbn = 3 AND Kumi = 'さくら' AND DelFlg = 1"))
         f = OpenForm()
-        Assert.Equal({"2組"}, 組名(f))                                   ' 外した組はコンボに出ない
+        Assert.Equal({"B"}, 組名(f))                                   ' 外した組はコンボに出ない
         組を作る(f, 1)                                                   ' 付け直す
-        Assert.Equal({"さくら", "2組"}, 組名(f))
+        Assert.Equal({"さくら", "B"}, 組名(f))
     End Sub
 
     <Fact>
