@@ -458,6 +458,29 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub 得点集計表の観点名と児童の名前が切れない()
+        Using f = Open()
+            Using t As New F_GakuSyukei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                HandOn(f, t)
+                t.Show()
+                Application.DoEvents()
+                Dim sp = t.FpSpread1, sh = t.FpSpread1_Sheet1
+                Using bmp As New Bitmap(sp.Width, sp.Height)
+                    sp.DrawToBitmap(bmp, New Rectangle(0, 0, sp.Width, sp.Height))
+                    ' 国語の 思考・判断・表現（8文字）の見出しの枠の内側（罫線を除く）で、黒い点が右端にも下端にも届かない（切れた字は届く）
+                    Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 30).Column = 4).ToList()
+                    Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0), y).Row = 1).ToList()
+                    Dim ink = From x In xs.Skip(2).Take(xs.Count - 4) From y In ys.Skip(2).Take(ys.Count - 4) Where bmp.GetPixel(x, y).GetBrightness() < 0.5
+                    Assert.Equal("思考・判断・表現", sh.Cells(1, 4).Text)
+                    Assert.True(ink.Max(Function(p) p.x) < xs.Max() - 5 AndAlso ink.Max(Function(p) p.y) < ys.Max() - 5, ink.Max(Function(p) p.x) & " " & ink.Max(Function(p) p.y))
+                End Using
+                Dim nm = sh.Cells(5, 1)
+                Assert.True(TextRenderer.MeasureText(nm.Text, nm.Font).Width <= sh.Columns(1).Width, nm.Text)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 小設問入力をやめた単元の全員満点は直接入力の行を満点にし小設問の行は残す()
         ComDB.DBGlobal.G_DB.Connect()
         ComDB.DBGlobal.G_DB.Execute("INSERT INTO M_SYOSETSU_GAKUTORE (TeacherId, Nen, SubjectCd, TangenCd, Status) VALUES ('T0001', 4, 1, 'G4010', 0)")
