@@ -566,11 +566,11 @@ Public Class ComHimaFormB
 
     ''' <summary>
     ''' 学期コンボ：学期制の学期を出し、G_Gaki を選ぶ。学年(9)で開いた時、学年 を出すのは 年間 を見せる画面（全学期・観点表付き、学期コンボを隠す画面、
-    ''' 学年も = ModuleInitialize で 9 にした画面）だけ。ほかの画面は 9 を 1学期 にして開く（F_TokutenMini1 が F_SyukeiMin2 から戻る時と同じ）
+    ''' 学年も = ModuleInitialize で 9 にした画面）だけ（全学期・観点表付きは学期で開いても 学年 を出す）。ほかの画面は 9 を 1学期 にして開く（F_TokutenMini1 が F_SyukeiMin2 から戻る時と同じ）
     ''' </summary>
     Private Sub SetGakiItems(Optional ByVal 学年も As Boolean = False)
         Dim gakiSei As Integer = If(全校管理, _MyGakiSei, G_TC.D_TC_INFO.Gakisei)
-        学年も = clsGlobal.G_Gaki = 9 AndAlso (学年も OrElse Not UseGakiCombo() OrElse _学期コンボ種類 = 学期種類.全学期 OrElse _学期コンボ種類 = 学期種類.観点表付き)
+        学年も = clsGlobal.G_Gaki = 9 AndAlso (学年も OrElse Not UseGakiCombo()) OrElse _学期コンボ種類 = 学期種類.全学期 OrElse _学期コンボ種類 = 学期種類.観点表付き ' 年間を見せる画面は学期から開いても 学年 を選べる
         cmbGaki.SetList(G_SY.L_SY_GAKI.LIST.FindAll(Function(g) g.Gakisei = gakiSei AndAlso (g.Gaki <> 9 OrElse 学年も)), "NmGaki", "Gaki", clsGlobal.G_Gaki)
         If clsGlobal.G_Gaki = 9 AndAlso Not 学年も AndAlso cmbGaki.SelectedIndex >= 0 Then clsGlobal.G_Gaki = CInt(cmbGaki.SelectedValue)
     End Sub

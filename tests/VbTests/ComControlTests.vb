@@ -178,6 +178,12 @@ Public Class ComControlTests
                 Assert.Equal(If(k = ComHimaFormB.学期種類.通常, "1学期/1", "学年/9"), f.Controls.Find("cmbGaki", True)(0).Text & "/" & clsGlobal.G_Gaki)
             End Using
         Next
+        clsGlobal.G_Gaki = 1
+        Using f As New LogForm With {.教科コンボ使用 = False, .学級情報使用 = False, .学期コンボ種類 = ComHimaFormB.学期種類.全学期}
+            f.Show() ' 1学期 の画面（F_TokutenMini1）から開いた集計表も 学年 を選べる
+            Application.DoEvents()
+            Assert.Contains("学年", CType(f.Controls.Find("cmbGaki", True)(0), ComboBox).Items.Cast(Of Object).Select(Function(i) CType(f.Controls.Find("cmbGaki", True)(0), ComboBox).GetItemText(i)))
+        End Using
         ComDB.DBGlobal.G_DB.DisConnect()
     End Sub
 
