@@ -80,6 +80,24 @@ namespace CsTests
             finally { f.Close(); f.Dispose(); }
         }
 
+        /// <summary>様式2の観点の行の左に教科名（国語）が、知識・技能から主体的に学習に取り組む態度の行までの高さで出る</summary>
+        [Fact]
+        public void 様式2_観点の行の左に教科名が出る()
+        {
+            var f = Open(2, "外国語活動形式", "");
+            try
+            {
+                var labels = ((SectionReport)Member(f, "_PreviewArpt")).Sections["Detail"].Controls.OfType<Label>().Where(c => c.Visible).ToList();
+                var kanten = labels.Single(c => c.DataField == "Kanten1_0");
+                var subject = labels.Single(c => c.Text == "国語");
+                Assert.Equal("知識・技能", kanten.Text);
+                Assert.True(subject.Left + subject.Width <= kanten.Left, subject.Left + subject.Width + " > " + kanten.Left);
+                Assert.Equal(kanten.Top, subject.Top);
+                Assert.Equal(labels.Single(c => c.DataField == "Kanten1_2").Top + kanten.Height, subject.Top + subject.Height, 2);
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
         /// <summary>プレビューの表示倍率の欄は「ページ全体」「ページ幅」も切らずに出す</summary>
         [Fact]
         public void プレビューの表示倍率の欄は倍率の名前を切らずに出す()
