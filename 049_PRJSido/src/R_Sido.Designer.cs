@@ -119,6 +119,8 @@ namespace PRJ_Sido
         private GrapeCity.ActiveReports.SectionReportModel.Label Label113;
         // 外国語活動
         private GrapeCity.ActiveReports.SectionReportModel.Label Label244, Label245, Label246, Label247, Label248, Label249, Label250, Label251, Label252, Label253, Label254, Label255, Label256, Label257, Label258;
+        // 観点の行の左の教科名
+        private GrapeCity.ActiveReports.SectionReportModel.Label Label259, Label260, Label261, Label262, Label263;
         private GrapeCity.ActiveReports.SectionReportModel.Label Label114;
         private GrapeCity.ActiveReports.SectionReportModel.Label Label115;
         private GrapeCity.ActiveReports.SectionReportModel.Label Label116;
@@ -396,6 +398,11 @@ namespace PRJ_Sido
             this.Label256 = new GrapeCity.ActiveReports.SectionReportModel.Label();
             this.Label257 = new GrapeCity.ActiveReports.SectionReportModel.Label();
             this.Label258 = new GrapeCity.ActiveReports.SectionReportModel.Label();
+            this.Label259 = new GrapeCity.ActiveReports.SectionReportModel.Label();
+            this.Label260 = new GrapeCity.ActiveReports.SectionReportModel.Label();
+            this.Label261 = new GrapeCity.ActiveReports.SectionReportModel.Label();
+            this.Label262 = new GrapeCity.ActiveReports.SectionReportModel.Label();
+            this.Label263 = new GrapeCity.ActiveReports.SectionReportModel.Label();
             this.Label114 = new GrapeCity.ActiveReports.SectionReportModel.Label();
             this.Label115 = new GrapeCity.ActiveReports.SectionReportModel.Label();
             this.Label116 = new GrapeCity.ActiveReports.SectionReportModel.Label();
@@ -667,6 +674,11 @@ namespace PRJ_Sido
             this.Label256.Name = "Label256";
             this.Label257.Name = "Label257";
             this.Label258.Name = "Label258";
+            this.Label259.Name = "Label259";
+            this.Label260.Name = "Label260";
+            this.Label261.Name = "Label261";
+            this.Label262.Name = "Label262";
+            this.Label263.Name = "Label263";
             this.Label114.Name = "Label114";
             this.Label115.Name = "Label115";
             this.Label116.Name = "Label116";
@@ -866,8 +878,12 @@ namespace PRJ_Sido
             this.lblGakki9.Size = new System.Drawing.SizeF(1.472F, 0.19F);
             this.lblGakki9.Text = "学年";
             this.lblGakki9.Style = "font-size: 8pt; text-align: center; background-color: #DDDDDD";
-            this.Label9.Location = new System.Drawing.PointF(0F, 1.09F);
-            this.Label9.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label259.Location = new System.Drawing.PointF(0F, 1.09F);
+            this.Label259.Size = new System.Drawing.SizeF(0.2F, 0.58F);
+            this.Label259.Text = "国語";
+            this.Label259.Style = "font-size: 7.5pt; text-align: center; background-color: #EEEEEE";
+            this.Label9.Location = new System.Drawing.PointF(0.22F, 1.09F);
+            this.Label9.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label9.DataField = "Kanten1_0";
             this.Label9.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label10.Location = new System.Drawing.PointF(1.5F, 1.09F);
@@ -886,8 +902,8 @@ namespace PRJ_Sido
             this.Label13.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label13.DataField = "Hyoka1_0_9";
             this.Label13.Style = "font-size: 8pt";
-            this.Label14.Location = new System.Drawing.PointF(0F, 1.29F);
-            this.Label14.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label14.Location = new System.Drawing.PointF(0.22F, 1.29F);
+            this.Label14.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label14.DataField = "Kanten1_1";
             this.Label14.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label15.Location = new System.Drawing.PointF(1.5F, 1.29F);
@@ -906,10 +922,10 @@ namespace PRJ_Sido
             this.Label18.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label18.DataField = "Hyoka1_1_9";
             this.Label18.Style = "font-size: 8pt";
-            this.Label19.Location = new System.Drawing.PointF(0F, 1.49F);
-            this.Label19.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label19.Location = new System.Drawing.PointF(0.22F, 1.49F);
+            this.Label19.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label19.DataField = "Kanten1_2";
-            this.Label19.Style = "font-size: 7.5pt; background-color: #EEEEEE";
+            this.Label19.Style = "font-size: 6.5pt; background-color: #EEEEEE";
             this.Label20.Location = new System.Drawing.PointF(1.5F, 1.49F);
             this.Label20.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label20.DataField = "Hyoka1_2_1";
@@ -926,8 +942,12 @@ namespace PRJ_Sido
             this.Label23.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label23.DataField = "Hyoka1_2_9";
             this.Label23.Style = "font-size: 8pt";
-            this.Label24.Location = new System.Drawing.PointF(0F, 1.69F);
-            this.Label24.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label260.Location = new System.Drawing.PointF(0F, 1.69F);
+            this.Label260.Size = new System.Drawing.SizeF(0.2F, 0.58F);
+            this.Label260.Text = "社会";
+            this.Label260.Style = "font-size: 7.5pt; text-align: center; background-color: #EEEEEE";
+            this.Label24.Location = new System.Drawing.PointF(0.22F, 1.69F);
+            this.Label24.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label24.DataField = "Kanten2_0";
             this.Label24.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label25.Location = new System.Drawing.PointF(1.5F, 1.69F);
@@ -946,8 +966,8 @@ namespace PRJ_Sido
             this.Label28.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label28.DataField = "Hyoka2_0_9";
             this.Label28.Style = "font-size: 8pt";
-            this.Label29.Location = new System.Drawing.PointF(0F, 1.89F);
-            this.Label29.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label29.Location = new System.Drawing.PointF(0.22F, 1.89F);
+            this.Label29.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label29.DataField = "Kanten2_1";
             this.Label29.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label30.Location = new System.Drawing.PointF(1.5F, 1.89F);
@@ -966,10 +986,10 @@ namespace PRJ_Sido
             this.Label33.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label33.DataField = "Hyoka2_1_9";
             this.Label33.Style = "font-size: 8pt";
-            this.Label34.Location = new System.Drawing.PointF(0F, 2.09F);
-            this.Label34.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label34.Location = new System.Drawing.PointF(0.22F, 2.09F);
+            this.Label34.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label34.DataField = "Kanten2_2";
-            this.Label34.Style = "font-size: 7.5pt; background-color: #EEEEEE";
+            this.Label34.Style = "font-size: 6.5pt; background-color: #EEEEEE";
             this.Label35.Location = new System.Drawing.PointF(1.5F, 2.09F);
             this.Label35.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label35.DataField = "Hyoka2_2_1";
@@ -986,8 +1006,12 @@ namespace PRJ_Sido
             this.Label38.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label38.DataField = "Hyoka2_2_9";
             this.Label38.Style = "font-size: 8pt";
-            this.Label39.Location = new System.Drawing.PointF(0F, 2.29F);
-            this.Label39.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label261.Location = new System.Drawing.PointF(0F, 2.29F);
+            this.Label261.Size = new System.Drawing.SizeF(0.2F, 0.58F);
+            this.Label261.Text = "算数";
+            this.Label261.Style = "font-size: 7.5pt; text-align: center; background-color: #EEEEEE";
+            this.Label39.Location = new System.Drawing.PointF(0.22F, 2.29F);
+            this.Label39.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label39.DataField = "Kanten3_0";
             this.Label39.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label40.Location = new System.Drawing.PointF(1.5F, 2.29F);
@@ -1006,8 +1030,8 @@ namespace PRJ_Sido
             this.Label43.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label43.DataField = "Hyoka3_0_9";
             this.Label43.Style = "font-size: 8pt";
-            this.Label44.Location = new System.Drawing.PointF(0F, 2.49F);
-            this.Label44.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label44.Location = new System.Drawing.PointF(0.22F, 2.49F);
+            this.Label44.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label44.DataField = "Kanten3_1";
             this.Label44.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label45.Location = new System.Drawing.PointF(1.5F, 2.49F);
@@ -1026,10 +1050,10 @@ namespace PRJ_Sido
             this.Label48.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label48.DataField = "Hyoka3_1_9";
             this.Label48.Style = "font-size: 8pt";
-            this.Label49.Location = new System.Drawing.PointF(0F, 2.69F);
-            this.Label49.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label49.Location = new System.Drawing.PointF(0.22F, 2.69F);
+            this.Label49.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label49.DataField = "Kanten3_2";
-            this.Label49.Style = "font-size: 7.5pt; background-color: #EEEEEE";
+            this.Label49.Style = "font-size: 6.5pt; background-color: #EEEEEE";
             this.Label50.Location = new System.Drawing.PointF(1.5F, 2.69F);
             this.Label50.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label50.DataField = "Hyoka3_2_1";
@@ -1046,8 +1070,12 @@ namespace PRJ_Sido
             this.Label53.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label53.DataField = "Hyoka3_2_9";
             this.Label53.Style = "font-size: 8pt";
-            this.Label54.Location = new System.Drawing.PointF(0F, 2.89F);
-            this.Label54.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label262.Location = new System.Drawing.PointF(0F, 2.89F);
+            this.Label262.Size = new System.Drawing.SizeF(0.2F, 0.58F);
+            this.Label262.Text = "理科";
+            this.Label262.Style = "font-size: 7.5pt; text-align: center; background-color: #EEEEEE";
+            this.Label54.Location = new System.Drawing.PointF(0.22F, 2.89F);
+            this.Label54.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label54.DataField = "Kanten4_0";
             this.Label54.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label55.Location = new System.Drawing.PointF(1.5F, 2.89F);
@@ -1066,8 +1094,8 @@ namespace PRJ_Sido
             this.Label58.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label58.DataField = "Hyoka4_0_9";
             this.Label58.Style = "font-size: 8pt";
-            this.Label59.Location = new System.Drawing.PointF(0F, 3.09F);
-            this.Label59.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label59.Location = new System.Drawing.PointF(0.22F, 3.09F);
+            this.Label59.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label59.DataField = "Kanten4_1";
             this.Label59.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label60.Location = new System.Drawing.PointF(1.5F, 3.09F);
@@ -1086,10 +1114,10 @@ namespace PRJ_Sido
             this.Label63.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label63.DataField = "Hyoka4_1_9";
             this.Label63.Style = "font-size: 8pt";
-            this.Label64.Location = new System.Drawing.PointF(0F, 3.29F);
-            this.Label64.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label64.Location = new System.Drawing.PointF(0.22F, 3.29F);
+            this.Label64.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label64.DataField = "Kanten4_2";
-            this.Label64.Style = "font-size: 7.5pt; background-color: #EEEEEE";
+            this.Label64.Style = "font-size: 6.5pt; background-color: #EEEEEE";
             this.Label65.Location = new System.Drawing.PointF(1.5F, 3.29F);
             this.Label65.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label65.DataField = "Hyoka4_2_1";
@@ -1106,8 +1134,12 @@ namespace PRJ_Sido
             this.Label68.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label68.DataField = "Hyoka4_2_9";
             this.Label68.Style = "font-size: 8pt";
-            this.Label69.Location = new System.Drawing.PointF(0F, 3.49F);
-            this.Label69.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label263.Location = new System.Drawing.PointF(0F, 3.49F);
+            this.Label263.Size = new System.Drawing.SizeF(0.2F, 0.58F);
+            this.Label263.Text = "外国語";
+            this.Label263.Style = "font-size: 7.5pt; text-align: center; background-color: #EEEEEE";
+            this.Label69.Location = new System.Drawing.PointF(0.22F, 3.49F);
+            this.Label69.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label69.DataField = "Kanten10_0";
             this.Label69.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label70.Location = new System.Drawing.PointF(1.5F, 3.49F);
@@ -1126,8 +1158,8 @@ namespace PRJ_Sido
             this.Label73.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label73.DataField = "Hyoka10_0_9";
             this.Label73.Style = "font-size: 8pt";
-            this.Label74.Location = new System.Drawing.PointF(0F, 3.69F);
-            this.Label74.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label74.Location = new System.Drawing.PointF(0.22F, 3.69F);
+            this.Label74.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label74.DataField = "Kanten10_1";
             this.Label74.Style = "font-size: 7.5pt; background-color: #EEEEEE";
             this.Label75.Location = new System.Drawing.PointF(1.5F, 3.69F);
@@ -1146,10 +1178,10 @@ namespace PRJ_Sido
             this.Label78.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label78.DataField = "Hyoka10_1_9";
             this.Label78.Style = "font-size: 8pt";
-            this.Label79.Location = new System.Drawing.PointF(0F, 3.89F);
-            this.Label79.Size = new System.Drawing.SizeF(1.48F, 0.18F);
+            this.Label79.Location = new System.Drawing.PointF(0.22F, 3.89F);
+            this.Label79.Size = new System.Drawing.SizeF(1.26F, 0.18F);
             this.Label79.DataField = "Kanten10_2";
-            this.Label79.Style = "font-size: 7.5pt; background-color: #EEEEEE";
+            this.Label79.Style = "font-size: 6.5pt; background-color: #EEEEEE";
             this.Label80.Location = new System.Drawing.PointF(1.5F, 3.89F);
             this.Label80.Size = new System.Drawing.SizeF(1.472F, 0.18F);
             this.Label80.DataField = "Hyoka10_2_1";
@@ -1891,7 +1923,7 @@ namespace PRJ_Sido
             this.Detail.Name = "Detail";
             this.Detail.Height = 22.76F;
             this.Detail.Controls.AddRange(new GrapeCity.ActiveReports.SectionReportModel.ARControl[] {
-                this.Label1, this.Label2, this.Label3, this.Label4, this.Label5, this.Label6, this.Label7, this.Label8, this.Label9, this.Label10, this.Label11, this.Label12, this.Label13, this.Label14, this.Label15, this.Label16, this.Label17, this.Label18, this.Label19, this.Label20, this.Label21, this.Label22, this.Label23, this.Label24, this.Label25, this.Label26, this.Label27, this.Label28, this.Label29, this.Label30, this.Label31, this.Label32, this.Label33, this.Label34, this.Label35, this.Label36, this.Label37, this.Label38, this.Label39, this.Label40, this.Label41, this.Label42, this.Label43, this.Label44, this.Label45, this.Label46, this.Label47, this.Label48, this.Label49, this.Label50, this.Label51, this.Label52, this.Label53, this.Label54, this.Label55, this.Label56, this.Label57, this.Label58, this.Label59, this.Label60, this.Label61, this.Label62, this.Label63, this.Label64, this.Label65, this.Label66, this.Label67, this.Label68, this.Label69, this.Label70, this.Label71, this.Label72, this.Label73, this.Label74, this.Label75, this.Label76, this.Label77, this.Label78, this.Label79, this.Label80, this.Label81, this.Label82, this.Label83, this.Label84, this.Label85, this.Label86, this.Label87, this.Label88, this.Label89, this.Label90, this.Label91, this.Label92, this.Label93, this.Label94, this.Label95, this.Label96, this.Label97, this.Label98, this.Label99, this.Label100, this.Label101, this.Label102, this.Label103, this.Label104, this.Label105, this.Label106, this.Label107, this.Label108, this.Label109, this.Label110, this.Label111, this.Label112, this.Label113, this.Label244, this.Label245, this.Label246, this.Label247, this.Label248, this.Label249, this.Label250, this.Label251, this.Label252, this.Label253, this.Label254, this.Label255, this.Label256, this.Label257, this.Label258, this.Label114, this.Label115, this.Label116, this.Label117, this.Label118, this.Label119, this.Label120, this.Label121, this.Label122, this.Label123, this.Label124, this.Label125, this.Label126, this.Label127, this.Label128, this.Label129, this.Label130, this.Label131, this.Label132, this.Label133, this.Label134, this.Label135, this.Label136, this.Label137, this.Label138, this.Label139, this.Label140, this.Label141, this.Label142, this.Label143, this.Label144, this.Label145, this.Label146, this.Label147, this.Label148, this.Label149, this.Label150, this.Label151, this.Label152, this.Label153, this.Label154, this.Label155, this.Label156, this.Label157, this.Label158, this.Label159, this.Label160, this.Label161, this.Label162, this.Label163, this.Label164, this.Label165, this.Label166, this.Label167, this.Label168, this.Label169, this.Label170, this.Label171, this.Label172, this.Label173, this.Label174, this.Label175, this.Label176, this.Label177, this.Label178, this.Label179, this.Label180, this.Label181, this.Label182, this.Label183, this.Label184, this.Label185, this.Label186, this.Label187, this.Label188, this.Label189, this.Label190, this.Label191, this.Label192, this.Label193, this.Label194, this.Label195, this.Label196, this.Label197, this.Label198, this.Label199, this.Label200, this.Label201, this.Label202, this.Label203, this.Label204, this.Label205, this.Label206, this.Label207, this.Label208, this.Label209, this.Label210, this.Label211, this.Label212, this.Label213, this.Label214, this.Label215, this.Label216, this.Label217, this.Label218, this.Label219, this.Label220, this.Label221, this.Label222, this.Label223, this.Label224, this.Label225, this.Label226, this.Label227, this.Label228, this.Label229, this.Label230, this.Label231, this.Label232, this.Label233, this.Label234, this.Label235, this.Label236, this.Label237, this.Label238, this.Label239, this.Label240, this.Label241, this.Label242, this.Label243, this.Line1, this.Line2, this.lblDate1, this.lblDate2, this.lblGakki1, this.lblGakki2, this.lblGakki3, this.lblGakki9, this.lblGakki1B, this.lblGakki2B, this.lblGakki3B, this.lblGakki9B, this.lblPage
+                this.Label1, this.Label2, this.Label3, this.Label4, this.Label5, this.Label6, this.Label7, this.Label8, this.Label9, this.Label10, this.Label11, this.Label12, this.Label13, this.Label14, this.Label15, this.Label16, this.Label17, this.Label18, this.Label19, this.Label20, this.Label21, this.Label22, this.Label23, this.Label24, this.Label25, this.Label26, this.Label27, this.Label28, this.Label29, this.Label30, this.Label31, this.Label32, this.Label33, this.Label34, this.Label35, this.Label36, this.Label37, this.Label38, this.Label39, this.Label40, this.Label41, this.Label42, this.Label43, this.Label44, this.Label45, this.Label46, this.Label47, this.Label48, this.Label49, this.Label50, this.Label51, this.Label52, this.Label53, this.Label54, this.Label55, this.Label56, this.Label57, this.Label58, this.Label59, this.Label60, this.Label61, this.Label62, this.Label63, this.Label64, this.Label65, this.Label66, this.Label67, this.Label68, this.Label69, this.Label70, this.Label71, this.Label72, this.Label73, this.Label74, this.Label75, this.Label76, this.Label77, this.Label78, this.Label79, this.Label80, this.Label81, this.Label82, this.Label83, this.Label84, this.Label85, this.Label86, this.Label87, this.Label88, this.Label89, this.Label90, this.Label91, this.Label92, this.Label93, this.Label94, this.Label95, this.Label96, this.Label97, this.Label98, this.Label99, this.Label100, this.Label101, this.Label102, this.Label103, this.Label104, this.Label105, this.Label106, this.Label107, this.Label108, this.Label109, this.Label110, this.Label111, this.Label112, this.Label113, this.Label244, this.Label245, this.Label246, this.Label247, this.Label248, this.Label249, this.Label250, this.Label251, this.Label252, this.Label253, this.Label254, this.Label255, this.Label256, this.Label257, this.Label258, this.Label259, this.Label260, this.Label261, this.Label262, this.Label263, this.Label114, this.Label115, this.Label116, this.Label117, this.Label118, this.Label119, this.Label120, this.Label121, this.Label122, this.Label123, this.Label124, this.Label125, this.Label126, this.Label127, this.Label128, this.Label129, this.Label130, this.Label131, this.Label132, this.Label133, this.Label134, this.Label135, this.Label136, this.Label137, this.Label138, this.Label139, this.Label140, this.Label141, this.Label142, this.Label143, this.Label144, this.Label145, this.Label146, this.Label147, this.Label148, this.Label149, this.Label150, this.Label151, this.Label152, this.Label153, this.Label154, this.Label155, this.Label156, this.Label157, this.Label158, this.Label159, this.Label160, this.Label161, this.Label162, this.Label163, this.Label164, this.Label165, this.Label166, this.Label167, this.Label168, this.Label169, this.Label170, this.Label171, this.Label172, this.Label173, this.Label174, this.Label175, this.Label176, this.Label177, this.Label178, this.Label179, this.Label180, this.Label181, this.Label182, this.Label183, this.Label184, this.Label185, this.Label186, this.Label187, this.Label188, this.Label189, this.Label190, this.Label191, this.Label192, this.Label193, this.Label194, this.Label195, this.Label196, this.Label197, this.Label198, this.Label199, this.Label200, this.Label201, this.Label202, this.Label203, this.Label204, this.Label205, this.Label206, this.Label207, this.Label208, this.Label209, this.Label210, this.Label211, this.Label212, this.Label213, this.Label214, this.Label215, this.Label216, this.Label217, this.Label218, this.Label219, this.Label220, this.Label221, this.Label222, this.Label223, this.Label224, this.Label225, this.Label226, this.Label227, this.Label228, this.Label229, this.Label230, this.Label231, this.Label232, this.Label233, this.Label234, this.Label235, this.Label236, this.Label237, this.Label238, this.Label239, this.Label240, this.Label241, this.Label242, this.Label243, this.Line1, this.Line2, this.lblDate1, this.lblDate2, this.lblGakki1, this.lblGakki2, this.lblGakki3, this.lblGakki9, this.lblGakki1B, this.lblGakki2B, this.lblGakki3B, this.lblGakki9B, this.lblPage
             });
             this.PageFooter.Name = "PageFooter";
             this.PageFooter.Height = 0F;

@@ -80,14 +80,20 @@ namespace CsTests
             finally { f.Close(); f.Dispose(); }
         }
 
-        /// <summary>様式2の観点の行の左に教科名（国語）が、知識・技能から主体的に学習に取り組む態度の行までの高さで出る</summary>
-        [Fact]
-        public void 様式2_観点の行の左に教科名が出る()
+        /// <summary>様式1・2の観点の行の左に教科名（国語）が、知識・技能から主体的に学習に取り組む態度の行までの高さで出る</summary>
+        [Theory]
+        [InlineData(2, "", "R_Sido2")]
+        [InlineData(2, "0", "R_Sido2B")]
+        [InlineData(1, "1", "R_Sido")]
+        [InlineData(1, "0", "R_SidoB")]
+        public void 観点の行の左に教科名が出る(int yousiki, string s01, string report)
         {
-            var f = Open(2, "外国語活動形式", "");
+            var f = Open(yousiki, "外国語活動形式", s01);
             try
             {
-                var labels = ((SectionReport)Member(f, "_PreviewArpt")).Sections["Detail"].Controls.OfType<Label>().Where(c => c.Visible).ToList();
+                var rpt = (SectionReport)Member(f, "_PreviewArpt");
+                Assert.Equal(report, rpt.GetType().Name);
+                var labels = rpt.Sections["Detail"].Controls.OfType<Label>().Where(c => c.Visible).ToList();
                 var kanten = labels.Single(c => c.DataField == "Kanten1_0");
                 var subject = labels.Single(c => c.Text == "国語");
                 Assert.Equal("知識・技能", kanten.Text);
