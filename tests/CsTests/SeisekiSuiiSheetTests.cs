@@ -177,50 +177,43 @@ namespace CsTests
             }
         }
 
-        [Fact]
-        public void Excelは児童ごとのシートに値を書き雛形を消す()
+        /// <summary>雛形を写したファイルに出席番号 min～max（selectedOnly は選んだ児童だけ）の児童を書き、そのブックを開く</summary>
+        private XSSFWorkbook Excelを書く(bool selectedOnly, int min, int max)
         {
             string file = Path.Combine(_Dir, "out.xlsx");
             File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "個人別成績推移シート.xlsx"), file);
             using (var f = OpenForm())
-            using (var range = new Where(f, false, 1, 2))
+            using (var range = new Where(f, selectedOnly, min, max))
             {
                 Run(f, "MakeExcelFile", file, range);
             }
-            using (var fs = File.OpenRead(file))
-            {
-                var wb = new XSSFWorkbook(fs);
-                Assert.Equal(new[] { "1青木 一郎", "2井上 さくら" }, Enumerable.Range(0, wb.NumberOfSheets).Select(i => wb.GetSheetName(i)));
-                var sh = wb.GetSheetAt(0);
-                Assert.Equal("【算数】", sh.GetRow(0).GetCell(5).StringCellValue);
-                Assert.StartsWith("2026年度", sh.GetRow(0).GetCell(11).StringCellValue);
-                Assert.Equal("１年(2023年)", sh.GetRow(2).GetCell(3).StringCellValue);
-                Assert.Equal("知識・技能", sh.GetRow(5).GetCell(1).StringCellValue);
-                Assert.Equal(new[] { 72d, 80d, 90d }, new[] { 3, 4, 12 }.Select(c => sh.GetRow(5).GetCell(c).NumericCellValue));
-                Assert.True(sh.GetRow(5).GetCell(5) == null || sh.GetRow(5).GetCell(5).CellType == NPOI.SS.UserModel.CellType.Blank);
-                Assert.Equal(76d, sh.GetRow(12).GetCell(3).NumericCellValue);
-            }
+            using (var fs = File.OpenRead(file)) return new XSSFWorkbook(fs);
+        }
+
+        [Fact]
+        public void Excelは児童ごとのシートに値を書き雛形を消す()
+        {
+            var wb = Excelを書く(false, 1, 2);
+            Assert.Equal(new[] { "1青木 一郎", "2井上 さくら" }, Enumerable.Range(0, wb.NumberOfSheets).Select(i => wb.GetSheetName(i)));
+            var sh = wb.GetSheetAt(0);
+            Assert.Equal("【算数】", sh.GetRow(0).GetCell(5).StringCellValue);
+            Assert.StartsWith("2026年度", sh.GetRow(0).GetCell(11).StringCellValue);
+            Assert.Equal("１年(2023年)", sh.GetRow(2).GetCell(3).StringCellValue);
+            Assert.Equal("知識・技能", sh.GetRow(5).GetCell(1).StringCellValue);
+            Assert.Equal(new[] { 72d, 80d, 90d }, new[] { 3, 4, 12 }.Select(c => sh.GetRow(5).GetCell(c).NumericCellValue));
+            Assert.True(sh.GetRow(5).GetCell(5) == null || sh.GetRow(5).GetCell(5).CellType == NPOI.SS.UserModel.CellType.Blank);
+            Assert.Equal(76d, sh.GetRow(12).GetCell(3).NumericCellValue);
         }
 
         [Fact]
         public void Excelの児童シートのグラフは自分のシートを参照する()
         {
-            string file = Path.Combine(_Dir, "out.xlsx");
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "個人別成績推移シート.xlsx"), file);
-            using (var f = OpenForm())
-            using (var range = new Where(f, false, 1, 2))
+            var wb = Excelを書く(false, 1, 2);
+            for (int i = 0; i < wb.NumberOfSheets; i++)
             {
-                Run(f, "MakeExcelFile", file, range);
-            }
-            using (var fs = File.OpenRead(file))
-            {
-                var wb = new XSSFWorkbook(fs);
-                for (int i = 0; i < wb.NumberOfSheets; i++)
-                {
-                    var charts = ((XSSFDrawing)wb.GetSheetAt(i).DrawingPatriarch).GetCharts();
-                    var refs = charts.SelectMany(c => Regex.Matches(new StreamReader(c.GetPackagePart().GetInputStream()).ReadToEnd(), "<c:f>'?(.*?)'?!").Cast<Match>().Select(m => m.Groups[1].Value));
-                    Assert.Equal(Enumerable.Repeat(wb.GetSheetName(i), 10), refs);
-                }
+                var charts = ((XSSFDrawing)wb.GetSheetAt(i).DrawingPatriarch).GetCharts();
+                var refs = charts.SelectMany(c => Regex.Matches(new StreamReader(c.GetPackagePart().GetInputStream()).ReadToEnd(), "<c:f>'?(.*?)'?!").Cast<Match>().Select(m => m.Groups[1].Value));
+                Assert.Equal(Enumerable.Repeat(wb.GetSheetName(i), 10), refs);
             }
         }
 
@@ -239,20 +232,10 @@ namespace CsTests
         [Fact]
         public void Excelの年間の行は値の下にどの学年かを出す()
         {
-            string file = Path.Combine(_Dir, "out.xlsx");
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "個人別成績推移シート.xlsx"), file);
-            using (var f = OpenForm())
-            using (var only = new Where(f, true, 1, 99))
-            {
-                Run(f, "MakeExcelFile", file, only);
-            }
-            using (var fs = File.OpenRead(file))
-            {
-                var sh = new XSSFWorkbook(fs).GetSheetAt(0);
-                // 年間は学年ごとに D～I の1列ずつ（4年の 90 は G13）で、上の見出しの学年（D～F が1年）とは並びが違う
-                Assert.Equal(new[] { 76d, 90d }, new[] { 3, 6 }.Select(c => sh.GetRow(12).GetCell(c).NumericCellValue));
-                Assert.Equal(new[] { "１年", "４年", "６年" }, new[] { 3, 6, 8 }.Select(c => sh.GetRow(13).GetCell(c).StringCellValue));
-            }
+            var sh = Excelを書く(true, 1, 99).GetSheetAt(0);
+            // 年間は学年ごとに D～I の1列ずつ（4年の 90 は G13）で、上の見出しの学年（D～F が1年）とは並びが違う
+            Assert.Equal(new[] { 76d, 90d }, new[] { 3, 6 }.Select(c => sh.GetRow(12).GetCell(c).NumericCellValue));
+            Assert.Equal(new[] { "１年", "４年", "６年" }, new[] { 3, 6, 8 }.Select(c => sh.GetRow(13).GetCell(c).StringCellValue));
         }
     }
 }
