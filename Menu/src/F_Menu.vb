@@ -263,11 +263,18 @@ Public Class F_Menu
         If login Is Nothing Then Return
         Start.SelectTeacher(login.TeacherId, CInt(numNendo.Value), Math.Max(login.Nen, 1), clsGlobal.G_Gaki)
         SetGakiItems()
+        SetClassItems()
+    End Sub
+
+    ''' <summary>
+    ''' 学級の一覧：使っている学級。先生を選んだ時と、画面（少人数クラスの設定など）が閉じた時に作り、選んでいた学級が残っていればそれを選ぶ
+    ''' </summary>
+    Private Sub SetClassItems()
+        Dim old = TryCast(cmbClass.SelectedItem, ComTeacher.TC_CLASS)
         cmbClass.Items.Clear()
-        For Each cls As ComTeacher.TC_CLASS In ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST.Where(Function(c) c.DelFlg <> 1) ' 外した少人数クラスは出さない
-            cmbClass.Items.Add(cls)
-        Next
-        If cmbClass.Items.Count > 0 Then cmbClass.SelectedIndex = 0
+        cmbClass.Items.AddRange(ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST.Where(Function(c) c.DelFlg <> 1).ToArray()) ' 外した少人数クラスは出さない
+        cmbClass.SelectedItem = cmbClass.Items.Cast(Of ComTeacher.TC_CLASS).FirstOrDefault(Function(c) old IsNot Nothing AndAlso c.ClassId = old.ClassId)
+        If cmbClass.SelectedIndex < 0 AndAlso cmbClass.Items.Count > 0 Then cmbClass.SelectedIndex = 0
     End Sub
 
     ''' <summary>
@@ -306,6 +313,7 @@ Public Class F_Menu
             frm.ShowDialog(Me)
         End Using
         SetGakiItems()
+        SetClassItems()
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click

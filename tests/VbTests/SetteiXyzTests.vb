@@ -50,7 +50,7 @@ Public Class SetteiXyzTests
     End Function
 
     ''' <summary>組編集の画面で連番 RenNo の組を入れて（名前があればその名前で、外す組があれば外して）OK し、コンボのその組を選ぶ</summary>
-    Private Shared Sub 組を作る(ByVal f As F_SETTEIXYZ, ByVal RenNo As Integer, Optional ByVal 名前 As String = Nothing, Optional ByVal 外す As Integer = 0)
+    Friend Shared Sub 組を作る(ByVal f As F_SETTEIXYZ, ByVal RenNo As Integer, Optional ByVal 名前 As String = Nothing, Optional ByVal 外す As Integer = 0)
         Dim h As EventHandler = Nothing
         h = Sub(s, e)
                 Dim dlg = Application.OpenForms.OfType(Of F_SETTEIXYZ_NAME).FirstOrDefault

@@ -52,4 +52,40 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 少人数クラスの設定を閉じるとメニューの学級は使っている学級_選んでいた学級はそのまま()
+        Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "start" & Guid.NewGuid().ToString("N")))
+        Menu.Start.OpenDatabase()
+        Try
+            Using frm As New Menu.F_Menu
+                frm.Show()
+                frm.lvwMenu.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "少人数クラスの設定").Selected = True
+                Dim 設定 = Sub(組 As Action(Of PRJ_SetteiXyz.F_SETTEIXYZ))
+                               Dim t As New Timer With {.Interval = 200}
+                               AddHandler t.Tick, Sub()
+                                                      For Each f In Application.OpenForms.OfType(Of PRJ_SetteiXyz.F_SETTEIXYZ).ToList
+                                                          t.Stop()
+                                                          組(f)
+                                                          ComControlTests.CloseBox(f)   ' 保存して閉じる
+                                                      Next
+                                                  End Sub
+                               t.Start()
+                               frm.btnOpen.PerformClick()
+                           End Sub
+                Dim 学級 = Function() frm.cmbClass.Items.Cast(Of Object).Select(Function(o) frm.cmbClass.GetItemText(o)).ToArray
+                設定(Sub(f)
+                       SetteiXyzTests.組を作る(f, 1)
+                       SetteiXyzTests.組を作る(f, 2)
+                   End Sub)
+                Assert.Equal({"4年1組", "4年A組", "4年B組"}, 学級())
+                frm.cmbClass.SelectedIndex = 2
+                設定(Sub(f) SetteiXyzTests.組を作る(f, 2, 外す:=1))
+                Assert.Equal({"4年1組", "4年B組"}, 学級())
+                Assert.Equal("4年B組", frm.cmbClass.Text)
+            End Using
+        Finally
+            ComDB.DBGlobal.G_DB.DisConnect()
+        End Try
+    End Sub
+
 End Class
