@@ -682,6 +682,12 @@ Public Class F_SetteiMini1
 
                     DBGlobal.G_TC.L_TC_KANTEN_MINI.SetData(tc_MINI_KANTEN)
 
+                    ' As on saving (CheckValue), codes 5 and 6 are summed into the combined 言語
+                    ' entry (code 4) placed before them, also for the other terms' units.
+                    If tc_MINI_KANTEN.KantenCd = 5 OrElse tc_MINI_KANTEN.KantenCd = 6 Then
+                        DBGlobal.G_TC.L_TC_KANTEN_MINI.UpdateGengoKanten(1, tc_MINI_KANTEN.TangenCd, 0).Haiten += tc_MINI_KANTEN.Haiten
+                    End If
+
                 Next
 
             Next

@@ -391,6 +391,33 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 設定_教科書から写した他の学期の単元も言語を出し学年の配点に数える()
+        ' 国語の単元を無くし、1学期の設定で教科書の2学期の単元も写す
+        ComDB.DBGlobal.G_DB.Execute("DELETE FROM M_TANGEN_MINI WHERE TangenCd = 'K1'")
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+        教科書の漢字ミニテストを設定する()
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 2)
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = f.cmbTangen.FindString("漢字ミニテスト３")
+            Assert.Equal({"言語,漢字,言葉", "20,10,10,20"}, {Row(f.FpSpread1_Sheet1, 0, {2, 3, 4}), Row(f.FpSpread1_Sheet1, 1, {2, 3, 4, 5})})
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 9)
+        Dim s = Open(New F_SyukeiMin2())
+        Try
+            Dim sh = s.FpSpread1_Sheet1
+            ' 言語の配点：1学期の漢字ミニテスト１・２の 40 と 2学期の漢字ミニテスト３の 20（漢字・言葉の年間と同じ）
+            Assert.Equal("60", sh.Cells(3, Enumerable.Range(0, sh.ColumnCount).First(Function(c) sh.Cells(0, c).Text = "言語")).Text)
+        Finally
+            s.Close()
+            s.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 初期データの単元_教科書から作った漢字ミニテストの得点が相関シートの漢字に入る()
         教科書の漢字ミニテストを設定する()
         Dim f = Open(New F_TokutenMini1())
