@@ -625,10 +625,18 @@ Partial Public Class ComSpread
     Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
         If EditModePermanent AndAlso Not EditMode AndAlso ActiveSheet IsNot Nothing AndAlso ActiveSheet.RowCount > 0 AndAlso
            Not ActiveSheet.ActiveCell.Locked Then
-            RaiseEvent CustomEditingControlKeyDown(Me, e)
+            RaiseEditingKeyDown(Me, e)
             If e.Handled OrElse e.SuppressKeyPress Then Return
         End If
         MyBase.OnKeyDown(e)
+    End Sub
+
+    ''' <summary>CustomEditingControlKeyDown を起こす。処理側がアクティブセルの値を入れたら利用者の入力として元に戻す記録に加える</summary>
+    Private Sub RaiseEditingKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Dim cell As Cell = ActiveSheet.ActiveCell
+        Dim before As Object = cell.Value
+        RaiseEvent CustomEditingControlKeyDown(sender, e)
+        If Not Object.Equals(before, cell.Value) Then AddUndo(cell.Row, cell.Column, before, cell.Value) : CellModified = True
     End Sub
 
     ''' <summary>マウスでアクティブセルが移ったか</summary>
@@ -658,7 +666,7 @@ Partial Public Class ComSpread
         EditCell = ActiveSheet.ActiveCell
         AddHandler ed.Click, Sub(s, a) RaiseEvent CustomEditingControlClick(s, a)
         AddHandler ed.DoubleClick, Sub(s, a) RaiseEvent CustomEditingControlDoubleClick(s, a)
-        AddHandler ed.KeyDown, Sub(s, a) RaiseEvent CustomEditingControlKeyDown(s, a)
+        AddHandler ed.KeyDown, AddressOf RaiseEditingKeyDown
         AddHandler ed.KeyPress, AddressOf Editor_KeyPress
         Dim cb As ComboBox = TryCast(ed, ComboBox)
         Dim cell As Cell = EditCell

@@ -215,6 +215,29 @@ Public Class HyoteiHenTests
     End Sub
 
     <Fact>
+    Public Sub 自動評定でキーで入れた評価も元に戻しやり直せ評定が付いてくる()
+        Using f = Open()
+            Using h As New F_AyumiHyotei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                h.Show()
+                h.chkGaki.First(Function(c) CInt(c.Tag) = 1).Checked = True
+                Run(h, "OnOkButton")
+            End Using
+            Search(f)
+            Dim hyotei As New List(Of String)
+            For r As Integer = 2 To 4
+                Sh(f).SetActiveCell(r, COL_Hyoka)
+                Run(f.FpSpread1, "OnKeyDown", New KeyEventArgs(Keys.A))
+                hyotei.Add(Sh(f).Cells(2, COL_Hyotei).Text)
+            Next
+            Assert.True(f.UndoRedo.CanUndo)
+            f.UndoRedo.Undo()
+            Assert.Equal({"", hyotei(1)}, {Sh(f).Cells(4, COL_Hyoka).Text, Sh(f).Cells(2, COL_Hyotei).Text})
+            f.UndoRedo.Redo()
+            Assert.Equal({"A", "3"}, {Sh(f).Cells(4, COL_Hyoka).Text, Sh(f).Cells(2, COL_Hyotei).Text})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 評定の再検索は教科を指定するとその教科の評定行だけ全教科なら全行()
         Using f = Open()
             f.C_CL.L_JD_SIDO_HYOTEI.SetData(New JD_SIDO_HYOTEI With {.JidoId = _Ids(0), .Gaki = 1, .SubjectCd = 国語, .Hyotei = 2})
