@@ -368,6 +368,14 @@ namespace FarPoint.Win.Spread
         /// <summary>Ends editing and stores the edited text in the cell (Change is raised when it differs).</summary>
         public void StopCellEditing() { EndEdit(true); }
         public void CancelCellEditing() { EndEdit(false); }
+        /// <summary>A value set in code on the cell being edited shows in its editor, so ending the edit keeps it.</summary>
+        internal void CellValueSet(SheetView s, int r, int c, int r2, int c2)
+        {
+            if (editor == null || endingEdit || s != ActiveSheet || editRow < r || editRow > r2 || editCol < c || editCol > c2) return;
+            var cell = s.Cells[editRow, editCol]; var cb = editor as ComboBox; var ct = cell.CellType as ComboBoxCellType;
+            if (cb != null && ct != null) { if (cb.SelectedIndex != ct.IndexOf(cell.Value)) cb.SelectedIndex = ct.IndexOf(cell.Value); }
+            else if (editor.Text != cell.Text) { editor.Text = cell.Text; var tb = editor as TextBox; if (tb != null) tb.SelectionStart = tb.Text.Length; }
+        }
         internal void EndEditForMove() { if (EditMode && !endingEdit) EndEdit(true); }
         /// <summary>A locked cell of a protected sheet can't be edited: its edit (begun before it was locked) is dropped.</summary>
         internal void CellsLocked(SheetView s, int r, int c, int r2, int c2) { if (s == ActiveSheet && editor != null && editRow >= r && editRow <= r2 && editCol >= c && editCol <= c2) CancelCellEditing(); }

@@ -385,7 +385,7 @@ namespace FarPoint.Win.Spread
             for (int i = Math.Max(0, r); i <= r2; i++) for (int j = Math.Max(0, c); j <= c2; j++) a(s.Data(i, j, true));
             s.Changed();
         }
-        public object Value { get { var d = D; return d == null ? null : d.Value; } set { Each(d => d.Value = value); } }
+        public object Value { get { var d = D; return d == null ? null : d.Value; } set { Each(d => d.Value = value); if (s.Owner != null) s.Owner.CellValueSet(s, r, c, r2, c2); } }
         /// <summary>The value as its cell type shows it; setting parses the text by the cell type.</summary>
         public string Text
         {

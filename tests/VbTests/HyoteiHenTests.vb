@@ -130,6 +130,10 @@ Public Class HyoteiHenTests
                 seen.Add(Sh(f).Cells(3, COL_Hyoka).Text)
             Next
             Assert.Equal({"A", "B", "C", ""}, seen)
+            click()
+            Assert.True(f.FpSpread1.EditMode)
+            Run(f, "FpSpread1_CustomEditingControlKeyDown", f.FpSpread1, New KeyEventArgs(Keys.C)) ' クリックで開いた編集中のセルにキーで入れた値が残る
+            Assert.Equal("C", Sh(f).Cells(3, COL_Hyoka).Text)
             Sh(f).SetActiveCell(2, COL_Hyotei)
             click()
             Assert.Equal("3", Sh(f).Cells(2, COL_Hyotei).Text)
