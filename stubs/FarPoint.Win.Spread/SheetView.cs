@@ -89,6 +89,8 @@ namespace FarPoint.Win.Spread
         private void Trim()
         {
             foreach (var k in cells.Keys.Where(k => (int)(k >> 32) >= rowCount || (int)(k & 0xffffffff) >= colCount).ToList()) cells.Remove(k);
+            foreach (var k in rows.Keys.Where(k => k >= rowCount).ToList()) rows.Remove(k);
+            foreach (var k in cols.Keys.Where(k => k >= colCount).ToList()) cols.Remove(k);
             if (activeRow >= rowCount) activeRow = Math.Max(0, rowCount - 1);
             if (activeCol >= colCount) activeCol = Math.Max(0, colCount - 1);
         }

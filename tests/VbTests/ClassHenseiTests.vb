@@ -129,6 +129,16 @@ Public Class ClassHenseiTests
     End Sub
 
     <Fact>
+    Public Sub 性別を絞ってから全てに戻すと全員の行が見える()
+        Using f = OpenForm()
+            f.cmbSex.SelectedValue = 2
+            f.cmbSex.SelectedValue = 0
+            Assert.Equal(4, Rows(f).Length)
+            Assert.All(Enumerable.Range(3, 4), Sub(r) Assert.True(f.FpSpreadGak.ActiveSheet.Rows(r).Visible, f.FpSpreadGak.ActiveSheet.Cells(r, 1).Text))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷は成績一覧表をプレビューし_個人カードはR_ClassGakuryokuに教科ごとと合計を出す()
         Using f = OpenForm()
             Assert.Contains("印刷プレビュー", Drive(f, "OnPrintButton", False).Titles)
