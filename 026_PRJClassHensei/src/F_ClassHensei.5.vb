@@ -90,6 +90,7 @@ Partial Public Class F_ClassHensei
         Dim i, j, k As Integer
         Dim ColJido As Integer = 0
         Dim ColNo As Integer = -1
+        Dim lstSubjectCd As New List(Of Integer)
 
         For Each wSubject As ComSys.SY_SUBJECT In G_SY.L_SY_SUBJECT.GetTestSubject(False, Me.cmbNen.SelectedValue)
             ' Counts a subject when the user is not a 一般教科担任, or when a teacher is registered for
@@ -101,6 +102,7 @@ Partial Public Class F_ClassHensei
                 ' below. The header loop writes columns in the same shape, so the two counts must
                 ' stay in step or k runs past ColumnCount.
                 ColJido += 1
+                lstSubjectCd.Add(wSubject.SubjectCd)
 
                 For Each wKanten As ComSys.SY_KANTEN In G_SY.L_SY_KANTEN.GetKantenList(wSubject.SubjectCd, True, True, True)
                     ColJido += 1
@@ -227,6 +229,8 @@ Partial Public Class F_ClassHensei
                 Continue For
             End If
             If Not CheckUseSubject(Me.cmbNen.SelectedValue, wSubjectInfo.SubjectCd) Then Continue For
+            ' 列数を数えた教科だけ（ほかの教科の見出しを右の評価の数の列に書かない）
+            If Not lstSubjectCd.Contains(wSubjectInfo.SubjectCd) Then Continue For
             ' A subject's 評定 column is written only when the next subject starts, so subid and
             ' hyokaid still hold the previous subject here, and subid is overwritten just after.
             ' Example: viewpoints in columns 4 to 6 put 評定 in column 7, and the next subject

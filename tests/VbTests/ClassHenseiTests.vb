@@ -139,6 +139,14 @@ Public Class ClassHenseiTests
     End Sub
 
     <Fact>
+    Public Sub 評価の数の列の見出しABCはそれぞれ一列で読める()
+        Using f = OpenForm()
+            Dim sh = f.FpSpreadGak.ActiveSheet
+            Assert.Equal({"A:1", "B:1", "C:1"}, Enumerable.Range(sh.ColumnCount - 5, 3).Select(Function(c) sh.Cells(0, c).Text & ":" & sh.Cells(0, c).ColumnSpan).ToArray)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷は成績一覧表をプレビューし_個人カードはR_ClassGakuryokuに教科ごとと合計を出す()
         Using f = OpenForm()
             Assert.Contains("印刷プレビュー", Drive(f, "OnPrintButton", False).Titles)
