@@ -783,9 +783,12 @@ namespace FarPoint.Win.Spread
                     {
                         // top-down: one character an em apart (as the lines of ＭＳ ゴシック), not at the taller line spacing of the font Mono puts in its place
                         float lh = font.GetHeight(g), em = lh * font.FontFamily.GetEmHeight(font.Style) / font.FontFamily.GetLineSpacing(font.Style);
-                        float y = va == CellVerticalAlignment.Top ? inner.Top : va == CellVerticalAlignment.Bottom ? inner.Bottom - chars.Length * em : inner.Top + (inner.Height - chars.Length * em) / 2;
+                        // top-down text that wraps and is taller than the cell goes on in further columns (left to right; TextTopDownRTL right to left)
+                        int per = vertical && wrap ? Math.Max(1, Math.Min(chars.Length, (int)(inner.Height / em))) : chars.Length, cols = (chars.Length + per - 1) / per;
+                        float cw = cols > 1 ? Math.Min(lh, inner.Width / (float)cols) : inner.Width, x0 = cols < 2 || ha == CellHorizontalAlignment.Left ? inner.X : ha == CellHorizontalAlignment.Right ? inner.Right - cols * cw : inner.X + (inner.Width - cols * cw) / 2;
+                        float y = va == CellVerticalAlignment.Top ? inner.Top : va == CellVerticalAlignment.Bottom ? inner.Bottom - per * em : inner.Top + (inner.Height - per * em) / 2;
                         var st = g.Save(); g.IntersectClip(inner);
-                        for (int i = 0; i < chars.Length; i++) g.DrawString(chars[i], font, b, new RectangleF(inner.X, y + i * em - (lh - em) / 2, inner.Width, lh), sf);
+                        for (int i = 0; i < chars.Length; i++) g.DrawString(chars[i], font, b, new RectangleF(x0 + (bct.TextOrientation == TextOrientation.TextTopDownRTL ? cols - 1 - i / per : i / per) * cw, y + i % per * em - (lh - em) / 2, cw, lh), sf);
                         g.Restore(st);
                     }
             }

@@ -257,6 +257,22 @@ Public Class DotokuInputTests
     End Sub
 
     <Fact>
+    Public Sub 成長の記録の観点の見出しは縦に入らない字を次の列に折り返す()
+        教材を設定()
+        Dim f = Open(Of F_DotokuAyumi)("成長の記録【道徳】")
+        f.cmbPattern.SelectedIndex = 2
+        Dim sp = f.FpSpread1
+        Using bmp As New Drawing.Bitmap(sp.Width, sp.Height)
+            sp.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, sp.Width, sp.Height))
+            ' 二つ目の観点（道徳的価値の理解を自分自身との関わりの中で深める、24 字）の見出しで、字のある x が二つの帯に分かれる（一列では上下が切れる）
+            Dim xs = Enumerable.Range(0, sp.Width).Where(Function(x) sp.GetCellFromPixel(0, 0, x, 60).Column = 4).Skip(2).Reverse.Skip(2).Reverse.ToList
+            Dim ys = Enumerable.Range(0, sp.Height).Where(Function(y) sp.GetCellFromPixel(0, 0, xs(0), y).Row = 0).Skip(2).Reverse.Skip(2).ToList
+            Dim ink = xs.Where(Function(x) ys.Any(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.5)).ToList
+            Assert.True(ink.Zip(ink.Skip(1), Function(a, b) b - a).Any(Function(d) d > 1), String.Join(",", ink))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 印刷は教材名と学年組と学期を見出しにしてプレビューを出す()
         教材を設定()
         Dim f = OpenInput()
