@@ -29,6 +29,9 @@ Partial Public Class R_SyokenGakki
             Fld("Gakusyu", 1.8!, 0, 2.7!, 0.9!, "font-size: 9pt"),
             Fld("Seikatsu", 4.5!, 0, 2.7!, 0.9!, "font-size: 9pt"),
             New Line() With {.Name = "LineBottom", .X1 = 0, .Y1 = 0.9!, .X2 = 7.2!, .Y2 = 0.9!}})
+        ' 長い所見は行を伸ばして全部出す（下の罫線もその下へ）
+        CType(Me.Detail1.Controls("txtGakusyu"), TextBox).CanGrow = True
+        CType(Me.Detail1.Controls("txtSeikatsu"), TextBox).CanGrow = True
 
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
         Me.PageSettings.Margins.Left = 0.5!

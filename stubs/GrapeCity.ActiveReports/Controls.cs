@@ -105,6 +105,15 @@ namespace GrapeCity.ActiveReports.SectionReportModel
     public class TextBox : Label
     {
         public string OutputFormat { get; set; }
+        /// <summary>Grows to its wrapped text and moves the controls below it down (see Section.Layout); here off unless set.</summary>
+        public bool CanGrow { get; set; }
+
+        /// <summary>Height in inches the text takes wrapped in the box's width.</summary>
+        internal float TextHeight()
+        {
+            using (var bmp = new Bitmap(1, 1)) using (var g = SDGraphics.FromImage(bmp))
+                return g.MeasureString(Text ?? "", Font, (int)(Width * Page.Dpi)).Height / Page.Dpi;
+        }
     }
 
     /// <summary>A check box with a caption.</summary>

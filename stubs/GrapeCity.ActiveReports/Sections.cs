@@ -37,11 +37,11 @@ namespace GrapeCity.ActiveReports.SectionReportModel
 
         internal void RaiseFormat() { Format?.Invoke(this, EventArgs.Empty); }
 
-        // Growth of each SubReport (CanGrow) to its report's content, and how far each control moves down (inches); set by Layout.
+        // Growth of each SubReport (CanGrow) to its report's content and of each TextBox (CanGrow) to its text, and how far each control moves down (inches); set by Layout.
         private readonly Dictionary<ARControl, float> _grow = new Dictionary<ARControl, float>(), _shift = new Dictionary<ARControl, float>();
 
         /// <summary>
-        /// Height the section prints at (inches): a SubReport with CanGrow grows to its report's content and moves the
+        /// Height the section prints at (inches): a SubReport with CanGrow grows to its report's content (a TextBox with CanGrow to its text) and moves the
         /// controls below it down by as much; with CanGrow the section grows with them. Call after Format, before Render.
         /// </summary>
         internal float Layout()
@@ -54,7 +54,8 @@ namespace GrapeCity.ActiveReports.SectionReportModel
                 foreach (var g in _grow) if (g.Key.Top + g.Key.Height <= c.Top + 0.001f) by = Math.Max(by, _shift[g.Key] + g.Value);
                 _shift[c] = by;
                 var sr = c as SubReport;
-                float grow = sr != null && sr.CanGrow && sr.Report != null ? Math.Max(0, sr.Report.ContentHeight() - c.Height) : 0;
+                var tb = c as TextBox;
+                float grow = sr != null && sr.CanGrow && sr.Report != null ? Math.Max(0, sr.Report.ContentHeight() - c.Height) : tb != null && tb.CanGrow ? Math.Max(0, tb.TextHeight() - c.Height) : 0;
                 if (grow > 0) _grow[c] = grow;
                 if (CanGrow && by + grow > 0) bottom = Math.Max(bottom, c.Top + by + c.Height + grow);
             }

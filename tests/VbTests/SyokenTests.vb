@@ -305,6 +305,18 @@ Public Class SyokenTests
     End Sub
 
     <Fact>
+    Public Sub 学期別の印刷は長い所見の行を伸ばして下の罫線を下げる()
+        Seed(0, 1, String.Concat(Enumerable.Repeat("漢字の練習をよくがんばりました。", 12)), "")
+        Using rpt As New R_SyokenGakki With {.DataSource = PrintData(1, 99).GetPrintDataGaki()}
+            rpt.Run()
+            Dim page = rpt.Document.Pages(0).Image
+            ' 左余白のすぐ右（番号の字の左）で、見出しの下にある最初の黒い点＝一人目の行の下の罫線。既定の行の高さ（余白 0.5＋見出し 1.0＋行 0.9 インチ）より下にある
+            Dim y = Enumerable.Range(CInt(1.6 * 96), page.Height - CInt(1.6 * 96)).First(Function(i) page.GetPixel(CInt(0.57 * 96), i).GetBrightness() < 0.5)
+            Assert.True(y > 2.4 * 96 + 10, y.ToString)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 担任の帳票名には受け持ち教科をつなげて付ける()
         ComDB.DBGlobal.G_TC.L_TC_SENKA.LIST.Add(New ComTeacher.TC_SENKA With {.TeacherId = "T0001", .Nen = 4, .SubjectCd = 1})
         ComDB.DBGlobal.G_TC.L_TC_SENKA.LIST.Add(New ComTeacher.TC_SENKA With {.TeacherId = "T0001", .Nen = 4, .SubjectCd = 3})
