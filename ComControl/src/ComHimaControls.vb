@@ -68,6 +68,15 @@ Public Class ComHimaButton
         MyBase.OnMouseDown(e)
     End Sub
 
+    ''' <summary>
+    ''' X の Mono は別の窓でも同じ位置を続けて押せば二度押し(WM_LBUTTONDBLCLK)にする(メニューから二度目に開いた画面の同じ位置のボタン、閉じたダイアログの OK の下のボタン)。
+    ''' 二度押しはフォーカスを移さず Click も起こさないので、フォーカスの無いボタンへの二度押しは一度目の押下とする
+    ''' </summary>
+    Protected Overrides Sub WndProc(ByRef m As Message)
+        If m.Msg = &H203 AndAlso Not Me.ContainsFocus Then m.Msg = &H201
+        MyBase.WndProc(m)
+    End Sub
+
     Protected Overrides Sub OnClick(e As EventArgs)
         If TypeOf e Is MouseEventArgs AndAlso Not Me.ContainsFocus AndAlso Me.FindForm()?.ContainsFocus Then Return
         MyBase.OnClick(e)

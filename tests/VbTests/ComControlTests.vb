@@ -104,6 +104,20 @@ Public Class ComControlTests
         End Using
     End Sub
 
+    ''' <summary>X の Mono は前の画面で押したのと同じ位置の押下を二度押しで送る（メニューから二度目に開いた画面の戻る）</summary>
+    <Fact>
+    Public Sub 入力にフォーカスのある画面で戻るへの二度押しの押下も一度の押下として閉じる()
+        Using f = OpenForm()
+            Dim box As New TextBox
+            f.Controls.Add(box)
+            box.Focus()
+            Dim wnd = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            wnd.Invoke(f.btnClose, {Message.Create(f.btnClose.Handle, &H203, New IntPtr(1), New IntPtr(10 << 16 Or 10))})
+            wnd.Invoke(f.btnClose, {Message.Create(f.btnClose.Handle, &H202, IntPtr.Zero, New IntPtr(10 << 16 Or 10))})
+            Assert.False(f.Visible)
+        End Using
+    End Sub
+
     ''' <summary>閉じるボックスで閉じる：WM_SYSCOMMAND(SC_CLOSE) の後に WM_CLOSE</summary>
     Friend Shared Sub CloseBox(ByVal f As Form)
         GetType(Form).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Message.Create(f.Handle, &H112, New IntPtr(&HF060), IntPtr.Zero)})
