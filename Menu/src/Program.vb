@@ -7,6 +7,7 @@ Module Program
     Public Sub Main()
         Application.EnableVisualStyles()
         Application.SetCompatibleTextRenderingDefault(False)
+        Start.メッセージボックスのボタンの文字を描かせる()
         Try
             Start.SetPath(Start.DataFolder())
             Start.OpenDatabase()

@@ -87,4 +87,24 @@ Public Module Start
         clsGlobal.G_Nen = cls.Nen
     End Sub
 
+    ''' <summary>
+    ''' Mono のボタンは文字の行がボタンの内に収まらないと文字をまったく描かない(TextBoxControl・LineLimit)。メッセージボックスのボタン
+    ''' (高さ 23)には日本語の既定の書体(Noto Sans CJK JP 8.25、行の高さ 16)の行が入らず、どのボタンも空になる。Windows と同じく収まらない分だけ切って描かせる
+    ''' </summary>
+    Public Sub メッセージボックスのボタンの文字を描かせる()
+        Dim flags = GetType(ButtonBase).GetField("text_format_flags", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim format = GetType(ButtonBase).GetField("text_format", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        If Type.GetType("Mono.Runtime") Is Nothing OrElse flags Is Nothing OrElse format Is Nothing Then Exit Sub
+        AddHandler Application.Idle, Sub()
+                                         For Each b In Application.OpenForms.OfType(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").SelectMany(Function(f) f.Controls.OfType(Of Button))
+                                             Dim fl = CType(flags.GetValue(b), TextFormatFlags)
+                                             If (fl And TextFormatFlags.TextBoxControl) = 0 Then Continue For
+                                             flags.SetValue(b, fl And Not TextFormatFlags.TextBoxControl)
+                                             Dim sf = CType(format.GetValue(b), StringFormat)
+                                             sf.FormatFlags = sf.FormatFlags And Not StringFormatFlags.LineLimit
+                                             b.Invalidate()
+                                         Next
+                                     End Sub
+    End Sub
+
 End Module

@@ -88,4 +88,24 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub メッセージボックスのボタンは日本語の既定の書体でも文字を描く()
+        Menu.Start.メッセージボックスのボタンの文字を描かせる()
+        Dim 文字の点 As Integer = -1
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               Dim b = Application.OpenForms.OfType(Of Form).Where(Function(f) f.GetType.Name = "MessageBoxForm").SelectMany(Function(f) f.Controls.OfType(Of Button)).First
+                               t.Stop()
+                               Using bmp As New Bitmap(b.Width, b.Height), g = Graphics.FromImage(bmp)
+                                   g.Clear(b.BackColor)
+                                   GetType(Control).GetMethod("OnPaint", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {New PaintEventArgs(g, b.ClientRectangle)})
+                                   文字の点 = (From x In Enumerable.Range(6, b.Width - 12) From y In Enumerable.Range(6, b.Height - 12) Where bmp.GetPixel(x, y).GetBrightness() < 0.3F).Count
+                               End Using
+                               b.PerformClick()
+                           End Sub
+        t.Start()
+        MessageBox.Show("テスト", "テスト")
+        Assert.True(文字の点 > 0)
+    End Sub
+
 End Class
