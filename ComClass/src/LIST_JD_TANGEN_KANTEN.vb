@@ -244,7 +244,7 @@ Namespace ComClass
                     If Nyujun >= 0 AndAlso CInt(k.Nyujun) <> Nyujun Then Continue For
                     r.ExistKanten = True
                     For Each id As String In ids
-                        Dim rows = Scores(id, SubjectCd, CStr(tg.TangenCd), CInt(k.KantenCd), CInt(k.Nyujun))
+                        Dim rows = Scores(id, SubjectCd, CStr(tg.TangenCd), CInt(k.KantenCd), CInt(k.Nyujun), CInt(tg.Status))
                         If rows.Any(Function(t) t.Tokuten >= 0) Then
                             tokuten += rows.Where(Function(t) t.Tokuten >= 0).Sum(Function(t) t.Tokuten)
                             haiten += CInt(k.Haiten)
@@ -266,10 +266,11 @@ Namespace ComClass
             Return r
         End Function
 
-        Private Function Scores(ByVal JidoId As String, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, ByVal Nyujun As Integer) As List(Of JD_TEST)
+        ''' <summary>得点は単元のいまの状態（TC_TANGEN.Status：小設問の集計を得点にするなら 1）の行だけ</summary>
+        Private Function Scores(ByVal JidoId As String, ByVal SubjectCd As Integer, ByVal TangenCd As String, ByVal KantenCd As Integer, ByVal Nyujun As Integer, ByVal Status As Integer) As List(Of JD_TEST)
             If P_JD_TEST Is Nothing Then Return New List(Of JD_TEST)
             Return P_JD_TEST.LIST.Where(Function(t) t.DelFlg <> 1 AndAlso t.JidoId = JidoId AndAlso t.SubjectCd = SubjectCd AndAlso t.TangenCd = TangenCd AndAlso
-                                            t.KantenCd = KantenCd AndAlso t.Nyujun = Nyujun).ToList
+                                            t.KantenCd = KantenCd AndAlso t.Nyujun = Nyujun AndAlso t.Status = Status).ToList
         End Function
 
         ''' <summary>学級の各児童の集計に学級平均を入れた結果（平均は得点・到達率のある児童だけ）</summary>

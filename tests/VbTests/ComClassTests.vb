@@ -122,6 +122,23 @@ Public Class ComClassTests
     End Sub
 
     <Fact>
+    Public Sub 小設問の集計を得点にする単元は状態1の行だけを数える()
+        ' 得点入力で 45 を入れたあと、小設問の集計（状態 1 の行）30 を得点にした単元：到達率は 30/50
+        Dim tcn As TCN = NewTCN()
+        Dim tg As TC_TANGEN = tcn.L_TC_TANGEN.FindData(1, 1, "U1")
+        tg.Status = 1
+        tcn.L_TC_TANGEN.SetData(tg)
+        tcn.L_TC_TANGEN.updateM_TANGEN()
+        Dim cl As CL = NewCL()
+        SetScore(cl, 1, 1, 11, 45)
+        Dim t As JD_TEST = cl.L_JD_TEST.LIST(0)
+        cl.L_JD_TEST.SetData(New JD_TEST With {.JidoId = t.JidoId, .Gaki = 1, .SubjectCd = 1, .TangenCd = "U1", .Status = 1, .Nyujun = 1, .KantenCd = 11, .Tokuten = 30})
+        cl.L_JD_TEST.updateD_TOKUTEN()
+        cl = NewCL()
+        Assert.Equal(60, cl.L_JD_TANGEN_KANTEN.GetKantenInfo(cl, t.JidoId, 1, 1, "U1", 11).TotatuRitu)
+    End Sub
+
+    <Fact>
     Public Sub 単元に列の無い漢字の得点は単元の知識技能の行へ一度だけ足す()
         ' U1 は 知技(11)・思判表(12) だけ。入力順 3 の 知技(漢字) 15 は U1 の知技 10 へ足して消し、二度保存しても足し直さない
         Dim cl As New CL(_DB, New ComSys.SY(_DB), Nothing, NewTCN(), "T1", "C1", CType(0, ComShare.CS.clsCst.メニューNO))
