@@ -178,7 +178,7 @@ namespace GrapeCity.ActiveReports.SectionReportModel
         }
     }
 
-    /// <summary>Another report printed inside this box (its sections stacked from the top, clipped to the box).</summary>
+    /// <summary>Another report printed inside this box (its sections stacked from the top, clipped to the box; lines drawn on its right and bottom edge are kept).</summary>
     public class SubReport : ARControl
     {
         public SectionReport Report { get; set; }
@@ -191,7 +191,7 @@ namespace GrapeCity.ActiveReports.SectionReportModel
             if (Report == null) return;
             RectangleF r = Bounds(origin);
             var state = g.Save();
-            g.SetClip(r);
+            g.SetClip(new RectangleF(r.X, r.Y, r.Width + 1, r.Height + 1));
             Report.RenderInto(g, new PointF(r.X, r.Y));
             g.Restore(state);
             if (CloseBorder) g.DrawRectangle(Pens.Black, r.X, r.Y, r.Width, r.Height);

@@ -109,6 +109,24 @@ Public Class ComReportTests
     End Sub
 
     <Fact>
+    Public Sub 副帳票の右端と下端に引いた罫線も描く()
+        ' 052 クラス別得点集計表：表の右端の縦線と最後の児童の下の横線は副帳票の枠の上にある
+        Dim child As New SectionReport() With {.PrintWidth = 2, .DataSource = Scores({"青木", 90})}
+        Dim d As New Detail() With {.Height = 0.25!}
+        d.Controls.AddRange(New ARControl() {New Line() With {.X1 = 0, .Y1 = 0.25!, .X2 = 2, .Y2 = 0.25!}, New Line() With {.X1 = 2, .Y1 = 0, .X2 = 2, .Y2 = 0.25!}})
+        child.Sections.Add(d)
+        Dim rpt As New SectionReport() With {.PrintWidth = 7, .DataSource = Scores({"青木", 90})}
+        rpt.PageSettings.Margins.Left = 0.5! : rpt.PageSettings.Margins.Top = 0.4!
+        Dim pd As New Detail() With {.Height = 0.1!}
+        pd.Controls.Add(New SubReport() With {.Left = 0, .Top = 0, .Width = 2, .Height = 0.1!, .Report = child})
+        rpt.Sections.Add(pd)
+        rpt.Run(False)
+        Dim page = rpt.Document.Pages(0).Image
+        Assert.True(HasInk(page, 2.48!, 0.45!, 0.05!, 0.15!))   ' 右端の縦線
+        Assert.True(HasInk(page, 0.6!, 0.6!, 1, 0.1!))          ' 下端の横線
+    End Sub
+
+    <Fact>
     Public Sub Run_BreaksPagesWithHeaderAndFooterOnEach()
         Dim rows As New List(Of Object())
         For i As Integer = 1 To 60
