@@ -46,7 +46,7 @@ Partial Public Class R_SindanTatsuB
         For i As Integer = 1 To 5
             hed.Add(Cell("txtKanten" & i, "Kanten" & i, "", ColLeft(6 + i), TOP_TABLE + H_ROW, W_NUM, H_ROW))
         Next
-        hed.AddRange(Rules(TOP_TABLE, TOP_TABLE + H_ROW * 2))
+        hed.AddRange(Rules(TOP_TABLE, TOP_TABLE + H_ROW * 2, TOP_TABLE + H_ROW))
         hed.Add(New Line() With {.X1 = ColLeft(7), .Y1 = TOP_TABLE + H_ROW, .X2 = ColLeft(12), .Y2 = TOP_TABLE + H_ROW})
         Me.PageHeader.Controls.AddRange(hed.ToArray)
         Me.PageHeader.Height = TOP_TABLE + H_ROW * 2
@@ -92,13 +92,13 @@ Partial Public Class R_SindanTatsuB
         Return W_TANGEN + W_NERAI + (n - 2) * W_NUM
     End Function
 
-    ''' <summary>表の罫線：上端 y1・下端 y2 の横線と、列の境の縦線</summary>
-    Private Shared Function Rules(ByVal y1 As Single, ByVal y2 As Single) As ARControl()
+    ''' <summary>表の罫線：上端 y1・下端 y2 の横線と、列の境の縦線（yKanten を渡すと観点の列の間の縦線はそこから下：見出し「観点別…」は5列にまたがる）</summary>
+    Private Shared Function Rules(ByVal y1 As Single, ByVal y2 As Single, Optional ByVal yKanten As Single = -1) As ARControl()
         Dim lst As New List(Of ARControl)
         lst.Add(New Line() With {.X1 = 0, .Y1 = y1, .X2 = ColLeft(12), .Y2 = y1})
         lst.Add(New Line() With {.X1 = 0, .Y1 = y2, .X2 = ColLeft(12), .Y2 = y2})
         For n As Integer = 0 To 12
-            lst.Add(New Line() With {.X1 = ColLeft(n), .Y1 = y1, .X2 = ColLeft(n), .Y2 = y2})
+            lst.Add(New Line() With {.X1 = ColLeft(n), .Y1 = If(yKanten >= 0 AndAlso n > 7 AndAlso n < 12, yKanten, y1), .X2 = ColLeft(n), .Y2 = y2})
         Next
         Return lst.ToArray
     End Function

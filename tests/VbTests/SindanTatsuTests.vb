@@ -287,6 +287,15 @@ Public Class SindanTatsuTests
     End Sub
 
     <Fact>
+    Public Sub 印刷の観点別の見出しは5列にまたがり縦線が通らない()
+        Dim hed = New R_SindanTatsuB().Sections("PageHeader")
+        Dim lbl = hed.Controls("lblKanten")
+        Dim cross = hed.Controls.OfType(Of GrapeCity.ActiveReports.SectionReportModel.Line).Where(
+            Function(l) l.X1 = l.X2 AndAlso l.X1 > lbl.Left + 0.01! AndAlso l.X1 < lbl.Left + lbl.Width - 0.01! AndAlso l.Top < lbl.Top + lbl.Height - 0.001!)
+        Assert.Empty(cross)
+    End Sub
+
+    <Fact>
     Public Sub Excelは児童ごとのシートに書く()
         Dim strFile As String = IO.Path.Combine(Path.P_DBPass, "sheet.xlsx")
         Using f = OpenForm()
