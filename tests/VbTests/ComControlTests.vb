@@ -236,4 +236,15 @@ Public Class ComControlTests
             Assert.Equal(c.Name, top.Name)
         Next
     End Sub
+
+    <Fact>
+    Public Sub ボタンの題名のドル記号は改行として描く()
+        Dim draw = Function(caption As String)
+                       Using b As New ComHimaButton With {.Size = New Drawing.Size(200, 60), .Caption = caption}, bmp As New Drawing.Bitmap(200, 60)
+                           b.DrawToBitmap(bmp, New Drawing.Rectangle(0, 0, 200, 60))
+                           Return Enumerable.Range(0, 200 * 60).Select(Function(i) bmp.GetPixel(i Mod 200, i \ 200).ToArgb()).ToArray()
+                       End Using
+                   End Function
+        Assert.Equal(draw("テスト・補助簿" & vbCrLf & "の評価の貼り付け"), draw("テスト・補助簿$の評価の貼り付け"))
+    End Sub
 End Class
