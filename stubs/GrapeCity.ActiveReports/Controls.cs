@@ -64,6 +64,8 @@ namespace GrapeCity.ActiveReports.SectionReportModel
         public string ClassName { get; set; } = "Normal";
         public bool WordWrap { get; set; } = true;
         public bool MultiLine { get; set; } = true;
+        /// <summary>Shrinks the font until the wrapped text fits the box's height.</summary>
+        public bool ShrinkToFit { get; set; }
         public VerticalTextAlignment VerticalAlignment { get; set; }
 
         /// <summary>The value shown (the same as Text).</summary>
@@ -96,6 +98,8 @@ namespace GrapeCity.ActiveReports.SectionReportModel
                 sf.LineAlignment = VerticalAlignment == VerticalTextAlignment.Middle ? StringAlignment.Center
                                  : VerticalAlignment == VerticalTextAlignment.Bottom ? StringAlignment.Far : StringAlignment.Near;
                 if (!WordWrap) sf.FormatFlags |= StringFormatFlags.NoWrap;
+                while (ShrinkToFit && font.Size > 1f && g.MeasureString(Text ?? "", font, new SizeF(r.Width, 100000f), sf).Height > r.Height)
+                    font = new Font(font.FontFamily, font.Size - 0.25f, font.Style, font.Unit);
                 g.DrawString(Text ?? "", font, brush, r, sf);
             }
         }
