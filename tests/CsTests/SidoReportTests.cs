@@ -79,10 +79,10 @@ namespace CsTests
         }
 
         /// <summary>表のページの絵（総合・外国語活動の 3 年の欄に text）</summary>
-        private static byte[] 表(SectionReport rpt, string text)
+        private static byte[] 表(SectionReport rpt, string field, string text)
         {
-            var dt = Data("MeiboNo", "JidoNm", "SGnaiyo_3", "GKatsudo_3");
-            dt.Rows[0]["SGnaiyo_3"] = dt.Rows[0]["GKatsudo_3"] = text;
+            var dt = Data("MeiboNo", "JidoNm", field);
+            dt.Rows[0][field] = text;
             using (rpt)
             using (var ms = new System.IO.MemoryStream())
             {
@@ -94,12 +94,13 @@ namespace CsTests
         }
 
         [Fact]
-        public void 総合と外国語活動の欄は長い文も終わりまで印刷する()
+        public void 総合と外国語活動と道徳の欄は長い文も終わりまで印刷する()
         {
             const string text = "地域の川の生き物を調べ、見つけた魚や虫を図鑑にまとめて発表した。";
             // 欄で切れると「た。」を除いた文と同じ絵になる
             foreach (var rpt in new Func<SectionReport>[] { () => new R_Sido2(), () => new R_Sido2B(), () => new R_Sido(), () => new R_SidoB() })
-                Assert.NotEqual(表(rpt(), text), 表(rpt(), text.Substring(0, text.Length - 2)));
+                foreach (var field in new[] { "SGnaiyo_3", "GKatsudo_3", "Dotoku_3" })
+                    Assert.True(!表(rpt(), field, text).SequenceEqual(表(rpt(), field, text.Substring(0, text.Length - 2))), field);
         }
     }
 }
