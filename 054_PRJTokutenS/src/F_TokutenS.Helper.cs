@@ -276,7 +276,7 @@ namespace PRJ_TokutenS
             sheet.FrozenColumnCount = _HeaderCols;
             sheet.FrozenRowCount = _HeaderRows;
             for (int r = 0; r < _HeaderRows; r++) sheet.Rows[r].Height = 20F;
-            sheet.Rows[rdbTangen.Checked ? ROW_KantenNm1 : ROW_TangenNm2].Height = 90F;
+            sheet.Rows[rdbTangen.Checked ? ROW_KantenNm1 : ROW_TangenNm2].Height = 110F;
 
             int rowName = rdbTangen.Checked ? ROW_KantenNm1 : ROW_TangenNm2;
             int rowHaiten = rdbTangen.Checked ? ROW_Haiten1 : ROW_Haiten2;

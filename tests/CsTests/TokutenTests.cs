@@ -474,6 +474,23 @@ namespace CsTests
         }
 
         [Fact]
+        public void 一覧_単元別の縦書きの観点名は一列に収まる()
+        {
+            var f = Open<F_TokutenS>();
+            var sp = Get<ComSpread.ComSpread>(f, "FpSpread1");
+            using (var bmp = new System.Drawing.Bitmap(sp.Width, sp.Height))
+            {
+                sp.DrawToBitmap(bmp, new System.Drawing.Rectangle(0, 0, sp.Width, sp.Height));
+                // 思考・判断・表現（8文字、2行目・3列）の枠の中で、黒い点のある x の幅が一字分（折り返すと二列になる）
+                var ink = Enumerable.Range(0, sp.Width).SelectMany(x => Enumerable.Range(0, sp.Height).Select(y => new { x, y }))
+                    .Where(p => bmp.GetPixel(p.x, p.y).GetBrightness() < 0.5).Where(p => { var c = sp.GetCellFromPixel(0, 0, p.x, p.y); return c.Row == 2 && c.Column == 3; })
+                    .Select(p => p.x).ToList();
+                Assert.True(ink.Max() - ink.Min() < 16, ink.Min() + " " + ink.Max());
+            }
+            f.Close();
+        }
+
+        [Fact]
         public void 一覧_閉じると得点と画面の設定が保存され_範囲外の得点では閉じない()
         {
             var f = Open<F_TokutenS>();
