@@ -101,7 +101,7 @@ Public Class ComHimaButton
         End Using
         If img IsNot Nothing Then e.Graphics.DrawImage(img, rc)
         e.Graphics.DrawRectangle(Pens.DarkOrange, rc)
-        Dim strText As String = If(_Caption <> String.Empty, _Caption, System.Text.RegularExpressions.Regex.Replace(_ImageName, "^B_", "")) ' キー名はボタン画像の印 B_ を除いて描く
+        Dim strText As String = If(_Caption <> String.Empty, _Caption.Replace("$", vbCrLf), System.Text.RegularExpressions.Regex.Replace(_ImageName, "^B_", "")) ' キー名はボタン画像の印 B_ を除いて描く。キャプションの $ は改行
         Dim sz As Single = Me.Font.Size
         If MaximumCaptionSize > 0 AndAlso sz > MaximumCaptionSize Then sz = MaximumCaptionSize
         Using f As New Font(Me.Font.FontFamily, sz, Me.Font.Style)

@@ -222,6 +222,19 @@ Public Class ComControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ボタンのキャプションのドル記号は改行として描く()
+        Dim 描く = Function(caption As String)
+                     Using b As New ComHimaButton(), bmp As New Bitmap(185, 33)
+                         b.Size = bmp.Size
+                         b.Caption = caption
+                         b.DrawToBitmap(bmp, New Rectangle(0, 0, 185, 33))
+                         Return String.Join(",", Enumerable.Range(0, 185 * 33).Select(Function(i) bmp.GetPixel(i Mod 185, i \ 185).ToArgb))
+                     End Using
+                 End Function
+        Assert.Equal(描く("テスト・補助簿" & vbCrLf & "の評価の貼り付け"), 描く("テスト・補助簿$の評価の貼り付け"))
+    End Sub
+
     ''' <summary>画面の部品(名前)が互いに重ならず、どれもその真ん中で一番手前に見える(押せる)</summary>
     Friend Shared Sub 重ならずに見える(ByVal f As Form, ByVal ParamArray names() As String)
         Dim ctls = names.Select(Function(n) f.Controls.Find(n, True).Single).Where(Function(c) c.Visible).ToList
