@@ -127,15 +127,15 @@ Public Class F_AyumiL
         End Select
     End Function
 
-    ''' <summary>入力された評定（1～3、A→3・C→1）。それ以外は 0</summary>
-    Friend Shared Function NormHyotei(ByVal v As String) As Integer
+    ''' <summary>入力された評定（1～3、A→3・C→1）。それ以外は Nothing（空）</summary>
+    Friend Shared Function NormHyotei(ByVal v As String) As Integer?
         Dim s As String = StrConv(If(v, String.Empty), VbStrConv.Narrow).Trim.ToUpper
         Select Case s
             Case "1", "2", "3" : Return CInt(s)
             Case "A" : Return 3
             Case "B" : Return 2
             Case "C" : Return 1
-            Case Else : Return 0
+            Case Else : Return Nothing
         End Select
     End Function
 

@@ -305,6 +305,18 @@ Public Class HyoteiHenTests
     End Sub
 
     <Fact>
+    Public Sub 一覧表入力で空けた評定は評定の編集でも空のまま()
+        Using f = Open()
+            Using l As New F_AyumiL With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
+                l.Show()
+                Assert.True(CBool(Run(l, "OnOkButton")))
+            End Using
+            Search(f)
+            Assert.Equal("", Sh(f).Cells(2, COL_Hyotei).Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 閉じると保存され開き直しても残る()
         Using f = Open()
             f.FpSpread1.SetValue(2, COL_Hyoka, "B")
