@@ -55,9 +55,9 @@ Public Class R_GakuTore_Bunseki
         Me.Sections.Add(GroupFooter1)
     End Sub
 
-    ''' <summary>表の1マス</summary>
+    ''' <summary>表の1マス（幅に入らない観点名などは折り返し、下の行を下げる）</summary>
     Private Shared Function Cell(ByVal strName As String, ByVal strField As String, ByVal strText As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single) As TextBox
         Return New TextBox With {.Name = strName, .DataField = strField, .Text = strText, .Left = x, .Top = y, .Width = w, .Height = h,
-                                 .Style = "font-size: 9pt; text-align: center"}
+                                 .Style = "font-size: 9pt; text-align: center", .CanGrow = True}
     End Function
 End Class

@@ -305,6 +305,28 @@ Public Class GakuToreTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 診断シートの印刷は幅に入らない観点名を折り返して全部出す()
+        Using rp As New R_GakuTore_Bunseki
+            Dim dt As New DataTable
+            For Each n In rp.Sections.Cast(Of GrapeCity.ActiveReports.SectionReportModel.Section).SelectMany(Function(s) s.Controls.OfType(Of GrapeCity.ActiveReports.SectionReportModel.TextBox)).Select(Function(t) t.DataField).Where(Function(d) d <> "")
+                dt.Columns.Add(n)
+            Next
+            Dim r = dt.NewRow
+            For Each c As DataColumn In dt.Columns
+                r(c) = "50"
+            Next
+            r("strA") = "知識・技能" : r("strB") = "思考・判断・表現" : r("strG") = "合計"
+            dt.Rows.Add(r)
+            rp.DataSource = dt
+            rp.Run()
+            Dim img = rp.Document.Pages(0).Image
+            ' 思考・判断・表現（列 1.75～2.3 インチ、左余白 0.3）は 合計 の列（2.3～2.85）より字の行が一行分多い
+            Dim 字の行 = Function(x0 As Double, x1 As Double) Enumerable.Range(144, img.Height - 144).Count(Function(y) Enumerable.Range(CInt(x0 * 96) + 2, CInt((x1 - x0) * 96) - 4).Any(Function(x) img.GetPixel(x, y).GetBrightness < 0.5))
+            Assert.InRange(字の行(2.05, 2.6) - 字の行(2.6, 3.15), 8, 30)
+        End Using
+    End Sub
+
     ''' <summary>青木の問題Ａに打ち込んだまま（Enter も Tab も押さない）</summary>
     Private Shared Sub 打ち込む(ByVal f As F_GakuTore, ByVal strText As String)
         f.FpSpread1.Focus()
