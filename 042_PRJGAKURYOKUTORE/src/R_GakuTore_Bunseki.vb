@@ -55,6 +55,14 @@ Public Class R_GakuTore_Bunseki
         Me.Sections.Add(GroupFooter1)
     End Sub
 
+    ''' <summary>個人の到達率の 0（GetPrintData は入れていない教科も 0 にする）は、画面と Excel のグラフと同じく何も出さない</summary>
+    Private Sub Detail_Format(sender As Object, e As EventArgs) Handles Detail.Format
+        For Each c As String In {"A", "B", "G"}
+            Dim t = CType(Detail.Controls("txtKojin_" & c & "T"), TextBox)
+            If t.Text = "0" Then t.Text = ""
+        Next
+    End Sub
+
     ''' <summary>表の1マス（幅に入らない観点名などは折り返し、下の行を下げる）</summary>
     Private Shared Function Cell(ByVal strName As String, ByVal strField As String, ByVal strText As String, ByVal x As Single, ByVal y As Single, ByVal w As Single, ByVal h As Single) As TextBox
         Return New TextBox With {.Name = strName, .DataField = strField, .Text = strText, .Left = x, .Top = y, .Width = w, .Height = h,

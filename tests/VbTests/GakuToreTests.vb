@@ -327,6 +327,20 @@ Public Class GakuToreTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 診断シートの印刷は入れていない教科の到達率を0と出さない()
+        Using rp As New R_GakuTore_Bunseki
+            Dim dt As New DataTable
+            dt.Columns.Add("strJidoId") : dt.Columns.Add("strA") : dt.Columns.Add("strKojin_AT")
+            dt.Rows.Add("J2026000001", "合計", "0")
+            rp.DataSource = dt
+            rp.Run()
+            Dim img = rp.Document.Pages(0).Image
+            ' 到達率の行（上余白 1・見出し 0.5 の下の 5 行目）の合計の列（左余白 0.3 + 1.2～1.75 インチ）に字が無い
+            Assert.False(Enumerable.Range(CInt(2.38 * 96), 20).Any(Function(y) Enumerable.Range(CInt(1.5 * 96), 52).Any(Function(x) img.GetPixel(x, y).GetBrightness < 0.5)))
+        End Using
+    End Sub
+
     ''' <summary>青木の問題Ａに打ち込んだまま（Enter も Tab も押さない）</summary>
     Private Shared Sub 打ち込む(ByVal f As F_GakuTore, ByVal strText As String)
         f.FpSpread1.Focus()
