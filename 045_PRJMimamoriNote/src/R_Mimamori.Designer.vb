@@ -46,6 +46,8 @@ Partial Public Class R_Mimamori
         Me.PageSettings.PaperKind = System.Drawing.Printing.PaperKind.A4
         Me.PageSettings.PaperWidth = 8.267717!
         Me.PageSettings.PaperHeight = 11.69291!
+        Me.PageSettings.Margins.Left = 0.38! ' 幅 7.5 の明細が A4 縦（8.27）に収まる左右の余白
+        Me.PageSettings.Margins.Right = 0.38!
         Me.PrintWidth = 7.5!
         Me.Sections.Add(Me.PageHeader1)
         Me.Sections.Add(Me.Detail1)

@@ -203,6 +203,21 @@ Public Class MimamoriNoteTests
     End Sub
 
     <Fact>
+    Public Sub 印刷の出力日と先生の列はA4の紙に収まる()
+        Dim dt As New DataTable
+        For Each c In {"TokoDate", "OutputDate", "NenKumi", "Name", "comment", "Tag", "Sensei"}
+            dt.Columns.Add(c)
+        Next
+        dt.Rows.Add("2026年12月15日（火）", "出力日：2026/12/15", "4年1組", "青木 一郎", "n1", "", "山田 花子先生")
+        Dim rpt As New R_Mimamori With {.DataSource = dt}
+        rpt.Run()
+        Dim img As Bitmap = rpt.Document.Pages(0).Image
+        ' 見出しの灰色の帯（と出力日）の右端が紙の端にかからない
+        Dim right = Enumerable.Range(0, img.Width).Where(Function(x) Enumerable.Range(0, img.Height \ 4).Any(Function(y) img.GetPixel(x, y).ToArgb() <> Color.White.ToArgb())).Max()
+        Assert.True(right < img.Width - 20, right & " / " & img.Width)
+    End Sub
+
+    <Fact>
     Public Sub 投稿の無いときのクラスごとは空の一覧で開く()
         Using f As New F_Class With {.P_DB = New ComLib.DB.clsDB, .P_TC_INFO = ComDB.DBGlobal.G_TC.D_TC_INFO, .P_Filter = New Boolean(9) {}}
             f.Show()
