@@ -50,10 +50,12 @@ Partial Public Class LIST_TC_SAIYO_MINI
     End Function
 
     ''' <summary>
-    ''' キーの行。無いときは TeacherId が空の新しい行（一覧には入れない）
+    ''' キーの行。無いときは TeacherId が空で Gaki が -1 の新しい行（一覧には入れない。053 の単元の入れ替えは Gaki で採用の無い学期を見分ける）
     ''' </summary>
     Public Function FindData(ByVal Gaki As Integer, ByVal MiniKbn As Integer, ByVal SubjectCd As Integer) As TC_SAIYO_MINI
-        Return FindOrEmpty("Gaki", Gaki, "MiniKbn", MiniKbn, "SubjectCd", SubjectCd)
+        Dim r As TC_SAIYO_MINI = FindOrEmpty("Gaki", Gaki, "MiniKbn", MiniKbn, "SubjectCd", SubjectCd)
+        If String.IsNullOrEmpty(r.TeacherId) Then r.Gaki = -1
+        Return r
     End Function
 
     ''' <summary>

@@ -279,6 +279,26 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 入れ替え_復活先の学期はミニテストを設定した学期だけ()
+        Dim f = Open(New F_SetteiMini1())
+        Try
+            f.cmbSyurui.SelectedIndex = 1
+            f.cmbTextBook.SelectedIndex = f.cmbTextBook.Items.Count - 1
+            Assert.True(CBool(Invoke(f, "OnCloseButton")))
+            Using h As New F_Kokusan_Horyu With {.C_TCN = f.C_TCN, .SyuruiCd = 1}
+                Open(h)
+                ' 採用（M_SAIYO_MINI）があるのは設定を保存した１学期だけ
+                Assert.Equal("1", Scalar("SELECT Gaki FROM M_SAIYO_MINI WHERE SubjectCd = 1"))
+                Assert.Equal({"1学期"}, h.cmbGakki.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray)
+                h.Close()
+            End Using
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 設定_保存した種類と教科書と基準で開き直し変えて保存できる()
         For Each b In {70, 65}
             Dim f = Open(New F_SetteiMini1())
