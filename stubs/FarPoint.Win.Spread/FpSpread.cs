@@ -395,7 +395,7 @@ namespace FarPoint.Win.Spread
             endingEdit = true;
             try
             {
-                var ed = editor; var s = ActiveSheet; int r = editRow, c = editCol;
+                var ed = editor; var s = ActiveSheet; int r = editRow, c = editCol; bool hadFocus = ed.Focused; // before Change, whose refusal message takes the focus
                 if (commit && s != null && r < s.RowCount && c < s.ColumnCount)
                 {
                     var cell = s.Cells[r, c]; object before = cell.Value;
@@ -404,11 +404,10 @@ namespace FarPoint.Win.Spread
                     else if (cell.Text != ed.Text) cell.Text = ed.Text;
                     if (!Equals(Convert.ToString(before), Convert.ToString(cell.Value))) { OnChange(new ChangeEventArgs(view, r, c)); kept = !Equals(Convert.ToString(before), Convert.ToString(cell.Value)); }
                 }
-                bool hadFocus = ed.Focused;
                 editor = null; editRow = editCol = -1;
                 Action remove = () => { Controls.Remove(ed); ed.Dispose(); };
-                if (hadFocus && !refocus) BeginInvokeSafe(remove); else remove(); // the focus going elsewhere leaves the editor first
-                if (hadFocus && refocus) Focus();
+                if (hadFocus && !refocus && kept) BeginInvokeSafe(remove); else remove(); // the focus going elsewhere leaves the editor first
+                if (hadFocus && (refocus || !kept)) Focus();
                 OnEditModeOff();
                 Invalidate();
             }

@@ -95,6 +95,31 @@ Public Class ComSpreadTests
     End Sub
 
     <Fact>
+    Public Sub 打った得点を断るメッセージを閉じるとフォーカスは表に戻る()
+        Using frm As New Form, btn As New Button
+            Dim spr As CS = NewSpread()
+            frm.Controls.AddRange({spr, btn})
+            spr.CustomCellSetTokuten(0, 0, "ＭＳ ゴシック", 9, FontStyle.Regular, True, False, 20, True, ComSpread.CustomTokutenCellType.得点メッセージタイプ.通常)
+            frm.Show()
+            Dim t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   t.Stop()
+                                   Application.OpenForms.OfType(Of Form).First(Function(f) f.GetType.Name = "MessageBoxForm").Controls.OfType(Of Button).First.PerformClick()
+                               End Sub
+            For Each 確定 As Action In {Sub() spr.EditMode = False, Sub() btn.Focus()}   ' Enter・他のコントロールへ
+                spr.ActiveSheet.SetActiveCell(0, 0)
+                spr.EditMode = True
+                spr.EditingControl.Text = "99"
+                Application.DoEvents()
+                t.Start()
+                確定()                                       ' 満点超えはメッセージで断る
+                Application.DoEvents()
+                Assert.True(spr.Focused)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub セル種類ごとに文字と値が往復する()
         Dim spr As CS = NewSpread()
         Dim sheet As SheetView = spr.ActiveSheet
