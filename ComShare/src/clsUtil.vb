@@ -316,11 +316,10 @@ Public Module clsUtil
     End Function
 
     ''' <summary>
-    ''' テストを行う教科（国語・社会・算数・理科・外国語）の教科コード。
+    ''' 指導要録の各教科の学習の記録に出す教科（国語・社会・算数・理科・生活・音楽・図工・家庭・体育・外国語）の教科コード。
     ''' </summary>
     Public Function GetTestSubject() As IEnumerable(Of Integer)
-        Return New Integer() {CS.clsCst.教科コード.国語, CS.clsCst.教科コード.社会, CS.clsCst.教科コード.算数,
-                              CS.clsCst.教科コード.理科, CS.clsCst.教科コード.外国語}
+        Return Enumerable.Range(CS.clsCst.教科コード.国語, CS.clsCst.教科コード.外国語)
     End Function
 
     ''' <summary>

@@ -355,6 +355,20 @@ namespace CsTests
             finally { f.Dispose(); }
         }
 
+        /// <summary>文科省参考様式の Excel の資料：国語～外国語のどの教科（音楽など）の学年の評価も持つ</summary>
+        [Fact]
+        public void 文科省参考様式の資料は音楽の評価も持つ()
+        {
+            var f = OpenSido();
+            try
+            {
+                f.C_CL.L_JD_SIDO_HYOKA.SetData(new ComClass.JD_SIDO_HYOKA { JidoId = "J2026000001", Gaki = 9, SubjectCd = 6, KantenCd = 11, Hyoka = "A" });
+                var dt = (DataTable)Call(f, "GetPrintData2", false);
+                Assert.Equal("A", dt.Rows[0]["Hyoka6_0_4"].ToString());
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
         /// <summary>教科別所見：書いた所見を閉じるときに D_SIDO_TOKUGAKU へ書く</summary>
         [Fact]
         public void 教科別所見_閉じるとD_SIDO_TOKUGAKUに書く()
