@@ -98,9 +98,15 @@ namespace GrapeCity.ActiveReports.SectionReportModel
                 sf.LineAlignment = VerticalAlignment == VerticalTextAlignment.Middle ? StringAlignment.Center
                                  : VerticalAlignment == VerticalTextAlignment.Bottom ? StringAlignment.Far : StringAlignment.Near;
                 if (!WordWrap) sf.FormatFlags |= StringFormatFlags.NoWrap;
-                while (ShrinkToFit && font.Size > 1f && g.MeasureString(Text ?? "", font, new SizeF(r.Width, 100000f), sf).Height > r.Height)
-                    font = new Font(font.FontFamily, font.Size - 0.25f, font.Style, font.Unit);
-                g.DrawString(Text ?? "", font, brush, r, sf);
+                Font shrunk = font;
+                while (ShrinkToFit && shrunk.Size > 1f && g.MeasureString(Text ?? "", shrunk, new SizeF(r.Width, 100000f), sf).Height > r.Height)
+                {
+                    var next = new Font(font.FontFamily, shrunk.Size - 0.25f, font.Style, font.Unit);
+                    if (shrunk != font) shrunk.Dispose();
+                    shrunk = next;
+                }
+                g.DrawString(Text ?? "", shrunk, brush, r, sf);
+                if (shrunk != font) shrunk.Dispose();
             }
         }
     }
