@@ -101,13 +101,15 @@ namespace PRJ_Tel
                 Caption(caption, x + 0.03f, y + 0.02f, 0.45f, NAME_H, "font-size: 9pt; font-weight: bold");
                 xText = x + 0.45f;
             }
-            Text(nameField, xText, y + 0.02f, w - (xText - x), NAME_H, "font-size: 9pt; text-align: center");
+            Text(nameField, xText, y + 0.02f, w - (xText - x), NAME_H, "font-size: 9pt; text-align: center").ShrinkToFit = true; // 五字と五字の名前は 9pt で枠に入らない
             Text(telField, xText, y + NAME_H, w - (xText - x), boxH - NAME_H, "font-size: 8pt; text-align: center");
         }
 
-        private void Text(string field, float x, float y, float w, float h, string style)
+        private TextBox Text(string field, float x, float y, float w, float h, string style)
         {
-            detail.Controls.Add(new TextBox { Name = "txt" + field, DataField = field, Left = x, Top = y, Width = w, Height = h, Style = style });
+            var box = new TextBox { Name = "txt" + field, DataField = field, Left = x, Top = y, Width = w, Height = h, Style = style };
+            detail.Controls.Add(box);
+            return box;
         }
 
         private void Caption(string text, float x, float y, float w, float h, string style)

@@ -300,5 +300,25 @@ namespace CsTests
                 Assert.Equal(4, List(f).Items.Count);
             }
         }
+
+        [Fact]
+        public void 五字と五字の名前も枠に終わりまで印刷する()
+        {
+            Func<string, byte[]> page = name =>
+            {
+                var dt = new System.Data.DataTable();
+                dt.Columns.Add("SeitoName7");
+                dt.Rows.Add(name);
+                using (var rpt = new R_Tel { DataSource = dt })
+                using (var ms = new MemoryStream())
+                {
+                    rpt.Run(false);
+                    rpt.Document.Pages[0].Image.Save(ms, System.Drawing.Imaging.ImageFormat.Bmp);
+                    return ms.ToArray();
+                }
+            };
+            // 枠で切れると「恵」を除いた名前と同じ絵になる
+            Assert.False(page("勅使河原田 美佐代子恵").SequenceEqual(page("勅使河原田 美佐代子")));
+        }
     }
 }
