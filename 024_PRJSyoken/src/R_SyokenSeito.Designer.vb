@@ -21,8 +21,10 @@ Partial Public Class R_SyokenSeito
             ctls.Add(R_SyokenGakki.Fld("GakkiName" & i, 0, sngTop, 1.0!, 0.3!, "font-size: 11pt; font-weight: bold"))
             ctls.Add(New Label() With {.Name = "lblGakusyu" & i, .Text = "学習", .Left = 1.1!, .Top = sngTop, .Width = 3.0!, .Height = 0.25!, .Style = "font-size: 10pt; font-weight: bold"})
             ctls.Add(New Label() With {.Name = "lblSeikatsu" & i, .Text = "生活", .Left = 4.2!, .Top = sngTop, .Width = 3.0!, .Height = 0.25!, .Style = "font-size: 10pt; font-weight: bold"})
-            ctls.Add(R_SyokenGakki.Fld("Gakusyu" & i, 1.1!, sngTop + 0.3!, 3.0!, 2.6!, "font-size: 10pt"))
-            ctls.Add(R_SyokenGakki.Fld("Seikatsu" & i, 4.2!, sngTop + 0.3!, 3.0!, 2.6!, "font-size: 10pt"))
+            For Each fld As TextBox In {R_SyokenGakki.Fld("Gakusyu" & i, 1.1!, sngTop + 0.3!, 3.0!, 2.6!, "font-size: 10pt"), R_SyokenGakki.Fld("Seikatsu" & i, 4.2!, sngTop + 0.3!, 3.0!, 2.6!, "font-size: 10pt")}
+                fld.ShrinkToFit = True ' 欄に入らない所見は字を縮めて終わりまで出す（和文の行は ＭＳ ゴシック より高く、10pt で 18 行入らない）
+                ctls.Add(fld)
+            Next
             ctls.Add(New Line() With {.Name = "Line" & i, .X1 = 0, .Y1 = sngTop + 2.95!, .X2 = 7.2!, .Y2 = sngTop + 2.95!})
         Next
         Me.Detail1.Controls.AddRange(ctls.ToArray)

@@ -324,4 +324,19 @@ Public Class SyokenTests
         Assert.Equal("日常の記録（所見用）【国語・算数】", t.Rows(0)("ReportName"))
     End Sub
 
+    <Fact>
+    Public Sub 個人別の印刷は欄に入る長さの所見を終わりまで出す()
+        ' 欄（幅 3.0・高さ 2.6 インチ、10pt）は ＭＳ ゴシック なら 21 字×18 行入る。320 字が欄の下で切れると、最後の字を除いた所見と同じ絵になる
+        Dim text = String.Concat(Enumerable.Repeat("算数の面積の学習では、図を分けて考える方法を友達に説明し、", 12)).Substring(0, 319) & "終"
+        Dim page = Function(study As String)
+                       Seed(0, 1, study, "")
+                       Using rpt As New R_SyokenSeito With {.DataSource = PrintData(1, 1).GetPrintDataSeito()}, ms As New IO.MemoryStream()
+                           rpt.Run()
+                           rpt.Document.Pages(0).Image.Save(ms, Drawing.Imaging.ImageFormat.Bmp)
+                           Return ms.ToArray()
+                       End Using
+                   End Function
+        Assert.False(page(text).SequenceEqual(page(text.Substring(0, 319))))
+    End Sub
+
 End Class
