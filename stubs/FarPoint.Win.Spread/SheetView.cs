@@ -127,7 +127,7 @@ namespace FarPoint.Win.Spread
 
         /// <summary>Models read from the designer resources; a missing resource (null) keeps the sheet's own.
         /// A resource written as text (type DocumentModels, read by DocumentModelsConverter) lays the sheet out, one item a line:
-        /// "W c=width", "H r=height", "X c" (hidden column), "T r,c=text", "S r,c=rows,cols" (span), "V r" (row written top-down).</summary>
+        /// "W c=width", "H r=height", "X c" (hidden column), "L c" (locked column the cursor skips), "T r,c=text", "S r,c=rows,cols" (span), "V r" (row written top-down).</summary>
         public DocumentModels Models
         {
             get { return models; }
@@ -160,6 +160,7 @@ namespace FarPoint.Win.Spread
                         case 'W': sheet.Columns[k[0]].Width = float.Parse(val); break;
                         case 'H': sheet.Rows[k[0]].Height = float.Parse(val); break;
                         case 'X': sheet.Columns[k[0]].Visible = false; break;
+                        case 'L': sheet.Columns[k[0]].Locked = true; sheet.Columns[k[0]].CanFocus = false; break;
                         case 'T': sheet.Cells[k[0], k[1]].Value = val; break;
                         case 'V': sheet.Rows[k[0]].CellType = new TextCellType { TextOrientation = FarPoint.Win.TextOrientation.TextTopDown }; break;
                         case 'S': var n = val.Split(',').Select(int.Parse).ToArray(); sheet.AddSpanCell(k[0], k[1], n[0], n[1]); break;
@@ -361,6 +362,7 @@ namespace FarPoint.Win.Spread
         {
             var d = Data(r, c, false); if (d != null && d.CanFocus.HasValue) return d.CanFocus.Value;
             var a = Axis(true, r, false); if (a != null && a.CanFocus.HasValue) return a.CanFocus.Value;
+            a = Axis(false, c, false); if (a != null && a.CanFocus.HasValue) return a.CanFocus.Value;
             return true;
         }
         internal string FormatValue(int r, int c, object value)

@@ -119,6 +119,15 @@ Public Class GakuToreTests
     End Sub
 
     <Fact>
+    Public Sub Tabで問題Ｂから合計と到達率に止まらず次の児童の問題Ａへ進む()
+        Using f = Open()
+            f.FpSpread1.ActiveSheet.SetActiveCell(2, 3)
+            f.FpSpread1.MoveBy(f.FpSpread1.TabKeyAction)
+            Assert.Equal("3,2", f.FpSpread1.ActiveSheet.ActiveRowIndex & "," & f.FpSpread1.ActiveSheet.ActiveColumnIndex)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 降順では大きい番号から左に並ぶ()
         Using f = Open()
             f.rdbOrder2.Checked = True
