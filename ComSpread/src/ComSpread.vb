@@ -377,7 +377,12 @@ Partial Public Class ComSpread
     Public Function MoveBy(ByVal direction As 移動方向, Optional ByVal strAction As String = "") As Boolean
         Dim sheet As SheetView = ActiveSheet
         If sheet Is Nothing Then Return False
-        If EditMode Then StopCellEditing()
+        If EditMode Then
+            Dim strText As String = EditingControl.Text
+            StopCellEditing()
+            ' 断った値（ComSpread_Change が元に戻す）なら、打ち直せるようそのセルに留まる
+            If Not IsValidText(sheet.ActiveCell.CellType, strText) Then Return False
+        End If
         Dim r As Integer = sheet.ActiveRowIndex
         Dim c As Integer = sheet.ActiveColumnIndex
         Dim nr As Integer = -1, nc As Integer = -1

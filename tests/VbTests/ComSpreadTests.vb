@@ -120,6 +120,17 @@ Public Class ComSpreadTests
     End Sub
 
     <Fact>
+    Public Sub 断った得点ではEnterでも次のセルへ進まない()
+        Dim spr As CS = NewSpread()
+        spr.CustomCellSetTokuten(0, 0, "ＭＳ ゴシック", 9, FontStyle.Regular, True, False, 20, True, ComSpread.CustomTokutenCellType.得点メッセージタイプ.なし)
+        spr.ActiveSheet.SetActiveCell(0, 0)
+        spr.EditMode = True
+        spr.EditingControl.Text = "99"
+        spr.MoveBy(spr.EnterKeyAction)                ' 満点超えは断って、打ち直せるようそのセルに留まる
+        Assert.Equal(New Object() {0, 0, Nothing}, {spr.ActiveSheet.ActiveRowIndex, spr.ActiveSheet.ActiveColumnIndex, spr.ActiveSheet.Cells(0, 0).Value})
+    End Sub
+
+    <Fact>
     Public Sub セル種類ごとに文字と値が往復する()
         Dim spr As CS = NewSpread()
         Dim sheet As SheetView = spr.ActiveSheet
