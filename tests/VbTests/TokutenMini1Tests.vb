@@ -212,6 +212,9 @@ Public Class TokutenMini1Tests
             Enter(f, 2, 2, 10)
             Enter(f, 3, 2, "欠")
             Assert.Equal({"1,青木 一郎,10,5,9,24", "2,井上 さくら,欠,欠,欠,欠"}, {Row(f.FpSpread1_Sheet1, 2, {0, 1, 2, 3, 4, 5}), Row(f.FpSpread1_Sheet1, 3, {0, 1, 2, 3, 4, 5})})
+            f.FpSpread1_Sheet1.SetActiveCell(2, 4)
+            f.FpSpread1.MoveBy(f.FpSpread1.TabKeyAction) ' 計算の合計には止まらず次の児童へ
+            Assert.Equal("3,2", f.FpSpread1_Sheet1.ActiveRowIndex & "," & f.FpSpread1_Sheet1.ActiveColumnIndex)
             Invoke(f, "ComTenkey_OnSetAllMax", Nothing, New System.ComponentModel.CancelEventArgs)
             Assert.Equal("10,10,10,30", Row(f.FpSpread1_Sheet1, 3, {2, 3, 4, 5}))
             Invoke(f, "btnClear_Click", Nothing, EventArgs.Empty)
