@@ -655,7 +655,7 @@ namespace FarPoint.Win.Spread
             if (topRow < FrozenRows) topRow = FrozenRows;
             if (leftCol < FrozenCols) leftCol = FrozenCols;
             var area = DataArea;
-            int fx = ColX(FrozenCols), fy = RowY(FrozenRows);
+            int fx = HeaderWidth + Enumerable.Range(0, FrozenCols).Sum(c => ColW(c)), fy = HeaderHeight + Enumerable.Range(0, FrozenRows).Sum(r => RowH(r)); // 固定行・列の端（スクロールしても動かない）
             var rowsFrozen = Enumerable.Range(0, FrozenRows).ToList();
             var rowsScroll = new List<int>(); for (int r = topRow; r < s.RowCount - TrailRows && RowY(r) < ScrollBottom; r++) rowsScroll.Add(r);
             var rowsTrail = Enumerable.Range(s.RowCount - TrailRows, TrailRows).ToList(); int sb = ScrollBottom;

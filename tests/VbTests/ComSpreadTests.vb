@@ -145,4 +145,22 @@ Public Class ComSpreadTests
         Assert.Equal(New Boolean() {True, False}, {sheet.Cells(1, 1).TabStop, sheet.Cells(1, 1).Locked})
     End Sub
 
+    <Fact>
+    Public Sub 下へスクロールしても固定行は上に出たまま()
+        Dim spr As CS = NewSpread()
+        Dim sheet = spr.ActiveSheet
+        sheet.RowCount = 30
+        sheet.FrozenRowCount = 2
+        sheet.ColumnHeaderVisible = False
+        sheet.RowHeaderVisible = False
+        For r As Integer = 0 To 29 : sheet.Rows(r).Height = 20 : Next
+        sheet.Cells(1, 0, 1, 2).BackColor = Color.Red        ' 固定の 2 行目（配点の行など）
+        spr.Size = New Size(200, 200)
+        spr.SetViewportTopRow(0, 20)
+        Using bmp As New Bitmap(200, 200)
+            spr.DrawToBitmap(bmp, New Rectangle(0, 0, 200, 200))
+            Assert.Equal(Color.Red.ToArgb, bmp.GetPixel(30, 30).ToArgb)
+        End Using
+    End Sub
+
 End Class
