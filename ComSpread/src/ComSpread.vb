@@ -829,7 +829,7 @@ Partial Public Class ComSpread
             If tokuten.MessageType = CustomTokutenCellType.得点メッセージタイプ.なし Then Return
             MessageBox.Show(Me, "0～" & tokuten.Manten & " の数字か「欠」を入力してください。", "入力エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         ElseIf TypeOf ct Is CustomHyokaCellType Then
-            MessageBox.Show(Me, "A・B・C（または 3・2・1）を入力してください。", "入力エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            MessageBox.Show(Me, If(DirectCast(ct, CustomHyokaCellType).NumberKey, "A・B・C（または 3・2・1）", "A・B・C") & "を入力してください。", "入力エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End If
     End Sub
 

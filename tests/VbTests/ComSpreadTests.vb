@@ -120,6 +120,33 @@ Public Class ComSpreadTests
     End Sub
 
     <Fact>
+    Public Sub 評価を断るメッセージは数字を受けない列では数字を挙げない()
+        Using frm As New Form
+            Dim spr As CS = NewSpread()
+            frm.Controls.Add(spr)
+            frm.Show()
+            Dim texts As New List(Of String)
+            Dim t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   Dim box = Application.OpenForms.OfType(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm")
+                                   If box Is Nothing Then Return
+                                   t.Stop()
+                                   texts.Add(CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box)))
+                                   box.Controls.OfType(Of Button).First.PerformClick()
+                               End Sub
+            For Each numberKey As Boolean In {True, False}
+                spr.ActiveSheet.Cells(0, 0).CellType = New ComSpread.CustomHyokaCellType With {.NumberKey = numberKey}
+                spr.ActiveSheet.SetActiveCell(0, 0)
+                spr.EditMode = True
+                spr.EditingControl.Text = "x"
+                t.Start()
+                Assert.False(spr.CheckValue())
+            Next
+            Assert.Equal({"A・B・C（または 3・2・1）を入力してください。", "A・B・Cを入力してください。"}, texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 断った得点ではEnterでも次のセルへ進まない()
         Dim spr As CS = NewSpread()
         spr.CustomCellSetTokuten(0, 0, "ＭＳ ゴシック", 9, FontStyle.Regular, True, False, 20, True, ComSpread.CustomTokutenCellType.得点メッセージタイプ.なし)
