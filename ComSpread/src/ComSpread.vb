@@ -793,8 +793,6 @@ Partial Public Class ComSpread
         End If
         Dim ct As BaseCellType = TryCast(cell.CellType, BaseCellType)
         SetCellByUser(intRow, intCol, If(ct IsNot Nothing, ct.Parse(strText), CObj(strText)))
-        ' 編集中のセルなら編集コントロールの文字も変える（編集の終わりに古い文字で戻さない）
-        If EditMode AndAlso ActiveSheet.ActiveRowIndex = intRow AndAlso ActiveSheet.ActiveColumnIndex = intCol Then EditingControl.Text = cell.Text
         Return True
     End Function
 

@@ -27,6 +27,22 @@ Public Class StartTests
         End Try
     End Sub
 
+    ''' <summary>メニューで題名の画面を開き、開いた画面に act をしてから閉じるボックスで閉じる</summary>
+    Private Shared Sub メニューから開いて閉じる(Of T As Form)(ByVal frm As Menu.F_Menu, ByVal title As String, ByVal act As Action(Of T))
+        frm.lvwMenu.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = title).Selected = True
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                For Each f In Application.OpenForms.OfType(Of T).ToList
+                                    tm.Stop()
+                                    act(f)
+                                    ComControlTests.CloseBox(f)
+                                Next
+                            End Sub
+        tm.Start()
+        frm.btnOpen.PerformClick()
+        tm.Stop()
+    End Sub
+
     <Fact>
     Public Sub 全校成績データで学期制を変えて閉じるとメニューの学期は新しい学期制の学期になる()
         Menu.Start.SetPath(IO.Path.Combine(IO.Path.GetTempPath(), "start" & Guid.NewGuid().ToString("N")))
@@ -34,17 +50,7 @@ Public Class StartTests
         Try
             Using frm As New Menu.F_Menu
                 frm.Show()
-                frm.lvwMenu.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "全校成績データの作成・更新").Selected = True
-                Dim t As New Timer With {.Interval = 200}
-                AddHandler t.Tick, Sub()
-                                       For Each f In Application.OpenForms.OfType(Of PRJ_DataCreate.F_DataCreate).ToList
-                                           f.rdbGaki2.Checked = True ' 2学期制（前期・後期）を選んで閉じる
-                                           ComControlTests.CloseBox(f)
-                                       Next
-                                   End Sub
-                t.Start()
-                frm.btnOpen.PerformClick()
-                t.Stop()
+                メニューから開いて閉じる(Of PRJ_DataCreate.F_DataCreate)(frm, "全校成績データの作成・更新", Sub(f) f.rdbGaki2.Checked = True) ' 2学期制（前期・後期）を選んで閉じる
                 Assert.Equal(New String() {"前期", "後期", "学年"}, frm.cmbGaki.Items.Cast(Of ComSys.SY_GAKI).Select(Function(g) g.NmGaki).ToArray)
             End Using
         Finally
@@ -59,19 +65,7 @@ Public Class StartTests
         Try
             Using frm As New Menu.F_Menu
                 frm.Show()
-                frm.lvwMenu.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "少人数クラスの設定").Selected = True
-                Dim 設定 = Sub(組 As Action(Of PRJ_SetteiXyz.F_SETTEIXYZ))
-                               Dim t As New Timer With {.Interval = 200}
-                               AddHandler t.Tick, Sub()
-                                                      For Each f In Application.OpenForms.OfType(Of PRJ_SetteiXyz.F_SETTEIXYZ).ToList
-                                                          t.Stop()
-                                                          組(f)
-                                                          ComControlTests.CloseBox(f)   ' 保存して閉じる
-                                                      Next
-                                                  End Sub
-                               t.Start()
-                               frm.btnOpen.PerformClick()
-                           End Sub
+                Dim 設定 = Sub(組 As Action(Of PRJ_SetteiXyz.F_SETTEIXYZ)) メニューから開いて閉じる(frm, "少人数クラスの設定", 組) ' 保存して閉じる
                 Dim 学級 = Function() frm.cmbClass.Items.Cast(Of Object).Select(Function(o) frm.cmbClass.GetItemText(o)).ToArray
                 設定(Sub(f)
                        SetteiXyzTests.組を作る(f, 1)
