@@ -445,16 +445,18 @@ namespace JalvoRia.Xls
         public STRING(byte[] bytes, int index) { SetBytes(bytes, index); }
 
         /// <summary>
-        /// Writes the 2-byte count followed by rgch exactly as stored, so a round trip reproduces
-        /// whatever bytes SetBytes kept, including the flag byte in the two-byte case.
+        /// Writes the 2-byte count, then the flag byte in the one-byte case (where rgch does not
+        /// hold it), then rgch exactly as stored, which includes the flag byte in the two-byte case.
         /// </summary>
         internal override byte[] GetBytes()
         {
-            using (MemoryStream ms = new MemoryStream(new byte[RECORD_SIZE + rgch.Length], 0, RECORD_SIZE + rgch.Length, true, true))
+            int flagLength = ((grbit & 0x01) != 0) ? 0 : 1;
+            using (MemoryStream ms = new MemoryStream(new byte[RECORD_SIZE + flagLength + rgch.Length], 0, RECORD_SIZE + flagLength + rgch.Length, true, true))
             {
                 try
                 {
                     ms.Write(BitConverter.GetBytes(cch), 0, 2);
+                    if (flagLength == 1) ms.WriteByte(grbit);
                     ms.Write(rgch, 0, rgch.Length);
                     return ms.GetBuffer();
                 }
@@ -636,7 +638,7 @@ namespace JalvoRia.Xls
                     ms.Write(BitConverter.GetBytes(rw), 0, 2);
                     ms.Write(BitConverter.GetBytes(col), 0, 2);
                     ms.Write(BitConverter.GetBytes(ixfe), 0, 2);
-                    ms.Write(BitConverter.GetBytes(cch), 0, 2);
+                    ms.Write(BitConverter.GetBytes((short)(((grbit & 0x01) != 0) ? (cch - 1) / 2 : cch - 1)), 0, 2);
                     // Writes cch bytes of rgch, so cch must not exceed rgch.Length or the write
                     // throws and the result is null.
                     ms.Write(rgch, 0, (int)cch);
