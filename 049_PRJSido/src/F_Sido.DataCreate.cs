@@ -116,7 +116,7 @@ namespace PRJ_Sido
 							sb.Append("\r\n");
 							
 							//本体
-							foreach (ComClass.JD_BASE SidoBaseInfo1 in C_CL.L_JD_BASE.FindList(clsGlobal.G_ClassId)) {
+							foreach (ComClass.JD_BASE SidoBaseInfo in C_CL.L_JD_BASE.FindList(clsGlobal.G_ClassId)) {
 								int 授業日数年間 = 0;
 								int 忌引年間 = 0;
 								int 要出席年間 = 0;
@@ -126,7 +126,7 @@ namespace PRJ_Sido
 								// Attendance is summed over records 1 to 3 to give the yearly
 								// totals, for example 70 + 65 + 60 school days gives 195.
 								do {
-									JD_INFO SidoInfo = C_CL.L_JD_INFO.FindData(col, SidoBaseInfo1.JidoId);
+									JD_INFO SidoInfo = C_CL.L_JD_INFO.FindData(col, SidoBaseInfo.JidoId);
 									授業日数年間 += SidoInfo.Jnichi;
 									忌引年間 += SidoInfo.TeiKib;
 									要出席年間 += SidoInfo.YouSyuseki;
@@ -144,8 +144,8 @@ namespace PRJ_Sido
 								// Quotes are doubled for CSV before LSet, so each doubled quote
 								// counts toward the width limit.
 								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(C_CL.D_CL_INFO.Kumi.Replace("\"", "\"\""), 10))) + "\",")); //組
-								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(Conversions.ToString( SidoBaseInfo1.MeiboNo), 2))) + "\",")); //出席番号
-								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(SidoBaseInfo1.Name.Replace("\"", "\"\""), 40))) + "\",")); //名前
+								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(Conversions.ToString( SidoBaseInfo.MeiboNo), 2))) + "\",")); //出席番号
+								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(SidoBaseInfo.Name.Replace("\"", "\"\""), 40))) + "\",")); //名前
 
 								//基本的な教科、道徳、総合的な学習の時間、特別活動、行動の記録、総合所見及び指導上参考となる諸事項、出欠の記録、備考
 								int n = 1;
@@ -162,7 +162,7 @@ namespace PRJ_Sido
 										// names per subject.
 										if (!((k == 3 && n == Conversions.ToDouble(InputCharTypeExtend.ToID(clsCst.教科コード.英語))) || (k == 4 && n != Conversions.ToDouble(InputCharTypeExtend.ToID(clsCst.教科コード.国語))))) {
 											//観点の評価
-											JD_SIDO_HYOKA SidoHyoka = C_CL.L_JD_SIDO_HYOKA.FindData(SidoBaseInfo1.JidoId, 9, n, k);
+											JD_SIDO_HYOKA SidoHyoka = C_CL.L_JD_SIDO_HYOKA.FindData(SidoBaseInfo.JidoId, 9, n, k);
 											sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(SidoHyoka.Hyoka.Replace("\"", "\"\""), 1))) + "\",")); //指導区分
 										}
 										k++;
@@ -176,7 +176,7 @@ namespace PRJ_Sido
 								do {
 									// Grades are written for subjects 1 to 9, in the same order as
 									// the grade headers.
-									JD_SIDO_HYOTEI SidoHyotei = C_CL.L_JD_SIDO_HYOTEI.FindData(SidoBaseInfo1.JidoId, 9, m);
+									JD_SIDO_HYOTEI SidoHyotei = C_CL.L_JD_SIDO_HYOTEI.FindData(SidoBaseInfo.JidoId, 9, m);
 									sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(""+clsUtil.gfncEmptyCnvInt(SidoHyotei.Hyotei), 1))) + "\",")); //評定
 									m++;
 								} while (m <= 9);
@@ -185,7 +185,7 @@ namespace PRJ_Sido
 								JD_INFO SidoInfoCol9 = default(JD_INFO);
 								// The yearly text items are all read from record 9, unlike
 								// attendance, which comes from records 1 to 3.
-								SidoInfoCol9 = C_CL.L_JD_INFO.FindData(9, SidoBaseInfo1.JidoId);
+								SidoInfoCol9 = C_CL.L_JD_INFO.FindData(9, SidoBaseInfo.JidoId);
 								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(SidoInfoCol9.SGnaiyo.Replace("\"", "\"\""), 400))) + "\",")); //学習活動
 								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(SidoInfoCol9.SKanten.Replace("\"", "\"\""), 60))) + "\",")); //観点
 								sb.Append(("\"" + Conversions.ToString(Strings.RTrim(Strings.LSet(SidoInfoCol9.SHyouka.Replace("\"", "\"\""), 400))) + "\",")); //評価
@@ -290,7 +290,7 @@ namespace PRJ_Sido
 								comm.ExecuteNonQuery();
 								
 								//D_SIDO_HENKANテーブルに書き込む
-								foreach (ComClass.JD_BASE SidoBaseInfo1 in C_CL.L_JD_BASE.FindList(clsGlobal.G_ClassId)) {
+								foreach (ComClass.JD_BASE SidoBaseInfo in C_CL.L_JD_BASE.FindList(clsGlobal.G_ClassId)) {
 									int 授業日数年間 = 0;
 									int 忌引年間 = 0;
 									int 要出席年間 = 0;
@@ -298,7 +298,7 @@ namespace PRJ_Sido
 									int 出席年間 = 0;
 									int col = 1;
 									do {
-										JD_INFO SidoInfo = C_CL.L_JD_INFO.FindData(col, SidoBaseInfo1.JidoId);
+										JD_INFO SidoInfo = C_CL.L_JD_INFO.FindData(col, SidoBaseInfo.JidoId);
 										授業日数年間 += SidoInfo.Jnichi;
 										忌引年間 += SidoInfo.TeiKib;
 										要出席年間 += SidoInfo.YouSyuseki;
@@ -316,8 +316,8 @@ namespace PRJ_Sido
 									sb.AppendLine("     " + clsUtil.gfncNullCnvInt(clsGlobal.G_Nendo.ToString()));
 									sb.AppendLine("    ," + clsUtil.gfncNullCnvInt(C_CL.D_CL_INFO.Nen.ToString()));
 									sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(C_CL.D_CL_INFO.Kumi, 10))));
-									sb.AppendLine("    ," + clsUtil.gfncNullCnvInt(SidoBaseInfo1.MeiboNo.ToString()));
-									sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(SidoBaseInfo1.Name, 40))));
+									sb.AppendLine("    ," + clsUtil.gfncNullCnvInt(SidoBaseInfo.MeiboNo.ToString()));
+									sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(SidoBaseInfo.Name, 40))));
 									
 									//基本的な教科、道徳、総合的な学習の時間、特別活動、行動の記録、総合所見及び指導上参考となる諸事項、出欠の記録、備考
 									int n = 1;
@@ -328,7 +328,7 @@ namespace PRJ_Sido
 											// branch, so both outputs skip the same cells.
 											if (!((k == 3 && n == Conversions.ToDouble(InputCharTypeExtend.ToID(clsCst.教科コード.英語))) || (k == 4 && n != Conversions.ToDouble(InputCharTypeExtend.ToID(clsCst.教科コード.国語))))) {
 												//観点の評価
-												JD_SIDO_HYOKA SidoHyoka = C_CL.L_JD_SIDO_HYOKA.FindData(SidoBaseInfo1.JidoId, 9, n, k);
+												JD_SIDO_HYOKA SidoHyoka = C_CL.L_JD_SIDO_HYOKA.FindData(SidoBaseInfo.JidoId, 9, n, k);
 												sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(SidoHyoka.Hyoka, 1)))); //指導区分
 											}
 											k++;
@@ -338,7 +338,7 @@ namespace PRJ_Sido
 									} while (n <= 9);
 									int m = 1;
 									do {
-										JD_SIDO_HYOTEI SidoHyotei = C_CL.L_JD_SIDO_HYOTEI.FindData(SidoBaseInfo1.JidoId, 9, m);
+										JD_SIDO_HYOTEI SidoHyotei = C_CL.L_JD_SIDO_HYOTEI.FindData(SidoBaseInfo.JidoId, 9, m);
 										// Unlike the CSV branch, the grade goes through the
 										// integer conversion and is not cut to one character.
 										sb.AppendLine("    ," + clsUtil.gfncNullCnvInt(SidoHyotei.Hyotei.ToString())); //評定
@@ -347,7 +347,7 @@ namespace PRJ_Sido
 									
 									//総合的な学習の時間
 									JD_INFO SidoInfoCol9 = default(JD_INFO);
-									SidoInfoCol9 = C_CL.L_JD_INFO.FindData(9, SidoBaseInfo1.JidoId);
+									SidoInfoCol9 = C_CL.L_JD_INFO.FindData(9, SidoBaseInfo.JidoId);
 									sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(SidoInfoCol9.SGnaiyo, 400)))); //学習活動
 									sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(SidoInfoCol9.SKanten, 60)))); //観点
 									sb.AppendLine("    ," + clsUtil.gfncNullCnvStr(Strings.RTrim(Strings.LSet(SidoInfoCol9.SHyouka, 400)))); //評価

@@ -83,7 +83,7 @@ namespace PRJ_Sido
                 dt.Columns.Add("Biko_" + Nen, Type.GetType("System.String"));
             }
 
-            foreach (ComClass.JD_BASE obj in C_CL.L_JD_BASE.FindList(ComShare.GL.clsGlobal.G_ClassId))
+            foreach (ComClass.JD_BASE JD_BASE in C_CL.L_JD_BASE.FindList(ComShare.GL.clsGlobal.G_ClassId))
             {
                 if (PrintFlg)
                 {
@@ -94,14 +94,14 @@ namespace PRJ_Sido
                     {
                         case "1":
                             {
-                                if ((obj.JidoId ?? "") != (_JidoId ?? "") == true)
+                                if ((JD_BASE.JidoId ?? "") != (_JidoId ?? "") == true)
                                     continue;
                                 break;
                             }
 
                         case "2":
                             {
-                                if (Conversions.ToInteger(_TC_PRINT_DEFAULT.S02) > obj.MeiboNo || Conversions.ToInteger(_TC_PRINT_DEFAULT.S03) < obj.MeiboNo)
+                                if (Conversions.ToInteger(_TC_PRINT_DEFAULT.S02) > JD_BASE.MeiboNo || Conversions.ToInteger(_TC_PRINT_DEFAULT.S03) < JD_BASE.MeiboNo)
                                     continue;
                                 break;
                             }
@@ -109,10 +109,10 @@ namespace PRJ_Sido
 
                     // With PrintFlg set, pupils with TenFlg of 1 are always left out, whatever the
                     // selection mode.
-                    if (obj.TenFlg == 1)
+                    if (JD_BASE.TenFlg == 1)
                         continue;
                 }
-                else if ((obj.JidoId ?? "") != (_JidoId ?? ""))
+                else if ((JD_BASE.JidoId ?? "") != (_JidoId ?? ""))
                 {
                     continue;
                 }
@@ -127,7 +127,7 @@ namespace PRJ_Sido
                 // only. Key 9 is not part of this sum.
                 for (int Nen = 1; Nen <= 3; Nen++)
                 {
-                    var JdInfo2 = C_CL.L_JD_INFO.FindData(Nen, obj.JidoId);
+                    var JdInfo2 = C_CL.L_JD_INFO.FindData(Nen, JD_BASE.JidoId);
                     Jnichi += JdInfo2.Jnichi;
                     TeiKib += JdInfo2.TeiKib;
                     YouSyuseki += JdInfo2.YouSyuseki;
@@ -136,16 +136,16 @@ namespace PRJ_Sido
                 }
 
                 DataRow dtr = dt.NewRow();
-                dtr["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(Conversions.ToInteger(obj.MeiboNo.ToString()));
-                dtr["JidoNm"] = obj.Name;
+                dtr["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(Conversions.ToInteger(JD_BASE.MeiboNo.ToString()));
+                dtr["JidoNm"] = JD_BASE.Name;
                 dtr["Gako"] = ComDB.DBGlobal.G_TC.D_TC_INFO.Gako;
                 // Key 9 is the record all the per-grade remarks below are read from. The same key
                 // is used for the evaluation and grade lookups.
-                var JdInfo = C_CL.L_JD_INFO.FindData(9, obj.JidoId);
+                var JdInfo = C_CL.L_JD_INFO.FindData(9, JD_BASE.JidoId);
                 // The roll number from SyusekiNo goes into this grade's column, while MeiboNo
                 // above fills the grade-independent column.
                 dtr["Kumi_" + C_CL.D_CL_INFO.Nen] = C_CL.D_CL_INFO.Kumi;
-                dtr["MeiboNo_" + C_CL.D_CL_INFO.Nen] = ComShare.clsUtil.gfncEmptyCnvInt(Conversions.ToInteger(obj.SyusekiNo.ToString()));
+                dtr["MeiboNo_" + C_CL.D_CL_INFO.Nen] = ComShare.clsUtil.gfncEmptyCnvInt(Conversions.ToInteger(JD_BASE.SyusekiNo.ToString()));
                 foreach (int intSubject in ComShare.clsUtil.GetTestSubject())
                 {
                     int k = 0;
@@ -155,7 +155,7 @@ namespace PRJ_Sido
                         // of the pupil, so they are the same on every row.
                         var KData = ComDB.DBGlobal.G_SY.L_SY_KANTEN.FindData(intSubject, ComShare.clsUtil.GetKanten(Kantenid, 0));
                         dtr["Kanten" + intSubject + "_" + k] = KData.KantenSeiNm;
-                        var Hyo_Info = C_CL.L_JD_SIDO_HYOKA.FindData(obj.JidoId, 9, intSubject, Kantenid);
+                        var Hyo_Info = C_CL.L_JD_SIDO_HYOKA.FindData(JD_BASE.JidoId, 9, intSubject, Kantenid);
                         dtr["Hyoka" + intSubject + "_" + k + "_" + C_CL.D_CL_INFO.Nen] = Hyo_Info.Hyoka;
                         k = k + 1;
                     }
@@ -163,7 +163,7 @@ namespace PRJ_Sido
                     // This mirrors the column rule: Hyotei columns only exist from grade 3.
                     if (C_CL.D_CL_INFO.Nen >= 3)
                     {
-                        var Hyotei_Info = C_CL.L_JD_SIDO_HYOTEI.FindData(obj.JidoId, 9, intSubject);
+                        var Hyotei_Info = C_CL.L_JD_SIDO_HYOTEI.FindData(JD_BASE.JidoId, 9, intSubject);
                         dtr["Hyotei" + intSubject + "_" + C_CL.D_CL_INFO.Nen] = ComShare.clsUtil.gfncEmptyCnvInt(Hyotei_Info.Hyotei);
                     }
                 }
@@ -178,7 +178,7 @@ namespace PRJ_Sido
 
                 // TKanten is a single column with no grade suffix, so it is written for every
                 // grade.
-                dtr["TKanten"] = obj.TKanten;
+                dtr["TKanten"] = JD_BASE.TKanten;
                 dtr["GkatsuM_" + C_CL.D_CL_INFO.Nen] = JdInfo.GkatsuM;
                 dtr["JkatsuM_" + C_CL.D_CL_INFO.Nen] = JdInfo.JkatsuM;
                 dtr["CkatsuM_" + C_CL.D_CL_INFO.Nen] = JdInfo.CkatsuM;

@@ -145,20 +145,20 @@ namespace PRJ_Sido
 					nNum += JD_INFO.Syuseki;
 				}
 				
-				var row2 = ret.NewRow();
-				row2["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.MeiboNo.ToString()));
-				row2["JidoNm"] = JD_BASE.Name;
-				row2["FName"] = JD_BASE.FName;
+				var row = ret.NewRow();
+				row["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.MeiboNo.ToString()));
+				row["JidoNm"] = JD_BASE.Name;
+				row["FName"] = JD_BASE.FName;
 				if (ComShare.clsUtil.IsDateCheck(ComShare.clsUtil.gfncNullZeroInt(JD_BASE.Seinen), ComShare.clsUtil.gfncNullZeroInt(JD_BASE.Seituki), ComShare.clsUtil.gfncNullZeroInt(JD_BASE.Seihi)))
 				{
 					// A birth year under 1000 is taken as already being a Heisei year and printed
 					// as is. A four-digit year is converted to an era name and era year through
 					// the era table.
 					if (JD_BASE.Seinen < 1000) {
-						row2["SeiYmd"] = "平成" + JD_BASE.Seinen + "年" + JD_BASE.Seituki + "月" + JD_BASE.Seihi + "日";
+						row["SeiYmd"] = "平成" + JD_BASE.Seinen + "年" + JD_BASE.Seituki + "月" + JD_BASE.Seihi + "日";
 					} else {
 						ComShare.GengoData GengoData = ComShare.GL.clsGlobal.G_Gengo.GetGengoData(JD_BASE.Seinen, string.Format("{0:D2}{1:D2}", JD_BASE.Seituki, JD_BASE.Seihi));
-						row2["SeiYmd"] = GengoData.GengoName + GengoData.Wareki1 + "年" + JD_BASE.Seituki + "月" + JD_BASE.Seihi + "日";
+						row["SeiYmd"] = GengoData.GengoName + GengoData.Wareki1 + "年" + JD_BASE.Seituki + "月" + JD_BASE.Seihi + "日";
 					}
 				}
 				else
@@ -167,33 +167,33 @@ namespace PRJ_Sido
 					// month and year. The era is looked up for 1 April, twelve years before the
 					// school year, for example 2020 - 12 = 2008.
 					ComShare.GengoData GengoData = ComShare.GL.clsGlobal.G_Gengo.GetGengoData(ComShare.GL.clsGlobal.G_Nendo - 12, "0401");
-					row2["SeiYmd"] = GengoData.GengoName + ComVB.Strings.Space(2) + "年" + ComVB.Strings.Space(2) + "月" + ComVB.Strings.Space(2) + "日";
+					row["SeiYmd"] = GengoData.GengoName + ComVB.Strings.Space(2) + "年" + ComVB.Strings.Space(2) + "月" + ComVB.Strings.Space(2) + "日";
 				}
-				row2["Sex"] = ComShare.clsUtil.GetSexName(JD_BASE.Sex);
-				row2["Adre"] = JD_BASE.Adre;
-				row2["Kumi"] = C_CL.D_CL_INFO.Kumi;
-				row2["Gako"] = ComDB.DBGlobal.G_TC.D_TC_INFO.Gako;
-				row2["GakoAdr"] = ComDB.DBGlobal.G_TC.D_TC_INFO.GakoAdr;
+				row["Sex"] = ComShare.clsUtil.GetSexName(JD_BASE.Sex);
+				row["Adre"] = JD_BASE.Adre;
+				row["Kumi"] = C_CL.D_CL_INFO.Kumi;
+				row["Gako"] = ComDB.DBGlobal.G_TC.D_TC_INFO.Gako;
+				row["GakoAdr"] = ComDB.DBGlobal.G_TC.D_TC_INFO.GakoAdr;
 
 				//卒業日付
 				if (string.IsNullOrEmpty(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate)) {
 					ComShare.GengoData GengoData = ComShare.GL.clsGlobal.G_Gengo.GetGengoData(ComShare.GL.clsGlobal.G_Nendo + 1, "0301");
-					row2["SotsugyoDate"] = GengoData.GengoName + "　　　年　　　月　　　日";
+					row["SotsugyoDate"] = GengoData.GengoName + "　　　年　　　月　　　日";
 				} else {
 					// int.Parse throws when the stored value is not numeric in these positions.
 					ComShare.GengoData GengoData = ComShare.GL.clsGlobal.G_Gengo.GetGengoData(int.Parse(ComShare.clsUtil.LeftB(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate, 4)), ComShare.clsUtil.RightB(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate, 4));
-					row2["SotsugyoDate"] = GengoData.GengoName + "　" + GengoData.Wareki1 + "　年　" + int.Parse(ComShare.clsUtil.MidB(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate, 5, 2)).ToString() + "　月　" + int.Parse(ComShare.clsUtil.RightB(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate, 2)).ToString() + "　日";
+					row["SotsugyoDate"] = GengoData.GengoName + "　" + GengoData.Wareki1 + "　年　" + int.Parse(ComShare.clsUtil.MidB(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate, 5, 2)).ToString() + "　月　" + int.Parse(ComShare.clsUtil.RightB(ComDB.DBGlobal.G_TC.D_TC_INFO.SotsugyoDate, 2)).ToString() + "　日";
 				}
 				//証書交付日付
 				if (string.IsNullOrEmpty(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate)) {
 					ComShare.GengoData GengoData = ComShare.GL.clsGlobal.G_Gengo.GetGengoData(ComShare.GL.clsGlobal.G_Nendo + 1, "0301");
-					row2["ShohonDate"] = GengoData.GengoName + "　　年　　月　　日";
+					row["ShohonDate"] = GengoData.GengoName + "　　年　　月　　日";
 				} else {
 					ComShare.GengoData GengoData = ComShare.GL.clsGlobal.G_Gengo.GetGengoData(int.Parse(ComShare.clsUtil.LeftB(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate, 4)), ComShare.clsUtil.RightB(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate, 4));
-					row2["ShohonDate"] = GengoData.GengoName + " " + GengoData.Wareki1 + " 年 " + int.Parse(ComShare.clsUtil.MidB(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate, 5, 2)).ToString() + " 月 " + int.Parse(ComShare.clsUtil.RightB(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate, 2)).ToString() + " 日";
+					row["ShohonDate"] = GengoData.GengoName + " " + GengoData.Wareki1 + " 年 " + int.Parse(ComShare.clsUtil.MidB(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate, 5, 2)).ToString() + " 月 " + int.Parse(ComShare.clsUtil.RightB(ComDB.DBGlobal.G_TC.D_TC_INFO.ShohonDate, 2)).ToString() + " 日";
 				}
 				//校長名
-				row2["KochoNm"] = ComDB.DBGlobal.G_TC.D_TC_INFO.KochoNm;
+				row["KochoNm"] = ComDB.DBGlobal.G_TC.D_TC_INFO.KochoNm;
 
 				// Key 9 holds the record whose remarks and subject grades go on the printout.
 				JD_INFO = C_CL.L_JD_INFO.FindData(9, JD_BASE.JidoId);
@@ -203,50 +203,50 @@ namespace PRJ_Sido
 					// the list changes which columns get values.
 					foreach (int k in new System.Collections.Generic.List<int>() {11,12,13}) {
 						SY_KANTEN = ComDB.DBGlobal.G_SY.L_SY_KANTEN.FindData(l, ComShare.clsUtil.GetKanten(k, 0));
-						row2["Kanten" + l.ToString() + "_" + colNum.ToString()] = SY_KANTEN.KantenSeiNm;
+						row["Kanten" + l.ToString() + "_" + colNum.ToString()] = SY_KANTEN.KantenSeiNm;
 						//評定
 						JD_SIDO_HYOKA = C_CL.L_JD_SIDO_HYOKA.FindData(JD_BASE.JidoId, 9, l, k);
-						row2["Hyoka" + l.ToString() + "_" + colNum.ToString()] = JD_SIDO_HYOKA.Hyoka;
+						row["Hyoka" + l.ToString() + "_" + colNum.ToString()] = JD_SIDO_HYOKA.Hyoka;
 						
 						colNum = colNum + 1;
 					}
 					JD_SIDO_HYOTEI = C_CL.L_JD_SIDO_HYOTEI.FindData(JD_BASE.JidoId, 9, l);
-					row2["Hyotei" + l.ToString()] = ComShare.clsUtil.gfncEmptyCnvInt(JD_SIDO_HYOTEI.Hyotei);
+					row["Hyotei" + l.ToString()] = ComShare.clsUtil.gfncEmptyCnvInt(JD_SIDO_HYOTEI.Hyotei);
 				}
 				
-				row2["Dotoku"] = JD_INFO.DotokuSyoken;
-				row2["SGnaiyo"] = JD_INFO.SGnaiyo;
-				row2["SKanten"] = JD_INFO.SKanten;
-				row2["SHyouka"] = JD_INFO.SHyouka;
-				row2["GKatsudo"] = JD_INFO.GKatsudo;
-				row2["GKanten"] = JD_INFO.GKanten;
-				row2["GHyouka"] = JD_INFO.GHyouka;
+				row["Dotoku"] = JD_INFO.DotokuSyoken;
+				row["SGnaiyo"] = JD_INFO.SGnaiyo;
+				row["SKanten"] = JD_INFO.SKanten;
+				row["SHyouka"] = JD_INFO.SHyouka;
+				row["GKatsudo"] = JD_INFO.GKatsudo;
+				row["GKanten"] = JD_INFO.GKanten;
+				row["GHyouka"] = JD_INFO.GHyouka;
 				
-				row2["GkatsuM"] = JD_INFO.GkatsuM;
-				row2["JkatsuM"] = JD_INFO.JkatsuM;
-				row2["CkatsuM"] = JD_INFO.CkatsuM;
-				row2["GyojiM"] = JD_INFO.GyojiM;
+				row["GkatsuM"] = JD_INFO.GkatsuM;
+				row["JkatsuM"] = JD_INFO.JkatsuM;
+				row["CkatsuM"] = JD_INFO.CkatsuM;
+				row["GyojiM"] = JD_INFO.GyojiM;
 				
-				row2["Koudou1"] = JD_INFO.Koudou1;
-				row2["Koudou2"] = JD_INFO.Koudou2;
-				row2["Koudou3"] = JD_INFO.Koudou3;
-				row2["Koudou4"] = JD_INFO.Koudou4;
-				row2["Koudou5"] = JD_INFO.Koudou5;
-				row2["Koudou6"] = JD_INFO.Koudou6;
-				row2["Koudou7"] = JD_INFO.Koudou7;
-				row2["Koudou8"] = JD_INFO.Koudou8;
-				row2["Koudou9"] = JD_INFO.Koudou9;
-				row2["Koudou10"] = JD_INFO.Koudou10;
+				row["Koudou1"] = JD_INFO.Koudou1;
+				row["Koudou2"] = JD_INFO.Koudou2;
+				row["Koudou3"] = JD_INFO.Koudou3;
+				row["Koudou4"] = JD_INFO.Koudou4;
+				row["Koudou5"] = JD_INFO.Koudou5;
+				row["Koudou6"] = JD_INFO.Koudou6;
+				row["Koudou7"] = JD_INFO.Koudou7;
+				row["Koudou8"] = JD_INFO.Koudou8;
+				row["Koudou9"] = JD_INFO.Koudou9;
+				row["Koudou10"] = JD_INFO.Koudou10;
 				
-				row2["Syoken"] = JD_INFO.Syoken;
+				row["Syoken"] = JD_INFO.Syoken;
 				
-				row2["Jnichi"] = iNum.ToString();
-				row2["TeiKib"] = kNum.ToString();
-				row2["YouSyuseki"] = jNum.ToString();
-				row2["Kesseki"] = mNum.ToString();
-				row2["Syuseki"] = nNum.ToString();
+				row["Jnichi"] = iNum.ToString();
+				row["TeiKib"] = kNum.ToString();
+				row["YouSyuseki"] = jNum.ToString();
+				row["Kesseki"] = mNum.ToString();
+				row["Syuseki"] = nNum.ToString();
 				
-				ret.Rows.Add(row2);
+				ret.Rows.Add(row);
 			}
 			
 			return ret;
@@ -337,16 +337,16 @@ namespace PRJ_Sido
 					nNum += JD_INFO.Syuseki;
 				}
 				
-				var row2 = ret.NewRow();
-				row2["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.MeiboNo.ToString()));
-				row2["JidoNm"] = JD_BASE.Name;
-				row2["Gako"] = ComDB.DBGlobal.G_TC.D_TC_INFO.Gako;
+				var row = ret.NewRow();
+				row["MeiboNo"] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.MeiboNo.ToString()));
+				row["JidoNm"] = JD_BASE.Name;
+				row["Gako"] = ComDB.DBGlobal.G_TC.D_TC_INFO.Gako;
 				
 				JD_INFO = C_CL.L_JD_INFO.FindData(9, JD_BASE.JidoId);
-				row2["Kumi_" + C_CL.D_CL_INFO.Nen.ToString()] = C_CL.D_CL_INFO.Kumi;
+				row["Kumi_" + C_CL.D_CL_INFO.Nen.ToString()] = C_CL.D_CL_INFO.Kumi;
 				// This block shows SyusekiNo, while the top-level MeiboNo column shows the roll
 				// number.
-				row2["MeiboNo_" + C_CL.D_CL_INFO.Nen.ToString()] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.SyusekiNo.ToString()));
+				row["MeiboNo_" + C_CL.D_CL_INFO.Nen.ToString()] = ComShare.clsUtil.gfncEmptyCnvInt(ComVB.CompilerServices.Conversions.ToInteger(JD_BASE.SyusekiNo.ToString()));
 				
 				JD_SIDO_TOKUGAKU = C_CL.L_JD_SIDO_TOKUGAKU.FindData(JD_BASE.JidoId);
 				ComTeacher.TC_PRINT_DEFAULT TC_PRINT_DEFAULT13 = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("SidoKyokaSyoken");
@@ -359,24 +359,24 @@ namespace PRJ_Sido
 					var hyokaArray = new[] { JD_SIDO_TOKUGAKU.Hyoka1, JD_SIDO_TOKUGAKU.Hyoka2, JD_SIDO_TOKUGAKU.Hyoka3, JD_SIDO_TOKUGAKU.Hyoka4, JD_SIDO_TOKUGAKU.Hyoka5, JD_SIDO_TOKUGAKU.Hyoka6, JD_SIDO_TOKUGAKU.Hyoka7, JD_SIDO_TOKUGAKU.Hyoka8 };
 					for (int i = 0; i <= hyokaCaptionArray.Length - 1; i++)
 					{
-						row2["Hyoka" + (i + 1).ToString() + "_" + C_CL.D_CL_INFO.Nen.ToString()] = hyokaArray[i];
+						row["Hyoka" + (i + 1).ToString() + "_" + C_CL.D_CL_INFO.Nen.ToString()] = hyokaArray[i];
 					}
 				} else {
-					row2["Hyoka_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_SIDO_TOKUGAKU.Hyoka;
+					row["Hyoka_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_SIDO_TOKUGAKU.Hyoka;
 				}
-				row2["Dotoku_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.DotokuSyoken;
-				row2["Koudou_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.Koudoubiko;
-				row2["Syoken_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.Syoken;
+				row["Dotoku_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.DotokuSyoken;
+				row["Koudou_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.Koudoubiko;
+				row["Syoken_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.Syoken;
 				
-				row2["Jnichi_" + C_CL.D_CL_INFO.Nen.ToString()] = iNum.ToString();
-				row2["TeiKib_" + C_CL.D_CL_INFO.Nen.ToString()] = jNum.ToString();
-				row2["YouSyuseki_" + C_CL.D_CL_INFO.Nen.ToString()] = kNum.ToString();
-				row2["Kesseki_" + C_CL.D_CL_INFO.Nen.ToString()] = mNum.ToString();
-				row2["Syuseki_" + C_CL.D_CL_INFO.Nen.ToString()] = nNum.ToString();
+				row["Jnichi_" + C_CL.D_CL_INFO.Nen.ToString()] = iNum.ToString();
+				row["TeiKib_" + C_CL.D_CL_INFO.Nen.ToString()] = jNum.ToString();
+				row["YouSyuseki_" + C_CL.D_CL_INFO.Nen.ToString()] = kNum.ToString();
+				row["Kesseki_" + C_CL.D_CL_INFO.Nen.ToString()] = mNum.ToString();
+				row["Syuseki_" + C_CL.D_CL_INFO.Nen.ToString()] = nNum.ToString();
 				
-				row2["Biko_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.Biko;
+				row["Biko_" + C_CL.D_CL_INFO.Nen.ToString()] = JD_INFO.Biko;
 				
-				ret.Rows.Add(row2);
+				ret.Rows.Add(row);
 			}
 			
 			return ret;

@@ -16,8 +16,8 @@ namespace PRJ_Sido
     {
         private void ProcExcel3()
         {
-            string ofd;
-            string slctDir;
+            string saveFileName;
+            string saveFilePath;
             string defFile = string.Empty;
             string defFilename = string.Empty;
             defFile = EXL_TMP_FILE3;
@@ -26,11 +26,11 @@ namespace PRJ_Sido
             // This builds a default file name from grade and class, for example grade 3 class 2
             // gives "3年2組_抄本資料.xlsx".
             makeFilename = Conversions.ToString(C_CL.D_CL_INFO.Nen) + "年" + C_CL.D_CL_INFO.Kumi + "組_";
-            ofd = makeFilename + defFilename;
+            saveFileName = makeFilename + defFilename;
             // The dialog receives the template path and the suggested name and returns the chosen
             // path. An empty result (cancel) means nothing is written and no message is shown.
-            slctDir = ComShare.clsUtil.ExcelSaveFileDialog(this, defFile, ofd);
-            if (!string.IsNullOrEmpty(slctDir))
+            saveFilePath = ComShare.clsUtil.ExcelSaveFileDialog(this, defFile, saveFileName);
+            if (!string.IsNullOrEmpty(saveFilePath))
             {
                 DataTable dtPrint;
                 DataRow dr;
@@ -39,7 +39,7 @@ namespace PRJ_Sido
                 dtPrint = GetPrintData3(true);
                 // This opens the workbook at the chosen path. It must already contain the template
                 // as its first sheet for CopySheet(0, …) to work.
-                XlsCreator1.OpenBook(slctDir, string.Empty);
+                XlsCreator1.OpenBook(saveFilePath, string.Empty);
                 foreach (DataRow currentDr in dtPrint.Rows)
                 {
                     dr = currentDr;
@@ -277,17 +277,17 @@ namespace PRJ_Sido
 
             string makeFilename;
             makeFilename = Conversions.ToString(C_CL.D_CL_INFO.Nen) + "年" + C_CL.D_CL_INFO.Kumi + "組_";
-            string ofd;
-            ofd = makeFilename + defFilename;
-            string slctDir;
+            string saveFileName;
+            saveFileName = makeFilename + defFilename;
+            string saveFilePath;
 
             // An empty path from the dialog ends the export without opening any workbook.
-            slctDir = ComShare.clsUtil.ExcelSaveFileDialog(this, defFile, ofd);
-            if (!string.IsNullOrEmpty(slctDir))
+            saveFilePath = ComShare.clsUtil.ExcelSaveFileDialog(this, defFile, saveFileName);
+            if (!string.IsNullOrEmpty(saveFilePath))
             {
                 DataTable dtPrint;
                 dtPrint = GetPrintData4(true);
-                XlsCreator1.OpenBook(slctDir, string.Empty);
+                XlsCreator1.OpenBook(saveFilePath, string.Empty);
                 foreach (DataRow dr in dtPrint.Rows)
                 {
                     XlsCreator1.CopySheet(0, XlsCreator1.SheetCount, dr["MeiboNo"].ToString() + dr["JidoNm"].ToString());

@@ -10,10 +10,10 @@ namespace PRJ_Sido
 			// first checked layout wins, and if none is checked nothing is printed.
 			if (bRtn == this.rdbYousiki1.Checked)
 			{
-				global::ComTeacher.TC_PRINT_DEFAULT newL_TC_PRINT_DEFAULT1 = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式();
+				global::ComTeacher.TC_PRINT_DEFAULT printDefault = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式();
 				// S01 = "0" selects R_SidoB. Any other value, including null or empty, selects
 				// R_Sido.
-				if (string.Compare(newL_TC_PRINT_DEFAULT1.S01, "0", false) == 0)
+				if (string.Compare(printDefault.S01, "0", false) == 0)
 				{
 					using (var R_SidoB = new R_SidoB())
 					{
@@ -131,10 +131,10 @@ namespace PRJ_Sido
 			}
 			else if (bRtn == this.rdbYousiki2.Checked)
 			{
-				global::ComTeacher.TC_PRINT_DEFAULT newL_TC_PRINT_DEFAULT1 = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式();
+				global::ComTeacher.TC_PRINT_DEFAULT printDefault = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式();
 				// This test is the reverse of layout 1: S01 other than "0" selects R_Sido2, and
 				// only "0" selects R_Sido2B.
-				if (string.Compare(newL_TC_PRINT_DEFAULT1.S01, "0", false) != 0)
+				if (string.Compare(printDefault.S01, "0", false) != 0)
 				{
 					using (var R_SidoB = new R_Sido2())
 					{
@@ -228,9 +228,9 @@ namespace PRJ_Sido
 			}
 			else if (bRtn == this.rdbYousiki4.Checked)
 			{
-				global::ComTeacher.TC_PRINT_DEFAULT newL_TC_PRINT_DEFAULT1 = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("SidoKyokaSyoken");
+				global::ComTeacher.TC_PRINT_DEFAULT printDefault = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("SidoKyokaSyoken");
 				// S01 = "1", null or empty selects R_Sido4B. Any other value selects R_Sido4.
-				if (string.Compare(newL_TC_PRINT_DEFAULT1.S01, "1", false) == 0 || string.IsNullOrEmpty(newL_TC_PRINT_DEFAULT1.S01))
+				if (string.Compare(printDefault.S01, "1", false) == 0 || string.IsNullOrEmpty(printDefault.S01))
 				{
 					using (var R_SidoB = new R_Sido4B())
 					{
