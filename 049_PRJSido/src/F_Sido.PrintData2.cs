@@ -20,7 +20,7 @@ namespace PRJ_Sido
             dt.Columns.Add("Gako", Type.GetType("System.String"));
             // Indexes 0 to 2 match the three criterion ids 11, 12 and 13 used below, so both loops
             // must change together.
-            for (int i = 0, loopTo = 2; i <= loopTo; i++)
+            for (int i = 0; i <= 2; i++)
             {
                 foreach (int intSubject in ComShare.clsUtil.GetTestSubject())
                     dt.Columns.Add("Kanten" + intSubject + "_" + i, Type.GetType("System.String"));
@@ -30,13 +30,13 @@ namespace PRJ_Sido
             // grade 3, the G columns only up to grade 4, and TKanten is added once, when grade 6
             // is reached. A row write to a column that was never added throws, so the fill rules
             // below must stay within these ranges.
-            for (int Nen = 1, loopTo1 = 6; Nen <= loopTo1; Nen++)
+            for (int Nen = 1; Nen <= 6; Nen++)
             {
                 dt.Columns.Add("Kumi_" + Nen, Type.GetType("System.String"));
                 dt.Columns.Add("MeiboNo_" + Nen, Type.GetType("System.String"));
                 foreach (int intSubject in ComShare.clsUtil.GetTestSubject())
                 {
-                    for (int i = 0, loopTo2 = 2; i <= loopTo2; i++)
+                    for (int i = 0; i <= 2; i++)
                         dt.Columns.Add("Hyoka" + intSubject + "_" + i + "_" + Nen, Type.GetType("System.String"));
                     if (Nen >= 3)
                         dt.Columns.Add("Hyotei" + intSubject + "_" + Nen, Type.GetType("System.String"));
