@@ -18,7 +18,7 @@ Public Class 読込Excel
 		Dim lstData As List(Of JidoInfo)
 		Dim strJido As String
 		Dim datJido As JD_BASE
-		Dim info1 As JidoInfo
+		Dim jido As JidoInfo
 
 		lstData = New List(Of JidoInfo)
 
@@ -30,11 +30,11 @@ Public Class 読込Excel
 
 			If String.IsNullOrEmpty(datJido.JidoId) = False Then
 
-				info1 = New JidoInfo
-				info1.DAT = datJido
-				info1.Row = intRow
+				jido = New JidoInfo
+				jido.DAT = datJido
+				jido.Row = intRow
 
-				lstData.Add(info1)
+				lstData.Add(jido)
 
 			End If
 

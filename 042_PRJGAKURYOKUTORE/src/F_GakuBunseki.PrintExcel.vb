@@ -489,8 +489,8 @@ Partial Public Class F_GakuBunseki
                         ' The drawing range runs from lin + (k - 1) * 5 - 1 to lin + (k - 1) * 5 +
                         ' 3, around the matching section row. For 総合 with k = 2 that is 26 to 30.
                         Xls.Pos(10, lin + (k - 1) * 5 - 1, 109, lin + (k - 1) * 5 + 3)
-                        Dim dr2 As New JalvoRia.ExcelCreator.Xls.Drawing(XlsCreator1)
-                        dr2.AddImage(graph.CreateImage())
+                        Dim drawing As New JalvoRia.ExcelCreator.Xls.Drawing(XlsCreator1)
+                        drawing.AddImage(graph.CreateImage())
                     End If
                 Next
 
