@@ -220,17 +220,17 @@ namespace JalvoRia.Xls
                     param = 0x20;
                 }
 
-                int num = datatype - param;
+                int baseToken = datatype - param;
                 // A reduced code of 0x40 or more has no FormulaParam entry, so the whole text
                 // conversion gives an empty string.
-                if (num >= 0x40)
+                if (baseToken >= 0x40)
                 {
                     // Formula the error
                     return "";
                 }
 
-                byte paramType = XlsListEx.FormulaParam[num].divide;
-                int addCount = XlsListEx.FormulaParam[num].addSize;
+                byte paramType = XlsListEx.FormulaParam[baseToken].divide;
+                int addCount = XlsListEx.FormulaParam[baseToken].addSize;
 
                 // For divide type 5 the byte count grows by the character count stored in the
                 // token. The count is doubled when bit 0 of the next byte flags two-byte
@@ -252,7 +252,7 @@ namespace JalvoRia.Xls
                 try
                 {
                     bool isOperator = false;
-                    switch (num)
+                    switch (baseToken)
                     {
                         case ParseFormula.ptgBool:
                             ss = (bytes[index + i] == 0) ? "FALSE" : "TRUE";
@@ -501,19 +501,19 @@ namespace JalvoRia.Xls
                             return "";
                         }
 
-                        String s2 = "";
+                        String rightOperand = "";
                         // ptgParen wraps the top item. Any other operator pops the right operand
                         // first and then the left. A missing left operand leaves the operator as a
                         // prefix, so unary minus on 5 becomes "-5".
-                        if (XlsListEx.FormulaParam[num].token == ParseFormula.ptgParen)
+                        if (XlsListEx.FormulaParam[baseToken].token == ParseFormula.ptgParen)
                         {
                             qq = "(" + stack.Pop() + ")";
                         }
                         else
                         {
-                            s2 = stack.Pop();
+                            rightOperand = stack.Pop();
                             qq = stack.Count > 0 ? stack.Pop() : "";
-                            qq += XlsListEx.FormulaParam[num].s + s2;
+                            qq += XlsListEx.FormulaParam[baseToken].s + rightOperand;
                         }
                         stack.Push(qq);
                     }
@@ -2628,83 +2628,83 @@ namespace JalvoRia.Xls
         // a + 10 - 20 の演算符号の 優先順位 add:3-sub:4
         private int CheckPriority(uint type1, uint type2)
         {
-            int num1 = 0;
-            int num2 = 0;
+            int priority1 = 0;
+            int priority2 = 0;
 
             if (type1 == ParseFormula.ptgParen)
             {
                 // Priorities run from ')' (0) through '&' (1), comparisons (2), '+' and '-' (3),
                 // '*' and '/' (4), '^' (5) to '(' (6). Example: for type1 '+' against a stacked
                 // '*', 3 - 4 is -1, so the '*' is written first.
-                num1 = 0;
+                priority1 = 0;
             }
 
             if (type1 == ParseFormula.ptgConcat)
             {
-                num1 = 1;
+                priority1 = 1;
             }
 
             if (type1 == ParseFormula.ptgEQ || type1 == ParseFormula.ptgLT || type1 == ParseFormula.ptgGT || type1 == ParseFormula.ptgGE || type1 == ParseFormula.ptgLE || type1 == ParseFormula.ptgNE)
             {
-                num1 = 2;
+                priority1 = 2;
             }
 
             if ((type1 == ParseFormula.ptgAdd) || type1 == ParseFormula.ptgSub)
             {
-                num1 = 3;
+                priority1 = 3;
             }
 
             if (type1 == ParseFormula.ptgMul || type1 == ParseFormula.ptgDiv)
             {
-                num1 = 4;
+                priority1 = 4;
             }
 
             if (type1 == ParseFormula.ptgPower)
             {
-                num1 = 5;
+                priority1 = 5;
             }
 
             if (type1 == 0x10000)
             {
-                num1 = 6;
+                priority1 = 6;
             }
 		
             if (type2 == ParseFormula.ptgParen)
             {
-                num2 = 0;
+                priority2 = 0;
             }
 
             if (type2 == ParseFormula.ptgConcat)
             {
-                num2 = 1;
+                priority2 = 1;
             }
 
             if (type2 == ParseFormula.ptgEQ || type2 == ParseFormula.ptgLT || type2 == ParseFormula.ptgGT || type2 == ParseFormula.ptgGE || type2 == ParseFormula.ptgLE || type2 == ParseFormula.ptgNE)
             {
-                num2 = 2;
+                priority2 = 2;
             }
 
             if (type2 == ParseFormula.ptgAdd || type2 == ParseFormula.ptgSub)
             {
-                num2 = 3;
+                priority2 = 3;
             }
 
             if (type2 == ParseFormula.ptgMul || type2 == ParseFormula.ptgDiv)
             {
-                num2 = 4;
+                priority2 = 4;
             }
 
             if (type2 == ParseFormula.ptgPower)
             {
-                num2 = 5;
+                priority2 = 5;
             }
 
             if (type2 == 0x10000)
             {
-                num2 = 6;
+                priority2 = 6;
             }
             // A result of 0 or below means the stacked operator is written first.
-            return num1 - num2;
+            return priority1 - priority2;
         }
 
         /// <summary>
@@ -2794,7 +2794,7 @@ namespace JalvoRia.Xls
         private int GetAreaX(String col)
         {
             int ret = 0;
-            bool b1 = false;
+            bool hasLetter = false;
             bool absSign = false;
             int start = 0;
 
@@ -2824,7 +2824,7 @@ namespace JalvoRia.Xls
                     break;
                 }
 
-                b1 = true;
+                hasLetter = true;
                 if (state == 1)
                 {
                     ret++;
@@ -2838,7 +2838,7 @@ namespace JalvoRia.Xls
                 start++;
             }
 
-            if (!b1)
+            if (!hasLetter)
             {
                 return 0x400000;
             }
@@ -2862,7 +2862,7 @@ namespace JalvoRia.Xls
         private int GetAreaY(String row)
         {
             int ret = 0;
-            bool b1 = false;
+            bool hasDigit = false;
             bool absSign = false;
             int start = 0;
 
@@ -2897,13 +2897,13 @@ namespace JalvoRia.Xls
                     break;
                 }
 
-                b1 = true;
+                hasDigit = true;
                 ret *= 10;
                 ret += (workOut - 0x30);
                 start++;
             }
 
-            if (!b1)
+            if (!hasDigit)
             {
                 return 0x800000;
             }

@@ -10,93 +10,93 @@ namespace JalvoRia.Xls
         private void SetConditionalFormatting()
         {
             this.conditionalFormattings = new List<ConditionalFormatting>();
-            short num = -1;
-            short num2 = -1;
+            short id = -1;
+            short len = -1;
             byte[] buffer = null;
             this.end.Top();
-            while (this.end.Read(ref num, ref num2, ref buffer) == 0)
+            while (this.end.Read(ref id, ref len, ref buffer) == 0)
             {
-                if (num != 0x1b0)
+                if (id != 0x1b0)
                 {
                     continue;
                 }
                 ConditionalFormatting item = new ConditionalFormatting();
                 item.cellPosition = new CellPosition(XlsBitConverter.ToInt16(buffer, 8), XlsBitConverter.ToInt16(buffer, 4), XlsBitConverter.ToInt16(buffer, 10), XlsBitConverter.ToInt16(buffer, 6));
-                short num3 = -1;
-                short num4 = -1;
+                short ruleId = -1;
+                short ruleLen = -1;
                 byte[] buffer2 = null;
-                int num5 = 0;
-                while (this.end.Read(ref num3, ref num4, ref buffer2) == 0)
+                int priority = 0;
+                while (this.end.Read(ref ruleId, ref ruleLen, ref buffer2) == 0)
                 {
-                    if (num3 == 0x1b1)
+                    if (ruleId == 0x1b1)
                     {
                         int offset;
-                        int num10;
-                        int num11;
+                        int borderBits;
+                        int fontOptions;
                         ConditionalFormattingRule rule = new ConditionalFormattingRule {
                             type = buffer2[0],
                             _operator = buffer2[1]
                         };
-                        short num6 = XlsBitConverter.ToInt16(buffer2, 4);
-                        if (num6 != 0)
+                        short formula2Len = XlsBitConverter.ToInt16(buffer2, 4);
+                        if (formula2Len != 0)
                         {
                             rule.formula = new string[2];
-                            rule.formula[1] = ParseFormula.FormulaToString(num, buffer2, buffer2.Length - num6, num6, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
+                            rule.formula[1] = ParseFormula.FormulaToString(id, buffer2, buffer2.Length - formula2Len, formula2Len, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
                         }
                         else
                         {
                             rule.formula = new string[1];
                         }
-                        short num7 = XlsBitConverter.ToInt16(buffer2, 2);
-                        if (num7 != 0)
+                        short formula1Len = XlsBitConverter.ToInt16(buffer2, 2);
+                        if (formula1Len != 0)
                         {
-                            rule.formula[0] = ParseFormula.FormulaToString(num, buffer2, (buffer2.Length - num6) - num7, num7, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
+                            rule.formula[0] = ParseFormula.FormulaToString(id, buffer2, (buffer2.Length - formula2Len) - formula1Len, formula1Len, this.xlsBookData, (int) item.cellPosition.sx, (int) item.cellPosition.sy);
                         }
-                        short num9 = 0;
-                        short num8 = XlsBitConverter.ToInt16(buffer2, 8);
+                        short bits = 0;
+                        short formatFlags = XlsBitConverter.ToInt16(buffer2, 8);
                         rule.dxf = new Formatting();
-                        if ((num8 & 0x200) != 0)
+                        if ((formatFlags & 0x200) != 0)
                         {
                             rule.dxf.ifmt = XlsBitConverter.ToInt16(buffer2, 12);
                         }
-                        offset = (buffer2.Length - num6) - num7;
-                        if ((num8 & 0x4000) != 0)
+                        offset = (buffer2.Length - formula2Len) - formula1Len;
+                        if ((formatFlags & 0x4000) != 0)
                         {
                             offset -= 2;
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset);
-                            rule.dxf.fLocked = (short) (num9 & 1);
-                            rule.dxf.fHidden = (short) ((num9 >> 1) & 1);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset);
+                            rule.dxf.fLocked = (short) (bits & 1);
+                            rule.dxf.fHidden = (short) ((bits >> 1) & 1);
                         }
-                        if ((num8 & 0x2000) != 0)
+                        if ((formatFlags & 0x2000) != 0)
                         {
                             offset -= 4;
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset);
-                            rule.dxf.fls = (short) ((num9 >> 10) & 0x3f);
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset + 2);
-                            rule.dxf.icvFore = (short) (num9 & 0x7f);
-                            rule.dxf.icvBack = (short) ((num9 >> 7) & 0x7f);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset);
+                            rule.dxf.fls = (short) ((bits >> 10) & 0x3f);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset + 2);
+                            rule.dxf.icvFore = (short) (bits & 0x7f);
+                            rule.dxf.icvBack = (short) ((bits >> 7) & 0x7f);
                             if ((rule.dxf.fls == 0) && ((rule.dxf.icvFore < 0x40) || (rule.dxf.icvBack < 0x40)))
                             {
                                 rule.dxf.fls = 1;
                             }
                         }
-                        if ((num8 & 0x1000) != 0)
+                        if ((formatFlags & 0x1000) != 0)
                         {
                             offset -= 8;
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset);
-                            rule.dxf.dgTop = (short) ((num9 >> 8) & 15);
-                            rule.dxf.dgBottom = (short) ((num9 >> 12) & 15);
-                            rule.dxf.dgLeft = (short) (num9 & 15);
-                            rule.dxf.dgRight = (short) ((num9 >> 4) & 15);
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset + 2);
-                            rule.dxf.icvLeft = (short) (num9 & 0x7f);
-                            rule.dxf.icvRight = (short) ((num9 >> 7) & 0x7f);
-                            rule.dxf.grbitDiag = (short) ((num9 >> 14) & 3);
-                            num10 = XlsBitConverter.ToInt32(buffer2, offset + 2);
-                            rule.dxf.icvTop = (short) (num10 & 0x7f);
-                            rule.dxf.icvBottom = (short) ((num10 >> 7) & 0x7f);
-                            rule.dxf.icvDiag = (short) ((num10 >> 14) & 0x7f);
-                            rule.dxf.dgDiag = (short) ((num10 >> 0x15) & 15);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset);
+                            rule.dxf.dgTop = (short) ((bits >> 8) & 15);
+                            rule.dxf.dgBottom = (short) ((bits >> 12) & 15);
+                            rule.dxf.dgLeft = (short) (bits & 15);
+                            rule.dxf.dgRight = (short) ((bits >> 4) & 15);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset + 2);
+                            rule.dxf.icvLeft = (short) (bits & 0x7f);
+                            rule.dxf.icvRight = (short) ((bits >> 7) & 0x7f);
+                            rule.dxf.grbitDiag = (short) ((bits >> 14) & 3);
+                            borderBits = XlsBitConverter.ToInt32(buffer2, offset + 2);
+                            rule.dxf.icvTop = (short) (borderBits & 0x7f);
+                            rule.dxf.icvBottom = (short) ((borderBits >> 7) & 0x7f);
+                            rule.dxf.icvDiag = (short) ((borderBits >> 14) & 0x7f);
+                            rule.dxf.dgDiag = (short) ((borderBits >> 0x15) & 15);
                             if ((rule.dxf.icvLeft == 0) && (rule.dxf.dgLeft == 0))
                             {
                                 rule.dxf.dgLeft = -1;
@@ -114,28 +114,28 @@ namespace JalvoRia.Xls
                                 rule.dxf.dgBottom = -1;
                             }
                         }
-                        if ((num8 & 0x800) != 0)
+                        if ((formatFlags & 0x800) != 0)
                         {
                             offset -= 8;
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset);
-                            rule.dxf.alc = (short) (num9 & 7);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset);
+                            rule.dxf.alc = (short) (bits & 7);
                             if (rule.dxf.alc == 7)
                             {
-                                rule.dxf.alc += (short) ((num9 >> 7) & 1);
+                                rule.dxf.alc += (short) ((bits >> 7) & 1);
                             }
-                            rule.dxf.fWrap = (short) ((num9 >> 3) & 1);
-                            rule.dxf.alcV = (short) ((num9 >> 4) & 7);
-                            rule.dxf.trot = (short) ((num9 >> 8) & 0xff);
+                            rule.dxf.fWrap = (short) ((bits >> 3) & 1);
+                            rule.dxf.alcV = (short) ((bits >> 4) & 7);
+                            rule.dxf.trot = (short) ((bits >> 8) & 0xff);
                             offset += 2;
-                            num9 = XlsBitConverter.ToInt16(buffer2, offset + 2);
-                            rule.dxf.cIndent = (short) (num9 & 15);
+                            bits = XlsBitConverter.ToInt16(buffer2, offset + 2);
+                            rule.dxf.cIndent = (short) (bits & 15);
                         }
-                        if ((num8 & 0x400) != 0)
+                        if ((formatFlags & 0x400) != 0)
                         {
                             offset -= 50;
-                            num11 = XlsBitConverter.ToInt32(buffer2, offset);
-                            rule.dxf.i = ((num11 & 2) == 0) ? 0 : 1;
-                            rule.dxf.strike = ((num11 & 0x80) == 0) ? 0 : 1;
+                            fontOptions = XlsBitConverter.ToInt32(buffer2, offset);
+                            rule.dxf.i = ((fontOptions & 2) == 0) ? 0 : 1;
+                            rule.dxf.strike = ((fontOptions & 0x80) == 0) ? 0 : 1;
                             rule.dxf.b = (XlsBitConverter.ToInt16(buffer2, offset + 4) == 700) ? 1 : 0;
                             rule.dxf.u = XlsBitConverter.ToInt32(buffer2, offset + 8);
                             if (rule.dxf.u >= 0xff)
@@ -144,7 +144,7 @@ namespace JalvoRia.Xls
                             }
                             rule.dxf.indexed = XlsBitConverter.ToUInt32(buffer2, offset + 12);
                         }
-                        rule.priority = ++num5;
+                        rule.priority = ++priority;
                         item.cfRules.Add(rule);
                     }
                     if ((this.end.nextNode == null) || (this.end.nextNode.id != 0x1b1))
@@ -166,19 +166,19 @@ namespace JalvoRia.Xls
             {
                 return 0;
             }
-            int num = 0;
-            short num2 = -1;
-            short num3 = -1;
+            int count = 0;
+            short id = -1;
+            short len = -1;
             byte[] buffer = null;
             this.end.Top();
-            while (this.end.Read(ref num2, ref num3, ref buffer) == 0)
+            while (this.end.Read(ref id, ref len, ref buffer) == 0)
             {
-                if (num2 == 0x1b8)
+                if (id == 0x1b8)
                 {
-                    num++;
+                    count++;
                 }
             }
-            return num;
+            return count;
         }
 
         internal Hyperlink GetHyperlink(int index)
@@ -205,20 +205,20 @@ namespace JalvoRia.Xls
         private void SetHyperlink()
         {
             this.hyperlinks = new List<Hyperlink>();
-            short num = -1;
-            short num2 = -1;
+            short id = -1;
+            short len = -1;
             byte[] buffer = null;
             this.end.Top();
-            while (this.end.Read(ref num, ref num2, ref buffer) == 0)
+            while (this.end.Read(ref id, ref len, ref buffer) == 0)
             {
-                if (num != 0x1b8)
+                if (id != 0x1b8)
                 {
                     continue;
                 }
                 Hyperlink item = null;
                 int offset = 28;
-                int num3 = XlsBitConverter.ToInt32(buffer, offset);
-                if (num3 == 0x17)
+                int hlinkFlags = XlsBitConverter.ToInt32(buffer, offset);
+                if (hlinkFlags == 0x17)
                 {
                     try
                     {
@@ -247,15 +247,15 @@ namespace JalvoRia.Xls
             {
                 return -3;
             }
-            short num = -1;
-            short num2 = -1;
+            short id = -1;
+            short len = -1;
             if (!this.xlsBookData.isReadMode)
             {
                 byte[] buffer = null;
                 COLINFO colinfo = new COLINFO();
                 this.colWidth.Top();
                 this.colWidth.prevNode = this.colWidth.nowNode = null;
-                while (this.colWidth.SortedRead(ref num, ref num2, ref buffer, 0) == 0)
+                while (this.colWidth.SortedRead(ref id, ref len, ref buffer, 0) == 0)
                 {
                     colinfo.SetBytes(buffer);
                     if (colinfo.colLast >= col)
@@ -280,22 +280,22 @@ namespace JalvoRia.Xls
             int startPos = this.xlsBookData.GetStartPos(this.xlsBookData.currentSheetNo);
             XlsStorage baseXlsStorage = this.xlsBookData.baseXlsStorage;
             baseXlsStorage.Seek(startPos);
-            while (baseXlsStorage.ReadRecord(ref num, ref num2) == 0)
+            while (baseXlsStorage.ReadRecord(ref id, ref len) == 0)
             {
-                if ((num == 10) || (num == 0x208))
+                if ((id == 10) || (id == 0x208))
                 {
                     break;
                 }
-                if (num == 0x7d)
+                if (id == 0x7d)
                 {
-                    int num3 = XlsBitConverter.ToInt16(baseXlsStorage.buffer, 0);
-                    int num4 = XlsBitConverter.ToInt16(baseXlsStorage.buffer, 2);
-                    if ((col >= num3) && (col <= num4))
+                    int colFirst = XlsBitConverter.ToInt16(baseXlsStorage.buffer, 0);
+                    int colLast = XlsBitConverter.ToInt16(baseXlsStorage.buffer, 2);
+                    if ((col >= colFirst) && (col <= colLast))
                     {
                         return XlsBitConverter.ToInt16(baseXlsStorage.buffer, 6);
                     }
                 }
-                this.xlsBookData.colOffset2 += num2 + 4;
+                this.xlsBookData.colOffset2 += len + 4;
             }
             return -1;
         }
@@ -542,12 +542,12 @@ namespace JalvoRia.Xls
             {
                 return -3;
             }
-            short num = -1;
-            short num2 = -1;
+            short id = -1;
+            short attrNo = -1;
             byte[] buffer = null;
-            int num3 = -1;
-            this.data.CellDataGet(x, y, ref num, ref buffer, ref num2, ref num3);
-            return num2;
+            int index = -1;
+            this.data.CellDataGet(x, y, ref id, ref buffer, ref attrNo, ref index);
+            return attrNo;
         }
 
         internal int GetCellData(int x, int y, ref int num, ref double dbl, ref string s, ref short xfno, ref string formulaString)
@@ -576,8 +576,8 @@ namespace JalvoRia.Xls
                 return type;
             }
             byte[] buffer = null;
-            int num2 = this.data.CellDataGetEx(x, y, ref num, ref dbl, ref buffer, ref xfno, ref formulaString, this.xlsBookData);
-            if (num2 == 4)
+            int cellType = this.data.CellDataGetEx(x, y, ref num, ref dbl, ref buffer, ref xfno, ref formulaString, this.xlsBookData);
+            if (cellType == 4)
             {
                 s = "";
                 if (buffer == null)
@@ -586,27 +586,27 @@ namespace JalvoRia.Xls
                 }
                 s = this.xlsBookData.baseXlsStorage.sharedString.GetString(XlsBitConverter.ToInt32(buffer, 0));
             }
-            if (num2 == 6)
+            if (cellType == 6)
             {
                 s = "";
                 if (buffer == null)
                 {
                     return -1;
                 }
-                num2 = 4;
+                cellType = 4;
                 s = XlsShared.GetUniString(buffer, 0, 1);
             }
-            if (num2 == 5)
+            if (cellType == 5)
             {
-                num2 = 4;
+                cellType = 4;
                 s = XlsShared.GetUniString(buffer, 2, 1);
             }
-            if ((num2 == -1) && !string.IsNullOrEmpty(formulaString))
+            if ((cellType == -1) && !string.IsNullOrEmpty(formulaString))
             {
-                num2 = 4;
+                cellType = 4;
                 s = "";
             }
-            return num2;
+            return cellType;
         }
 
         internal bool GetData(ref int x, ref int y, ref int xfno, ref string s, ref int type, ref double dbl, ref int num, ref string formulaString, bool isFirst)
@@ -615,7 +615,7 @@ namespace JalvoRia.Xls
             {
                 return false;
             }
-            bool flag = false;
+            bool canConvertLong = false;
             CellReadCtrl cellReadCtrl = this.xlsBookData.baseXlsStorage.cellReadCtrl;
             if (isFirst)
             {
@@ -631,7 +631,7 @@ namespace JalvoRia.Xls
                 xfno = cellReadCtrl.rkRec[cellReadCtrl.rkCount].ixfe;
                 type = 2;
                 cellReadCtrl.multiRKCount--;
-                dbl = XlsStorage.RKToDouble(cellReadCtrl.rkRec[cellReadCtrl.rkCount].rk, ref flag);
+                dbl = XlsStorage.RKToDouble(cellReadCtrl.rkRec[cellReadCtrl.rkCount].rk, ref canConvertLong);
                 if (cellReadCtrl.multiRKCount == 0)
                 {
                     this.xlsBookData.baseXlsStorage.readLength = 0;
@@ -737,8 +737,8 @@ namespace JalvoRia.Xls
                             xfno = cellReadCtrl.rkRec[cellReadCtrl.rkCount].ixfe;
                             type = 2;
                             cellReadCtrl.multiRKCount--;
-                            flag = false;
-                            dbl = XlsStorage.RKToDouble(cellReadCtrl.rkRec[cellReadCtrl.rkCount].rk, ref flag);
+                            canConvertLong = false;
+                            dbl = XlsStorage.RKToDouble(cellReadCtrl.rkRec[cellReadCtrl.rkCount].rk, ref canConvertLong);
                             this.xlsBookData.baseXlsStorage.isBlank = true;
                             this.xlsBookData.baseXlsStorage.readLength = reclen + 4;
                             return true;
@@ -762,8 +762,8 @@ namespace JalvoRia.Xls
                         y = trk2.rw;
                         xfno = trk2.rkrec.ixfe;
                         type = 2;
-                        flag = false;
-                        dbl = XlsStorage.RKToDouble(trk2.rkrec.rk, ref flag);
+                        canConvertLong = false;
+                        dbl = XlsStorage.RKToDouble(trk2.rkrec.rk, ref canConvertLong);
                         return true;
                     }
                     case 6:
@@ -773,17 +773,17 @@ namespace JalvoRia.Xls
                         x = formula.col;
                         y = formula.rw;
                         xfno = formula.ixfe;
-                        short num2 = XlsBitConverter.ToInt16(buffer, 12);
-                        if (num2 == -1)
+                        short exprMarker = XlsBitConverter.ToInt16(buffer, 12);
+                        if (exprMarker == -1)
                         {
-                            byte num3 = buffer[6];
-                            byte num4 = buffer[8];
-                            int num5 = this.data.nowNode.slen;
-                            switch (num3)
+                            byte resultType = buffer[6];
+                            byte resultValue = buffer[8];
+                            int nextRecordPos = this.data.nowNode.slen;
+                            switch (resultType)
                             {
                                 case 1:
                                     type = 1;
-                                    if (num4 == 0)
+                                    if (resultValue == 0)
                                     {
                                         s = "FALSE";
                                     }
@@ -795,7 +795,7 @@ namespace JalvoRia.Xls
 
                                 case 2:
                                     type = 1;
-                                    switch (((byte) num4))
+                                    switch (((byte) resultValue))
                                     {
                                         case 7:
                                             s = "#DIV/0!";
@@ -833,26 +833,26 @@ namespace JalvoRia.Xls
                                     break;
 
                                 default:
-                                    if (reclen >= (num5 + 6))
+                                    if (reclen >= (nextRecordPos + 6))
                                     {
-                                        short num6 = XlsBitConverter.ToInt16(buffer, num5);
-                                        short num7 = XlsBitConverter.ToInt16(buffer, num5 + 2);
-                                        short num8 = 0;
-                                        while ((num6 == 0x221) || (num6 == 0x236))
+                                        short nextId = XlsBitConverter.ToInt16(buffer, nextRecordPos);
+                                        short nextLen = XlsBitConverter.ToInt16(buffer, nextRecordPos + 2);
+                                        short skipped = 0;
+                                        while ((nextId == 0x221) || (nextId == 0x236))
                                         {
-                                            num8 = (short) (num8 + (num7 + 4));
-                                            if (buffer.Length <= (num5 + num8))
+                                            skipped = (short) (skipped + (nextLen + 4));
+                                            if (buffer.Length <= (nextRecordPos + skipped))
                                             {
                                                 break;
                                             }
-                                            num6 = XlsBitConverter.ToInt16(buffer, num5 + num8);
-                                            num7 = XlsBitConverter.ToInt16(buffer, ((num5 + num8)) + 2);
+                                            nextId = XlsBitConverter.ToInt16(buffer, nextRecordPos + skipped);
+                                            nextLen = XlsBitConverter.ToInt16(buffer, ((nextRecordPos + skipped)) + 2);
                                         }
-                                        if (num6 == 0x207)
+                                        if (nextId == 0x207)
                                         {
-                                            STRING strig = new STRING(buffer, (num5 + num8) + 4);
+                                            STRING stringRecord = new STRING(buffer, (nextRecordPos + skipped) + 4);
                                             type = 1;
-                                            s = XlsShared.GetUniString(strig.rgch, 0, strig.grbit);
+                                            s = XlsShared.GetUniString(stringRecord.rgch, 0, stringRecord.grbit);
                                             return true;
                                         }
                                     }
@@ -959,8 +959,8 @@ namespace JalvoRia.Xls
 
         internal int GetFontItem(int x, int y, ref string fontName, ref double fontPoint, ref int color, ref int style, ref int underLine)
         {
-            int num = -1;
-            return this.GetFontItem(x, y, ref fontName, ref fontPoint, ref color, ref style, ref underLine, ref num);
+            int fontNo = -1;
+            return this.GetFontItem(x, y, ref fontName, ref fontPoint, ref color, ref style, ref underLine, ref fontNo);
         }
 
         internal int GetFontItem(int x, int y, ref string fontName, ref double fontPoint, ref int color, ref int style, ref int underLine, ref int fontNo)
@@ -969,12 +969,12 @@ namespace JalvoRia.Xls
             {
                 return -3;
             }
-            int num = (y << 8) | x;
-            if (this.sPoint.value > num)
+            int cellPoint = (y << 8) | x;
+            if (this.sPoint.value > cellPoint)
             {
                 return 0;
             }
-            if (this.ePoint.value < num)
+            if (this.ePoint.value < cellPoint)
             {
                 return 0;
             }

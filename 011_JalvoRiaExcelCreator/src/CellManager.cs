@@ -30,22 +30,22 @@ namespace JalvoRia.ExcelCreator
 			DataSet dataSource = (DataSet)cellInfo.CellValue.DataSource;
 			// The last record index comes from the first table's row count when a data set is
 			// given; otherwise it comes from the child count. For example, 5 rows gives 4.
-			int num = (dataSource != null && dataSource.Tables.Count > 0) ? (dataSource.Tables[0].Rows.Count - 1) : (cellInfo.CellInfoes.Count - 1);
+			int breakPoint = (dataSource != null && dataSource.Tables.Count > 0) ? (dataSource.Tables[0].Rows.Count - 1) : (cellInfo.CellInfoes.Count - 1);
 			// An empty table, or a node with no children, yields -1 and is reported like a null
 			// CellInfo.
-			if (num < 0)
+			if (breakPoint < 0)
 			{
 				return ErrorNo.ExcelCreatorNullCellInfo;
 			}
-			int num2 = num;
-			for (int i = 0; i <= num2; i++)
+			int lastIndex = breakPoint;
+			for (int i = 0; i <= lastIndex; i++)
 			{
 				// i is passed by ref and may be raised to the highest record index written, so
 				// records already filled by a repeat are skipped on the next pass.
-				num = num2;
+				breakPoint = lastIndex;
 				try
 				{
-					errorNo = this.SetCellInfo(cellInfo, i, dataSource, new Point(0, 0), num, ref i);
+					errorNo = this.SetCellInfo(cellInfo, i, dataSource, new Point(0, 0), breakPoint, ref i);
 				}
 				catch
 				{
@@ -76,7 +76,7 @@ namespace JalvoRia.ExcelCreator
 		private ErrorNo SetCellInfo(CellInfo cellInfo, int recordIndex, DataSet dataSet, Point offset, int breakPoint, ref int maxIndex)
 		{
 			ErrorNo errorNo = 0;
-			int num = recordIndex;
+			int currentRecord = recordIndex;
 			// Passing 1 selects the branch where a NoneRepeat node runs exactly once.
 			int repeatCount = this.GetRepeatCount(cellInfo, 1, dataSet);
 			for (int i = 0; i < repeatCount; i++)
@@ -85,14 +85,14 @@ namespace JalvoRia.ExcelCreator
 				{
 					// Each child of repeat i reads record recordIndex + i. With recordIndex 2 and
 					// 3 repeats, records 2, 3 and 4 are used.
-					num = recordIndex + i;
-					errorNo = this.SetCellInfo(cellInfo2, num, dataSet, offset, breakPoint, ref maxIndex);
+					currentRecord = recordIndex + i;
+					errorNo = this.SetCellInfo(cellInfo2, currentRecord, dataSet, offset, breakPoint, ref maxIndex);
 					if (errorNo != 0)
 					{
 						return errorNo;
 					}
 				}
-				num = recordIndex;
+				currentRecord = recordIndex;
 				switch (cellInfo.InfoKind)
 				{
 					// Only InfoKind 2 nodes write a cell; other kinds act purely as containers for
@@ -112,7 +112,7 @@ namespace JalvoRia.ExcelCreator
 								xlsCell = this.creator.Cell(cellInfo.ID, offset.X, offset.Y);
 								break;
 						}
-						this.SetCellValue(dataSet, cellInfo, xlsCell, num, breakPoint, ref maxIndex);
+						this.SetCellValue(dataSet, cellInfo, xlsCell, currentRecord, breakPoint, ref maxIndex);
 						this.SetCellAttr(xlsCell, cellInfo);
 						break;
 					}
@@ -194,8 +194,8 @@ namespace JalvoRia.ExcelCreator
 		/// </summary>
 		private static bool IsNumeric(string str)
 		{
-			int num;
-			return int.TryParse(str, NumberStyles.Any, (IFormatProvider)null, out num);
+			int parsed;
+			return int.TryParse(str, NumberStyles.Any, (IFormatProvider)null, out parsed);
 		}
 
 		private static bool IsNumeric(object obj)
@@ -205,8 +205,8 @@ namespace JalvoRia.ExcelCreator
 
 		private static bool IsDouble(string str)
 		{
-			double num;
-			return double.TryParse(str, NumberStyles.Any, (IFormatProvider)null, out num);
+			double parsed;
+			return double.TryParse(str, NumberStyles.Any, (IFormatProvider)null, out parsed);
 		}
 
 		private static bool IsDouble(object obj)
@@ -256,8 +256,8 @@ namespace JalvoRia.ExcelCreator
 					{
 						try
 						{
-							int num = cellInfo.CellValue.DisplayMember.IndexOf(".");
-							string tableName = cellInfo.CellValue.DisplayMember.Substring(0, num);
+							int dotIndex = cellInfo.CellValue.DisplayMember.IndexOf(".");
+							string tableName = cellInfo.CellValue.DisplayMember.Substring(0, dotIndex);
 							value = dataSet.Tables[tableName].Rows[index][this.GetFieldName(cellInfo.CellValue.DisplayMember)];
 						}
 						catch

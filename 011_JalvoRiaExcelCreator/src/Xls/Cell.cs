@@ -169,8 +169,8 @@ namespace JalvoRia.ExcelCreator.Xls
 			get
 			{
 				string result = "";
-				int num = -1;
-				bool flag = false;
+				int color = -1;
+				bool isRed = false;
 				int col = 0;
 				int row = 0;
 				this.parentComponent.XlsCore.GetCurrentPos(ref col, ref row);
@@ -184,38 +184,38 @@ namespace JalvoRia.ExcelCreator.Xls
 				TypeCode typeCode = Type.GetTypeCode(value.GetType());
 				// Kinds are 1 string, 2 double, 3 other numeric and 4 date. Any type not matched
 				// here stays 3 and must convert to double.
-				int num2 = 3;
+				int kind = 3;
 				switch (typeCode)
 				{
 					case TypeCode.Double:
-						num2 = 2;
+						kind = 2;
 						break;
 					case TypeCode.DateTime:
-						num2 = 4;
+						kind = 4;
 						break;
 					case TypeCode.String:
-						num2 = 1;
+						kind = 1;
 						break;
 				}
 				// When zeros are hidden, a numeric or date value equal to 0 shows as empty, while
 				// strings are always shown.
-				if (!this.parentComponent.XlsCore.IsDspZeros && num2 != 1 && Convert.ToDouble(value) == 0.0)
+				if (!this.parentComponent.XlsCore.IsDspZeros && kind != 1 && Convert.ToDouble(value) == 0.0)
 				{
 					return "";
 				}
-				switch (num2)
+				switch (kind)
 				{
 					case 1:
-						result = this.parentComponent.XlsCore.FormatCellData(num2, value.ToString(), 0.0, format, attrDetails, true, ref num, ref flag);
+						result = this.parentComponent.XlsCore.FormatCellData(kind, value.ToString(), 0.0, format, attrDetails, true, ref color, ref isRed);
 						break;
 					case 2:
 					case 3:
-						result = this.parentComponent.XlsCore.FormatCellData(num2, "", Convert.ToDouble(value), format, attrDetails, true, ref num, ref flag);
+						result = this.parentComponent.XlsCore.FormatCellData(kind, "", Convert.ToDouble(value), format, attrDetails, true, ref color, ref isRed);
 						result = result.Replace('\u0004', ' ');
 						break;
 					case 4:
 						// Dates are formatted as kind 3 using their OA serial number.
-						result = this.parentComponent.XlsCore.FormatCellData(3, "", Convert.ToDateTime(value).ToOADate(), format, attrDetails, true, ref num, ref flag);
+						result = this.parentComponent.XlsCore.FormatCellData(3, "", Convert.ToDateTime(value).ToOADate(), format, attrDetails, true, ref color, ref isRed);
 						result = result.Replace('\u0004', ' ');
 						break;
 				}
