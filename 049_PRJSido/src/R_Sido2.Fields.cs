@@ -1,4 +1,4 @@
-// R_Sido2 のコントロールの保持フィールド（R_Sido2B.cs に当たる部分）。R_Sido2.Designer / .2.Designer / .3.Designer のラッパーが読む。
+// R_Sido2 のコントロールの保持フィールド（R_Sido2B.cs に当たる部分）。R_Sido2.Designer / .LabelProperties.Designer / .ReportStart のラッパーが読む。
 namespace PRJ_Sido
 {
     public partial class R_Sido2
