@@ -161,21 +161,19 @@ namespace PRJ_Sido
                 f.TC_PRINT_DEFAULT_NAME = this.Name;
                 f.ExecMode = F_Where.起動モード.印刷;
 
-                var with_1 = this;
-                bool argexpr = true;
-                if (argexpr == with_1.rdbYousiki1.Checked)
+                if (this.rdbYousiki1.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.様式１;
                 }
-                else if (argexpr == with_1.rdbYousiki2.Checked)
+                else if (this.rdbYousiki2.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.様式２;
                 }
-                else if (argexpr == with_1.rdbYousiki3.Checked)
+                else if (this.rdbYousiki3.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.抄本;
                 }
-                else if (argexpr == with_1.rdbYousiki4.Checked)
+                else if (this.rdbYousiki4.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.様式４;
                 }
@@ -204,21 +202,19 @@ namespace PRJ_Sido
                 f.TC_PRINT_DEFAULT_NAME = this.Name;
                 f.ExecMode = F_Where.起動モード.Excel;
 
-                var with_1 = this;
-                bool argexpr = true;
-                if (argexpr == with_1.rdbYousiki1.Checked)
+                if (this.rdbYousiki1.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.様式１;
                 }
-                else if (argexpr == with_1.rdbYousiki2.Checked)
+                else if (this.rdbYousiki2.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.様式２;
                 }
-                else if (argexpr == with_1.rdbYousiki3.Checked)
+                else if (this.rdbYousiki3.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.抄本;
                 }
-                else if (argexpr == with_1.rdbYousiki4.Checked)
+                else if (this.rdbYousiki4.Checked)
                 {
                     f.PrintMode = F_Where.印刷モード.様式４;
                 }
@@ -326,11 +322,9 @@ namespace PRJ_Sido
             // ** コントロールの色替え
             ControlSyuseki();
 
-            var with_1 = this;
             try
             {
-                bool argexpr = true;
-                if (argexpr == with_1.rdbYousiki1.Checked)
+                if (this.rdbYousiki1.Checked)
                 {
                     var tc = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式();
                     if (Operators.CompareString(tc.S01, "0", false) == 0)
@@ -380,13 +374,12 @@ namespace PRJ_Sido
                                 this.rvwSido.ViewType = GrapeCity.Viewer.Common.Model.ViewType.SinglePage;
                                 this.rvwSido.LoadDocument(new GrapeCity.ActiveReports.Document.SectionDocument());
 
-                                bool argexpr1 = true;
-                                if (argexpr1 == rdbPage1.Checked)
+                                if (rdbPage1.Checked)
                                 {
                                     // ** ページ1
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage1);
                                 }
-                                else if (argexpr1 == rdbPage2.Checked)
+                                else if (rdbPage2.Checked)
                                 {
                                     // ** ページ2
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage2);
@@ -442,13 +435,12 @@ namespace PRJ_Sido
                                 this.rvwSido.ViewType = GrapeCity.Viewer.Common.Model.ViewType.SinglePage;
                                 this.rvwSido.LoadDocument(new GrapeCity.ActiveReports.Document.SectionDocument());
 
-                                bool argexpr1 = true;
-                                if (argexpr1 == rdbPage1.Checked)
+                                if (rdbPage1.Checked)
                                 {
                                     // ** ページ1
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage1);
                                 }
-                                else if (argexpr1 == rdbPage2.Checked)
+                                else if (rdbPage2.Checked)
                                 {
                                     // ** ページ2
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage2);
@@ -457,7 +449,7 @@ namespace PRJ_Sido
                         }
                     }
                 }
-                else if (argexpr == with_1.rdbYousiki2.Checked)
+                else if (this.rdbYousiki2.Checked)
                 {
                     var tc = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.外国語活動形式();
                     if (Operators.CompareString(tc.S01, "0", false) == 0)
@@ -482,13 +474,12 @@ namespace PRJ_Sido
                                 this.rvwSido.ViewType = GrapeCity.Viewer.Common.Model.ViewType.SinglePage;
                                 this.rvwSido.LoadDocument(new GrapeCity.ActiveReports.Document.SectionDocument());
 
-                                bool argexpr1 = true;
-                                if (argexpr1 == rdbPage1.Checked)
+                                if (rdbPage1.Checked)
                                 {
                                     // ** ページ1
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage1);
                                 }
-                                else if (argexpr1 == rdbPage2.Checked)
+                                else if (rdbPage2.Checked)
                                 {
                                     // ** ページ2
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage2);
@@ -519,13 +510,12 @@ namespace PRJ_Sido
                                 this.rvwSido.ViewType = GrapeCity.Viewer.Common.Model.ViewType.SinglePage;
                                 this.rvwSido.LoadDocument(new GrapeCity.ActiveReports.Document.SectionDocument());
 
-                                bool argexpr1 = true;
-                                if (argexpr1 == rdbPage1.Checked)
+                                if (rdbPage1.Checked)
                                 {
                                     // ** ページ1
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage1);
                                 }
-                                else if (argexpr1 == rdbPage2.Checked)
+                                else if (rdbPage2.Checked)
                                 {
                                     // ** ページ2
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage2);
@@ -534,7 +524,7 @@ namespace PRJ_Sido
                         }
                     }
                 }
-                else if (argexpr == with_1.rdbYousiki3.Checked)
+                else if (this.rdbYousiki3.Checked)
                 {
                     // ********** 抄本 **********
                     using (var rpt = new R_Sido3())
@@ -562,7 +552,7 @@ namespace PRJ_Sido
                         }
                     }
                 }
-                else if (argexpr == with_1.rdbYousiki4.Checked)
+                else if (this.rdbYousiki4.Checked)
                 {
                     // ********** 様式４(教科活動の状況) **********
                     var tc = ComDB.DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData("SidoKyokaSyoken");
@@ -589,13 +579,12 @@ namespace PRJ_Sido
                                 this.rvwSido.ViewType = GrapeCity.Viewer.Common.Model.ViewType.SinglePage;
                                 this.rvwSido.LoadDocument(new GrapeCity.ActiveReports.Document.SectionDocument());
 
-                                bool argexpr1 = true;
-                                if (argexpr1 == rdbPage1.Checked)
+                                if (rdbPage1.Checked)
                                 {
                                     // ** ページ1
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage1);
                                 }
-                                else if (argexpr1 == rdbPage2.Checked)
+                                else if (rdbPage2.Checked)
                                 {
                                     // ** ページ2
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage2);
@@ -626,13 +615,12 @@ namespace PRJ_Sido
                                 this.rvwSido.ViewType = GrapeCity.Viewer.Common.Model.ViewType.SinglePage;
                                 this.rvwSido.LoadDocument(new GrapeCity.ActiveReports.Document.SectionDocument());
 
-                                bool argexpr1 = true;
-                                if (argexpr1 == rdbPage1.Checked)
+                                if (rdbPage1.Checked)
                                 {
                                     // ** ページ1
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage1);
                                 }
-                                else if (argexpr1 == rdbPage2.Checked)
+                                else if (rdbPage2.Checked)
                                 {
                                     // ** ページ2
                                     this.rvwSido.Document.Pages.Insert(0, this._SidoPage2);
