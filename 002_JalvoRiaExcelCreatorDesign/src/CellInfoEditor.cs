@@ -447,12 +447,14 @@ namespace JalvoRia.ExcelCreator.Design
                         TreeNode node = treeView.GetNodeAt(undoRec.Node.Bounds.Location);
                         if (node != null)
                         {
-                            // The Tag is replaced by the stored clone, not copied into. From now
-                            // on this node refers to a different CellInfo object than before.
-                            node.Tag = undoRec.oldCellInfo;
+                            // The Tag is replaced by a copy of the stored clone, not copied into.
+                            // From now on this node refers to a different CellInfo object than
+                            // before.
+                            node.Tag = (CellInfo)undoRec.oldCellInfo.Clone();
                             node.Text = undoRec.oldCellInfo.ID;
                             treeView.SelectedNode = node;
-                            propertyGrid.SelectedObject = undoRec.oldCellInfo;
+                            propertyGrid.SelectedObject = node.Tag;
+                            oldCellInfo = (CellInfo)undoRec.oldCellInfo.Clone();
                         }
                         break;
                 }
@@ -979,7 +981,7 @@ namespace JalvoRia.ExcelCreator.Design
                     TreeNode treeNode = (TreeNode)e.Data.GetData(typeof(TreeNode));
                     // A dragged sheet may only be inserted before another sheet, and only when the
                     // cursor is in the top third of that sheet's row.
-                    if (treeNode.Parent.Parent == null)
+                    if (treeNode.Parent != null && treeNode.Parent.Parent == null)
                     {
                         // シート
                         if (node.Parent.Parent == null)
