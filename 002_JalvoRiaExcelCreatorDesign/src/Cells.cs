@@ -925,7 +925,7 @@ namespace JalvoRia.ExcelCreator.Design
 					//	フォーマット
 					if (cellInfo.Format.Length != 0)
 					{
-						result += indent + componentName + function + ".Attr.Format = \"" + cellInfo.Format + "\"";
+						result += indent + componentName + function + ".Attr.Format = \"" + (basic ? cellInfo.Format.Replace("\"", "\"\"") : cellInfo.Format.Replace("\\", "\\\\").Replace("\"", "\\\"")) + "\"";
 						if (!basic)
 						{
 							result += ";";
