@@ -157,7 +157,7 @@ namespace JalvoRia.ExcelCreator.Design
 						s += string.Format("Dim {0} As System.IO.Stream = myAssembly.GetManifestResourceStream(Me.GetType().Namespace & \".\" & \"{1}\")\r\n", myStream, templateName);
 					}
 					
-					var bookName = string.Format("@\"{0}\"", fileName);
+					var bookName = quote + fileName + "\"";
 					s += componentName + ".OpenBookEmbed(" + bookName + ", " + myStream + ")";
 					if (language == Language.CSharp) s += ";";
 					s += "\r\n";
@@ -165,10 +165,12 @@ namespace JalvoRia.ExcelCreator.Design
 				case OpenType.OverWrite:
 					s += componentName + ".OpenBook(" + quote + fileName + "\", \"\")";
 					if (language == Language.CSharp) s += ";";
+					s += "\r\n";
 					break;
 				case OpenType.Read:
 					s += componentName + ".ReadBook(" + quote + fileName + "\")";
 					if (language == Language.CSharp) s += ";";
+					s += "\r\n";
 					break;
 			}
 
