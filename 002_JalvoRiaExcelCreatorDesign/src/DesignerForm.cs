@@ -373,8 +373,8 @@ namespace JalvoRia.ExcelCreator.Design
 									item.sy = rct.Y + 1;
 									// Width and Height are compared with X and Y, so they hold end
 									// positions here; an end equal to the start is stored as -1.
-									item.ex = (rct.Width == rct.X) ? -1 : rct.Width;
-									item.ey = (rct.Height == rct.Y) ? -1 : rct.Height;
+									item.ex = (rct.Width == rct.X) ? -1 : rct.Width + 1;
+									item.ey = (rct.Height == rct.Y) ? -1 : rct.Height + 1;
 									item.cell = name;
 									items.Add(item);
 								}
@@ -645,12 +645,14 @@ namespace JalvoRia.ExcelCreator.Design
             this.undoButton.Name = "undoButton";
             this.undoButton.Size = new Size(0x17, 0x16);
             this.undoButton.Text = "元に戻す(&U)";
+            this.undoButton.Click += new EventHandler(this.undoMenu_Click);
             this.redoButton.DisplayStyle = ToolStripItemDisplayStyle.Image;
             this.redoButton.Image = (Image) resources.GetObject("redoButton.Image");
             this.redoButton.ImageTransparentColor = Color.Magenta;
             this.redoButton.Name = "redoButton";
             this.redoButton.Size = new Size(0x17, 0x16);
             this.redoButton.Text = "やり直し(&R)";
+            this.redoButton.Click += new EventHandler(this.redoMenu_Click);
             this.openFileDialog.FileName = "openFileDialog1";
             this.cellInfoEditor.Dock = DockStyle.Fill;
             this.cellInfoEditor.Keyword = "**";
