@@ -1604,10 +1604,8 @@ namespace JalvoRia.ExcelCreator
 			}
 
 			int h = coreComponent.ReadBookEx(fileName, out bookInfo);
-			// Unlike the other Ex methods, the returned handle is passed to SetError as an error
-			// code. A non-negative handle raises the Error event whenever its value is not
-			// ErrorNo.Normal.
-			this.SetError((ErrorNo)h);
+			// As in the other Ex methods, the core's error code is passed to SetError.
+			this.SetError(coreComponent.ErrorNo);
 			return h;
 		}
 
