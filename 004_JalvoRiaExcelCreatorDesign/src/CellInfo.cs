@@ -540,6 +540,8 @@ namespace JalvoRia.ExcelCreator.Design
             ci.format = this.format;
             // Font is a reference type, so the copy and the original share the same Font object.
             ci.fontInfo.Font = this.fontInfo.Font;
+            ci.fontInfo.FontStyle = this.fontInfo.FontStyle;
+            ci.fontInfo.FontULine = this.fontInfo.FontULine;
             ci.fontInfo.Apply = this.fontInfo.Apply;
             ci.boxInfo.BoxType = this.boxInfo.BoxType;
             ci.boxInfo.BorderStyle = this.boxInfo.BorderStyle;
