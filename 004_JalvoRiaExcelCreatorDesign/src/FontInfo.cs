@@ -105,12 +105,12 @@ namespace JalvoRia.ExcelCreator.Design
         public override string ToString()
         {
             // While Apply is false the font is shown as "設定しない", even if a font is stored.
-            if (apply == false)
+            if (apply == false || cellFont == null)
             {
                 return "設定しない";
             }
             // A font must have been assigned before Apply becomes true through this setter.
-            // Setting Apply to true directly with no font throws here.
+            // With no font assigned the text is shown as "設定しない" as well.
             return cellFont.Name.ToString();
         }
 
