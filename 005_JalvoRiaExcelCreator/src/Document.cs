@@ -2642,13 +2642,14 @@ namespace JalvoRia.ExcelCreator {
                 if (attrNo == -1) {
                     continue;
                 }
+                Array.Clear(vd.heightOrg, 0, vd.heightOrg.Length);
 
                 for (k = 0; k < j; k++) {
                     CellData pCell = vd.cellData[k];
                     if (pCell.start.X <= max_X && pCell.start.Width >= max_X) {
                         // Rows are clamped to maxY - 1, so a cell reaching past the extent cannot
                         // index outside heightOrg.
-                        for (i = pCell.start.Y; i <= Math.Min(maxY - 1, pCell.start.Bottom); i++) {
+                        for (i = pCell.start.Y; i <= Math.Min(maxY - 1, pCell.start.Height); i++) {
                             vd.heightOrg[i] = 1;
                         }
                     }
