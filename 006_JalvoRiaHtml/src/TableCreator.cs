@@ -297,7 +297,14 @@ namespace JalvoRia.Html
 
                     // colタグ
                     for (int col = colOffset; col < colOffset + colSpan; col++)
+                    {
+                        int g = GetColGroupIndex(col);
+                        if (g >= 0 && (col == colOffset || GetColGroupIndex(col - 1) != g))
+                            stringBuilder.Append(this.colGroupData[g, vz].GetStartTag());
                         stringBuilder.Append(this.colData[col, vz].GetStartTag());
+                        if (g >= 0 && (col == colOffset + colSpan - 1 || GetColGroupIndex(col + 1) != g))
+                            stringBuilder.Append(this.colGroupData[g, vz].GetEndTag());
+                    }
                     stringBuilder.Append(NLINE);
 
                     // trタグ
@@ -926,7 +933,18 @@ namespace JalvoRia.Html
 
         private string GetZoneID(TableZone zone)
         {
+            if (zone == TableZone.top || zone == TableZone.middle || zone == TableZone.bottom)
+                return string.Format("{0} [id^='{0}_{1}']", tableID, zone.ToString());
+            if (zone == TableZone.left || zone == TableZone.center || zone == TableZone.right)
+                return string.Format("{0} [id^='{0}_'][id$='{1}']", tableID, zone.ToString());
             return zone == TableZone.all ? tableID : string.Format("{0}_{1}", tableID, zone.ToString().Replace("_", ""));
+        }
+
+        private int GetColGroupIndex(int col)
+        {
+            for (int i = 0, end = 0; i < this.colSpans.Length; i++)
+                if (col < (end += this.colSpans[i])) return i;
+            return -1;
         }
 
         // ＨＴＭＬ属性
@@ -1054,7 +1072,7 @@ namespace JalvoRia.Html
                     if (attrName == "style")
                     {
                         if (styleName == null) throw new TableCreatorException("スタイル名が指定されていません");
-                        Style newStyle = new Style(styleName.ToLower(), value.ToLower().Replace('_', '-'));
+                        Style newStyle = new Style(styleName.ToLower(), NormalizeStyleValue(value));
                         for (int i = 0; i < this.styles.Count; i++)
                             if (this.styles[i].StyleName == newStyle.StyleName)
                             {
@@ -1077,6 +1095,22 @@ namespace JalvoRia.Html
                         this.tagAttrs.Add(newTagAttr);
                     }
                 }
+            }
+
+            private static string NormalizeStyleValue(string value)
+            {
+                StringBuilder sb = new StringBuilder();
+                char quote = '\0';
+                int depth = 0;
+                foreach (char ch in value)
+                {
+                    if (quote != '\0') { if (ch == quote) quote = '\0'; sb.Append(ch); continue; }
+                    if (ch == '\'' || ch == '"') quote = ch;
+                    else if (ch == '(') depth++;
+                    else if (ch == ')' && depth > 0) depth--;
+                    sb.Append(depth > 0 || quote != '\0' ? ch : (ch == '_' ? '-' : char.ToLower(ch)));
+                }
+                return sb.ToString();
             }
 
             // [メソッド] データ削除
@@ -1103,7 +1137,7 @@ namespace JalvoRia.Html
                         {
                             if (attrName == "class")
                             {
-                                newTagAttr = new TagAttr(attrName, this.tagAttrs[i].AttrValue.Replace(value, ""));
+                                newTagAttr = new TagAttr(attrName, string.Join(" ", Array.FindAll(this.tagAttrs[i].AttrValue.Split(' '), c => c != "" && c != value)));
                                 if (newTagAttr.AttrValue.Trim() != "")
                                 {
                                     this.tagAttrs[i] = newTagAttr;
