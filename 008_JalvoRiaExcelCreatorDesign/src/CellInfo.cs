@@ -340,9 +340,10 @@ namespace JalvoRia.ExcelCreator.Design
             clone.RepeatInfo.RepeatCondition = this.RepeatInfo.RepeatCondition;
             clone.RepeatInfo.Comment = this.RepeatInfo.Comment;
             clone.format = format;
-            // Only Font and Apply are copied; FontStyle and FontULine keep the constructor
-            // defaults.
+            // Font, FontStyle, FontULine and Apply are copied.
             clone.fontInfo.Font = fontInfo.Font;
+            clone.fontInfo.FontStyle = fontInfo.FontStyle;
+            clone.fontInfo.FontULine = fontInfo.FontULine;
             clone.fontInfo.Apply = fontInfo.Apply;
             clone.boxInfo.BoxType = boxInfo.BoxType;
             clone.boxInfo.BorderStyle = boxInfo.BorderStyle;
