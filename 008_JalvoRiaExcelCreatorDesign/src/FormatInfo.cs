@@ -142,9 +142,9 @@ namespace JalvoRia.ExcelCreator.Design
 		/// <returns>FontInfo オブジェクトのテキスト表現。</returns>
 		public override string ToString()
 		{
-			if (apply == false)
+			if (apply == false || cellFont == null)
 				return "設定しない";
-			// When Apply is true and no font has been set, this throws.
+			// When Apply is true and no font has been set, the summary also shows "設定しない".
 			return cellFont.Name.ToString();
 		}
 	}
