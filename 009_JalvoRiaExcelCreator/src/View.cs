@@ -651,6 +651,17 @@ namespace JalvoRia.ExcelCreator
             Graphics g = Graphics.FromHdc(hdc.HDC);
             JalvoRia.PDF.Document pdfDocument = new JalvoRia.PDF.Document();
             Writer pdfWriter = new Writer(pdfDocument, stream);
+            if ((document.PdfOwnerPassword != null && document.PdfOwnerPassword.Length != 0)
+                || (document.PdfUserPassword != null && document.PdfUserPassword.Length != 0))
+            {
+                pdfDocument.Encrypt = new EncryptObject();
+                pdfDocument.Encrypt.OwnerPassword = document.PdfOwnerPassword;
+                pdfDocument.Encrypt.UserPassword = document.PdfUserPassword;
+                pdfDocument.Encrypt.PDFEncryptionType = document.PdfEncryptionType;
+                pdfDocument.Encrypt.PDFPermit = document.PdfPermit;
+                pdfDocument.Encrypt.MakeKey();
+                pdfDocument.Version = "1.4";
+            }
             pdfDocument.Info.Title = document.PdfTitle;
             pdfDocument.Info.Author = document.PdfAuthor;
             pdfDocument.Info.Subject = document.PdfSubject;
@@ -1320,6 +1331,10 @@ namespace JalvoRia.ExcelCreator
             // Coordinates must be current before any drawing. Fills and borders can be switched
             // off, but text, shapes and images are always drawn.
             CalcRect(viewData, true);
+            if (viewData.pageRect.Count == 0)
+            {
+                return;
+            }
             if (isShowReportFrame == true)
             {
                 DrawBaseColor(viewData, rcPaint);
@@ -1338,6 +1353,10 @@ namespace JalvoRia.ExcelCreator
         private void CalcRect(ViewData viewData, bool isDraw)
         {
             if (document == null || !document.IsValid)
+            {
+                return;
+            }
+            if (viewData.pageRect.Count == 0)
             {
                 return;
             }
@@ -1475,12 +1494,12 @@ namespace JalvoRia.ExcelCreator
             int WDT;
             int HGT;
             int count = viewData.dataCount;
-            // Blocks until at least one page rectangle exists, polling every millisecond. Page
-            // rectangles are added only by MakeItem, so on a sheet that never gets one this call
-            // never returns. The callers below rely on index 0 being valid once this loop exits.
-            while (viewData.pageRect.Count == 0)
+            // Nothing is positioned until at least one page rectangle exists. Page rectangles are
+            // added only by MakeItem. The code below relies on index 0 being valid once this check
+            // passes.
+            if (viewData.pageRect.Count == 0)
             {
-                Thread.Sleep(1);
+                return;
             }
             // Clamps the requested page into the sheet's page list, so a stale nowPage from
             // another sheet falls back to the last page instead of indexing past the end.
