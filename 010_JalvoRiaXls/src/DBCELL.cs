@@ -56,9 +56,8 @@ namespace JalvoRia.Xls
 		//-------------------------------------------------------
 		internal override byte[] GetBytes()
 		{
-			// This stream is expandable with a capacity of 68 (4 + 32 × 2), so GetBuffer may
-			// return trailing unused bytes if fewer words are written; callers should not rely on
-			// its length.
+			// This stream is expandable with a capacity of 68 (4 + 32 × 2); ToArray returns
+			// only the bytes actually written, so the length follows the number of words.
 			using(MemoryStream stream = new MemoryStream(68))
 			{
 				try
@@ -66,7 +65,7 @@ namespace JalvoRia.Xls
 					stream.Write(BitConverter.GetBytes(dbRtrw),0,4);
 					foreach(ushort val in rgdb)
 						stream.Write(BitConverter.GetBytes(val),0,2);
-					return stream.GetBuffer();
+					return stream.ToArray();
 				}
 				catch{return null;}
 			}
