@@ -149,9 +149,12 @@ namespace JalvoRia.Xls
 		/// <returns>設定成功有無</returns>
 		internal override bool SetBytes(byte[] bytes, int index)
 		{
-			// null returns false. This method neither calls the base nor stores the start offset,
-			// so Update writes at whatever index already holds.
+			// null returns false. This method does not call the base; it stores the buffer and
+			// start offset itself so that Update writes back to the same place.
 			if ( bytes == null )return(false);
+
+			this.data = bytes;
+			this.index = index;
 			
 			try
 			{
