@@ -89,12 +89,12 @@ namespace JalvoRia.Xls
 		/// <returns>バイト列</returns>
 		internal override byte[] GetBytes()
 		{
-			// Length is RECORD_SIZE plus the etcs and rgch lengths. With a 6-byte rgch that is 15
-			// + 4 + 6 = 25 bytes. GetBuffer returns the whole array, and any byte not written
+			// Length is the 10 fixed bytes plus the etcs and rgch lengths. With a 6-byte rgch that is 10
+			// + 4 + 6 = 20 bytes. GetBuffer returns the whole array, and any byte not written
 			// stays zero.
-			using (MemoryStream stream = new MemoryStream(new byte[NAME.RECORD_SIZE + (etcs != null ? etcs.Length : 0) 
+			using (MemoryStream stream = new MemoryStream(new byte[10 + (etcs != null ? etcs.Length : 0) 
 																					+ (rgch != null ? rgch.Length : 0)],
-									 0, NAME.RECORD_SIZE + (etcs != null ? etcs.Length : 0) +  (rgch != null ? rgch.Length : 0), true, true))
+									 0, 10 + (etcs != null ? etcs.Length : 0) +  (rgch != null ? rgch.Length : 0), true, true))
 			try
 			{
 				//Option flags 
