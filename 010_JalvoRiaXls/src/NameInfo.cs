@@ -627,7 +627,7 @@ namespace JalvoRia.Xls
 					if( su >= sheetNo && su < sheetNo + count)
 					{
 						//実体のあるシートなら・・・・対象を削除する
-						this.nameAreas.RemoveAt(i);
+						DeleteArea(i);
 					}
 				}
 			}
