@@ -134,7 +134,7 @@ namespace JalvoRia.Xls
         /// <returns></returns>
         internal static string FormulaToString(short id, byte[] bytes, int index, int len, XlsBookData bookData)
         {
-            return FormulaToString(id, bytes, ParseFormula.ptgMissArg, -1, bookData, 0, 0);
+            return FormulaToString(id, bytes, index, len, bookData, 0, 0);
         }
 
         /// <summary>
@@ -324,7 +324,7 @@ namespace JalvoRia.Xls
                                 break;
                             }
 
-                            qq = stack.Pop();
+                            qq = _formulaList.max > 0 ? stack.Pop() : "";
 
                             // A fixed-count function pops exactly max arguments and joins them in
                             // source order, because the last one pushed is the rightmost. With max
@@ -333,10 +333,7 @@ namespace JalvoRia.Xls
                             {
                                 qq = stack.Pop() + "," + qq;
                             }
-                            if (qq[0] != '(' || qq[qq.Length - 1] != ')')
-                            {
-                                qq = "(" + qq + ")";
-                            }
+                            qq = "(" + qq + ")";
                             stack.Push(_formulaList.name + qq);
                             break;
 
@@ -1307,14 +1304,12 @@ namespace JalvoRia.Xls
                             break;
                         case ParseFormula.ptgErr:
                             // 'J' is 0x4A, the code given to "#REF!" in errorList. That error is
-                            // written as a 4-byte ptgRefErrV instead of a 2-byte ptgErr, so the
-                            // write position moves back one byte to replace the type byte already
-                            // written.
+                            // written as a 5-byte ptgRefErrV (the token and 4 zero bytes) instead of
+                            // a 2-byte ptgErr, so the type byte already written is replaced.
                             if (formulaDataList[i].data[0] == 'J')
                             {        // #REF! -> #REF! にformat
-                                bufferpos--;
-                                buffer[bufferpos] = ParseFormula.ptgRefErrV;
-                                XlsShared.Fill<byte>(ref buffer, 0, 1, 3);
+                                buffer[bufferpos - 1] = ParseFormula.ptgRefErrV;
+                                XlsShared.Fill<byte>(ref buffer, 0, bufferpos, 4);
                                 offsetRefPos = 4;
                             }
                             else
@@ -1436,9 +1431,9 @@ namespace JalvoRia.Xls
                             formulaDataList[i].x1--;
                             formulaDataList[i].y1--;
 
-                            buffer[0] = (byte)formulaDataList[i].x1;
+                            buffer[bufferpos] = (byte)formulaDataList[i].x1;
                             Array.Copy(BitConverter.GetBytes(formulaDataList[i].y1), 0, buffer, bufferpos + 1, 2);
-                            XlsShared.Fill<byte>(ref buffer, 0, 3, 4);
+                            XlsShared.Fill<byte>(ref buffer, 0, bufferpos + 3, 4);
                             offsetRefPos = 7;
                             break;
                         case ParseFormula.ptgAttr:
@@ -1462,8 +1457,8 @@ namespace JalvoRia.Xls
             {
                 if (IsType(formulaDataList[i].type) == ParseFormula.ptgArrayA)
                 {
-                    buffer[0] = (byte)formulaDataList[i].x1;
-                    Array.Copy(BitConverter.GetBytes(formulaDataList[i].y1), 0, buffer, 1, 2);
+                    buffer[bufferpos] = (byte)formulaDataList[i].x1;
+                    Array.Copy(BitConverter.GetBytes(formulaDataList[i].y1), 0, buffer, bufferpos + 1, 2);
                     int offsetRefPos = 3;
                     totalSize += offsetRefPos;
                     bufferpos += offsetRefPos;
@@ -1475,7 +1470,7 @@ namespace JalvoRia.Xls
                     // by skipping slots, so each row takes tableX entries.
                     for (j = 0; j < (formulaDataList[i].x1 * formulaDataList[i].y1); totalSize += offsetRefPos, bufferpos += offsetRefPos, j++, tableCount++)
                     {
-                        buffer[0] = tableDataList[tableCount].type;
+                        buffer[bufferpos] = tableDataList[tableCount].type;
                         totalSize++;
                         bufferpos++;
 
@@ -1490,14 +1485,14 @@ namespace JalvoRia.Xls
                             case TableType.String:
                                 BiffString bf = new BiffString();
                                 byte[] tempBuffer = XlsShared.SetString(new string(tableDataList[tableCount].data), ref bf);
-                                Array.Copy(BitConverter.GetBytes(bf.cch), 0, buffer, 0, 2);
-                                buffer[2] = bf.grbit;
-                                Array.Copy(tempBuffer, 0, buffer, 3, bf.cch);
-                                offsetRefPos += bf.cch + 1 + 2;
+                                Array.Copy(BitConverter.GetBytes(bf.cch), 0, buffer, bufferpos, 2);
+                                buffer[bufferpos + 2] = bf.grbit;
+                                Array.Copy(tempBuffer, 0, buffer, bufferpos + 3, tempBuffer.Length);
+                                offsetRefPos = tempBuffer.Length + 1 + 2;
                                 break;
                             case TableType.Bool:
-                                buffer[0] = (byte)tableDataList[tableCount].data[0];
-                                XlsShared.Fill<byte>(ref buffer, 0, 1, 7);
+                                buffer[bufferpos] = (byte)tableDataList[tableCount].data[0];
+                                XlsShared.Fill<byte>(ref buffer, 0, bufferpos + 1, 7);
                                 offsetRefPos = 8;
                                 break;
                             default:
@@ -1519,7 +1514,7 @@ namespace JalvoRia.Xls
                 error = ParseFormula.ERROR_FORMULADATAOVER;
                 return -1;
             }
-            if (data != null && data.Length > (buffer.Length - copyPos))
+            if (data != null && data.Length - copyPos >= totalSize)
             {
                 Array.Copy(buffer, 0, data, copyPos, totalSize);
             }
@@ -2030,7 +2025,7 @@ namespace JalvoRia.Xls
                                 }
                                 // Plain digits up to 65535 become a 2-byte ptgInt. Larger numbers
                                 // and numbers with '.', 'e' or '-' become an 8-byte ptgNum.
-                                if (j >= s.Length && Convert.ToInt32(s) <= 0xffff)
+                                if (j >= s.Length && Convert.ToDouble(s) <= 0xffff)
                                 {
                                     form.type = 0x10000000 | ParseFormula.ptgInt;
                                 }
