@@ -903,11 +903,10 @@ namespace JalvoRia.Xls
 
         internal static bool IntersectRect(int sx1, int sy1, int ex1, int ey1, int sx2, int sy2, int ex2, int ey2)
         {
-            // The test checks whether a corner edge of one rectangle falls inside the other in
-            // both axes and then tries the reverse. All bounds are inclusive, so rectangles that
-            // only touch on an edge count as intersecting.
-            if ((sy1 >= sy2 && sy1 <= ey2) || (ey1 >= sy2 && ey1 <= ey2))
-                if ((sx1 >= sx2 && sx1 <= ex2) || (ex1 >= sx2 && ex1 <= ex2))
+            // The test checks whether the ranges of the two rectangles overlap in both axes. All
+            // bounds are inclusive, so rectangles that only touch on an edge count as intersecting.
+            if (sy1 <= ey2 && sy2 <= ey1)
+                if (sx1 <= ex2 && sx2 <= ex1)
                 {
                     return true;
                 }
