@@ -64,7 +64,7 @@ namespace JalvoRia.Xls
             }
             try
             {
-                using(FileStream fileStream = new FileStream(fileName, FileMode.OpenOrCreate, FileAccess.Write))
+                using(FileStream fileStream = new FileStream(fileName, FileMode.Create, FileAccess.Write))
                 {
                     fileStream.Write(rawData, 0, (int)rawDataSize);
                 }
@@ -83,7 +83,7 @@ namespace JalvoRia.Xls
             }
             try
             {
-                using(FileStream fileStream = new FileStream(fileName, FileMode.OpenOrCreate, FileAccess.Write))
+                using(FileStream fileStream = new FileStream(fileName, FileMode.Create, FileAccess.Write))
                 {
                     fileStream.Write(gzpData, 0, (int)gzpDataSize);
                 }
