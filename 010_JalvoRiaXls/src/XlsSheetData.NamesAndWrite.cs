@@ -304,13 +304,13 @@ namespace JalvoRia.Xls {
             for (int i = 0, max = xlsBookData.nameInfo.nameAreas.Count; i < max; i++) {
                 NameArea na = xlsBookData.nameInfo.nameAreas[i];
                 if (isPrintArea) {
-                    // A record of 14 bytes or fewer passes this filter, so such a record matches
+                    // A record of 15 bytes or fewer passes this filter, so such a record matches
                     // any built-in name request.
-                    if (na.recordLength > 14 && na.record[14] != 0x06) {
+                    if (na.recordLength > 15 && na.record[15] != 0x06) {
                         continue;
                     }
                 } else if (isPrintTitle) {
-                    if (na.recordLength > 14 && na.record[14] != 0x07) {
+                    if (na.recordLength > 15 && na.record[15] != 0x07) {
                         continue;
                     }
                 } else {
@@ -747,7 +747,7 @@ namespace JalvoRia.Xls {
                     if (st.ReadStream(xlsBookData.buffer, temp2) != temp2) {
                         break;
                     }
-                    if (st.crypt.IsDecryptDone()) {
+                    if (st.crypt.IsDecryptDone() && temp1 != (int)BiffRecordType.XF) {
                         st.crypt.BiffRecDecrypt((uint)(st.Seek(0, SeekOrigin.Current) - temp2), (ushort)temp1,
                             (ushort)temp2, xlsBookData.buffer);
                     }
@@ -809,14 +809,14 @@ namespace JalvoRia.Xls {
                 SetXf(x, y, cell, true);
             }
             Int32 isMerge = 1;
-            // A null string writes a BLANK cell that keeps only the format.
-            if (s == null) {
-                XLSF.BLANK BLANKRecord = new XLSF.BLANK((ushort)y, (ushort)x, (Int16)xfno);
-                return RecordWrite(x, y, (int)BiffRecordType.BLANK, XLSF.BLANK.MINSIZE, BLANKRecord.GetBytes(), 1, 0);
-            }
             if (xfno < 0) {
                 xfno = -xfno;
                 isMerge = 0;
+            }
+            // A null string writes a BLANK cell that keeps only the format.
+            if (s == null) {
+                XLSF.BLANK BLANKRecord = new XLSF.BLANK((ushort)y, (ushort)x, (Int16)xfno);
+                return RecordWrite(x, y, (int)BiffRecordType.BLANK, XLSF.BLANK.MINSIZE, BLANKRecord.GetBytes(), isMerge, 0);
             }
 
             // When isOverlay is set, a keyword string becomes a blank cell. If the default XF was
