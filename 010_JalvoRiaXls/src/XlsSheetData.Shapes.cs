@@ -710,7 +710,7 @@ namespace JalvoRia.Xls
 						}
 						if (i == shapePosition.ex && shapePosition.exh > 0)
 						{
-							tmp = (int)(col[j] * ((double)shapePosition.exh / 1024) + 0.5);
+							tmp = (int)(col[j] * ((double)(shapePosition.exh - (i == shapePosition.sx ? shapePosition.sxh : 0)) / 1024) + 0.5);
 						}
 						if (tmp < 0)
 						{
@@ -737,7 +737,7 @@ namespace JalvoRia.Xls
 						}
 						if (i == shapePosition.ey && shapePosition.eyv > 0)
 						{
-							tmp = (int)(row[j] * ((double)shapePosition.eyv / 256) + 0.5);
+							tmp = (int)(row[j] * ((double)(shapePosition.eyv - (i == shapePosition.sy ? shapePosition.syv : 0)) / 256) + 0.5);
 						}
 						if (tmp < 0)
 						{
