@@ -959,6 +959,7 @@ namespace JalvoRia.Xls
 					// default height is returned without looking further.
 					if( row_first==0 && row_last==0 ) return this.xlsBookData.rowHeight;
 					rowHeight=(ushort)16;
+					break;
 				}
 			}
 			if( this.xlsBookData.rowOffset==0 )
@@ -1037,6 +1038,7 @@ namespace JalvoRia.Xls
 					}
 					else
 					{
+						this.xlsBookData.rowOffset=start-dbcell;
 						break;
 					}
 				}
@@ -1159,10 +1161,8 @@ namespace JalvoRia.Xls
 					// last column plus one at byte 10.
 					y=XlsBitConverter.ToInt32((file.buffer),4);
 					x=XlsBitConverter.ToUInt16((file.buffer),10);
+					return (int)(XlsError.Succeed);
 				}
-				// The method returns after the first record read, so it fills x and y only when
-				// DIMENSION is that first record.
-				return (int)(XlsError.Succeed);
 			}
 			return (int)XlsError.EOF;
 		}
