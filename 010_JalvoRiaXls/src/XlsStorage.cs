@@ -441,7 +441,7 @@ namespace JalvoRia.Xls
 							byte[] buffer = new byte[len + rcrBuffer.Length];
 							Array.Copy(rcrBuffer, buffer, rcrBuffer.Length);
 							Array.Copy(this.buffer, 0, buffer, rcrBuffer.Length, (int)len);
-							sharedString.BlockAreaCopy(buffer, len);
+							sharedString.BlockAreaCopy(buffer, (short)(len + rcrBuffer.Length));
 							resetFlg = false;
 							buffer = null;
 						}
@@ -564,7 +564,7 @@ namespace JalvoRia.Xls
 			int i = 0;
 			while (i < this.sheetCount)
 			{
-				if (String.Compare(p.sheetName, 0, sheetName, 0, (int)p.len, false) == 0)
+				if (String.Compare(p.sheetName, 0, sheetName, 0, Math.Max((int)p.len, sheetName.Length), false) == 0)
 				{
 					//SST領域を飛ばして、ファイルポインタを変更する。
 					if (this.Seek(p.lbPlyPos) < 0)
@@ -865,7 +865,9 @@ namespace JalvoRia.Xls
 								case (RESULT.XLS_FORMULA_STRING):
 									cellStatus = (int)CellStatus.XLS_CL_LABEL;
 									s = "";
-									return 0;
+									this.X = f.col;
+									this.Y = f.rw;
+									continue;
 								
 								default:
 									this.X = f.col;
@@ -880,7 +882,7 @@ namespace JalvoRia.Xls
 						}
 						return 0;
 
-					case (0x0207):	//STRING
+					case (0x0007):	//STRING
 						if (x != this.X || y != this.Y || id != 0x0207)
 						{
 							break;
@@ -898,7 +900,7 @@ namespace JalvoRia.Xls
 						this.Y = 0xFFFF;
 						return 0;
 
-					case (0x0205): { //BOOLERR
+					case (0x0005): { //BOOLERR
 							BOOLERR boolerr = new BOOLERR(this.buffer);
 							if (x == boolerr.col && y == boolerr.rw)
 							{
@@ -1212,7 +1214,7 @@ namespace JalvoRia.Xls
 									type = 1;
 									s = null;
 									this.readOffset = this.readOffset + len + 4;
-									return this.readOffset;
+									continue;
 								
 								default:
 									this.readOffset = this.readOffset + len + 4;
@@ -1227,7 +1229,7 @@ namespace JalvoRia.Xls
 						this.readOffset = this.readOffset + len + 4;
 						return this.readOffset;
 
-					case (0x0207): //String
+					case (0x0007): //String
 						if (id != 0x0207)
 						{
 							break;
@@ -1240,7 +1242,7 @@ namespace JalvoRia.Xls
 						this.readOffset = this.readOffset + len + 4;
 						return this.readOffset;
 
-					case (0x0205): { //BOOLERR
+					case (0x0005): { //BOOLERR
 							BOOLERR boolerr = new BOOLERR(this.buffer);
 							x = boolerr.col;
 							y = boolerr.rw;
