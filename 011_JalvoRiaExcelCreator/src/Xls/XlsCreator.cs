@@ -1033,6 +1033,7 @@ namespace JalvoRia.ExcelCreator.Xls
 			// reads.
 			if ( string.IsNullOrEmpty( htmlFileName )==false )
 			{
+				string[] namedCells=this.namedCells;
 				htmlCreator = new HtmlCreator(xlsCore);
 				htmlCreator.DocType=docType;
 				htmlCreator.HtmlTitle = htmlTitle;
@@ -1052,7 +1053,7 @@ namespace JalvoRia.ExcelCreator.Xls
 						namedCells=xlsCore.RangeNames();
 				// Each name can map to several rectangles, and names that NameRangePos does not
 				// resolve are skipped. In edit mode 2 with no names given, namedCells was just
-				// filled with every range name, and the field keeps them for later exports.
+				// filled with every range name for this export only.
 				if(namedCells!=null && namedCells.Length>0) 
 				{
 					List<Rectangle> names=new List<Rectangle>(namedCells.Length);
@@ -1198,6 +1199,7 @@ namespace JalvoRia.ExcelCreator.Xls
 			// from the saved file.
 			if ( htmlStream!=null )
 			{
+				string[] namedCells=this.namedCells;
 				htmlCreator = new HtmlCreator(xlsCore);
 				htmlCreator.DocType=docType;
 				htmlCreator.HtmlTitle = htmlTitle;
@@ -1675,6 +1677,7 @@ namespace JalvoRia.ExcelCreator.Xls
 			// isDeleteFile acts only in the PDF block.
 			if ( string.IsNullOrEmpty( htmlFileName )==false )
 			{
+				string[] namedCells=this.namedCells;
 				htmlCreator = new HtmlCreator(xlsCore);
 				htmlCreator.DocType=docType;
 				htmlCreator.HtmlTitle = htmlTitle;
@@ -1766,6 +1769,7 @@ namespace JalvoRia.ExcelCreator.Xls
 			// the file.
 			if ( htmlStream!=null )
 			{
+				string[] namedCells=this.namedCells;
 				htmlCreator = new HtmlCreator(xlsCore);
 				htmlCreator.DocType=docType;
 				htmlCreator.HtmlTitle = htmlTitle;
@@ -2865,8 +2869,8 @@ namespace JalvoRia.ExcelCreator.Xls
 		{
 			set 
 			{
-				// The array is kept as given, and in edit mode 2 an HTML export may replace it
-				// with all range names.
+				// The array is kept as given. In edit mode 2 with none given, an HTML export uses
+				// all range names.
 				namedCells=value;
 			}
 		}
