@@ -659,9 +659,11 @@ namespace JalvoRia.PDF.Objects
 			protected void ReadGraphicControlExt(Stream istr)
 			{
 				istr.ReadByte();
-				istr.ReadByte();
+				int packed = istr.ReadByte();
 				GetShort(istr);
-				_parameters.TransparentIndex = istr.ReadByte();
+				int transIndex = istr.ReadByte();
+				if ((packed & 1) != 0)
+					_parameters.TransparentIndex = transIndex;
 				istr.ReadByte();
 			}
 	
@@ -964,6 +966,7 @@ namespace JalvoRia.PDF.Objects
 				BinaryStreamObject sobj = new BinaryStreamObject(parameters.colorspace);
 				this._objs.Add(sobj);
 				Dictionary["ColorSpace"] = new ReferenceObject(sobj);
+				_colorspace = parameters.colorspace;
 				
 				if (parameters.TransparentIndex != -1)
 				{
