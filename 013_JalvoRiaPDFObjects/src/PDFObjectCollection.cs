@@ -115,7 +115,7 @@ namespace JalvoRia.PDF.Objects
 			set
 			{
 				m_Version = value;
-				m_VersionNumber = float.Parse(m_Version);
+				m_VersionNumber = float.Parse(m_Version, System.Globalization.CultureInfo.InvariantCulture);
 			}
 		}
 
@@ -169,7 +169,8 @@ namespace JalvoRia.PDF.Objects
 				}
 				else
 				{
-					m_Counter.SetLastNumber (base.InnerList.Count + 1);
+					int next = m_Counter.GetNumber();
+					m_Counter.SetLastNumber (Math.Max(next - 1, obj.Number));
 				}
 			}
 			return base.InnerList.Add(obj);
