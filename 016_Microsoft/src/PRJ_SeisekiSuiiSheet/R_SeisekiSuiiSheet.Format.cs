@@ -99,6 +99,19 @@ namespace PRJ_SeisekiSuiiSheet
                         lblKantenNen5.Visible = false;
                     }
                 }
+                else
+                {
+                    if (i == 3)
+                    {
+                        Label10.Visible = true;
+                        Label11.Visible = true;
+                    }
+                    if (i == 4)
+                    {
+                        lblKantenGaki5.Visible = true;
+                        lblKantenNen5.Visible = true;
+                    }
+                }
 
                 for (int j = 0; j <= 23; j++)
                 {
@@ -130,12 +143,13 @@ namespace PRJ_SeisekiSuiiSheet
                         if (!String.IsNullOrEmpty(lblValue.Text))
                         {
                             int value = Conversions.ToInteger(lblValue.Text);
-                            // Maps 0 to 100 onto the band between the bottom line and the
-                            // viewpoint label's bottom: 100 reaches the top minus the marker
-                            // height, 0 stays on the line.
+                            // Maps 100 to 0 onto the band between the bottom line and the
+                            // viewpoint label's bottom: 100 stays on the line, 0 reaches the
+                            // label's bottom minus the marker height.
                             float top = (( (lblKanten.Top + lblKanten.Height) - (lineBottom.Y1) - lblTitle.Height) * ( 100 - Conversions.ToInteger(lblValue.Text)) / 100f) + lineBottom.Y1;
                             lblTitle.Top = top;
                             lblTitle.Visible = true;
+                            lblValue.Visible = true;
 
                             // Low values put the number above the marker and high values below it,
                             // keeping the text inside the plot band.
