@@ -20,20 +20,20 @@ namespace GrapeCity.Win.Input
         internal const string DESCRIPTIONKANA = "住所(かな)と連動するコントロールを設定します。";
 
         //郵便番号検索
-        internal static string _ken = "";
-        internal static string _kenKana = "";
-        internal static string _city = "";
-        internal static string _cityKana = "";
-        internal static string _town = "";
-        internal static string _townKana = "";
-        internal static string _area = "";
-        internal static string _areaKana = "";
-        internal static string _details = "";
-        internal static string _detailsKana = "";
-        internal static string _address = "";
-        internal static string _addressKana = "";
-        internal static Control _buddyKanji = null;
-        internal static Control _buddyKana = null;
+        internal string _ken = "";
+        internal string _kenKana = "";
+        internal string _city = "";
+        internal string _cityKana = "";
+        internal string _town = "";
+        internal string _townKana = "";
+        internal string _area = "";
+        internal string _areaKana = "";
+        internal string _details = "";
+        internal string _detailsKana = "";
+        internal string _address = "";
+        internal string _addressKana = "";
+        internal Control _buddyKanji = null;
+        internal Control _buddyKana = null;
         #endregion
 
         #region 初期化/破棄
@@ -310,22 +310,22 @@ namespace GrapeCity.Win.Input
                         // Only the first match is used. When there are several, the message box
                         // appears before the fields are filled.
                         CAddressInfo cAddressInfo = (CAddressInfo)arrayList[0];
-                        Postal._ken = cAddressInfo.Prefecture;
-                        Postal._kenKana = cAddressInfo.PrefectureRead;
-                        Postal._city = cAddressInfo.City;
-                        Postal._cityKana = cAddressInfo.CityRead;
-                        Postal._town = cAddressInfo.Town;
-                        Postal._townKana = cAddressInfo.TownRead;
-                        Postal._area = cAddressInfo.Area;
-                        Postal._areaKana = cAddressInfo.AreaRead;
-                        Postal._details = cAddressInfo.Details;
-                        Postal._detailsKana = cAddressInfo.DetailsRead;
+                        this._ken = cAddressInfo.Prefecture;
+                        this._kenKana = cAddressInfo.PrefectureRead;
+                        this._city = cAddressInfo.City;
+                        this._cityKana = cAddressInfo.CityRead;
+                        this._town = cAddressInfo.Town;
+                        this._townKana = cAddressInfo.TownRead;
+                        this._area = cAddressInfo.Area;
+                        this._areaKana = cAddressInfo.AreaRead;
+                        this._details = cAddressInfo.Details;
+                        this._detailsKana = cAddressInfo.DetailsRead;
 
                         // The full address is the five parts joined with no separator, in the
                         // order prefecture, city, town, area, details, and the kana address
                         // follows the same order.
-                        Postal._address = Postal._ken + Postal._city + Postal._town + Postal._area + Postal._details;
-                        Postal._addressKana = Postal._kenKana + Postal._cityKana + Postal._townKana + Postal._areaKana + Postal._detailsKana;
+                        this._address = this._ken + this._city + this._town + this._area + this._details;
+                        this._addressKana = this._kenKana + this._cityKana + this._townKana + this._areaKana + this._detailsKana;
 
                         SyncBuddy();
                         ZipCode = null;
