@@ -60,10 +60,10 @@ namespace PRJ_Sido {
             }
             finally {
                 ComDB.DBGlobal.G_DB.DisConnect(true);
+                // The owner is shown before this screen so that this screen ends up on top.
+                this.Owner.Show();                                                      // オーナー画面を再表示
+                this.Show();                                                            // 画面を再表示
             }
-            // The owner is shown before this screen so that this screen ends up on top.
-            this.Owner.Show();                                                          // オーナー画面を再表示
-            this.Show();                                                                // 画面を再表示
         }
         
         /// <summary>
