@@ -458,7 +458,7 @@ namespace PRJ_Sido
             }
             else if (blChk == rdbYousiki4.Checked)
             {
-                _ActiveYousiki = rdbYousiki3;
+                _ActiveYousiki = rdbYousiki4;
             }
 
             //
