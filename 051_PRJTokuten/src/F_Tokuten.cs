@@ -473,7 +473,7 @@ public partial class F_Tokuten : ComControl.ComHimaFormC
 
                         // A blank attitude symbol deletes the auxiliary record instead of storing
                         // an empty grade.
-                        if (string.IsNullOrEmpty(objTokutenHojo.Hyoka))
+                        if (tcSaiyo.NyuryokuKbn != 1 && string.IsNullOrEmpty(objTokutenHojo.Hyoka))
                         {
                             objTokutenHojo.DelFlg = 1;
                         }
