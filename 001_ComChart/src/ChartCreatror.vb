@@ -99,7 +99,9 @@ Partial Public Class ChartCreatror
         End If
 
         Dim grp As Graphics = Graphics.FromImage(bmp)
-        grp.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+        Using BackBrush As New SolidBrush(Me.BackColor)
+            grp.FillRectangle(BackBrush, New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+        End Using
 
         Dim TitleFont As New Font(Me.FontName, Me.TitleFontSize)
         Dim DataFont As New Font(Me.FontName, Me.DataFontSize)
@@ -134,7 +136,9 @@ Partial Public Class ChartCreatror
             Dim Factor As Integer = 2
             Dim bmpDraw As New Bitmap(Me.Size.Width * Factor, Me.Size.Height * Factor)
             Using grpDraw As Graphics = Graphics.FromImage(bmpDraw)
-                grpDraw.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(0, 0, Me.Size.Width * Factor, Me.Size.Height * Factor))
+                Using BackBrush As New SolidBrush(Me.BackColor)
+                    grpDraw.FillRectangle(BackBrush, New Rectangle(0, 0, Me.Size.Width * Factor, Me.Size.Height * Factor))
+                End Using
                 DrawScale(grpDraw, Angle, Factor)
                 DrawGraph(grpDraw, Angle, Factor)
             End Using
@@ -572,10 +576,10 @@ Partial Public Class ChartCreatror
             Dim DataMaxWidth As Integer = Me.TitleList(0).Datas(0).Location.X + Me.TitleList(0).Datas(0).Size.Width
             '最大の１番外側の位置
             If DataMaxWidth > Me.Size.Width - Me.Padding.Right Then
-                Me.TitleList(0).Location = New Point(Me.TitleList(0).Location.X - (DataMaxWidth - Me.Size.Width - Me.Padding.Right), Me.TitleList(0).Location.Y)
+                Me.TitleList(0).Location = New Point(Me.TitleList(0).Location.X - (DataMaxWidth - (Me.Size.Width - Me.Padding.Right)), Me.TitleList(0).Location.Y)
                 For DataCount As Integer = 0 To Me.TitleList(0).Datas.Count - 1
                     Dim DataInfo As DataInfo = Me.TitleList(0).Datas(DataCount)
-                    DataInfo.Location = New Point(DataInfo.Location.X - (DataMaxWidth - Me.Size.Width - Me.Padding.Right), DataInfo.Location.Y)
+                    DataInfo.Location = New Point(DataInfo.Location.X - (DataMaxWidth - (Me.Size.Width - Me.Padding.Right)), DataInfo.Location.Y)
                 Next
             End If
         End If
@@ -838,6 +842,7 @@ Partial Public Class ChartCreatror
                 Next
             End If
         Next
+        DataFont.Dispose()
     End Sub
 #End Region
 
