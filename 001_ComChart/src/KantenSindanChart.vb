@@ -106,6 +106,9 @@ Public Class KantenSindanChart
             Call Me.SetDatas(intATotatuRitu.ToArray, ComShare.CS.clsCst.Color_チャート_レッド)
         End If
 
+        Me._ATotatuPrint = prmATotatuPrint
+        Me._AveragePrint = prmAveragePrint
+
         Return MyBase.CreateImage()
 
     End Function
