@@ -47,11 +47,14 @@ Partial Public Class LinerGraphCreator
     Public Overridable Function CreateImage() As Image
         Dim Bitmap = New Bitmap(Me.Size.Width, Me.Size.Height)
         Dim g = Graphics.FromImage(Bitmap)
-        g.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+        Using bg As New SolidBrush(Me.BackColor)
+            g.FillRectangle(bg, New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+        End Using
         Dim TextFont = New Font(Me.FontName, Me.FontSize)
         Me.DrawAxis(g, TextFont)
         Me.DrawData(g)
         Me.DrawHanrei(g, TextFont)
+        TextFont.Dispose()
         g.Dispose()
         ' This runs after the graphics object is disposed, so everything is drawn first. Every
         ' pixel that exactly matches BackColor becomes transparent, including drawn items of
@@ -64,9 +67,12 @@ Partial Public Class LinerGraphCreator
     Public Function CreateHanrei() As Image
         Dim Bitmap = New Bitmap(Me.Size.Width, Me.Size.Height)
         Dim g = Graphics.FromImage(Bitmap)
-        g.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+        Using bg As New SolidBrush(Me.BackColor)
+            g.FillRectangle(bg, New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+        End Using
         Dim TextFont = New Font(Me.FontName, Me.FontSize)
         Me.DrawHanreiEx(g, TextFont)
+        TextFont.Dispose()
         g.Dispose()
         Return Bitmap
     End Function
@@ -206,7 +212,7 @@ Partial Public Class LinerGraphCreator
             g.DrawRectangle(p, r)
         End Using
 
-        Dim x = r.Location
+        Dim x = New Point(Me.Size.Width - Me.Padding.Right - LinerGraphCreator.C_Hanrei_W, Me.Padding.Top)
         x.X += 20
         x.Y += 11
 
@@ -214,7 +220,7 @@ Partial Public Class LinerGraphCreator
             Using p As New Pen(i.LineColor, Me.AxisWidth)
                 g.DrawLine(p, x.X, x.Y, x.X + 26, x.Y)
             End Using
-            Me.DrawMark(g, x.X + 13, x.Y, i.LineColor, i.MarkType)
+            Me.DrawMark(g, x.X + 13, x.Y, If(i.UseMarkColor, i.MarkColor, i.LineColor), i.MarkType)
             Dim sz = Me.GetTextSize(g, TextFont, i.Title)
             Me.DrawString(g, TextFont, i.Title, New Point(x.X + 32, CInt(x.Y - sz.Height / 2)), System.Drawing.Color.Black)
             x.Y += sz.Height + 5
@@ -249,7 +255,7 @@ Partial Public Class LinerGraphCreator
             ' This draws nested one-step-inset rectangles, AxisWidth of them, so the frame
             ' grows inward and is not clipped at the image edge.
             For i As Integer = 1 To Me.AxisWidth
-                Dim r2 = New Rectangle(i - 1, i - 1, Me.Size.Width - i, Me.Size.Height - i)
+                Dim r2 = New Rectangle(i - 1, i - 1, Me.Size.Width - 2 * i + 1, Me.Size.Height - 2 * i + 1)
                 g.DrawRectangle(p, r2)
             Next
         End Using
