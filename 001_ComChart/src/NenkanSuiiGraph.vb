@@ -14,6 +14,7 @@ Public Class NenkanSuiiGraph
     Public Property C_TC As TC = Nothing
     Public Property C_TCN As TCN = Nothing
     Public Property C_CL As CL = Nothing
+    Private _reportScaled As Boolean = False
 
     Public Function CreateImage( _
                                 ByVal prmJido As String, _
@@ -73,9 +74,9 @@ Public Class NenkanSuiiGraph
                                 ByVal prmSubjectCd As Integer _
                                 ) As Image
 
-        If ReportMode Then
-            ' The current values are doubled in place, so another call on the same instance
-            ' doubles them again.
+        If ReportMode AndAlso Not _reportScaled Then
+            _reportScaled = True
+            ' The current values are doubled in place, once per instance.
             MarkSize = MarkSize * 2
             AxisWidth = AxisWidth * 2
             Padding = New Windows.Forms.Padding(Padding.Left * 2, Padding.Top * 2, Padding.Right * 2, Padding.Bottom * 2)
@@ -145,7 +146,8 @@ Public Class NenkanSuiiGraph
     ''' </summary>
     Public Function CreateHanrei()
 
-        If ReportMode Then
+        If ReportMode AndAlso Not _reportScaled Then
+            _reportScaled = True
             MarkSize = MarkSize * 2
             AxisWidth = AxisWidth * 2
             Padding = New Windows.Forms.Padding(Padding.Left * 2, Padding.Top * 2, Padding.Right * 2, Padding.Bottom * 2)

@@ -50,7 +50,6 @@ Partial Public Class R_NenkanSui
             ctl.Visible = blnPrint
             Me.Detail.Controls("lblSubject" & intSubject).Visible = blnPrint
             If blnPrint Then
-                ' ReportMode は呼ぶたびに線や文字を太らせるので、グラフは1枚ごとに作る
                 DirectCast(ctl, Picture).Image = NewGraph(New Size(840, 600)).CreateImage(CStr(row("JidoId")), intSubject)
             End If
         Next
