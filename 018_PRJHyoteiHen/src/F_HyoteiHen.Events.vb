@@ -511,10 +511,9 @@ Partial Public Class F_HyoteiHen
                 For Each Subject As ComSys.SY_SUBJECT In ComDB.DBGlobal.G_SY.L_SY_SUBJECT.LIST
                     Dim flag As Boolean = True
                     If ComShare.GL.clsGlobal.G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.担任) Then
-                        Dim TC_SENKA As ComTeacher.TC_SENKA = ComDB.DBGlobal.G_TC.L_TC_SENKA.FindData(ComShare.GL.clsGlobal.G_Nen, Subject.SubjectCd)
-                        flag = Not String.IsNullOrEmpty(TC_SENKA.TeacherId)
+                        flag = ComDB.DBGlobal.G_TC.CheckSenkaSubject(ComShare.GL.clsGlobal.G_Nen, Subject.SubjectCd)
                     End If
-                    Me.C_CL.L_JD_SIDO_HYOKA.SetHyoteiAutoValue(Me.C_TCN, Me.C_CL, Jido.JidoId, ComShare.GL.clsGlobal.G_Gaki, Subject.SubjectCd)
+                    If flag Then Me.C_CL.L_JD_SIDO_HYOKA.SetHyoteiAutoValue(Me.C_TCN, Me.C_CL, Jido.JidoId, ComShare.GL.clsGlobal.G_Gaki, Subject.SubjectCd)
                 Next
             Next
 
@@ -548,7 +547,7 @@ Partial Public Class F_HyoteiHen
         Me.FpSpread1.Focus()
 
         Me.FpSpread1.CustomResetBackColor(Me.FpSpread1.ActiveSheet.ActiveCell)
-        Me.FpSpread2.CustomResetBackColor(Me.FpSpread1.ActiveSheet.ActiveCell)
+        Me.FpSpread2.CustomResetBackColor(Me.FpSpread2.ActiveSheet.ActiveCell)
 
         '画面を非表示
         Me.Hide()
