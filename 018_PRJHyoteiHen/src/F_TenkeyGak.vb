@@ -195,7 +195,7 @@ Public Class F_TenkeyGak
     Public Sub SetStartPosition(ByVal objFrm As ComControl.ComHimaFormB)
 
         '基本設定 出力位置
-        Dim pControlLoc As Point = btnClose.PointToScreen(btnClose.Location)
+        Dim pControlLoc As Point = objFrm.btnClose.PointToScreen(New Point(0, 0))
 
         Me.StartPosition = FormStartPosition.Manual
         ' Puts the form against the right edge of the primary screen's working area; a 1920 wide
