@@ -8,6 +8,7 @@ Public Class ReportUtility
         Dim objPage As New GrapeCity.ActiveReports.Document.Section.Page
         Dim objSize As System.Drawing.SizeF
         Dim obj(1) As Object
+        Dim fOrig As System.Drawing.Font = f
         With objPage
             .WrapMode = WrapMode.CharWrap
             .Width = w
@@ -24,7 +25,9 @@ Public Class ReportUtility
                     obj(1) = objSize.Height
                     Return obj
                 End If
-                f = New System.Drawing.Font(f.FontFamily, f.Size - 0.5)
+                Dim fPrev As System.Drawing.Font = f
+                f = New System.Drawing.Font(fPrev.FontFamily, fPrev.Size - 0.5, fPrev.Style, fPrev.Unit)
+                If fPrev IsNot fOrig Then fPrev.Dispose()
             End With
         Loop
         Return New Object(1) {f, h}
