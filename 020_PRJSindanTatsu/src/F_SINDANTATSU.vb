@@ -668,9 +668,9 @@ Public Class F_SINDANTATSU
         FpSpread1.CustomCellSetText(FIXED_ROWS, COL_HAITEN, FpSpread1_Sheet1.RowCount - 1, COL_TOTATSU2, CellHorizontalAlignment.Right, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, True, True,
                                     "ＭＳ ゴシック", 9, FontStyle.Regular, Windows.Forms.ImeMode.Disable, True, False)
 
-        FpSpread1.CustomCellSetText(0, COL_KANTEN1_1, FIXED_ROWS - 1, COL_KANTEN3_4, CellHorizontalAlignment.Center, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, True, True,
+        FpSpread1.CustomCellSetText(0, COL_KANTEN1_1, FIXED_ROWS - 1, COL_KANTEN3_5, CellHorizontalAlignment.Center, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, True, True,
                                     "ＭＳ ゴシック", 9, FontStyle.Regular, Windows.Forms.ImeMode.Disable, True, False)
-        FpSpread1.CustomCellSetText(FIXED_ROWS, COL_KANTEN1_1, FpSpread1_Sheet1.RowCount - 1, COL_KANTEN3_4, CellHorizontalAlignment.Center, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, True, True,
+        FpSpread1.CustomCellSetText(FIXED_ROWS, COL_KANTEN1_1, FpSpread1_Sheet1.RowCount - 1, COL_KANTEN3_5, CellHorizontalAlignment.Center, CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, True, True,
                                     "ＭＳ ゴシック", 9, FontStyle.Regular, Windows.Forms.ImeMode.Disable, True, False)
 
         '色の変化で見出しと分かるように設定
