@@ -229,7 +229,7 @@ Partial Class F_SINDANWHERE
         Me.chkSubject5.Name = "chkSubject5"
         Me.chkSubject5.Size = New System.Drawing.Size(74, 19)
         Me.chkSubject5.TabIndex = 40
-        Me.chkSubject5.Text = "理　科"
+        Me.chkSubject5.Text = "英　語"
         Me.chkSubject5.UseVisualStyleBackColor = False
         '
         'F_SINDANWHERE
