@@ -70,7 +70,7 @@ Public Class F_SINDANWHERE
 #Region "画面初期処理"
 
     ''' <summary>
-    ''' Blocks OK unless at least one of chkSubject1 to chkSubject4 and at least one print item are
+    ''' Blocks OK unless at least one of chkSubject1 to chkSubject5 and at least one print item are
     ''' checked. Focus moves to the first box of the group that failed.
     ''' </summary>
     Protected Overrides Function OnOkButton() As Boolean
@@ -81,6 +81,7 @@ Public Class F_SINDANWHERE
         If chkSubject2.Checked Then bytShow = 1
         If chkSubject3.Checked Then bytShow = 1
         If chkSubject4.Checked Then bytShow = 1
+        If chkSubject5.Checked AndAlso chkSubject5.Visible Then bytShow = 1
 
         If bytShow = 0 Then
             ComShare.MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.ID4_の指定が不正です, "教科")
