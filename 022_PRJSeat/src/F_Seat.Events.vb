@@ -262,7 +262,7 @@ Partial Public Class F_Seat
 
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -327,6 +327,7 @@ Partial Public Class F_Seat
                     ComShare.MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID._書込み失敗)
 
                 Catch ex As Exception
+                    ComShare.MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID._書込み失敗)
                     If File.Exists(strPath) = True Then
                         File.Delete(strPath)
                     End If
@@ -335,7 +336,7 @@ Partial Public Class F_Seat
                 End Try
             End Using
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -417,10 +418,11 @@ Partial Public Class F_Seat
                 AndAlso e.Index Mod 2 = 1 Then
                 ' Odd-indexed rows are shaded only when they are not selected, so the selection
                 ' highlight stays visible.
-                Dim sb As New SolidBrush(Color.FromArgb(247, 247, 240))
-                e.Graphics.FillRectangle(sb, _
-                                         New RectangleF(e.Bounds.X, e.Bounds.Y, _
-                                         e.Bounds.Width, e.Bounds.Height))
+                Using sb As New SolidBrush(Color.FromArgb(247, 247, 240))
+                    e.Graphics.FillRectangle(sb, _
+                                             New RectangleF(e.Bounds.X, e.Bounds.Y, _
+                                             e.Bounds.Width, e.Bounds.Height))
+                End Using
             End If
 
             ' アイテム表示用文字列作成
@@ -432,11 +434,13 @@ Partial Public Class F_Seat
             DispName = fncFormatDispName(C_CL.L_JD_BASE.FindData(ValueMember))
 
             ' アイテム表示
-            e.Graphics.DrawString(DispName, _
-                                  e.Font, _
-                                  New SolidBrush(e.ForeColor), _
-                                  New RectangleF(e.Bounds.X, e.Bounds.Y, _
-                                                 e.Bounds.Width, e.Bounds.Height))
+            Using fb As New SolidBrush(e.ForeColor)
+                e.Graphics.DrawString(DispName, _
+                                      e.Font, _
+                                      fb, _
+                                      New RectangleF(e.Bounds.X, e.Bounds.Y, _
+                                                     e.Bounds.Width, e.Bounds.Height))
+            End Using
 
             ' 選択矩形
             e.DrawFocusRectangle()
