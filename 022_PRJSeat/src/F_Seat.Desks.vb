@@ -584,6 +584,9 @@ Partial Public Class F_Seat
 
         Catch ex As Exception
             Throw ex
+        Finally
+            If fnt1 IsNot Nothing Then fnt1.Dispose()
+            If fnt2 IsNot Nothing Then fnt2.Dispose()
         End Try
 
     End Sub
@@ -719,7 +722,7 @@ Partial Public Class F_Seat
             '1）座席間隔を取得する(幅）
 
             '机数が０以上　かつ　間隔数（幅）より座席数が大きい場合
-            If wkJD_ZASEKI.TukueYoko > 0 AndAlso wkJD_ZASEKI.TukueYoko < wkGroupWidthBuff.Length + 1 Then
+            If wkJD_ZASEKI.TukueYoko > 0 AndAlso wkJD_ZASEKI.TukueYoko < wkGroupWidthBuff.Length Then
 
                 wkPassageWidth = wkGroupWidthBuff(wkJD_ZASEKI.TukueYoko)
 
