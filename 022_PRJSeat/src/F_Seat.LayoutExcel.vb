@@ -236,10 +236,10 @@ _NEXT:
             End Select
 
             '通路の間隔
-            If D_JD_ZASEKI.TukueYoko > 0 AndAlso D_JD_ZASEKI.TukueYoko < (wkPassWidth.Length + 1) Then
+            If D_JD_ZASEKI.TukueYoko > 0 AndAlso D_JD_ZASEKI.TukueYoko < wkPassWidth.Length Then
                 wkTukuePassWidth = wkPassWidth(D_JD_ZASEKI.TukueYoko)
             Else
-                ' A zero or negative column count, or one above the array length, uses entry 0.
+                ' A zero or negative column count, or one not below the array length, uses entry 0.
                 wkTukuePassWidth = wkPassWidth(0)
             End If
 
@@ -370,6 +370,7 @@ _NEXT:
                 Return False
             End If
 
+            Dim bookOpened As Boolean = False
             Try
                 With XlsCreator1
 
@@ -385,6 +386,7 @@ _NEXT:
                     Dim strSelectSubjectNM = frmSub.GetSelectSubjectNM()
 
                     .OpenBook(strSavePath, String.Empty)
+                    bookOpened = True
                     .SheetNo = eachType
 
                     ' This fills CtrlListExcel before the loop below reads it.
@@ -481,6 +483,7 @@ _NEXT:
 
                 End With
             Catch ex As Exception
+                If bookOpened Then XlsCreator1.CloseBook(False)
                 Throw ex
             End Try
 
