@@ -138,14 +138,12 @@ Partial Public Class F_Seat
                             ' Keys take the form "seat-index", for example "12-3". The lookups in
                             ' the visibility and positioning loops must build the same string.
                             CKamokuKgrnH.Add(CStr(i) & "-" & CStr(ix), obHKariD)
-                            rpt1.Detail1.Controls.Add(obHKariD)
                         Next
 
                         For ix = 1 To 5
                             Dim obHKariS As New GrapeCity.ActiveReports.SectionReportModel.Line
                             rpt1.Detail1.Controls.Add(obHKariS)
                             CKamokuJisshiH.Add(CStr(i) & "-" & CStr(ix), obHKariS)
-                            rpt1.Detail1.Controls.Add(obHKariS)
                         Next
 
                     Next
@@ -542,6 +540,7 @@ Partial Public Class F_Seat
 
             grp = Graphics.FromImage(bmpIcon)
             grp.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+            grp.Dispose()
 
             Return bmpIcon
 
