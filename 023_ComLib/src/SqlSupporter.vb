@@ -209,7 +209,7 @@ Public Class SqlSupporter
         With sb
             .Append(" DELETE FROM " & strTable)
             If Not String.IsNullOrEmpty(strWhere) Then
-                If strWhere.IndexOf("WHERE") <> -1 Then
+                If strWhere.Trim().StartsWith("WHERE") Then
                     .Append(" " & strWhere)
                 Else
                     .Append(" WHERE " & strWhere)
@@ -260,8 +260,12 @@ Public Class SqlSupporter
             For i As Integer = 0 To _ColumnInfo.Count - 1
                 If i <> 0 Then .Append(" AND ")
                 .Append(_ColumnInfo(i).ColumnName)
-                .Append(" = ")
-                .Append(_ColumnInfo(i).UpdateValue)
+                If _ColumnInfo(i).UpdateValue = "null" Then
+                    .Append(" IS NULL")
+                Else
+                    .Append(" = ")
+                    .Append(_ColumnInfo(i).UpdateValue)
+                End If
             Next
         End With
         Return sb.ToString()
@@ -353,7 +357,11 @@ Public Class SqlSupporter
                         If String.IsNullOrEmpty(dtRow(i).ToString()) Then
                             prop.SetValue(obj, -1)
                         Else
-                            prop.SetValue(obj, CInt(dtRow(i).ToString()))
+                            If prop.PropertyType Is GetType(Decimal) OrElse prop.PropertyType Is GetType(Date) OrElse prop.PropertyType Is GetType(Boolean) Then
+                                prop.SetValue(obj, Convert.ChangeType(dtRow(i), prop.PropertyType))
+                            Else
+                                prop.SetValue(obj, CInt(dtRow(i).ToString()))
+                            End If
                         End If
                     End If
                 Else
@@ -403,6 +411,8 @@ Public Class SqlSupporter
                 Else
                     If prmValue Is Nothing Then
                         strRet = "null"
+                    ElseIf TypeOf prmValue Is Date Then
+                        strRet = "'" & DirectCast(prmValue, Date).ToString("yyyy/MM/dd", System.Globalization.CultureInfo.InvariantCulture) & "'"
                     Else
                         strRet = prmValue.ToString()
                     End If
