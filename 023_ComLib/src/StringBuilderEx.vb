@@ -1,4 +1,6 @@
+Imports System.Collections.Generic
 Imports System.Text
+Imports System.Text.RegularExpressions
 
 Public Class StringBuilderEx
 
@@ -34,22 +36,26 @@ Public Class StringBuilderEx
     End Sub
 
     Public Shared Function Format(ByVal strFormat As String, ByVal ParamArray prmData() As Object) As String
+        Dim dicValue As New Dictionary(Of String, String)
         For intI As Integer = 0 To prmData.Length - 1
-            If TypeOf prmData(intI) Is String Then
-                strFormat = strFormat.Replace("{" & intI.ToString & "}", "'" & prmData(intI).ToString.Replace("'", "''") & "'")
-                strFormat = strFormat.Replace("{V" & intI.ToString & "}", prmData(intI).ToString)
+            If prmData(intI) Is Nothing Then
+                dicValue("{" & intI.ToString & "}") = "NULL"
+                dicValue("{V" & intI.ToString & "}") = "NULL"
+            ElseIf TypeOf prmData(intI) Is String Then
+                dicValue("{" & intI.ToString & "}") = "'" & prmData(intI).ToString.Replace("'", "''") & "'"
+                dicValue("{V" & intI.ToString & "}") = prmData(intI).ToString
             Else
-                strFormat = strFormat.Replace("{" & intI.ToString & "}", prmData(intI).ToString)
-                strFormat = strFormat.Replace("{V" & intI.ToString & "}", prmData(intI).ToString)
+                dicValue("{" & intI.ToString & "}") = prmData(intI).ToString
+                dicValue("{V" & intI.ToString & "}") = prmData(intI).ToString
                 If strFormat.IndexOf("{N" & intI.ToString & "}") <> -1 Then
-                    strFormat = strFormat.Replace("{N" & intI.ToString & "}", CInt(prmData(intI)).ToString("#,0"))
+                    dicValue("{N" & intI.ToString & "}") = CDec(prmData(intI)).ToString("#,0.############################")
 
                 ElseIf strFormat.IndexOf("{D" & intI.ToString & "}") <> -1 Then
-                    strFormat = strFormat.Replace("{D" & intI.ToString & "}", CInt(prmData(intI)).ToString("#,0").PadLeft(10, " "c))
+                    dicValue("{D" & intI.ToString & "}") = CDec(prmData(intI)).ToString("#,0.############################").PadLeft(10, " "c)
                 End If
             End If
         Next
-        Return strFormat
+        Return Regex.Replace(strFormat, "\{[VND]?\d+\}", Function(m As Match) If(dicValue.ContainsKey(m.Value), dicValue(m.Value), m.Value))
     End Function
 
     ''' <summary>
@@ -63,7 +69,7 @@ Public Class StringBuilderEx
     Public Sub AppendLike(ByVal strText As String, ByVal strValue As String, ByVal ParamArray prmData() As Object)
 
         For intI As Integer = 0 To prmData.Length - 1
-            strText = strText.Replace("{" & intI.ToString & "}", prmData(intI).ToString & " LIKE '%" & strValue.Replace("'", "''") & "%' COLLATE Japanese_CI_AS")
+            strText = strText.Replace("{" & intI.ToString & "}", prmData(intI).ToString & " LIKE '%" & strValue.Replace("'", "''").Replace("\", "\\").Replace("%", "\%").Replace("_", "\_") & "%' COLLATE Japanese_CI_AS ESCAPE '\'")
         Next
 
         Me.strSql.AppendLine(strText)
