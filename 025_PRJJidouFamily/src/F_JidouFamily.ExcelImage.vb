@@ -213,8 +213,8 @@ Partial Public Class F_JidouFamily
 
             '画像出力先ファイル名生成
             strDestinationFilePath = clsGlobal.G_Nendo.ToString & "_" & C_CL.D_CL_INFO.Nen.ToString & "_" & C_CL.D_CL_INFO.Kumi & "_" & prmJD_BASE.MeiboNo.ToString.PadLeft(2, "0"c)
-            ' A GIF source only gets the .png extension on its name; the Save call below is given
-            ' no format.
+            ' A GIF source gets the .png extension on its name, and the Save call below writes it
+            ' as PNG.
             If strIconFileExtention.ToLower = ".gif" Then
                 strDestinationFilePath &= ".png"
             Else
@@ -233,10 +233,17 @@ Partial Public Class F_JidouFamily
             '元画像読み込み
             imgSrc = New Bitmap(strImagePass)
 
-            'ファイル書き込み
-            imgSrc.Save(strDestinationFilePath)
-            ' Disposing releases the source image file once the copy is saved.
-            imgSrc.Dispose()
+            Try
+                'ファイル書き込み
+                If strIconFileExtention.ToLower = ".gif" Then
+                    imgSrc.Save(strDestinationFilePath, System.Drawing.Imaging.ImageFormat.Png)
+                Else
+                    imgSrc.Save(strDestinationFilePath)
+                End If
+            Finally
+                ' Disposing releases the source image file once the save is done or has failed.
+                imgSrc.Dispose()
+            End Try
 
             '属性を標準に設定
             IO.File.SetAttributes(strDestinationFilePath, FileAttributes.Normal)
