@@ -264,7 +264,7 @@ Public Class F_JidouFamilyL
             ElseIf e.PasteValue.Equals("") Then
                 '空文字は貼付処理中止
                 Return
-            ElseIf Not System.Text.RegularExpressions.Regex.IsMatch(e.PasteValue, "\d\d\d-\d\d\d\d") Then
+            ElseIf Not System.Text.RegularExpressions.Regex.IsMatch(e.PasteValue, "^\d\d\d-\d\d\d\d$") Then
                 '入力エラーならば Emptyにする
                 e.PasteValue = ""
                 ' A bad postal code is both blanked and cancelled. The birth date columns below
@@ -601,7 +601,7 @@ Public Class F_JidouFamilyL
                     If (strItem Is Nothing) OrElse (strItem.Equals("")) Then
                         '入力なしはチェックを抜ける
                         Return True
-                    ElseIf Not System.Text.RegularExpressions.Regex.IsMatch(strItem, "\d\d\d-\d\d\d\d") Then
+                    ElseIf Not System.Text.RegularExpressions.Regex.IsMatch(strItem, "^\d\d\d-\d\d\d\d$") Then
                         ShowMessage(Me, ComShare.MS.clsMsg.メッセージID.警告_入力形式エラー,
                                     "郵便番号")
                         Return False
@@ -675,10 +675,9 @@ Public Class F_JidouFamilyL
     ''' <remarks></remarks>
     Private Sub subGetDetailData()
         Dim JD_CLS As JD_BASE
-        ' With no pupils the list is not rebuilt, and mlstJidouFamilyData keeps whatever it held
-        ' before.
+        ' The list is always rebuilt, so with no pupils mlstJidouFamilyData is empty.
+        mlstJidouFamilyData = New System.Collections.ArrayList
         If Me.JIDO_LIST.Count > 0 Then
-            mlstJidouFamilyData = New System.Collections.ArrayList
             Dim intSyuseki As Integer = 0
             Dim udtNewFamily As JidouFamilyStruct
             For Each JD_CLS In Me.JIDO_LIST
