@@ -4,7 +4,7 @@ Public Class mdlFindMimeFromFile
         If Not IO.File.Exists(file) Then Throw New IO.FileNotFoundException()
 
         Dim info As IO.FileInfo = New IO.FileInfo(file)
-        Dim size As Integer = CInt(info.Length)
+        Dim size As Integer = CInt(Math.Min(info.Length, 256L))
         ' At most the first 256 bytes are sniffed; a shorter file passes its full length.
         If size > 256 Then size = 256
 
