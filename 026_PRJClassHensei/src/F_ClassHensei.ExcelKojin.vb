@@ -44,6 +44,7 @@ Partial Public Class F_ClassHensei
 
             'EXCELオープン
             XlsCreator1.OpenBook(strFile, String.Empty)
+            Try
 
             intCnt = 1          'カウント
             intID1 = 0          '開始ID
@@ -173,11 +174,15 @@ Partial Public Class F_ClassHensei
                 End If
 
                 ' The template is removed only after all copies exist. With no rows, no card sheet
-                ' is added before this delete.
-                .DeleteSheet(0, 1)
+                ' is added, so the template is kept.
+                If dt.Rows.Count > 0 Then .DeleteSheet(0, 1)
                 .CloseBook(True)
 
             End With
+            Catch
+                XlsCreator1.CloseBook(False)
+                Throw
+            End Try
         End Using
 
         'メッセージ(０１４)を表示する(I4=(0))
