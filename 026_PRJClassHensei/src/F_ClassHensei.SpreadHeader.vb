@@ -419,10 +419,10 @@ Partial Public Class F_ClassHensei
                 End If
                 Me.FpSpreadGak.ActiveSheet.Cells(j, GetFooterGakCol(i)).BackColor = CLR_Cha
 
-                ' Compares the header row index j, not a column, with _FooterCount. When they
+                ' Compares the remark column i with _FooterCount. When they
                 ' match, column i of FpSpreadR gets a vertical line from the first student row to
                 ' its last row.
-                If j + 1 = _FooterCount Then
+                If i + 1 = _FooterCount Then
                     Me.FpSpreadR.CustomCellSetLineOnly(ROW_Title3 + 1, i, _
                                     Me.FpSpreadR.ActiveSheet.RowCount - 1, i, _
                                     Color.Black, FarPoint.Win.LineStyle.Thin, False, False, True, False)
