@@ -333,7 +333,9 @@ Partial Public Class F_ClassHensei
                 '文字列を描画する座標の指定'
                 _ptFrom = New Point(1, 20)
                 'ピクセルマップに文字列を描画する'
-                _g.DrawString(_str, New Font("ＭＳ ゴシック", 9), Brushes.Black, _ptFrom)
+                Using _font As New Font("ＭＳ ゴシック", 9)
+                    _g.DrawString(_str, _font, Brushes.Black, _ptFrom)
+                End Using
                 ' Clone gives the picture its own copy, because _bmp is disposed when the Using
                 ' block ends.
                 pic = New FarPoint.Win.Picture(CType(_bmp.Clone(), Image), FarPoint.Win.RenderStyle.Normal)
