@@ -43,9 +43,9 @@ Partial Public Class F_ClassHensei
         Me.cmbKumi.SelectedValue = String.Empty
 
         '学期コンボボックスの初期化
-        If Me.cmbGaki.Items.Count = 0 Then
+        If Me.cmbGaki.Items.Count = 0 AndAlso _L_TC_CLASS.LIST.Count > 0 Then
 
-            ' Runs only on the first fill, so changing grade keeps the chosen term. It needs at
+            ' Runs only on the first fill with a class, so changing grade keeps the chosen term. It needs at
             ' least one class for the grade, and it takes the term setting from the first class's
             ' teacher.
             l_TC_INFO = New LIST_TC_INFO(G_DB, _L_TC_CLASS.LIST(0).TeacherId)
