@@ -360,11 +360,20 @@ Public Class F_PrintSettei
                 End Using
                 Dim intDia As Windows.Forms.DialogResult = MyBase.ShowDialog(Parent)
                 If intDia = Windows.Forms.DialogResult.OK Then
+                    If rdbKojin.Checked Then
+                        印刷種別 = F_PrintSettei.Enum印刷種別.個人カード
+                        学年 = cmbNen.SelectedIndex + 1
+                        性別 = cmbSex.SelectedIndex
+                    Else
+                        印刷種別 = F_PrintSettei.Enum印刷種別.一覧表
+                    End If
                     If _FpSpread IsNot Nothing Then
-                        ' In this overload the spread is printed first, so a fit-to-page scale
+                        ' In this overload a list spread is printed first, so a fit-to-page scale
                         ' saved by ProcExecute is the one PrintSpread settled on. Settings are
                         ' saved only when a spread is set.
-                        Me.PrintSpread()
+                        If 印刷種別 = F_PrintSettei.Enum印刷種別.一覧表 Then
+                            Me.PrintSpread()
+                        End If
                         ProcExecute()
                     End If
                 End If
@@ -718,13 +727,14 @@ Public Class F_PrintSettei
             End If
         Else
             '強制改ページがかかっている場合、ページ数が変わることがある
-            While _FpSpread.GetPrintPageCount(0) > 1
+            While _FpSpread.GetPrintPageCount(0) > 1 AndAlso _Scale > 1
                 _Scale = _Scale - 1
                 pi.ZoomFactor = Me.PrintScale / 100
                 ' PrintInfo is reassigned so that the page count is worked out again at the new
                 ' zoom.
                 _FpSpread.ActiveSheet.PrintInfo = pi
             End While
+            y_index = _FpSpread.GetRowPageBreaks(0)
         End If
 
         lstBorderPos = New List(Of BORDER_POS)
@@ -745,6 +755,8 @@ Public Class F_PrintSettei
             Next
         End If
         Me.RewriteLine(lstBorderPos)
+        printDialog.Dispose()
+        pd.Dispose()
     End Sub
 
     ''' <summary>
