@@ -186,10 +186,12 @@ Public Class F_ImagePreview
     End Property
 
     Private Sub F_ImagePreview_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing is cancelled and the form is only hidden, so the same instance and its settings
+        ' A close by the user is cancelled and the form is only hidden, so the same instance and its settings
         ' are kept for the next RefreshView or Show.
-        Me.Visible = False
-        e.Cancel = True
+        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+            Me.Visible = False
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub F_ImagePreview_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
@@ -208,10 +210,11 @@ Public Class F_ImagePreview
 
         Catch ex As Exception
             ' Only the first source name is kept, so a name set deeper in the call is not
-            ' overwritten. The exception is not rethrown.
+            ' overwritten. The exception is then rethrown.
             If ex.Data("NM") Is Nothing Then
                 ex.Data.Add("NM", "F_ImagePreview_Load")
             End If
+            Throw
         End Try
     End Sub
 
