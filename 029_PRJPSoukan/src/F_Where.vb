@@ -241,9 +241,10 @@ Public Class F_Where
         chkSubject4.Text = ComDB.DBGlobal.G_SY.L_SY_SUBJECT.FindData(CS.ToID(ComShare.CS.clsCst.教科コード._4_理科)).SubjectNmEx
         chkSubject5.Text = ComDB.DBGlobal.G_SY.L_SY_SUBJECT.FindData(CS.ToID(ComShare.CS.clsCst.教科コード._11_道徳)).SubjectNmEx
 
-        ' Below grade 5 the fifth subject is unchecked and hidden, which gives four subjects.
+        ' Below grade 5 the fifth subject is unchecked, disabled and hidden, which gives four subjects.
         If ComShare.GL.clsGlobal.G_Nen < 5 Then
             chkSubject5.Checked = False
+            chkSubject5.Enabled = False
             chkSubject5.Visible = False
         End If
 
