@@ -156,7 +156,7 @@ Partial Class F_NENKANSUI
         Me.lblEigo.Name = "lblEigo"
         Me.lblEigo.Size = New System.Drawing.Size(332, 20)
         Me.lblEigo.TabIndex = 1639
-        Me.lblEigo.Text = "社会"
+        Me.lblEigo.Text = "英語"
         Me.lblEigo.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'lblSyakai
