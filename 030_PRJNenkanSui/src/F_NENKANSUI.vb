@@ -143,7 +143,9 @@ Public Class F_NENKANSUI
             SuiiGraph.凡例 = False
 
             ' 年間成績推移現グラフ（単元テスト・項目別正答率）の作成
+            Dim oldImg As Image = pct.Image
             pct.Image = SuiiGraph.CreateImage(lstJido.SelectedValue, SubjectList(iCnt))
+            If oldImg IsNot Nothing Then oldImg.Dispose()
 
             iCnt += 1
 
@@ -173,7 +175,9 @@ Public Class F_NENKANSUI
         SuiiGraph.凡例 = True
 
         ' 凡例の作成
+        Dim oldHanrei As Image = picHanrei.Image
         picHanrei.Image = SuiiGraph.CreateHanrei
+        If oldHanrei IsNot Nothing Then oldHanrei.Dispose()
 
         'デフォルトコントロールの設定
         lstJido.Focus()
