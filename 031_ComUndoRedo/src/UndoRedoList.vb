@@ -61,8 +61,8 @@ Public Class UndoRedoList
         Dim rec As UndoRedoRecord
         For i As Integer = Me.Count - 1 To 0 Step -1
             rec = Me.Item(i)
-            ' Only intCol = -1 matches every column. Row must equal intRow as given.
-            If (rec.Row = intRow AndAlso (rec.Col = intCol OrElse intCol = -1)) Then
+            ' intCol = -1 matches every column, and intRow = -1 matches every row.
+            If ((rec.Row = intRow OrElse intRow = -1) AndAlso (rec.Col = intCol OrElse intCol = -1)) Then
                 Me.RemoveAt(i)
             End If
         Next
