@@ -450,12 +450,21 @@ Public Class UndoRedoManager
     ''' 組み合わせ以外は同じ記録をすべて削除する
     ''' </summary>
     Public Sub ClearAllCombo()
-        ' The key built without combo indexes is used as a prefix to find the lists to clear.
+        ' The key built without combo indexes is split into the part before the combo indexes and
+        ' the year and tab part after them, and both are matched to find the lists to clear.
         Dim strKey As String = GetKey(True)
+        Dim strSuffix As String = String.Empty
+        If _Nen <> -1 Then
+            strSuffix = "_N" & _Nen.ToString
+        End If
+        If _UseTab IsNot Nothing Then
+            strSuffix = strSuffix & "_T" & _UseTab.SelectedIndex.ToString
+        End If
+        Dim strPrefix As String = strKey.Substring(0, strKey.Length - strSuffix.Length)
         ' Lists are emptied, not removed, so the Hashtable is not modified while its keys are
         ' enumerated.
         For Each strMapKey As String In _MAP.Keys
-            If strMapKey.StartsWith(strKey) Then
+            If (strMapKey = strKey OrElse strMapKey.StartsWith(strPrefix & "_I") OrElse strMapKey.StartsWith(strPrefix & "_W")) AndAlso strMapKey.EndsWith(strSuffix) Then
                 Dim olst As UndoRedoList = CType(_MAP.Item(strMapKey), UndoRedoList)
                 olst.Clear()
             End If
