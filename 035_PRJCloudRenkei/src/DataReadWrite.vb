@@ -699,7 +699,7 @@ Public Class DataReadWrite
 		destStreamEN.Close()
 
 		' 入力ストリームを準備（バイナリファイル）
-		Dim brEncStream As New IO.FileStream(_EnFilePath,
+		Using brEncStream As New IO.FileStream(_EnFilePath,
 			IO.FileMode.Open,
 			IO.FileAccess.Read)
 
@@ -727,6 +727,7 @@ Public Class DataReadWrite
 
 		' 入力ストリームを閉じる（書き出し完了）
 		brEncStream.Close()
+		End Using
 
 	End Sub
 	''' <summary>
