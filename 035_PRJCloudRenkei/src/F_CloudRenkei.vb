@@ -122,7 +122,7 @@ Public Class F_CloudRenkei
 
             ' The year, school year and class name come from the first record only, so the rest of
             ' the file is assumed to belong to the same class.
-            If Not Jr.D_AYUMI_HYOKA Is Nothing Then
+            If Not Jr.D_AYUMI_HYOKA Is Nothing AndAlso Jr.D_AYUMI_HYOKA.Count > 0 Then
                 Year = Jr.D_AYUMI_HYOKA(0).clazz_year
                 SchoolYear = Jr.D_AYUMI_HYOKA(0).clazz_school_year
                 ClassName = Jr.D_AYUMI_HYOKA(0).clazz_name
@@ -272,10 +272,10 @@ Public Class F_CloudRenkei
                 ' Sheet 0 is selected again before the book is closed with True.
                 XlsCreator1.SheetNo = 0
                 XlsCreator1.CloseBook(True)
+                MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.MSG0016I)
             End If
         End If
 
-        MS.clsMsg.ShowMessage(Me, MS.clsMsg.メッセージID.MSG0016I)
     End Sub
 
 #End Region
@@ -313,7 +313,7 @@ Public Class F_CloudRenkei
         Dim cl As ComTeacher.TC_CLASS = Nothing
         ' Evaluation records take precedence over findings records, the same order btnRead_Click
         ' uses to pick Year and ClassName.
-        If Not JsonRead.D_AYUMI_HYOKA Is Nothing Then
+        If Not JsonRead.D_AYUMI_HYOKA Is Nothing AndAlso JsonRead.D_AYUMI_HYOKA.Count > 0 Then
             Dim Hyoka As D_AYUMI_HYOKA
             For Each Hyoka In JsonRead.D_AYUMI_HYOKA
                 For Each ClassInfo In DBGlobal.G_TC.L_TC_CLASS.LIST
