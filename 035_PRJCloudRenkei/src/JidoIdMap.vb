@@ -29,8 +29,10 @@ Public Class JidoIdMap
     ''' <param name="prmDAT">コピー元プロパティ</param>
     ''' <remarks></remarks>
     Public Sub CopyProperty(ByVal prmDAT As JidoIdMap)
-        ' Only JidoId is copied; student_number and student_name keep their current values. A
+        ' student_number, student_name and JidoId are copied. A
         ' Nothing argument throws NullReferenceException.
+        Me.student_number = prmDAT.student_number
+        Me.student_name = prmDAT.student_name
         Me.JidoId = prmDAT.JidoId
     End Sub
 #End Region
