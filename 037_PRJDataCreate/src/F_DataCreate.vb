@@ -251,9 +251,9 @@ Public Class F_DataCreate
 
         Finally
             G_DB.DisConnect(True)
+            _ProgressWindow.Close()
+            _ProgressWindow.Dispose()
         End Try
-        _ProgressWindow.Close()
-        _ProgressWindow.Dispose()
 
         '完了
         clsMsg.ShowMessage(Me, clsMsg.メッセージID.全校成績データ作成完了, "全校成績データの作成・更新")
