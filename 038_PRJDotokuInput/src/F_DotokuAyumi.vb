@@ -175,7 +175,7 @@ Public Class F_DotokuAyumi
         End If
 
         Dim p As Point
-        p = btnClose.PointToScreen(btnClose.Location)
+        p = btnClose.PointToScreen(Point.Empty)
 
         _NeraiWindow = New F_Nerai
         _NeraiWindow.TangenNm = tangen.KyozaiNm
