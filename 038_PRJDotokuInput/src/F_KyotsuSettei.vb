@@ -114,7 +114,7 @@ Partial Public Class F_KyotsuSettei
 
     Protected Overrides Function OnOkButton() As Boolean
 
-        If Me.chkGaki1.Checked = False AndAlso Me.chkGaki2.Checked = False AndAlso Me.chkGaki3.Checked = False Then
+        If (Me.chkGaki1.Visible = False OrElse Me.chkGaki1.Checked = False) AndAlso (Me.chkGaki2.Visible = False OrElse Me.chkGaki2.Checked = False) AndAlso (Me.chkGaki3.Visible = False OrElse Me.chkGaki3.Checked = False) Then
             clsMsg.ShowMessage(Me, clsMsg.メッセージID.E_W0028, "学期")
             Me.chkGaki1.Focus()
             Return False
