@@ -687,7 +687,11 @@ Public Class F_SetteiHojobo
                 FpSpread1_Sheet1.Cells(row, 0).Tag = tangenHojo
             End If
 
-            tangenHojo.KantenCd = CInt(FpSpread1_Sheet1.Cells(row, 0).Value)
+            If String.IsNullOrEmpty(CStr(FpSpread1_Sheet1.Cells(row, 0).Value)) Then
+                tangenHojo.KantenCd = -1
+            Else
+                tangenHojo.KantenCd = CInt(FpSpread1_Sheet1.Cells(row, 0).Value)
+            End If
 
             tangenHojo.Komoku = CStr(FpSpread1_Sheet1.Cells(row, 1).Value)
             tangenHojo.Sort = sort
@@ -802,6 +806,10 @@ Public Class F_SetteiHojobo
                         row = row + 2
 
                         For Each tangen As TC_TANGEN_HOJO In tangenHojo
+                            ' Records flagged as deleted are not exported.
+                            If tangen.DelFlg = 1 Then
+                                Continue For
+                            End If
 
                             '行を挿入する
                             .RowCopy(3, row - 1)
