@@ -247,6 +247,7 @@ Public Class F_SetteiHozonTangen
             End Try
         Finally
             DB.DisConnect(True)
+            G_DB.DisConnect(True)
         End Try
 
         '成功メッセージ
