@@ -86,7 +86,7 @@ Public Class SidoInfo
 
             ' An empty cell is not flagged, because IndexOf of an empty string returns 0.
             ' Lowercase input is accepted since the value was upper-cased above.
-            If "ABC".IndexOf(Hyoka) = -1 Then
+            If Hyoka.Length > 1 OrElse "ABC".IndexOf(Hyoka) = -1 Then
                 lstError.Add(New Object() {code.SheetName, Me.Jido.Row, ComShare.clsUtil.ExlC1toA(code.Col), "A、B、Cのいずれかを入力してください。"})
             End If
         Else
