@@ -1314,17 +1314,17 @@ Public Class ExcelReadWrite
         ' "S01" and "K02" are the same IDs the exports pass to 評価評定.
         Select Case prmMode
             Case F_ReadWriteSelect.Enumデータ区分.得点入力集計表
-                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D01", "得点入力集計表") = False Then Return String.Empty
+                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D01", "得点入力集計表") = False Then xls.CloseBook(False) : Return String.Empty
             Case F_ReadWriteSelect.Enumデータ区分.補助簿
-                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D02", "補助簿") = False Then Return String.Empty
+                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "D02", "補助簿") = False Then xls.CloseBook(False) : Return String.Empty
             Case F_ReadWriteSelect.Enumデータ区分.通知表
-                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "T01", "通知表") = False Then Return String.Empty
+                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "T01", "通知表") = False Then xls.CloseBook(False) : Return String.Empty
             Case F_ReadWriteSelect.Enumデータ区分.指導要録
-                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "S01", "指導要録") = False Then Return String.Empty
+                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "S01", "指導要録") = False Then xls.CloseBook(False) : Return String.Empty
             Case F_ReadWriteSelect.Enumデータ区分.校務支援システム連携_通知表
-                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "K01", "校務支援システム連携　得点通知表") = False Then Return String.Empty
+                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "K01", "校務支援システム連携　得点通知表") = False Then xls.CloseBook(False) : Return String.Empty
             Case F_ReadWriteSelect.Enumデータ区分.校務支援システム連携_指導要録
-                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "K02", "校務支援システム連携　指導要録") = False Then Return String.Empty
+                If HeaderBaseInfo.CheckDataHeader(f, xls, CL, prmGaki, "K02", "校務支援システム連携　指導要録") = False Then xls.CloseBook(False) : Return String.Empty
         End Select
 
         ' The book was opened only to check it; it is closed without saving.
@@ -1361,10 +1361,12 @@ Public Class ExcelReadWrite
 
             'EXCELの年度、組のチェック（クラスに一致するか）
             If HeaderBaseInfo.CheckGaki(f, xls, prmGaki) = False Then
+                xls.CloseBook(False)
                 Return False
             End If
 
             If xls.CheckTestCode(f, TCN, lstSheetNo) = False Then
+                xls.CloseBook(False)
                 Return False
             End If
             Dim TangenDic As New TokutenTangenDic
@@ -1399,6 +1401,7 @@ Public Class ExcelReadWrite
                     ' stops.
                     If head.NyuryokuKbn <> saiyo1.NyuryokuKbn Then
                         MS.clsMsg.ShowMessage(f, MS.clsMsg.メッセージID.E_00654)
+                        xls.CloseBook(False)
                         Return False
                     End If
 
@@ -1413,6 +1416,7 @@ Public Class ExcelReadWrite
                 Dim lst As List(Of JidoInfo) = .ReadJido(f, xls, CL, head)
 
                 If lst.Count = 0 Then
+                    xls.CloseBook(False)
                     Return False
                 End If
 
@@ -1550,10 +1554,12 @@ Public Class ExcelReadWrite
 
             'EXCELの年度、組のチェック（クラスに一致するか）
             If HeaderBaseInfo.CheckGaki(f, xls, prmGaki) = False Then
+                xls.CloseBook(False)
                 Return False
             End If
 
             If xls.CheckTestCode(f, TCN, lstSheetNo) = False Then
+                xls.CloseBook(False)
                 Return False
             End If
 
@@ -1575,6 +1581,7 @@ Public Class ExcelReadWrite
                         Dim sub1 As SY_SUBJECT = G_SY.L_SY_SUBJECT.FindData(head.SubjectCd)
 
                         MS.clsMsg.ShowMessageEx(f, MS.clsMsg.メッセージID.E_00655, sub1.SubjectNm)
+                        xls.CloseBook(False)
                         Return False
                     End If
 
@@ -1587,6 +1594,7 @@ Public Class ExcelReadWrite
                 Dim lst As List(Of JidoInfo) = .ReadJido(f, xls, CL, head)
 
                 If lst.Count = 0 Then
+                    xls.CloseBook(False)
                     Return False
                 End If
 
@@ -1670,6 +1678,7 @@ Public Class ExcelReadWrite
         With xls
 
             .OpenBook(strFileName, String.Empty)
+            Try
 
             '年度、組のチェックは必ず行う
 
@@ -1764,6 +1773,9 @@ Public Class ExcelReadWrite
 
             Next
 
+            Finally
+                .CloseBook(False)
+            End Try
         End With
 
         If lstError.Count > 0 Then
@@ -1840,10 +1852,11 @@ Public Class ExcelReadWrite
         With xls
 
             .OpenBook(strFileName, String.Empty)
+            Try
 
-            ' CheckGaki is reached only when more than one sheet is selected. A single-sheet
-            ' import goes on without it.
-            If lstSheetNo.Count > 1 AndAlso (HeaderBaseInfo.CheckGaki(f, xls, prmGaki) = False OrElse lstSheetNo.Count = 1 AndAlso lstSheetNo(0) <> 6) Then
+            ' CheckGaki is skipped only when sheet 6 alone is selected. Any other selection
+            ' goes through it.
+            If (lstSheetNo.Count > 1 OrElse lstSheetNo.Count = 1 AndAlso lstSheetNo(0) <> 6) AndAlso HeaderBaseInfo.CheckGaki(f, xls, prmGaki) = False Then
                 Return False
             End If
 
@@ -1918,6 +1931,9 @@ Public Class ExcelReadWrite
 
             Next
 
+            Finally
+                .CloseBook(False)
+            End Try
         End With
 
         If lstError.Count > 0 Then
@@ -2024,6 +2040,7 @@ Public Class ExcelReadWrite
         With xls
 
             .OpenBook(strFileName, String.Empty)
+            Try
 
             '年度、組のチェックは必ず行う
 
@@ -2082,6 +2099,9 @@ Public Class ExcelReadWrite
 
             Next
 
+            Finally
+                .CloseBook(False)
+            End Try
         End With
 
         If lstError.Count > 0 Then
@@ -2180,8 +2200,9 @@ Public Class ExcelReadWrite
         With xls
 
             .OpenBook(strFileName, String.Empty)
+            Try
 
-            If lstSheetNo.Count > 1 AndAlso (HeaderBaseInfo.CheckGaki(f, xls, prmGaki) = False OrElse lstSheetNo.Count = 1 AndAlso lstSheetNo(0) <> 6) Then
+            If (lstSheetNo.Count > 1 OrElse lstSheetNo.Count = 1 AndAlso lstSheetNo(0) <> 6) AndAlso HeaderBaseInfo.CheckGaki(f, xls, prmGaki) = False Then
                 Return False
             End If
 
@@ -2236,6 +2257,9 @@ Public Class ExcelReadWrite
 
             Next
 
+            Finally
+                .CloseBook(False)
+            End Try
         End With
 
         If lstError.Count > 0 Then
