@@ -42,19 +42,19 @@ Public Class TutiInfo
                 Case 1, 2, 3 '3,5,7段階評価
                     ' An empty cell gives IndexOf 0 here, so a blank raises no error and is
                     ' stored as an empty Hyoka.
-                    If "ABC".IndexOf(Me.Hyoka) = -1 Then
+                    If Me.Hyoka.Length > 1 OrElse "ABC".IndexOf(Me.Hyoka) = -1 Then
                         lstError.Add({code.SheetName, Jido.Row, ComShare.clsUtil.ExlC1toA(code.Col),
                                       "A、B、Cのいずれかを入力してください。"})
                     End If
 
                 Case 4 ' 4段階評価
-                    If "ABCD".IndexOf(Me.Hyoka) = -1 Then
+                    If Me.Hyoka.Length > 1 OrElse "ABCD".IndexOf(Me.Hyoka) = -1 Then
                         lstError.Add({code.SheetName, Jido.Row, ComShare.clsUtil.ExlC1toA(code.Col),
                                       "A、B、C、Dのいずれかを入力してください。"})
                     End If
 
                 Case 5 ' 5段階評価
-                    If "ABCDE".IndexOf(Me.Hyoka) = -1 Then
+                    If Me.Hyoka.Length > 1 OrElse "ABCDE".IndexOf(Me.Hyoka) = -1 Then
                         lstError.Add({code.SheetName, Jido.Row, ComShare.clsUtil.ExlC1toA(code.Col),
                                       "A、B、C、D、Eのいずれかを入力してください。"})
                     End If
@@ -165,6 +165,9 @@ Public Class TutiInfo
         ' Kigo3 becomes A, Kigo2 B and Kigo1 C. Any value not matched, blank or invalid, is
         ' stored as an empty Hyoka.
         Select Case strValue
+            Case String.Empty
+                Me.Hyoka = String.Empty
+
             Case Header.HyokaKigo3
                 Me.Hyoka = "A"
 
