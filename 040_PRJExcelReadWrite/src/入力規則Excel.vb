@@ -98,6 +98,8 @@ Public Class 入力規則Excel
                             rng.Validation.ErrorMessage = v.MaxLength.ToString & "文字以下で入力してください。"
                             rng.Validation.ErrorTitle = "ひまわり先生"
                         End If
+
+                        If Marshal.IsComObject(rng) Then Marshal.ReleaseComObject(rng)
                     Case ValidationInfo.EnumValidationType.TokubetuKatudo
                         Dim rng As Range = ws.Range(ComShare.clsUtil.ExlR1C1ToA1(v.Row, v.Col))
 
