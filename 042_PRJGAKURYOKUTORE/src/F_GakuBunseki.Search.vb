@@ -473,6 +473,12 @@ Partial Public Class F_GakuBunseki
                         lbl1.Visible = True
                         lbl1.Tag = clsUtil.ToRoundDown(CDbl(JD_GAKUTORE.Goukei * 100) / CDbl(FX_GAKUTORE_SUBJECT.HaitenGokei), 0)
                     End If
+                Else
+                    If TC_SYOSETSU_GAKUTORE.Status = 1 Then
+                        lbl3.Visible = False
+                    Else
+                        lbl1.Visible = False
+                    End If
                 End If
             Else
                 If TC_SYOSETSU_GAKUTORE.Status = 1 Then
