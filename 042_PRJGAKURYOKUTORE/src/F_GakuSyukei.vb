@@ -556,6 +556,8 @@ Public Class F_GakuSyukei
             ' Every column's Tag is cleared first, so a shorter ColList leaves no old KantenInfo
             ' behind. The Excel export stops at the first empty Tag.
             FpSpread1_Sheet1.Cells(ROW_Subject, C).Tag = Nothing
+            FpSpread1_Sheet1.Cells(ROW_Subject, C).ColumnSpan = 1
+            FpSpread1_Sheet1.Cells(ROW_Subject, C).Value = Nothing
         Next
         '----------------------------------------
 
