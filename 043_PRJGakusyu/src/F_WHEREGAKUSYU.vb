@@ -137,7 +137,7 @@ Public Class F_WHEREGAKUSYU
         '学期のチェック
         If Not chkGakki1.Checked AndAlso _
             Not chkGakki2.Checked AndAlso _
-            Not chkGakki3.Checked AndAlso _
+            Not GakiPrint(3) AndAlso _
             Not chkGakki9.Checked Then
             ShowMessage(Me, メッセージID.未選択エラー, "印刷項目")
             chkGakki1.Focus()
