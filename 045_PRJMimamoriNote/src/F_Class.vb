@@ -222,7 +222,7 @@ Public Class F_Class
             End Using
             If 初期選択 <> -1 Then
                 Me.cmbClass.SelectedIndex = 初期選択
-            Else
+            ElseIf Me.cmbClass.Items.Count > 0 Then
                 Me.cmbClass.SelectedIndex = 0
             End If
 
