@@ -203,6 +203,7 @@ Public Class F_MimamoriNote
             For i As Integer = 0 To 9
                 If o(i) <> Me.P_Filter(i) Then
                     Call Me.DisplayToko() '登校表示
+                    Call Me.SetToolTip()
                     Exit For
                 End If
             Next
