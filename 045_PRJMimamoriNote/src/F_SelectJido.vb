@@ -50,6 +50,10 @@ Public Class F_SelectJido
     ''' CreateJidoList rebuilds this list and SpreadSet draws the sheet from it.
     ''' </summary>
     Private _JIDO_LIST As List(Of ComClass.JD_BASE) = New List(Of ComClass.JD_BASE)
+    ''' <summary>
+    ''' SpreadSet shows this one select image in every select cell.
+    ''' </summary>
+    Private _SelectImage As Bitmap = Nothing
 #End Region
 
 #Region "プロパティ"
@@ -124,6 +128,14 @@ Public Class F_SelectJido
         End If
 
         SpreadSet()
+    End Sub
+    Protected Overrides Sub OnFormClosed(e As System.Windows.Forms.FormClosedEventArgs)
+        MyBase.OnFormClosed(e)
+
+        If _SelectImage IsNot Nothing Then
+            _SelectImage.Dispose()
+            _SelectImage = Nothing
+        End If
     End Sub
 #End Region
 
@@ -462,8 +474,11 @@ Public Class F_SelectJido
             FpSpread1_Sheet1.Cells(row, COL_Select).CellType = cellType
             FpSpread1_Sheet1.Cells(row, COL_Select).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
             FpSpread1_Sheet1.Cells(row, COL_Select).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
-            ' Each cell gets its own copy of the resource bitmap.
-            FpSpread1_Sheet1.Cells(row, COL_Select).Value = New Bitmap(My.Resources.B_選択_1)
+            ' Every cell shows the same resource bitmap.
+            If _SelectImage Is Nothing Then
+                _SelectImage = My.Resources.B_選択_1
+            End If
+            FpSpread1_Sheet1.Cells(row, COL_Select).Value = _SelectImage
             FpSpread1_Sheet1.Cells(row, COL_Select).Locked = True
             ' The first data row, row 2, is even. The select cell colours follow row parity,
             ' separately from AlternatingRows.
