@@ -260,7 +260,9 @@ Public Class F_SelectSensei
                 ' The delete icon is scaled to 20 by 20 pixels.
                 Dim bmp As New Bitmap(20, 20)
                 Using g As Graphics = Graphics.FromImage(bmp)
-                    g.DrawImage(New Bitmap(My.Resources.B_削除_1), 0, 0, 20, 20)
+                    Using src As Bitmap = My.Resources.B_削除_1
+                        g.DrawImage(src, 0, 0, 20, 20)
+                    End Using
                 End Using
                 FpSpread1_Sheet1.Cells(no, COL_Delete).Value = bmp
             Else
