@@ -8,6 +8,7 @@ Public Class TokoItem
     Public Event PasteMimamori(sender As Object, e As System.EventArgs)
 
     Private _Contents As ComClass.JD_MIMAMORI = Nothing
+    Private _SenseiFont As Font = Nothing
 
     Public P_Filter() As Boolean
 
@@ -51,6 +52,8 @@ Public Class TokoItem
         lblSan.Location = New System.Drawing.Point(lblJidoName.Location.X + lblJidoName.Size.Width, lblSan.Location.Y)
 
         lblSenseiName.Text = prmContents.TeacherNm
+        If _SenseiFont Is Nothing Then _SenseiFont = lblSenseiName.Font
+        Dim oldFont As Font = lblSenseiName.Font
         ' Names up to 10 characters keep the designer's 13.5pt font; 11 to 12 use 12pt, 13 uses
         ' 10pt, and 14 or more use 9pt.
         If prmContents.TeacherNm.Length >= 11 Then
@@ -61,7 +64,10 @@ Public Class TokoItem
             Else
                 lblSenseiName.Font = New Font(lblSenseiName.Font.FontFamily, 9, FontStyle.Bold)
             End If
+        Else
+            lblSenseiName.Font = _SenseiFont
         End If
+        If oldFont IsNot _SenseiFont AndAlso oldFont IsNot lblSenseiName.Font Then oldFont.Dispose()
 
         If String.IsNullOrEmpty(prmContents.Icon) Then
             picSenseiIcon.ImageName = "I_アバターデフォルト"
