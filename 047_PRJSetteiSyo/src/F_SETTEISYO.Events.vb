@@ -321,6 +321,7 @@ Partial Public Class F_SETTEISYO
             FpSpread1.CustomResetBackColor(FpSpread1_Sheet1.ActiveCell)
 
             '選択列を解除後、選択列設定
+            FpSpread1_Sheet1.ClearSelection()
             FpSpread1_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.RowMode
 
             '選択範囲設定
@@ -332,6 +333,7 @@ Partial Public Class F_SETTEISYO
                 FpSpread1.CustomResetBackColor(FpSpread1_Sheet1.ActiveCell)
 
                 '選択列を解除後、選択列設定
+                FpSpread1_Sheet1.ClearSelection()
                 FpSpread1_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.RowMode
 
                 '選択範囲設定
@@ -589,6 +591,13 @@ Partial Public Class F_SETTEISYO
             FpSpread1_Sheet1.Cells(intRow - 1, COL_Syosetsu).Value = FpSpread1_Sheet1.Cells(intRow, COL_Syosetsu).Text
             FpSpread1_Sheet1.Cells(intRow - 1, COL_Haiten).Value = FpSpread1_Sheet1.Cells(intRow, COL_Haiten).Text
         Next
+
+        '最終行を初期化
+        FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.RowCount - 1, COL_KantenCd).Value = String.Empty
+        FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.RowCount - 1, COL_Daisetsu).Value = String.Empty
+        FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.RowCount - 1, COL_Cyusetsu).Value = String.Empty
+        FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.RowCount - 1, COL_Syosetsu).Value = String.Empty
+        FpSpread1_Sheet1.Cells(FpSpread1_Sheet1.RowCount - 1, COL_Haiten).Value = String.Empty
     End Sub
 
 #End Region
