@@ -930,7 +930,7 @@ Public Class F_SETTEIXYZ
             '罫線
             If fsPread.ActiveSheet.RowCount - 1 >= ROW_Title + 1 Then
                 fsPread.CustomCellSetLineOnly(ROW_Title + 1, COL_Kumi, fsPread.ActiveSheet.RowCount - 1, COL_Kumi, Color.Black, 1, True, False, False, False)
-                fsPread.CustomCellSetLineOnly(ROW_Title + 1, COL_AllRitu, fsPread.ActiveSheet.RowCount - 1, COL_Kumi, Color.Black, 1, False, False, True, False)
+                fsPread.CustomCellSetLineOnly(ROW_Title + 1, COL_AllRitu, fsPread.ActiveSheet.RowCount - 1, COL_AllRitu, Color.Black, 1, False, False, True, False)
                 fsPread.CustomCellSetLineOnly(ROW_Title + 1, COL_Kumi, ROW_Title + 1, COL_AllRitu, Color.Black, 1, False, True, False, False)
                 fsPread.CustomCellSetLineOnly(fsPread.ActiveSheet.RowCount - 1, COL_Kumi, fsPread.ActiveSheet.RowCount - 1, COL_AllRitu, Color.Black, 1, False, False, False, True)
             End If
