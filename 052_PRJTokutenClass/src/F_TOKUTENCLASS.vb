@@ -945,7 +945,7 @@ Public Class F_TOKUTENCLASS
                 ' ConvertTateGaki splits these headers into one character per line for vertical
                 ' printing.
                 dr("SyusekiNo") = ConvertTateGaki(FpSpread1_Sheet1.Cells(1, intPlus + COL_MEIBO).Text)
-                dr("Gokei") = ConvertTateGaki(FpSpread1_Sheet1.Cells(1, intPlus + COLS_IN_CLASS - 1).Text)
+                dr("Gokei") = ConvertTateGaki(FpSpread1_Sheet1.Cells(1, intPlus + COL_GOKEI).Text)
                 For j As Integer = 0 To 2
                     dr("Kanten" & (j + 1).ToString) = ConvertTateGaki(FpSpread1_Sheet1.Cells(1, intPlus + COL_KANTEN + j).Text)
                 Next
@@ -987,6 +987,7 @@ Public Class F_TOKUTENCLASS
 
         ' Same rule as the Tokuten fields: R_TokutenClass for up to four columns, R_TokutenClass9
         ' for the nine-slot layout.
+        If DataPrintInfo.Count = 0 Then Exit Sub
         If DataPrintInfo(0).Count <= 4 Then
 
             Using R_Class As New R_TokutenClass
