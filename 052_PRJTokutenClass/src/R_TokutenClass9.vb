@@ -103,7 +103,7 @@ Public Class R_TokutenClass9
         Dim Height As Single = 0
         Dim HeightArray() As Single = {0, 0, 0, 0}
 
-        For i As Integer = 0 To Math.Min(CountOfClass, 1)
+        For i As Integer = 0 To Math.Min(CountOfClass - 1, 1)
             With TokutenMeisai(i)
                 ' A table's height is its group header plus one detail row per pupil, e.g. 0.3 +
                 ' 0.2 × 35 = 7.3.
@@ -112,22 +112,22 @@ Public Class R_TokutenClass9
             End With
         Next
 
-        ' When CountOfClass is below 2 this loop does not run and the row keeps height 0.
-        For i As Integer = 2 To Math.Min(CountOfClass, 3)
+        ' When CountOfClass is below 3 this loop does not run and the row keeps height 0.
+        For i As Integer = 2 To Math.Min(CountOfClass - 1, 3)
             With TokutenMeisai(i)
                 Height = .GroupHeaderHeight + (.DetailHeight * Ninzu(i))
                 If HeightArray(1) < Height Then HeightArray(1) = Height
             End With
         Next
 
-        For i As Integer = 4 To Math.Min(CountOfClass, 5)
+        For i As Integer = 4 To Math.Min(CountOfClass - 1, 5)
             With TokutenMeisai(i)
                 Height = .GroupHeaderHeight + (.DetailHeight * Ninzu(i))
                 If HeightArray(2) < Height Then HeightArray(2) = Height
             End With
         Next
 
-        For i As Integer = 6 To Math.Min(CountOfClass, 7)
+        For i As Integer = 6 To Math.Min(CountOfClass - 1, 7)
             With TokutenMeisai(i)
                 Height = .GroupHeaderHeight + (.DetailHeight * Ninzu(i))
                 If HeightArray(3) < Height Then HeightArray(3) = Height
