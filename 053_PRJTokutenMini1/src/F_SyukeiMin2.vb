@@ -845,7 +845,7 @@ Public Class F_SyukeiMin2
         'コメントを記入する
         TC_SAIYO_MINI = C_TCN.L_TC_SAIYO_MINI.FindData(GL.clsGlobal.G_Gaki, 1, GL.clsGlobal.G_SubjectCd)
 
-        If TC_SAIYO_MINI.HaneiFlg = 1 Then
+        If _HaneiFlag = True Then
             XlsCreator1.Cell(clsUtil.ExlR1C1ToA1(intLastRow, 1)).Value = String.Format(TEXT_コメントP, _HaitenGokei, _HaitenRitu)
         End If
 
