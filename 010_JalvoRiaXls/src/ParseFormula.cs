@@ -299,13 +299,7 @@ namespace JalvoRia.Xls
                                 {
                                     break;
                                 }
-                                qq = stack.Pop();
-                                // Parentheses are added only when the operand is not already
-                                // wrapped, so a ptgParen result like "(A1)" is not wrapped twice.
-                                if (qq[0] != '(' || qq[qq.Length - 1] != ')')
-                                {
-                                    qq = "(" + qq + ")";
-                                }
+                                qq = "(" + stack.Pop() + ")";
                                 stack.Push(_formulaList.name + qq);
                             }
                             break;
@@ -347,15 +341,12 @@ namespace JalvoRia.Xls
                             {
                                 break;
                             }
-                            qq = stack.Pop();
+                            qq = k > 0 ? stack.Pop() : "";
                             for (int j = 0; j < k - 1; j++)
                             {
                                 qq = stack.Pop() + "," + qq;
                             }
-                            if (qq[0] != '(' || qq[qq.Length - 1] != ')')
-                            {
-                                qq = "(" + qq + ")";
-                            }
+                            qq = "(" + qq + ")";
                             stack.Push(_formulaList.name + qq);
                             break;
 
@@ -1437,7 +1428,7 @@ namespace JalvoRia.Xls
                             offsetRefPos = 7;
                             break;
                         case ParseFormula.ptgAttr:
-                            buffer[0] = (byte)formulaDataList[i].x1;
+                            buffer[bufferpos] = (byte)formulaDataList[i].x1;
                             Array.Copy(BitConverter.GetBytes(formulaDataList[i].dataCount), 0, buffer, bufferpos + 1, 2);
                             offsetRefPos = 3;
                             break;
