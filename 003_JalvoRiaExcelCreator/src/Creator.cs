@@ -1259,23 +1259,23 @@ namespace JalvoRia.ExcelCreator
 				this.htmlCreator.ImagePath = this.imagePath;
 
 				// In edit mode 2, if no named cells were given, every defined name in the book is
-				// used. Because the list is stored back in namedCells, later exports keep that
-				// list.
+				// used for this export only.
+				string[] namedCells = this.namedCells;
 				if (this.editMode == 2)
 				{
-					if (this.namedCells == null || this.namedCells.Length == 0)
-						this.namedCells = coreComponent.RangeNames();
+					if (namedCells == null || namedCells.Length == 0)
+						namedCells = coreComponent.RangeNames();
 				}
 				// Each name can resolve to several rectangles, and all of them are flattened into
 				// one list. Names that cannot be resolved, where NameRangePos returns null, are
 				// skipped.
-				if (this.namedCells != null && this.namedCells.Length > 0)
+				if (namedCells != null && namedCells.Length > 0)
 				{
 					// 名前定義対応
 					System.Collections.Generic.List<System.Drawing.Rectangle> range
-						= new System.Collections.Generic.List<Rectangle>(this.namedCells.Length);
+						= new System.Collections.Generic.List<Rectangle>(namedCells.Length);
 
-					foreach (string sName in this.namedCells)
+					foreach (string sName in namedCells)
 					{
 						System.Drawing.Rectangle[] areaRange = this.coreComponent.NameRangePos(sName);
 						if (areaRange != null)
@@ -1451,18 +1451,19 @@ namespace JalvoRia.ExcelCreator
 				this.htmlCreator.ErrorFormulaCellColor = this.errorFormulaCellColor;
 				this.htmlCreator.ImagePath = this.imagePath;
 
+				string[] namedCells = this.namedCells;
 				if (this.editMode == 2)
 				{
-					if (this.namedCells == null || this.namedCells.Length == 0)
-						this.namedCells = coreComponent.RangeNames();
+					if (namedCells == null || namedCells.Length == 0)
+						namedCells = coreComponent.RangeNames();
 				}
-				if (this.namedCells != null && this.namedCells.Length > 0)
+				if (namedCells != null && namedCells.Length > 0)
 				{
 					// 名前定義対応
 					System.Collections.Generic.List<System.Drawing.Rectangle> range
-						= new System.Collections.Generic.List<Rectangle>(this.namedCells.Length);
+						= new System.Collections.Generic.List<Rectangle>(namedCells.Length);
 
-					foreach (string sName in this.namedCells)
+					foreach (string sName in namedCells)
 					{
 						System.Drawing.Rectangle[] areaRange = this.coreComponent.NameRangePos(sName);
 						if (areaRange != null)
@@ -2120,18 +2121,19 @@ namespace JalvoRia.ExcelCreator
 				this.htmlCreator.ErrorFormulaCellColor = this.errorFormulaCellColor;
 				this.htmlCreator.ImagePath = this.imagePath;
 
+				string[] namedCells = this.namedCells;
 				if (this.editMode == 2)
 				{
-					if (this.namedCells == null || this.namedCells.Length == 0)
-						this.namedCells = coreComponent.RangeNames();
+					if (namedCells == null || namedCells.Length == 0)
+						namedCells = coreComponent.RangeNames();
 				}
-				if (this.namedCells != null && this.namedCells.Length > 0)
+				if (namedCells != null && namedCells.Length > 0)
 				{
 					// 名前定義対応
 					System.Collections.Generic.List<System.Drawing.Rectangle> range
-						= new System.Collections.Generic.List<Rectangle>(this.namedCells.Length);
+						= new System.Collections.Generic.List<Rectangle>(namedCells.Length);
 
-					foreach (string sName in this.namedCells)
+					foreach (string sName in namedCells)
 					{
 						System.Drawing.Rectangle[] areaRange = this.coreComponent.NameRangePos(sName);
 						if (areaRange != null)
@@ -2302,18 +2304,19 @@ namespace JalvoRia.ExcelCreator
 				this.htmlCreator.ErrorFormulaCellColor = this.errorFormulaCellColor;
 				this.htmlCreator.ImagePath = this.imagePath;
 
+				string[] namedCells = this.namedCells;
 				if (this.editMode == 2)
 				{
-					if (this.namedCells == null || this.namedCells.Length == 0)
-						this.namedCells = coreComponent.RangeNames();
+					if (namedCells == null || namedCells.Length == 0)
+						namedCells = coreComponent.RangeNames();
 				}
-				if (this.namedCells != null && this.namedCells.Length > 0)
+				if (namedCells != null && namedCells.Length > 0)
 				{
 					// 名前定義対応
 					System.Collections.Generic.List<System.Drawing.Rectangle> range
-						= new System.Collections.Generic.List<Rectangle>(this.namedCells.Length);
+						= new System.Collections.Generic.List<Rectangle>(namedCells.Length);
 
-					foreach (string sName in this.namedCells)
+					foreach (string sName in namedCells)
 					{
 						System.Drawing.Rectangle[] areaRange = this.coreComponent.NameRangePos(sName);
 						if (areaRange != null)
@@ -3671,18 +3674,19 @@ namespace JalvoRia.ExcelCreator
 			this.htmlCreator.ErrorFormulaCellColor = this.errorFormulaCellColor;
 			this.htmlCreator.ImagePath = this.imagePath;
 
+			string[] namedCells = this.namedCells;
 			if (this.editMode == 2)
 			{
-				if (this.namedCells == null || this.namedCells.Length == 0)
-					this.namedCells = coreComponent.RangeNames();
+				if (namedCells == null || namedCells.Length == 0)
+					namedCells = coreComponent.RangeNames();
 			}
-			if (this.namedCells != null && this.namedCells.Length > 0)
+			if (namedCells != null && namedCells.Length > 0)
 			{
 				// 名前定義対応
 				System.Collections.Generic.List<System.Drawing.Rectangle> range
-					= new System.Collections.Generic.List<Rectangle>(this.namedCells.Length);
+					= new System.Collections.Generic.List<Rectangle>(namedCells.Length);
 
-				foreach (string sName in this.namedCells)
+				foreach (string sName in namedCells)
 				{
 					System.Drawing.Rectangle[] areaRange = this.coreComponent.NameRangePos(sName);
 					if (areaRange != null)
