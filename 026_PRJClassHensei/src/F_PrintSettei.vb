@@ -382,6 +382,13 @@ Public Class F_PrintSettei
             Case F_PrintSettei.起動モード.Excel
                 Dim intDia As Windows.Forms.DialogResult = MyBase.ShowDialog(Parent)
                 If intDia = Windows.Forms.DialogResult.OK Then
+                    If rdbKojin.Checked Then
+                        印刷種別 = F_PrintSettei.Enum印刷種別.個人カード
+                        学年 = cmbNen.SelectedIndex + 1
+                        性別 = cmbSex.SelectedIndex
+                    Else
+                        印刷種別 = F_PrintSettei.Enum印刷種別.一覧表
+                    End If
                     ProcExecute()
                 End If
                 Return intDia
