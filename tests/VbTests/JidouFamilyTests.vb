@@ -242,4 +242,27 @@ Public Class JidouFamilyTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 児童のいない組の一覧は見出しだけで開く()
+        ComDB.DBGlobal.G_DB.Connect()
+        ComDB.DBGlobal.G_DB.Execute("DELETE FROM D_JIDO")
+        ComDB.DBGlobal.G_DB.DisConnect(True)
+        Using f = Open(New F_JidouFamilyL)
+            Run(f, "ProcSearch", CType(0, ComControl.ComHimaFormB.画面表示理由), New Object() {})
+            Assert.Equal(2, f.FpSpread1_Sheet1.RowCount)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GIFの画像はPNGの形式で写す()
+        Dim strSrc As String = IO.Path.Combine(Path.P_TemporaryPath, "face.gif")
+        Using bmp As New Bitmap(8, 8)
+            bmp.Save(strSrc, Imaging.ImageFormat.Gif)
+        End Using
+        Using f = Open(New F_JidouFamily)
+            Dim strDest As String = CStr(Run(f, "funcMakeImageFile", f.C_CL.L_JD_BASE.LIST(0), strSrc))
+            Assert.Equal({&H89, &H50, &H4E, &H47}, IO.File.ReadAllBytes(strDest).Take(4).Select(Function(b) CInt(b)).ToArray)
+        End Using
+    End Sub
+
 End Class
