@@ -272,4 +272,19 @@ Public Class PSoukanTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 五年で選んだ五つ目の教科は四年の条件画面では選ばれない()
+        clsGlobal.G_Nen = 5
+        Using w As New F_Where()
+            w.Show()
+            Assert.True(w(11))
+            Assert.True(CBool(Run(w, "OnOkButton")))
+        End Using
+        clsGlobal.G_Nen = 4
+        Using w As New F_Where()
+            w.Show()
+            Assert.False(w(11))
+        End Using
+    End Sub
+
 End Class
