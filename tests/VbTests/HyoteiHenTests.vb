@@ -219,6 +219,34 @@ Public Class HyoteiHenTests
     End Sub
 
     <Fact>
+    Public Sub 評定の設定から戻ると担任の受け持つ教科の評定だけ付け直す()
+        Using f = Open()
+            Dim g As Integer = clsGlobal.G_Gaki
+            clsGakusyuYosu.SetAutoFlg(f.C_TCN, g, True, True)
+            Dim t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each h In Application.OpenForms.OfType(Of F_AyumiHyotei).ToList
+                                       Run(h, "OnOkButton")
+                                       h.DialogResult = DialogResult.OK
+                                   Next
+                               End Sub
+            t.Start()
+            Dim Hyotei = Function(subj As Integer) CInt(f.C_CL.L_JD_SIDO_HYOTEI.FindData(_Ids(1), g, subj).Hyotei)
+            For Each senka As Boolean In {False, True}
+                For Each subj As Integer In {国語, 算数}
+                    SetHyoka(f, _Ids(1), g, subj, subj * 10 + 1, "A")
+                    f.C_CL.L_JD_SIDO_HYOTEI.SetData(New JD_SIDO_HYOTEI With {.JidoId = _Ids(1), .Gaki = g, .SubjectCd = subj, .Hyotei = 1})
+                Next
+                If senka Then ComDB.DBGlobal.G_TC.L_TC_SENKA.SetData(New ComTeacher.TC_SENKA With {.TeacherId = clsGlobal.G_TeacherId, .Nen = clsGlobal.G_Nen, .SubjectCd = 算数})
+                Run(f, "btnFncHyotei_Click", f.btnFncHyotei, EventArgs.Empty)
+                ' 専科の登録が無い担任は全教科、あれば受け持つ算数だけ付け直す
+                Assert.Equal({If(senka, 1, 3), 3}, {Hyotei(国語), Hyotei(算数)})
+            Next
+            t.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 自動評定でキーで入れた評価も元に戻しやり直せ評定が付いてくる()
         Using f = Open()
             Using h As New F_AyumiHyotei With {.C_TCN = f.C_TCN, .C_CL = f.C_CL}
