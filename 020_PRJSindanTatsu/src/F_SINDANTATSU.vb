@@ -1187,7 +1187,7 @@ Public Class F_SINDANTATSU
                     .Cell(ExlR1C1ToA1(intRowStt, COL_KANTEN1_1 + 1, intRowStt, COL_KANTEN1_5 + 1)).Attr.MergeCells = True
 
                     '見出しを左右中央寄せ
-                    .Cell(ExlR1C1ToA1(intRowStt, COL_TANGEN + 1, intRowStt + 1, COL_KANTEN1_4 + 1)).Attr.HorizontalAlignment = CType(22, JalvoRia.ExcelCreator.HorizontalAlignment)    '左右中央寄せ
+                    .Cell(ExlR1C1ToA1(intRowStt, COL_TANGEN + 1, intRowStt + 1, COL_KANTEN1_5 + 1)).Attr.HorizontalAlignment = CType(22, JalvoRia.ExcelCreator.HorizontalAlignment)    '左右中央寄せ
 
                     intRowStt += 1
                     ' Viewpoint names are repeated on every row of a subject, so the first row of
