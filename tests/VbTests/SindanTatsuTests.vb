@@ -246,6 +246,21 @@ Public Class SindanTatsuTests
     End Sub
 
     <Fact>
+    Public Sub 高学年は外国語だけを選んでも印刷条件を通す()
+        clsGlobal.G_Nen = 5
+        Using w As New F_SINDANWHERE()
+            w.Show()
+            Application.DoEvents()
+            For Each c In {w.chkSubject1, w.chkSubject2, w.chkSubject3, w.chkSubject4}
+                c.Checked = False
+            Next
+            w.chkSubject5.Checked = True
+            Assert.True(CBool(Run(w, "OnOkButton")))
+        End Using
+        Assert.Empty(_Messages)
+    End Sub
+
+    <Fact>
     Public Sub 印刷データは選択児童か番号の範囲で転出児童を除く()
         Using f = OpenForm(), w As New F_SINDANWHERE()
             w.Show()
