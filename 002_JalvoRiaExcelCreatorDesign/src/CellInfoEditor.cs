@@ -490,10 +490,11 @@ namespace JalvoRia.ExcelCreator.Design
                         TreeNode node = treeView.GetNodeAt(redoRec.Node.Bounds.Location);
                         if (node != null)
                         {
-                            node.Tag = redoRec.newCellInfo;
+                            node.Tag = (CellInfo)redoRec.newCellInfo.Clone();
                             node.Text = redoRec.newCellInfo.ID;
                             treeView.SelectedNode = node;
-                            propertyGrid.SelectedObject = redoRec.newCellInfo;
+                            propertyGrid.SelectedObject = node.Tag;
+                            oldCellInfo = (CellInfo)redoRec.newCellInfo.Clone();
                         }
                         break;
                 }
