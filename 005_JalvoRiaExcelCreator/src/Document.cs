@@ -3518,11 +3518,12 @@ namespace JalvoRia.ExcelCreator {
                 if (attrNo == -1) {
                     continue;
                 }
+                Array.Clear(vd.heightOrg, 0, vd.heightOrg.Length);
 
                 for (k = 0; k < j; k++) {
                     CellData pt = vd.cellData[k];
                     if (pt.start.X <= max_X && pt.start.Width >= max_X) {
-                        for (i = pt.start.Y; i <= Math.Min(maxY - 1, pt.start.Bottom); i++) {
+                        for (i = pt.start.Y; i <= Math.Min(maxY - 1, pt.start.Height); i++) {
                             vd.heightOrg[i] = 1;
                         }
                     }
