@@ -47,5 +47,14 @@ namespace CsTests
 			Assert.Equal(12.5, sh.GetRow(2).GetCell(2).NumericCellValue);
 			Assert.Equal("備考", sh.GetRow(3).GetCell(3).StringCellValue);
 		}
+
+		[Fact]
+		public void DesignerCodeEscapesQuotesInFormat()
+		{
+			var cells = new creator::JalvoRia.ExcelCreator.Design.Cells();
+			cells.BookInfo.CellInfoes.Add(new DesignCellInfo { ID = "B2", InfoKind = 2, Format = "0\"点\"" });
+			Assert.Contains(".Attr.Format = \"0\\\"点\\\"\";", cells.GetCode("xls1", "ds", "", false));
+			Assert.Contains(".Attr.Format = \"0\"\"点\"\"\"\r\n", cells.GetCode("xls1", "ds", "", true));
+		}
 	}
 }

@@ -213,5 +213,29 @@ namespace CsTests
 			Assert.Equal(new[] { "A", "B", "C" }, dv[0].ValidationConstraint.ExplicitListValues);
 			Assert.Equal("ひまわり先生", dv[0].ErrorBoxTitle);
 		}
+
+		[Fact]
+		public void DesignCellInfoCloneKeepsFontStyleAndUnderline()
+		{
+			var ci = new JalvoRia.ExcelCreator.Design.CellInfo();
+			ci.FontInfo.FontStyle = JalvoRia.ExcelCreator.Design.FontStyle.Bold;
+			ci.FontInfo.FontULine = JalvoRia.ExcelCreator.Design.FontULine.Double;
+			var copy = (JalvoRia.ExcelCreator.Design.CellInfo)ci.Clone();
+			Assert.Equal(JalvoRia.ExcelCreator.Design.FontStyle.Bold, copy.FontInfo.FontStyle);
+			Assert.Equal(JalvoRia.ExcelCreator.Design.FontULine.Double, copy.FontInfo.FontULine);
+		}
+
+		[Fact]
+		public void HtmlTableWritesColGroupAndDeletesOnlyTheNamedClass()
+		{
+			var table = new JalvoRia.Html.TableCreator("t", 2, 1, 0, 0, 0, 0);
+			table.CreateColGroup(new[] { 2 });
+			table.SetClass(JalvoRia.Html.SelectMethod.cell, JalvoRia.Html.TableZone.all, 0, 0, 0, "ab", false);
+			table.SetClass(JalvoRia.Html.SelectMethod.cell, JalvoRia.Html.TableZone.all, 0, 0, 0, "b", false);
+			table.DeleteClass(JalvoRia.Html.SelectMethod.cell, JalvoRia.Html.TableZone.all, 0, 0, 0, "b", false);
+			string html = table.GetHTML(100, 100, false, true, 0);
+			Assert.Contains("<colgroup id=\"t_middlecg1\" ><col id=\"t_middlecol1\" /><col id=\"t_middlecol2\" /></colgroup>", html);
+			Assert.Contains("<td id=\"t_R1C1\" class=\"ab\" >", html);
+		}
 	}
 }
