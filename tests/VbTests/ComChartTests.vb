@@ -226,4 +226,22 @@ Public Class ComChartTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub レーダーチャートの上のタイトルの値が右にはみ出すときは右の余白の内側へ寄せる()
+        Dim chart As New ComChart.ChartCreatror With {.Size = New Size(200, 200), .Padding = New Padding(20), .DataColor = Color.Green}
+        chart.SetTitle({"知識・技能の到達", "い", "う", "え", "お"})
+        chart.SetDatas({100, 100, 100, 100, 100}, Color.Red)
+        Dim img As Bitmap = chart.CreateImage()
+
+        ' 上のタイトルの行にある値（緑）の右端
+        Dim r As Integer = -1
+        For y As Integer = 0 To 40
+            For x As Integer = 0 To img.Width - 1
+                Dim p As Color = img.GetPixel(x, y)
+                If p.G > 60 AndAlso p.R < 60 AndAlso p.B < 60 Then r = Math.Max(r, x)
+            Next
+        Next
+        Assert.InRange(r, 100, 200 - chart.Padding.Right)
+    End Sub
+
 End Class
