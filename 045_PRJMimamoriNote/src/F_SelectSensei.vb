@@ -240,7 +240,9 @@ Public Class F_SelectSensei
             FpSpread1_Sheet1.Cells(no, COL_Select).CellType = ct
             FpSpread1_Sheet1.Cells(no, COL_Select).HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Center
             FpSpread1_Sheet1.Cells(no, COL_Select).VerticalAlignment = FarPoint.Win.Spread.CellVerticalAlignment.Center
-            FpSpread1_Sheet1.Cells(no, COL_Select).Value = New Bitmap(My.Resources.B_選択_1)
+            Using src As Bitmap = My.Resources.B_選択_1
+                FpSpread1_Sheet1.Cells(no, COL_Select).Value = New Bitmap(src)
+            End Using
             FpSpread1_Sheet1.Cells(no, COL_Select).Locked = True
 
             ' The shading follows the row index, so row 2 gets the first colour.
