@@ -268,7 +268,7 @@ Partial Public Class LinerGraphCreator
             Using p As New Pen(i.LineColor, Me.AxisWidth)
                 g.DrawLine(p, x.X, x.Y, x.X + LineLen, x.Y) '26
             End Using
-            Me.DrawMark(g, x.X + MarkX, x.Y, i.LineColor, i.MarkType)
+            Me.DrawMark(g, x.X + MarkX, x.Y, If(i.UseMarkColor, i.MarkColor, i.LineColor), i.MarkType)
             Dim sz = Me.GetTextSize(g, TextFont, i.Title)
             Me.DrawString(g, TextFont, i.Title, New Point(x.X + StringX, CInt(x.Y - sz.Height / 2)), System.Drawing.Color.Black)
             x.Y += sz.Height + Padding_Y '5
