@@ -244,7 +244,7 @@ Public Class SqlSupporter
         With sb
             .Append(" DELETE " & strAlias & " FROM " & strTable & " " & strAlias)
             If Not String.IsNullOrEmpty(strWhere) Then
-                If strWhere.IndexOf("WHERE") <> -1 Then
+                If strWhere.Trim().StartsWith("WHERE") Then
                     .Append(" " & strWhere)
                 Else
                     .Append(" WHERE " & strWhere)
