@@ -666,7 +666,7 @@ Public Class DataReadWrite
 		Dim ICE As ICryptoTransform = Aes.CreateEncryptor()
 
 		' 出力（書き込み）用ストリームを準備
-		Dim destStreamEN As New System.IO.FileStream(_EnFilePath,
+		Using destStreamEN As New System.IO.FileStream(_EnFilePath,
 			IO.FileMode.Create,
 			IO.FileAccess.Write)
 
@@ -678,7 +678,7 @@ Public Class DataReadWrite
 		'■[*.dat]ファイル暗号化処理
 		'------------------------------
 		' 暗号化するファイルの入力用ストリームを準備
-		Dim sourceStream As New IO.FileStream(_JsonFilePath,
+		Using sourceStream As New IO.FileStream(_JsonFilePath,
 			IO.FileMode.Open, IO.FileAccess.Read)
 
 		' バッファ用配列を準備しながら処理
@@ -694,9 +694,11 @@ Public Class DataReadWrite
 		Loop
 		' 入力出力ファイルを閉じる
 		sourceStream.Close()
+		End Using
 		cryptStream.Close()
 		ICE.Dispose()
 		destStreamEN.Close()
+		End Using
 
 		' 入力ストリームを準備（バイナリファイル）
 		Using brEncStream As New IO.FileStream(_EnFilePath,
