@@ -190,4 +190,11 @@ Public Class CloudRenkeiTests
         Assert.Equal("よく頑張りました。", CStr(x.Cell("G3").Value))
         x.CloseBook(False)
     End Sub
+
+    <Fact>
+    Public Sub 評価が空で所見だけのファイルは所見の学級で読み込む()
+        Click("btnRead", MakeFile("{""D_AYUMI_HYOKA"":[],""D_AYUMI_JIDO"":[{""clazz_year"":2026,""clazz_school_year"":4,""clazz_name"":""1"",""student_number"":1,""overall_findings_term"":1,""overall_findings_content"":""よく頑張りました。""}]}"))
+        Assert.Contains("データの読み込みが完了しました。", _Texts)
+        Assert.Equal("よく頑張りました。", Scalar("SELECT Syoken FROM D_AYUMI_JIDO WHERE JidoId = 'J2026000001' AND Gaki = 1"))
+    End Sub
 End Class

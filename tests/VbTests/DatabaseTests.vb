@@ -188,4 +188,18 @@ Public Class DatabaseTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 値の中の差し込み記号も副問合せのWHEREもそのままのSQLになる()
+        Dim DB As clsDB = NewDB("s.db")
+        Try
+            DB.Execute("CREATE TABLE T (Nm TEXT, Id INTEGER)")
+            DB.Execute(ComLib.StringBuilderEx.Format("INSERT INTO T VALUES ({0}, {1})", "メモ{1}", 1))
+            Assert.Equal("メモ{1}", DB.Fill("SELECT Nm FROM T WHERE Id = 1").Rows(0)("Nm"))
+            DB.Execute(New ComLib.SqlSupporter().DeleteSql("T", "Id IN (SELECT Id FROM T WHERE Nm = 'メモ{1}')"))
+            Assert.Equal(0, Count(DB, "T"))
+        Finally
+            DB.DisConnect()
+        End Try
+    End Sub
+
 End Class
