@@ -278,7 +278,7 @@ Public Class F_DotokuInput
             Exit Sub
         End If
 
-        Dim Pt As Point = MyBase.btnClose.PointToScreen(MyBase.btnClose.Location)
+        Dim Pt As Point = MyBase.btnClose.PointToScreen(Point.Empty)
 
         _NeraiWindow = New F_Nerai
 
