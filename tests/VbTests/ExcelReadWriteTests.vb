@@ -246,6 +246,32 @@ Public Class ExcelReadWriteTests
     End Sub
 
     <Fact>
+    Public Sub 通知表と指導要録の評価は2字の入力を誤りにして読まない()
+        項目()
+        Dim f = Open(F_ReadWriteSelect.Enumデータ区分.通知表)
+        Assert.False(RoundTrip(f, Sub(p) Edit(p, 0, "D4", "ab")))
+        Assert.Equal({"D4:A、B、Cのいずれかを入力してください。"}, _Errors)
+        _Errors.Clear()
+        f.P_Kubun = F_ReadWriteSelect.Enumデータ区分.指導要録
+        Assert.False(RoundTrip(f, Sub(p) Edit(p, 0, "E4", "BC")))
+        Assert.Equal({"E4:A、B、Cのいずれかを入力してください。"}, _Errors)
+        Assert.Equal("", Scalar("SELECT Hyoka FROM D_SIDO_HYOKA WHERE JidoId='J2026000001' AND KantenCd=12"))
+    End Sub
+
+    <Fact>
+    Public Sub 指導要録は1枚だけ選んでも別の学期のファイルを読まない()
+        項目()
+        Dim f = Open(F_ReadWriteSelect.Enumデータ区分.指導要録)
+        Dim path As String = IO.Path.Combine(_Dir, "s.xlsx")
+        Auto(path, Sub() f.書出())
+        Edit(path, 0, "E4", "C")
+        Dim lstError As New List(Of Object())
+        Assert.False(ExcelReadWrite.指導要録読込(f, path, f.P_TCN, f.P_CL, 2, False, New List(Of Integer) From {0}, lstError))
+        Assert.Contains(clsMsg.GetText(clsMsg.メッセージID.e643違う学期が選択されています), _Texts)
+        Assert.Equal("", Scalar("SELECT Hyoka FROM D_SIDO_HYOKA WHERE JidoId='J2026000001' AND KantenCd=12"))
+    End Sub
+
+    <Fact>
     Public Sub 教科所見は1枠の所見をD_SIDO_TOKUGAKUに書く()
         Dim f = Open(F_ReadWriteSelect.Enumデータ区分.指導_教科所見)
         f.P_1Waku = True
