@@ -138,6 +138,17 @@ Public Class SetteiSyoTests
     End Sub
 
     <Fact>
+    Public Sub 行の削除は最後の行を上げて空にする()
+        Dim f = OpenForm(自作)
+        Dim last As Integer = f.FpSpread1_Sheet1.RowCount - 1
+        f.FpSpread1_Sheet1.Cells(last, COL_KantenCd).Value = 11
+        f.FpSpread1_Sheet1.Cells(last, COL_Haiten).Value = 5
+        f.FpSpread1_Sheet1.AddSelection(1, 0, 1, 6)
+        Run(f, "tsmDelete_Click", f.tsmDelete, EventArgs.Empty)
+        Assert.Equal({"5", ""}, {f.FpSpread1_Sheet1.Cells(last - 1, COL_Haiten).Text, f.FpSpread1_Sheet1.Cells(last, COL_Haiten).Text})
+    End Sub
+
+    <Fact>
     Public Sub クリアは確認のあと全行を空に()
         Dim f = OpenForm(自作)
         _Answer = DialogResult.No
