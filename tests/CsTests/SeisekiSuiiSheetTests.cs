@@ -163,6 +163,26 @@ namespace CsTests
         }
 
         [Fact]
+        public void 印刷は年間の値の無い児童の後も値を出し高い値ほど点を上に打つ()
+        {
+            using (var f = OpenForm())
+            using (var range = new Where(f, false, 1, 2))
+            {
+                // 年間の値の無い児童2 を先に、児童1（1年の年間 76）を後に流す
+                var dt = (DataTable)Run(f, "GetPrintDataSet", range);
+                var rows = dt.Rows.Cast<DataRow>().Select(r => r.ItemArray).Reverse().ToList();
+                dt.Rows.Clear();
+                rows.ForEach(r => dt.Rows.Add(r));
+                var rpt = new R_SeisekiSuiiSheet { DataSource = dt };
+                rpt.Run();
+                var detail = rpt.Sections["Detail"].Controls;
+                Assert.True(detail["lblValue0_3"].Visible);
+                // 年間の点は Line0_B（0.75）から観点の欄の下（1.5）までの帯：76 は上半分
+                Assert.InRange(detail["lblTokuten0_3"].Top, 0.75f, 1.125f);
+            }
+        }
+
+        [Fact]
         public void 二学期制なら三学期の列は空のまま()
         {
             using (var f = OpenForm())
