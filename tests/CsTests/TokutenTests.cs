@@ -429,6 +429,24 @@ namespace CsTests
         }
 
         [Fact]
+        public void CLIP取込み_態度を点数で入れる設定なら取り込んだ態度の点を保存する()
+        {
+            var tcn = new TCN(0, DBGlobal.G_DB, DBGlobal.G_SY, DBGlobal.G_TC, "T0001", 4);
+            tcn.L_TC_SAIYO.SetData(new TC_SAIYO { TeacherId = "T0001", Nen = 4, Gaki = 1, SubjectCd = 3, NyuryokuKbn = 1, Manten = 10, KanA = 10, KanB = 6, KanC = 3 });
+            tcn.L_TC_SAIYO.updateM_SAIYO();
+            var f = Open<F_Tokuten>();
+            SelectTangen(f, "4030101");
+            // 3問目の列（項目24）を態度の列にする
+            string path = WriteClip(false, 122, new[] { "J2026000001", "S401A", "40", "30", "8" });
+            var sjis = Encoding.GetEncoding("Shift_JIS");
+            File.WriteAllText(path, File.ReadAllText(path, sjis).Replace("項目24,", "主体的態度,"), sjis);
+            AnswerFileDialog(path);
+            Run(f, "btnReadClip_Click", f, EventArgs.Empty);
+
+            Assert.Equal(8L, Query("SELECT Tokuten FROM D_TOKUTEN_HOJO WHERE JidoId = 'J2026000001' AND TangenCd = '4030101' AND RenNo = 1").Rows[0][0]);
+        }
+
+        [Fact]
         public void CLIP取込み_122列未満や他の単元だけのファイルは取り込まない()
         {
             var f = Open<F_Tokuten>();
