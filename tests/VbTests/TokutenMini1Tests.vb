@@ -618,6 +618,28 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点集計表_学年のExcelにも学期の反映による換算の注記を書く()
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        db.Execute("INSERT INTO M_SAIYO_MINI VALUES ('T0001',4,1,1,1,1,'01',1,100,80,50)")
+        db.DisConnect(True)
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 9)
+        Dim f = Open(New F_SyukeiMin2())
+        Try
+            Auto(Sub() Invoke(f, "OnExcelButton"))
+        Finally
+            f.Close()
+            f.Dispose()
+        End Try
+        Using fs = IO.File.OpenRead(_Save)
+            Dim sh = NPOI.SS.UserModel.WorkbookFactory.Create(fs).GetSheetAt(0)
+            Dim texts = Enumerable.Range(0, sh.LastRowNum + 1).Select(Function(r) sh.GetRow(r)).Where(Function(r) r IsNot Nothing).
+                SelectMany(Function(r) r.Cells).Where(Function(c) c.CellType = NPOI.SS.UserModel.CellType.String).Select(Function(c) c.StringCellValue)
+            Assert.Contains(texts, Function(t) t.Contains("点に換算して表示しています"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 評価_反映すると換算したプリントの得点を学期の単元として数え_反映しなければ数えず換算の点は残す()
         Dim seen As New List(Of String)
         For Each hanei In {True, False}
