@@ -194,6 +194,19 @@ Public Class TokutenClassTests
     End Sub
 
     <Fact>
+    Public Sub 児童のいる学級が無くても印刷で落ちない()
+        ' 新しい年度の始め：名簿をまだ入れていない
+        Dim db = ComDB.DBGlobal.G_DB
+        db.Connect()
+        db.Execute("DELETE FROM D_JIDO_CLASS")
+        db.DisConnect(True)
+        Using f = OpenForm()
+            Assert.Equal("", Txt(f, 0, 0, 0))
+            Run(f, "OnPrintButton")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 並べ替えは得点の高い順で同点は組と出席番号の順()
         Using f As New F_TOKUTENCLASS()
             Dim t As Type = GetType(F_TOKUTENCLASS).GetNestedType("JIDO_SORT", BindingFlags.NonPublic)
