@@ -245,7 +245,7 @@ CREATE TABLE IF NOT EXISTS M_TANGEN_HOJO (
     Sort INTEGER,
     Gengo INTEGER,
     UseTest INTEGER,
-    PRIMARY KEY (TeacherId, Nen, SubjectCd, TangenCd, KantenCd, RenNo)
+    PRIMARY KEY (TeacherId, Nen, SubjectCd, TangenCd, RenNo)
 );
 -- 学期・教科ごとの採用（入力方法、満点、評価基準）
 CREATE TABLE IF NOT EXISTS M_SAIYO (

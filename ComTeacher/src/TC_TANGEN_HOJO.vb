@@ -22,7 +22,7 @@ Partial Public Class TC_TANGEN_HOJO
 
     Friend Overrides ReadOnly Property KeyColumns As String()
         Get
-            Return {"TeacherId", "Nen", "SubjectCd", "TangenCd", "KantenCd", "RenNo"}
+            Return {"TeacherId", "Nen", "SubjectCd", "TangenCd", "RenNo"}
         End Get
     End Property
 End Class
