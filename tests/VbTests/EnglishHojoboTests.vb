@@ -319,6 +319,18 @@ Public Class EnglishHojoboTests
     End Sub
 
     <Fact>
+    Public Sub 表で観点を替えた項目は書き替え観点と項目を消した項目は消す()
+        Sql("INSERT INTO M_TANGEN_HOJO (TeacherId,Nen,SubjectCd,TangenCd,KantenCd,RenNo,Komoku,Sort,Gengo,UseTest) VALUES ('T0001',4,14,'4140101',11,2,'英語で挨拶する',1,0,0),('T0001',4,14,'4140101',12,3,'数を尋ね合う',2,0,0)")
+        Dim f = OpenSettei()
+        Ctl(Of ComboBox)(f, "cmbTangen").SelectedIndex = 0
+        Dim sh = Ctl(Of FarPoint.Win.Spread.FpSpread)(f, "FpSpread1").ActiveSheet
+        sh.Cells(1, 0).Value = 13
+        sh.Cells(2, 0).Value = Nothing : sh.Cells(2, 1).Value = Nothing
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Assert.Equal("2:13:英語で挨拶する", Scalar("SELECT group_concat(RenNo || ':' || KantenCd || ':' || Komoku) FROM M_TANGEN_HOJO WHERE SubjectCd = 14"))
+    End Sub
+
+    <Fact>
     Public Sub 表に入れた評価項目は開き直しても入れた順に出す()
         Dim f = OpenSettei()
         Ctl(Of ComboBox)(f, "cmbTangen").SelectedIndex = 0
