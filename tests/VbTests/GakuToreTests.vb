@@ -403,6 +403,7 @@ Public Class GakuToreTests
                                            GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w.Controls.Find("btnOK", True)(0), {EventArgs.Empty})
                                        Next
                                        For Each v In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
+                                           If v.Viewer.Document Is Nothing OrElse v.Viewer.Document.Pages.Count = 0 Then Continue For ' 帳票を Run する前：次の刻みで
                                            doc = v.Viewer.Document : v.Close()
                                        Next
                                    End Sub
