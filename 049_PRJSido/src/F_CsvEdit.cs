@@ -793,22 +793,20 @@ namespace PRJ_Sido
         {
             //■　データを入れ替え
 
-            string str1 = null;
-            string str2 = null;
-            string str3 = FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Text;
+            string strSeisikiNm1 = FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Text;
             // The Tag is swapped along with both names so each CsvId stays with its own item.
             // Swapping only the text would reassign names to the wrong records on save.
-            string str4 = ((FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Tag).ToString());
-            str1 = FpSpread1_Sheet1.Cells[intRow1, COL_HenshuNm].Text;
-            str2 = FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Text;
-            string str5 = ((FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Tag).ToString());
-            string str6 = FpSpread1_Sheet1.Cells[intRow2, COL_HenshuNm].Text;
-            FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Value = str2;
-            FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Tag = str5;
-            FpSpread1_Sheet1.Cells[intRow1, COL_HenshuNm].Value = str6;
-            FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Value = str3;
-            FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Tag = str4;
-            FpSpread1_Sheet1.Cells[intRow2, COL_HenshuNm].Value = str1;
+            string strCsvId1 = FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Tag.ToString();
+            string strHenshuNm1 = FpSpread1_Sheet1.Cells[intRow1, COL_HenshuNm].Text;
+            string strSeisikiNm2 = FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Text;
+            string strCsvId2 = FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Tag.ToString();
+            string strHenshuNm2 = FpSpread1_Sheet1.Cells[intRow2, COL_HenshuNm].Text;
+            FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Value = strSeisikiNm2;
+            FpSpread1_Sheet1.Cells[intRow1, COL_SeisikiNm].Tag = strCsvId2;
+            FpSpread1_Sheet1.Cells[intRow1, COL_HenshuNm].Value = strHenshuNm2;
+            FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Value = strSeisikiNm1;
+            FpSpread1_Sheet1.Cells[intRow2, COL_SeisikiNm].Tag = strCsvId1;
+            FpSpread1_Sheet1.Cells[intRow2, COL_HenshuNm].Value = strHenshuNm1;
         }
 
 
