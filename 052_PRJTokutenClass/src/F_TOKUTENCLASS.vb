@@ -343,22 +343,22 @@ Public Class F_TOKUTENCLASS
     ''' </summary>
     Private Sub SortJido(ByVal SortList As List(Of JIDO_SORT))
 
-        Dim tmp1 As JIDO_SORT
-        Dim tmp2 As JIDO_SORT
+        Dim jidoI As JIDO_SORT
+        Dim jidoJ As JIDO_SORT
 
         If rdbSort1.Checked Then
             For i As Integer = 0 To SortList.Count - 2
                 For j As Integer = i + 1 To SortList.Count - 1
-                    tmp1 = SortList(i)
-                    tmp2 = SortList(j)
+                    jidoI = SortList(i)
+                    jidoJ = SortList(j)
                     ' Kumi is a String, so classes are ordered as text, not as numbers.
-                    If tmp1.Kumi > tmp2.Kumi Then
-                        SortList(i) = tmp2
-                        SortList(j) = tmp1
-                    ElseIf tmp1.Kumi = tmp2.Kumi Then
-                        If tmp1.MeiboNo > tmp2.MeiboNo Then
-                            SortList(i) = tmp2
-                            SortList(j) = tmp1
+                    If jidoI.Kumi > jidoJ.Kumi Then
+                        SortList(i) = jidoJ
+                        SortList(j) = jidoI
+                    ElseIf jidoI.Kumi = jidoJ.Kumi Then
+                        If jidoI.MeiboNo > jidoJ.MeiboNo Then
+                            SortList(i) = jidoJ
+                            SortList(j) = jidoI
                         End If
                     End If
                 Next
@@ -366,22 +366,22 @@ Public Class F_TOKUTENCLASS
         Else
             For i As Integer = 0 To SortList.Count - 2
                 For j As Integer = i + 1 To SortList.Count - 1
-                    tmp1 = SortList(i)
-                    tmp2 = SortList(j)
+                    jidoI = SortList(i)
+                    jidoJ = SortList(j)
                     ' Score order is descending; equal scores fall back to class, then roll
                     ' number, both ascending. Example: (Kumi 1, #3, 80), (Kumi 2, #1, 80), (Kumi
                     ' 1, #5, 90) sorts as Kumi 1 #5, Kumi 1 #3, Kumi 2 #1.
-                    If tmp1.Tokuten < tmp2.Tokuten Then
-                        SortList(i) = tmp2
-                        SortList(j) = tmp1
-                    ElseIf tmp1.Tokuten = tmp2.Tokuten Then
-                        If tmp1.Kumi > tmp2.Kumi Then
-                            SortList(i) = tmp2
-                            SortList(j) = tmp1
-                        ElseIf tmp1.Kumi = tmp2.Kumi Then
-                            If tmp1.MeiboNo > tmp2.MeiboNo Then
-                                SortList(i) = tmp2
-                                SortList(j) = tmp1
+                    If jidoI.Tokuten < jidoJ.Tokuten Then
+                        SortList(i) = jidoJ
+                        SortList(j) = jidoI
+                    ElseIf jidoI.Tokuten = jidoJ.Tokuten Then
+                        If jidoI.Kumi > jidoJ.Kumi Then
+                            SortList(i) = jidoJ
+                            SortList(j) = jidoI
+                        ElseIf jidoI.Kumi = jidoJ.Kumi Then
+                            If jidoI.MeiboNo > jidoJ.MeiboNo Then
+                                SortList(i) = jidoJ
+                                SortList(j) = jidoI
                             End If
                         End If
                     End If
