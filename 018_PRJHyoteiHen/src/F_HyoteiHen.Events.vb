@@ -509,11 +509,11 @@ Partial Public Class F_HyoteiHen
             '学習集計を実行
             For Each Jido As ComClass.JD_BASE In Me.C_CL.L_JD_BASE.FindList(ComShare.GL.clsGlobal.G_ClassId)
                 For Each Subject As ComSys.SY_SUBJECT In ComDB.DBGlobal.G_SY.L_SY_SUBJECT.LIST
-                    Dim flag As Boolean = True
+                    Dim bolUseSubjectFlg As Boolean = True
                     If ComShare.GL.clsGlobal.G_TeacherKbn = ComShare.CS.InputCharTypeExtend.ToID(ComShare.CS.clsCst.先生区分.担任) Then
-                        flag = ComDB.DBGlobal.G_TC.CheckSenkaSubject(ComShare.GL.clsGlobal.G_Nen, Subject.SubjectCd)
+                        bolUseSubjectFlg = ComDB.DBGlobal.G_TC.CheckSenkaSubject(ComShare.GL.clsGlobal.G_Nen, Subject.SubjectCd)
                     End If
-                    If flag Then Me.C_CL.L_JD_SIDO_HYOKA.SetHyoteiAutoValue(Me.C_TCN, Me.C_CL, Jido.JidoId, ComShare.GL.clsGlobal.G_Gaki, Subject.SubjectCd)
+                    If bolUseSubjectFlg Then Me.C_CL.L_JD_SIDO_HYOKA.SetHyoteiAutoValue(Me.C_TCN, Me.C_CL, Jido.JidoId, ComShare.GL.clsGlobal.G_Gaki, Subject.SubjectCd)
                 Next
             Next
 
