@@ -457,7 +457,7 @@ Public Class F_DotokuAyumi
 
             FpSpread1_Sheet1.Cells(r, 2).Value = "◆"
 
-            Dim b As Boolean = False
+            Dim dateSet As Boolean = False
             ' Viewpoint columns run from 3 to ColumnCount - 2, leaving the last column for the
             ' memo.
             For c As Integer = 3 To FpSpread1_Sheet1.ColumnCount - 2
@@ -469,9 +469,9 @@ Public Class F_DotokuAyumi
                     FpSpread1_Sheet1.Cells(r, c).Value = hb.GetCheckPointString(C_TCN.L_TC_DOTOKU_CHECKPOINT)
                     ' The date cell takes the first viewpoint, in column order, that has a record.
                     ' The memo date is used only when no viewpoint filled it.
-                    If b = False Then
+                    If dateSet = False Then
                         FpSpread1_Sheet1.Cells(r, 0).Value = hb.JyugyobiDate.ToString("MM/dd")
-                        b = True
+                        dateSet = True
                     End If
                 Else
                     FpSpread1_Sheet1.Cells(r, c).Value = String.Empty
@@ -482,7 +482,7 @@ Public Class F_DotokuAyumi
             Dim memo As JD_DOTOKU_MEMO = C_CL.L_JD_DOTOKU_MEMO.FindData(jidoId, tangen.KyozaiCd)
             FpSpread1_Sheet1.Cells(r, FpSpread1_Sheet1.ColumnCount - 1).Value = memo.Memo
             If String.IsNullOrEmpty(memo.JidoId) = False Then
-                If b = False Then
+                If dateSet = False Then
                     FpSpread1_Sheet1.Cells(r, 0).Value = memo.JyugyobiDate.ToString("MM/dd")
                 End If
             End If
