@@ -1861,7 +1861,7 @@ namespace JalvoRia.ExcelCreator
             int z = zoom * viewData.scale / 100;
 
             int cellZWidth = 0;
-            bool flag = false;
+            bool charWidthRead = false;
 
             int nowPage2 = nowPage < viewData.pageRect.Count ? nowPage : viewData.pageRect.Count - 1;
             if (nowPage2 < 0)
@@ -2076,14 +2076,14 @@ namespace JalvoRia.ExcelCreator
                                 {
                                     margin.Width = margin.X + 32767;
                                 }
-                                if (flag != true)
+                                if (charWidthRead != true)
                                 {
                                     // The character width is taken once per call. The text box is
                                     // inset by a third of it horizontally and by 1/100 inch
                                     // vertically. Example: 3 * 960 / 300 is about 10 pixels at
                                     // 100% scale.
                                     cellZWidth = draw.CharWidth;
-                                    flag = true;
+                                    charWidthRead = true;
                                 }
                                 rectangleView.X += Tools.Round9(cellZWidth * viewData.scale / 100, 3);
                                 rectangleView.Width -= Tools.Round9(cellZWidth * viewData.scale / 100, 3);
