@@ -1705,9 +1705,9 @@ namespace JalvoRia.ExcelCreator
                     else
                     {
                         bool flg2 = true;
-                        for (int num = cellData.start.X; num <= cellData.start.Width && num < viewData.cellWidth.Length; num++)
+                        for (int col = cellData.start.X; col <= cellData.start.Width && col < viewData.cellWidth.Length; col++)
                         {
-                            if (viewData.cellWidth[num] != 0)
+                            if (viewData.cellWidth[col] != 0)
                             {
                                 flg2 = false;
                                 break;
@@ -1716,9 +1716,9 @@ namespace JalvoRia.ExcelCreator
                         if (flg2 != true)
                         {
                             flg2 = true;
-                            for (int num = cellData.start.Y; num <= cellData.start.Height && num < viewData.cellHeight.Length; num++)
+                            for (int row = cellData.start.Y; row <= cellData.start.Height && row < viewData.cellHeight.Length; row++)
                             {
-                                if (viewData.cellHeight[num] != 0)
+                                if (viewData.cellHeight[row] != 0)
                                 {
                                     flg2 = false;
                                     break;
