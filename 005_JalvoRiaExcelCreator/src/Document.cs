@@ -2106,11 +2106,11 @@ namespace JalvoRia.ExcelCreator {
                     cellFormula = formatString = cellString = s = "";
                     max_X = max_Y = max_X2 = max_Y2 = attrNo = width = high = 0;
                     numData = 0;
-                    bool flag;
-                    flag = xlsCore.GetReadBin(ref max_X, ref max_Y, ref attrNo, ref s, ref width,
+                    bool readOk;
+                    readOk = xlsCore.GetReadBin(ref max_X, ref max_Y, ref attrNo, ref s, ref width,
                                                 ref numData, ref high, ref cellFormula, readIndex, ref readIndex, first, mode);
                     first = false;
-                    if (flag == false) {
+                    if (readOk == false) {
                         break;
                     }
 
@@ -2147,9 +2147,9 @@ namespace JalvoRia.ExcelCreator {
                 cellFormula = formatString = cellString = s = "";
                 max_X = max_Y = max_X2 = max_Y2 = attrNo = width = high = 0;
                 numData = 0;
-                bool flag = xlsCore.GetReadBin(ref max_X, ref max_Y, ref attrNo,
+                bool readOk = xlsCore.GetReadBin(ref max_X, ref max_Y, ref attrNo,
                     ref s, ref width, ref numData, ref high, ref cellFormula, readIndex, ref readIndex, first, mode);
-                if (flag == false) {
+                if (readOk == false) {
                     break;
                 }
 
