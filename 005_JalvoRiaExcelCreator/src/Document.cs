@@ -2160,9 +2160,9 @@ namespace JalvoRia.ExcelCreator {
                 if (this.applyFormula == true && this.excelMode == false) {
                     Point pt1 = new Point(max_X, max_Y);
                     if (valueReader.formulaValues.ContainsKey(pt1)) {
-                        object o1 = valueReader.formulaValues[pt1];
-                        if (o1.GetType() == typeof(bool)) {
-                            if ((bool)o1) {
+                        object formulaValue = valueReader.formulaValues[pt1];
+                        if (formulaValue.GetType() == typeof(bool)) {
+                            if ((bool)formulaValue) {
                                 s = "TRUE";
                             } else {
                                 s = "FALSE";
@@ -2170,20 +2170,20 @@ namespace JalvoRia.ExcelCreator {
                             width = (int)DataType.STRING;
                             numData = 0;
                             high = 0;
-                        } else if (o1.GetType() == typeof(string)) {
-                            s = o1.ToString();
+                        } else if (formulaValue.GetType() == typeof(string)) {
+                            s = formulaValue.ToString();
                             width = (int)DataType.STRING;
                             numData = 0;
                             high = 0;
-                        } else if (o1.GetType() == typeof(int)) {
+                        } else if (formulaValue.GetType() == typeof(int)) {
                             s = "";
                             width = (int)DataType.INT;
                             numData = 0;
-                            high = System.Convert.ToInt32(o1);
-                        } else if (o1.GetType() == typeof(double)) {
+                            high = System.Convert.ToInt32(formulaValue);
+                        } else if (formulaValue.GetType() == typeof(double)) {
                             s = "";
                             width = (int)DataType.DOUBLE;
-                            numData = System.Convert.ToDouble(o1);
+                            numData = System.Convert.ToDouble(formulaValue);
                             high = 0;
                         }
                     }
@@ -3101,9 +3101,9 @@ namespace JalvoRia.ExcelCreator {
                 if (this.applyFormula && this.excelMode == false) {
                     Point pt1 = new Point(max_X, max_Y);
                     if (valueReader.formulaValues.ContainsKey(pt1)) {
-                        object o1 = valueReader.formulaValues[pt1];
-                        if (o1.GetType() == typeof(bool)) {
-                            if ((bool)o1) {
+                        object formulaValue = valueReader.formulaValues[pt1];
+                        if (formulaValue.GetType() == typeof(bool)) {
+                            if ((bool)formulaValue) {
                                 s = "TRUE";
                             } else {
                                 s = "FALSE";
@@ -3111,20 +3111,20 @@ namespace JalvoRia.ExcelCreator {
                             width = (int)DataType.STRING;
                             numData = 0;
                             high = 0;
-                        } else if (o1.GetType() == typeof(string)) {
-                            s = o1.ToString();
+                        } else if (formulaValue.GetType() == typeof(string)) {
+                            s = formulaValue.ToString();
                             width = (int)DataType.STRING;
                             numData = 0;
                             high = 0;
-                        } else if (o1.GetType() == typeof(int)) {
+                        } else if (formulaValue.GetType() == typeof(int)) {
                             s = "";
                             width = (int)DataType.INT;
                             numData = 0;
-                            high = System.Convert.ToInt32(o1);
-                        } else if (o1.GetType() == typeof(double)) {
+                            high = System.Convert.ToInt32(formulaValue);
+                        } else if (formulaValue.GetType() == typeof(double)) {
                             s = "";
                             width = (int)DataType.DOUBLE;
-                            numData = System.Convert.ToDouble(o1);
+                            numData = System.Convert.ToDouble(formulaValue);
                             high = 0;
                         }
                     }
