@@ -3003,9 +3003,9 @@ namespace JalvoRia.ExcelCreator {
             string[] chars = new[] { "!", "(" };
             int min = -1;
             for (int i = 0; i < chars.Length; i++) {
-                int num = formulaString.IndexOf(chars[i], startIndex);
-                if (min < 0 || ((num >= 0) && (num < min))) {
-                    min = num;
+                int index = formulaString.IndexOf(chars[i], startIndex);
+                if (min < 0 || ((index >= 0) && (index < min))) {
+                    min = index;
                 }
             }
             return min;
