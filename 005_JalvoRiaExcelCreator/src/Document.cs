@@ -1518,10 +1518,10 @@ namespace JalvoRia.ExcelCreator {
 
             // 図形(ComboBox,Button等は除く)
             int shapeCount = 0;
-            int n1 = 0;
+            int shapeCursor = 0;
             int shapeIndex2 = 0;
             int shapeType = 0;
-            xlsxCore.GetShapeCount(ref shapeCount, ref n1);
+            xlsxCore.GetShapeCount(ref shapeCount, ref shapeCursor);
             JalvoRia.Xlsx.SHAPEDATA data = new JalvoRia.Xlsx.SHAPEDATA();
             JalvoRia.Xlsx.SHAPEPOSITION pos = new JalvoRia.Xlsx.SHAPEPOSITION();
             // テキスト
@@ -1529,10 +1529,10 @@ namespace JalvoRia.ExcelCreator {
             JalvoRia.Xlsx.TEXTBOXDATA pTextBoxData = new JalvoRia.Xlsx.TEXTBOXDATA();
 
             for (i = 0; i < shapeCount; i++) {
-                // n1 is the shape cursor. Its value before GetShapeType is the index of the shape
+                // shapeCursor's value before GetShapeType is the index of the shape
                 // being typed, and GetShapeType moves it on, so shapeIndex2 must be taken first.
-                shapeIndex2 = n1;
-                xlsxCore.GetShapeType(ref shapeType, ref n1);
+                shapeIndex2 = shapeCursor;
+                xlsxCore.GetShapeType(ref shapeType, ref shapeCursor);
                 switch (shapeType) {
                     case (int)FigureType.Group:
                     case (int)FigureType.Line:
