@@ -1323,23 +1323,23 @@ namespace JalvoRia.ExcelCreator {
                                                 // characters 0-3 and 4-8. A run whose next start is
                                                 // 0 is dropped and does not advance pos.
                                                 for (n = 0; n < tx.textBox.cbRuns - 1; n++) {
-                                                    TextInfo text = new TextInfo();
-                                                    text.type = 0;
+                                                    TextInfo textRun = new TextInfo();
+                                                    textRun.type = 0;
                                                     // fntNo indexes vd.fontInfo, which the font loop
                                                     // above must already have filled.
                                                     FontInfo fontInfo = vd.fontInfo[tx.textData.fntNo[n]];
-                                                    text.fontName = fontInfo.fontName;
-                                                    text.fontPoint = fontInfo.fontPoint;
-                                                    text.fontColor = fontInfo.fontColor;
-                                                    text.fontStyle = fontInfo.fontStyle;
-                                                    text.fontULine = fontInfo.fontULine;
-                                                    text.isEmpty = true;
+                                                    textRun.fontName = fontInfo.fontName;
+                                                    textRun.fontPoint = fontInfo.fontPoint;
+                                                    textRun.fontColor = fontInfo.fontColor;
+                                                    textRun.fontStyle = fontInfo.fontStyle;
+                                                    textRun.fontULine = fontInfo.fontULine;
+                                                    textRun.isEmpty = true;
 
                                                     if (tx.textData.first[n + 1] > 0) {
                                                         int len = tx.textData.first[n + 1] - tx.textData.first[n];
-                                                        text.text = work.Substring(pos, len);
+                                                        textRun.text = work.Substring(pos, len);
                                                         pos += len;
-                                                        textList.Add(text);
+                                                        textList.Add(textRun);
                                                     }
                                                 }
                                                 // shapeText.pos records the stream end before the
@@ -1790,22 +1790,22 @@ namespace JalvoRia.ExcelCreator {
                                                 // then "cd".
                                                 for (row = 0; row < pTextBox.row; row++) {
                                                     if (pTextBox.col[row] == 0) {
-                                                        TextInfo text = new TextInfo();
-                                                        text.type = 0;
+                                                        TextInfo textRun = new TextInfo();
+                                                        textRun.type = 0;
                                                         // pTextBoxData is reused across runs and shapes. An
                                                         // empty row therefore takes the font of the last run
                                                         // read, even one from an earlier shape. The fallback
                                                         // name and 11 points apply only while no name or
                                                         // size has been set yet.
-                                                        text.fontName = pTextBoxData.fontName != null ? pTextBoxData.fontName : "ＭＳ Ｐゴシック";
-                                                        text.fontPoint = pTextBoxData.fontPoint != 0 ? pTextBoxData.fontPoint : 11;
-                                                        text.fontColor = pTextBoxData.fontColor;
-                                                        text.textColor = Color.FromArgb(text.fontColor & 0xFF, ((int)text.fontColor & 0xFF00) >> 8, ((int)text.fontColor & 0xFF0000) >> 16);
-                                                        text.fontStyle = pTextBoxData.fontStyle;
-                                                        text.fontULine = pTextBoxData.fontULine;
-                                                        text.text = "\n";
-                                                        pos3 += text.text.Length;
-                                                        textList.Add(text);
+                                                        textRun.fontName = pTextBoxData.fontName != null ? pTextBoxData.fontName : "ＭＳ Ｐゴシック";
+                                                        textRun.fontPoint = pTextBoxData.fontPoint != 0 ? pTextBoxData.fontPoint : 11;
+                                                        textRun.fontColor = pTextBoxData.fontColor;
+                                                        textRun.textColor = Color.FromArgb(textRun.fontColor & 0xFF, ((int)textRun.fontColor & 0xFF00) >> 8, ((int)textRun.fontColor & 0xFF0000) >> 16);
+                                                        textRun.fontStyle = pTextBoxData.fontStyle;
+                                                        textRun.fontULine = pTextBoxData.fontULine;
+                                                        textRun.text = "\n";
+                                                        pos3 += textRun.text.Length;
+                                                        textList.Add(textRun);
                                                     } else {
                                                         for (col = 0; col < pTextBox.col[row]; col++) {
                                                             // Style, underline and text are cleared before each
@@ -1815,21 +1815,21 @@ namespace JalvoRia.ExcelCreator {
                                                             pTextBoxData.text = "";
                                                             xlsxCore.GetTextBoxData(shapeIndex2, row, col, ref pTextBoxData);
 
-                                                            TextInfo text = new TextInfo();
-                                                            text.type = 0;
-                                                            text.fontName = pTextBoxData.fontName;
-                                                            text.fontPoint = pTextBoxData.fontPoint;
-                                                            text.fontColor = pTextBoxData.fontColor;
-                                                            text.textColor = Color.FromArgb(text.fontColor & 0xFF, ((int)text.fontColor & 0xFF00) >> 8, ((int)text.fontColor & 0xFF0000) >> 16);
-                                                            text.fontStyle = pTextBoxData.fontStyle;
-                                                            text.fontULine = pTextBoxData.fontULine;
-                                                            text.text = pTextBoxData.text;
+                                                            TextInfo textRun = new TextInfo();
+                                                            textRun.type = 0;
+                                                            textRun.fontName = pTextBoxData.fontName;
+                                                            textRun.fontPoint = pTextBoxData.fontPoint;
+                                                            textRun.fontColor = pTextBoxData.fontColor;
+                                                            textRun.textColor = Color.FromArgb(textRun.fontColor & 0xFF, ((int)textRun.fontColor & 0xFF00) >> 8, ((int)textRun.fontColor & 0xFF0000) >> 16);
+                                                            textRun.fontStyle = pTextBoxData.fontStyle;
+                                                            textRun.fontULine = pTextBoxData.fontULine;
+                                                            textRun.text = pTextBoxData.text;
                                                             if (row < pTextBox.row - 1 && col == pTextBox.col[row] - 1) {
-                                                                text.text = text.text + "\n";
+                                                                textRun.text = textRun.text + "\n";
                                                                 pos3++;
                                                             }
                                                             pos3 += pTextBoxData.text.Length;
-                                                            textList.Add(text);
+                                                            textList.Add(textRun);
                                                         }
                                                     }
                                                 }
