@@ -2694,10 +2694,10 @@ namespace JalvoRia.ExcelCreator {
             int h;
             int readIndex = 0;
             double numData;
-            string s, s1, formatString, cellString;
+            string s, valueText, formatString, cellString;
             bool first = true;
             while (true) {
-                s = s1 = formatString = cellString = "";
+                s = valueText = formatString = cellString = "";
                 max_X = max_Y = xMax_X2 = xMax_Y2 = attrNo = w = h = 0;
                 numData = 0;
                 bool ret = xlsCore.GetReadBin(ref max_X, ref max_Y, ref attrNo,
@@ -2710,16 +2710,16 @@ namespace JalvoRia.ExcelCreator {
                 switch (w) {
                     case (int)DataType.DOUBLE:
                         pText.type = 1;
-                        s1 = numData.ToString();
+                        valueText = numData.ToString();
                         break;
                     case (int)DataType.INT:
                         pText.type = 1;
                         numData = h;
-                        s1 = numData.ToString();
+                        valueText = numData.ToString();
                         break;
                     default:
                         pText.type = 0;
-                        s1 = s;
+                        valueText = s;
                         break;
                 }
 
@@ -2812,11 +2812,11 @@ namespace JalvoRia.ExcelCreator {
                     Write(attrNo);
 
                     if (!string.IsNullOrEmpty(s) ||
-                        s1.Length > 1 ||
-                        (s1.Length == 1 && s1[0] >= ' ')) {
-                        Write(s1.Length);
+                        valueText.Length > 1 ||
+                        (valueText.Length == 1 && valueText[0] >= ' ')) {
+                        Write(valueText.Length);
                         TextInfo[] textInfo = new TextInfo[1];
-                        pText.text = s1;
+                        pText.text = valueText;
                         pText.isEmpty = true;
                         textInfo[0] = pText;
                         WriteTextInfo(textInfo);
@@ -3566,7 +3566,7 @@ namespace JalvoRia.ExcelCreator {
 
             while (true) {
                 string s = "";
-                string s1 = "";
+                string valueText = "";
                 string formatString = "";
                 string cellString = "";
                 numData = 0;
@@ -3580,16 +3580,16 @@ namespace JalvoRia.ExcelCreator {
                 switch (width) {
                     case (int)DataType.DOUBLE:
                         pText.type = 1;
-                        s1 = numData.ToString();
+                        valueText = numData.ToString();
                         break;
                     case (int)DataType.INT:
                         pText.type = 1;
                         numData = high;
-                        s1 = numData.ToString();
+                        valueText = numData.ToString();
                         break;
                     default:
                         pText.type = 0;
-                        s1 = s;
+                        valueText = s;
                         break;
                 }
 
@@ -3682,11 +3682,11 @@ namespace JalvoRia.ExcelCreator {
                     vd.dataCount++;
                     Write(attrNo);
 
-                    if (s.Length > 0 || s1.Length > 1 ||
-                        (s1.Length == 1 && (int)s1[0] >= (int)' ')) {
-                        Write(s1.Length);
+                    if (s.Length > 0 || valueText.Length > 1 ||
+                        (valueText.Length == 1 && (int)valueText[0] >= (int)' ')) {
+                        Write(valueText.Length);
                         TextInfo[] textInfo = new TextInfo[1];
-                        pText.text = s1;
+                        pText.text = valueText;
                         pText.isEmpty = false;
                         textInfo[0] = pText;
                         WriteTextInfo(textInfo);
