@@ -3683,7 +3683,7 @@ namespace JalvoRia.ExcelCreator {
                     Write(attrNo);
 
                     if (s.Length > 0 || valueText.Length > 1 ||
-                        (valueText.Length == 1 && (int)valueText[0] >= (int)' ')) {
+                        (valueText.Length == 1 && valueText[0] >= ' ')) {
                         Write(valueText.Length);
                         TextInfo[] textInfo = new TextInfo[1];
                         pText.text = valueText;
