@@ -2836,13 +2836,13 @@ namespace JalvoRia.ExcelCreator
 		///------------------------------------------------------------------------
 		public CellPositionCollection GetRangeAddress(string name)
 		{
-			Array array = coreComponent.NameRangePos(name);
+			Array nameRanges = coreComponent.NameRangePos(name);
 			CellPositionCollection arPosition;
-			if (array != null)
+			if (nameRanges != null)
 			{
 				arPosition = new CellPositionCollection(name);
 				CellPosition p;
-				foreach (Rectangle rect in array)
+				foreach (Rectangle rect in nameRanges)
 				{
 					// A rectangle whose four fields are all -1 is skipped. A rectangle with only
 					// some fields at -1 is kept.
@@ -3047,19 +3047,19 @@ namespace JalvoRia.ExcelCreator
 		{
 			get
 			{
-				Array array = coreComponent.GetVarNames();
+				Array varPositions = coreComponent.GetVarNames();
 				CellPositionCollection arPosition;
-				if (array != null)
+				if (varPositions != null)
 				{
 					arPosition = new CellPositionCollection();
 					CellPosition p;
-					int n = array.Length;
+					int n = varPositions.Length;
 					// An empty array gives an empty collection, while a null array gives null.
 					if (n > 0)
 					{
 						for (int i = 0; i < n; i++)
 						{
-							CellPosition cellPosition = (CellPosition)array.GetValue(i);
+							CellPosition cellPosition = (CellPosition)varPositions.GetValue(i);
 							p
 								= new CellPosition(cellPosition.sx, cellPosition.sy, cellPosition.ex, cellPosition.ey);
 							// Copies are returned, so changing them does not change the core's
