@@ -719,18 +719,18 @@ namespace JalvoRia.ExcelCreator
 
         public ushort GetWareki()
         {
-            int num = 0;
+            int eraIndex = 0;
             // The eras are listed newest first, so the first start date at or before this date is
             // the era that contains it.
-            for( ; num < Nengo.Length; num++ )
+            for( ; eraIndex < Nengo.Length; eraIndex++ )
             {
-                if( date >= Nengo[num].date ) break;
+                if( date >= Nengo[eraIndex].date ) break;
             }
-            // If no era start is at or before the date the loop ends with num equal to
-            // Nengo.Length, and Nengo[num] throws IndexOutOfRangeException before this check is
+            // If no era start is at or before the date the loop ends with eraIndex equal to
+            // Nengo.Length, and Nengo[eraIndex] throws IndexOutOfRangeException before this check is
             // reached; the check only steps back for an entry whose normal name is null.
-            if( Nengo[num].normal == null ) num--;
-            FormatDateTime startNengo = new FormatDateTime( (double)Nengo[num].date );
+            if( Nengo[eraIndex].normal == null ) eraIndex--;
+            FormatDateTime startNengo = new FormatDateTime( (double)Nengo[eraIndex].date );
             // The era year counts from 1, so a date in the start year of an era gives 1, e.g. 1990
             // in 平成 (start 1989) gives 2.
             return ( ushort )( internalYear - startNengo.internalYear + 1 );
@@ -738,23 +738,23 @@ namespace JalvoRia.ExcelCreator
 
         public string GetNengo( int length )
         {
-            int num = 0;
-            for( ; num < Nengo.Length; num++ )
+            int eraIndex = 0;
+            for( ; eraIndex < Nengo.Length; eraIndex++ )
             {
-                if( date >= Nengo[num].date ) break;
+                if( date >= Nengo[eraIndex].date ) break;
             }
-            if( Nengo[num].normal == null ) num--;
+            if( Nengo[eraIndex].normal == null ) eraIndex--;
             int p = length;
             // 1 gives the one-letter alphabetic form, 2 the one-character short form, any other
             // value the full era name.
             switch( p )
             {
             case 1:
-                return Nengo[num].alpha;
+                return Nengo[eraIndex].alpha;
             case 2:
-                return Nengo[num].shorten;
+                return Nengo[eraIndex].shorten;
             default:
-                return Nengo[num].normal;
+                return Nengo[eraIndex].normal;
             }
         }
 
