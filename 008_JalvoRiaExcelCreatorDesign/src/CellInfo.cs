@@ -730,7 +730,7 @@ namespace JalvoRia.ExcelCreator
             // Nengo.Length, and Nengo[eraIndex] throws IndexOutOfRangeException before this check is
             // reached; the check only steps back for an entry whose normal name is null.
             if( Nengo[eraIndex].normal == null ) eraIndex--;
-            FormatDateTime startNengo = new FormatDateTime( (double)Nengo[eraIndex].date );
+            FormatDateTime startNengo = new FormatDateTime( Nengo[eraIndex].date );
             // The era year counts from 1, so a date in the start year of an era gives 1, e.g. 1990
             // in 平成 (start 1989) gives 2.
             return ( ushort )( internalYear - startNengo.internalYear + 1 );
