@@ -744,10 +744,9 @@ namespace JalvoRia.ExcelCreator
                 if( date >= Nengo[eraIndex].date ) break;
             }
             if( Nengo[eraIndex].normal == null ) eraIndex--;
-            int p = length;
             // 1 gives the one-letter alphabetic form, 2 the one-character short form, any other
             // value the full era name.
-            switch( p )
+            switch( length )
             {
             case 1:
                 return Nengo[eraIndex].alpha;
