@@ -382,8 +382,8 @@ namespace JalvoRia.PDF.Objects
 
 			protected void ReadContent(Stream istr)
 			{
-				bool b = false;
-				while(!b)
+				bool done = false;
+				while(!done)
 				{
 					int n = istr.ReadByte();
 					switch(n)
@@ -407,7 +407,7 @@ namespace JalvoRia.PDF.Objects
 							}
 							break;
 						default:
-							b = true;
+							done = true;
 							break;
 					}
 				}
