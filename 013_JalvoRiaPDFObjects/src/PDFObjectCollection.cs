@@ -237,9 +237,9 @@ namespace JalvoRia.PDF.Objects
 		/// </summary>
 		public void Numbering()
 		{
-			for (int num = 0; num < base.InnerList.Count; num++)
+			for (int index = 0; index < base.InnerList.Count; index++)
 			{
-				((PDFObject)base.InnerList[num]).m_Number = num + 1;
+				((PDFObject)base.InnerList[index]).m_Number = index + 1;
 			}
 			m_Counter.SetLastNumber(base.InnerList.Count); 
 		}
