@@ -498,8 +498,8 @@ namespace JalvoRia.ExcelCreator
 
             // dpi / 25.4 is pixels per millimetre. The print clip is widened by about one
             // millimetre right and bottom. Example: 960 dpi gives Round5(37.8) = 38.
-            int round5_width = Tools.Round5(1.0 / ((double)25.4 / (double)dpiX), 1.0);
-            int round5_height = Tools.Round5(1.0 / ((double)25.4 / (double)dpiY), 1.0);
+            int round5_width = Tools.Round5(1.0 / (25.4 / dpiX), 1.0);
+            int round5_height = Tools.Round5(1.0 / (25.4 / dpiY), 1.0);
             // The clip is shifted by the unprintable area, because the printer's origin is already
             // inside it.
             Rectangle clientRect = new Rectangle(
