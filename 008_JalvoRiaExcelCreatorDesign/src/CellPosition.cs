@@ -51,17 +51,17 @@ namespace JalvoRia.ExcelCreator.Design
 				v100 = v % (676) / 26;
 				v1 = v % 26;
 
-				string ret1 = "";
+				string endAddress = "";
 
 				if (endColumnIndex + 1 > 702)
-					ret1 = new string(new char[] { (char)((int)'A' + v1000) });
+					endAddress = new string(new char[] { (char)((int)'A' + v1000) });
 				if (endColumnIndex + 1 > 26)
-					ret1 += new string(new char[] { (char)((int)'A' + v100) });
-				ret1 += new string(new char[] { (char)((int)'A' + v1) });
+					endAddress += new string(new char[] { (char)((int)'A' + v100) });
+				endAddress += new string(new char[] { (char)((int)'A' + v1) });
 
-				ret1 += (endRowIndex + 1).ToString();
+				endAddress += (endRowIndex + 1).ToString();
 
-				ret += ":" + ret1;
+				ret += ":" + endAddress;
 			}
 
 			return ret;
