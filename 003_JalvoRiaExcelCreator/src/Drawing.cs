@@ -50,7 +50,7 @@ namespace JalvoRia.ExcelCreator
                     {
                         value = (xlColor)((int)value + 0x40);
                     }
-                    parentComponent.CoreComponent.LineColor = (((int)value) & 0xFFFFFF) | unchecked((int)0x08000000);
+                    parentComponent.CoreComponent.LineColor = (((int)value) & 0xFFFFFF) | 0x08000000;
                 }
             }
         }
@@ -123,7 +123,7 @@ namespace JalvoRia.ExcelCreator
                     {
                         value = (xlColor)((int)value + 0x41);
                     }
-                    parentComponent.CoreComponent.FillColor = (((int)value) & 0xFFFFFF) | unchecked((int)0x08000000);
+                    parentComponent.CoreComponent.FillColor = (((int)value) & 0xFFFFFF) | 0x08000000;
                 }
             }
         }
@@ -177,7 +177,7 @@ namespace JalvoRia.ExcelCreator
                 }
                 else
                 {
-                    parentComponent.CoreComponent.TextBoxFontColor = (((int)value) & 0xFFFFFF) | unchecked((int)0x08000000);
+                    parentComponent.CoreComponent.TextBoxFontColor = (((int)value) & 0xFFFFFF) | 0x08000000;
                 }
             }
         }
