@@ -448,8 +448,7 @@ namespace PRJ_Tel
             {
                 {
                     var withBlock = this;
-                    int loopTo = JIDO_LABEL_COUNT;
-                    for (i = 1; i <= loopTo; i++)
+                    for (i = 1; i <= JIDO_LABEL_COUNT; i++)
                     {
                         lbl = (clsTel.Label)withBlock.Controls.Find("lblSeitoName" + i.ToString().PadLeft(2, '0'), true)[0];
                         lbl.ItemVal = "";
@@ -772,8 +771,7 @@ namespace PRJ_Tel
                 // k goes 7, 13, 19 … 61, so each pass writes six slots: k to k + 5. Ten passes
                 // cover slots 07-66. JIDO_LABEL_COUNT must stay at 66 for this layout.
                 k = k + 6;
-                int loopTo1 = k + 5;
-                for (intNo = k; intNo <= loopTo1; intNo++)
+                for (intNo = k; intNo <= k + 5; intNo++)
                 {
                     lbl = (clsTel.Label)Controls.Find("lblSeitoName" + intNo.ToString().PadLeft(2, '0'), true)[0];
                     j = intNo - k;
@@ -855,7 +853,7 @@ namespace PRJ_Tel
                     clsTel.Label lbl = null;
 
                     // 割当てる児童情報を更新
-                    for (int i = 1, loopTo = JIDO_LABEL_COUNT; i <= loopTo; i++)
+                    for (int i = 1; i <= JIDO_LABEL_COUNT; i++)
                     {
                         lbl = (clsTel.Label)Controls.Find("lblSeitoName" + i.ToString().PadLeft(2, '0'), true)[0];
 
@@ -868,7 +866,7 @@ namespace PRJ_Tel
                     }
 
                     // 割り当てられていない児童の情報を更新
-                    for (int i = 0, loopTo1 = lstJido.Items.Count - 1; i <= loopTo1; i++)
+                    for (int i = 0; i <= lstJido.Items.Count - 1; i++)
                     {
                         var tour_detail = C_CL.L_JD_BASE.FindData(lstJido.GetJidoId(i));
                         tour_detail.Renrakumo = 0;
@@ -922,8 +920,7 @@ namespace PRJ_Tel
                 lstJido.MouseDown += lstJido_MouseDown;
                 lstJido.MouseMove += lstJido_MouseMove;
                 lstJido.MouseUp += lstJido_MouseUp;
-                int loopTo = JIDO_LABEL_COUNT;
-                for (i = 1; i <= loopTo; i++)
+                for (i = 1; i <= JIDO_LABEL_COUNT; i++)
                 {
                     lbl = (clsTel.Label)Controls.Find("lblSeitoName" + i.ToString().PadLeft(2, '0'), true)[0];
                     lbl.DragEnter += lblSeitoName_DragEnter;
