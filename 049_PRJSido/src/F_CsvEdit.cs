@@ -389,7 +389,6 @@ namespace PRJ_Sido
         private void FpSpread1_CellRightClickBefore(ComSpread.ContextMenuOpenEventArg e)
         {
 
-            ToolStripItem obj = null;
             FarPoint.Win.Spread.CellType.TextCellType TextCellType;
             // The cast assumes every cell here is a TextCellType, which DetailCellSetInfo and the
             // designer set up.
@@ -398,17 +397,16 @@ namespace PRJ_Sido
                 if (TextCellType.ReadOnly == true)
                 {
                     // On read-only cells, only the copy item stays visible in the context menu.
-                    foreach (ToolStripItem obj_loopVariable in e.ContextMenu.Items)
+                    foreach (ToolStripItem menuItem in e.ContextMenu.Items)
                     {
-                        obj = obj_loopVariable;
-                        switch (obj.Text)
+                        switch (menuItem.Text)
                         {
                             case "コピー":
                                 break;
                             // なにもしない
                             default:
                                 {
-                                    obj.Visible = false;
+                                    menuItem.Visible = false;
                                     break;
                                 }
                         }
