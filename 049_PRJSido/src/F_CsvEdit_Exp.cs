@@ -133,14 +133,14 @@ namespace PRJ_Sido {
                 StringBuilder sb = new StringBuilder();
                 StringBuilder sbLine = new StringBuilder();
                 // 項目行を作成
-                bool flag = false;
-                // The flag is overwritten on every pass, so after the loop it holds only the
+                bool writeHeader = false;
+                // writeHeader is overwritten on every pass, so after the loop it holds only the
                 // result for the last column in RetsuSort order. The header line is written only
                 // when that last column's CsvKakidasi is not 1.
                 foreach(ComTeacher.TC_SIDO_CSV tmpTC in C_TCN.L_TC_SIDO_CSV.RetsuSort()) {
-                    flag = (tmpTC.CsvKakidasi != Conversions.ToDouble("1"));
+                    writeHeader = (tmpTC.CsvKakidasi != Conversions.ToDouble("1"));
                 }
-                if (flag) {
+                if (writeHeader) {
                     foreach (ComTeacher.TC_SIDO_CSV tmpTC in C_TCN.L_TC_SIDO_CSV.RetsuSort()) {
                         // Only columns with HoryuFlg 0 are written. The same filter is used for
                         // the data rows, so the header and rows have the same column count.
