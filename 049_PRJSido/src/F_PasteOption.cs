@@ -660,16 +660,16 @@ namespace PRJ_Sido
 			// values 1/2/3 map to 総合所見, 活動のようす, 学習所見. Any other value leaves Syoken unchanged.
 			if (Syoken == F_PasteOption.所見.総合所見)
 			{
-				object obj = cmbSyoken.SelectedValue;
-				if (Operators.ConditionalCompareObjectEqual(obj, "1", false))
+				object syokenValue = cmbSyoken.SelectedValue;
+				if (Operators.ConditionalCompareObjectEqual(syokenValue, "1", false))
 				{
 					_Syoken = F_PasteOption.所見.総合所見;
 				}
-				else if (Operators.ConditionalCompareObjectEqual(obj, "2", false))
+				else if (Operators.ConditionalCompareObjectEqual(syokenValue, "2", false))
 				{
 					_Syoken = F_PasteOption.所見.活動のようす;
 				}
-				else if (Operators.ConditionalCompareObjectEqual(obj, "3", false))
+				else if (Operators.ConditionalCompareObjectEqual(syokenValue, "3", false))
 				{
 					_Syoken = F_PasteOption.所見.学習所見;
 				}
