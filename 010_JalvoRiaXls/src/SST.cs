@@ -54,8 +54,7 @@ namespace JalvoRia.Xls
                 return null;
             }
 
-            int num = isstinfs.Count;
-            for (int i = 0; i < num; i++)
+            for (int i = 0; i < isstinfs.Count; i++)
             {
                 if (isstinfs[i].index == index)
                 {
