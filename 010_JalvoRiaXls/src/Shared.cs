@@ -553,17 +553,17 @@ namespace JalvoRia.Xls
             }
 
             // 数字を取る
-            StringBuilder num = new StringBuilder();
+            StringBuilder rowDigits = new StringBuilder();
             for (c1 = i; c1 < length; c1++)
             {
                 c = A1String[c1];
                 if (c < '0' || c > '9') break;
-                num.Append(c);
+                rowDigits.Append(c);
             }
 
             // The digits are parsed again from i, so sy holds the one-based row number before the
             // decrement below; "C12" gives sx = 2 and sy = 11.
-            if (!int.TryParse(num.ToString(), out sy))
+            if (!int.TryParse(rowDigits.ToString(), out sy))
                 return false;
 
             // 大きな数がきたら
@@ -613,16 +613,16 @@ namespace JalvoRia.Xls
         internal static string GetString(byte[] buffer, int index, int length, bool isCompression)
         {
             int i = index;
-            byte flag = 0;
+            byte optionFlags = 0;
             if (isCompression)
             {
-                flag = buffer[i];
+                optionFlags = buffer[i];
                 i++;
             }
             // When isCompression is true the first byte is an option flag, and bit 0 of it selects
             // UTF-16 (length counted in bytes for Encoding.Unicode) or one byte per character;
             // without the flag the bytes are decoded as ASCII.
-            if ((flag & 0x01) != 0x00)
+            if ((optionFlags & 0x01) != 0x00)
             {
                 return Encoding.Unicode.GetString(buffer, i, length);
 
