@@ -522,15 +522,15 @@ namespace JalvoRia.Xls
                 // 以下循環して読み込み
                 int size;	// 有効サイズ
 
-                int num = (ext != 0) ? 2 : 0;
-                if (num != 0)
+                int fieldSize = (ext != 0) ? 2 : 0;
+                if (fieldSize != 0)
                 {
                     curNumRuns = XlsBitConverter.ToUInt16(rawSharedStrings, index2);
-                    index2 += num;
+                    index2 += fieldSize;
                 }
 
-                num = (richtext != 0) ? 4 : 0;
-                if (num != 0)
+                fieldSize = (richtext != 0) ? 4 : 0;
+                if (fieldSize != 0)
                 {
                     curStrlen = XlsBitConverter.ToUInt32(rawSharedStrings, index2);
                     index2 += 4;
@@ -665,11 +665,11 @@ namespace JalvoRia.Xls
             // index 格納
             ISSTINF tempIsstinf = new ISSTINF();
             int count = 0;
-            int num = 0;
+            int sstIndex = 0;
 
             while ((count * bucket) < (int)cellCount)
             {
-                ISSTINF inf = sst.GetISSTINF(num);
+                ISSTINF inf = sst.GetISSTINF(sstIndex);
                 if (inf != null)
                 {
                     tempIsstinf = inf;
@@ -682,7 +682,7 @@ namespace JalvoRia.Xls
                 value.CopyTo(data, (count * 8) + 6);
 
                 count++;
-                num += n_ib;
+                sstIndex += n_ib;
             }
         }
 
