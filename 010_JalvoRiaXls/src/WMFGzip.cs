@@ -137,7 +137,7 @@ namespace JalvoRia.Xls
             {
                 return -2;
             }
-            int num;
+            int bytesRead;
             byte[] buffer = new byte[1024];
 
             TemporaryFile tmp2 = new TemporaryFile(temporaryPath);
@@ -150,11 +150,11 @@ namespace JalvoRia.Xls
                     zlib.gzclose(stream);
                     return -3;
                 }
-                while((num = zlib.gzread(stream, ref buffer, (uint)buffer.Length)) > 0)
+                while((bytesRead = zlib.gzread(stream, ref buffer, (uint)buffer.Length)) > 0)
                 {
                     try
                     {
-                        fp.Write(buffer, 0, num);
+                        fp.Write(buffer, 0, bytesRead);
                     }
                     catch
                     {
