@@ -20,13 +20,13 @@ namespace JalvoRia.Xls
         private int GetPaperNumber(string paperName, string printerName)
         {
             // -1 is returned when the driver reports no paper names or none of them matches.
-            int num = -1;
+            int paperNumber = -1;
 
             //プリンタードライバー情報検索
             int number = DeviceCapabilities(printerName, "", DC_PAPERNAMES, IntPtr.Zero, IntPtr.Zero);
             if (number <= 0)
             {
-                return num;
+                return paperNumber;
             }
 
             //ペーパー名リスト
@@ -49,18 +49,18 @@ namespace JalvoRia.Xls
 
             if (i == number)
             {
-                return num;
+                return paperNumber;
             }
 
             //ペーパー番号リスト
             IntPtr bufferN = Marshal.AllocHGlobal(number * 2);
-            DeviceCapabilities(printerName, "", 2, bufferN, IntPtr.Zero); //DC_PAPERS 2
+            DeviceCapabilities(printerName, "", DC_PAPERS, bufferN, IntPtr.Zero);
 
             ptr = bufferN.ToInt64();
-            num = Marshal.ReadInt16(new IntPtr(ptr + i * 2));
+            paperNumber = Marshal.ReadInt16(new IntPtr(ptr + i * 2));
             Marshal.FreeHGlobal(bufferN);
 
-            return num;
+            return paperNumber;
         }
         #endregion
 
