@@ -402,8 +402,8 @@ namespace JalvoRia.Xls
 					{
 						// A PROTECT record with a nonzero flag means the sheet is protected; only
 						// the first PROTECT record found is checked.
-						short flag = XlsBitConverter.ToInt16( file.buffer, 0 );
-						if( flag!=0 )
+						short protectFlag = XlsBitConverter.ToInt16( file.buffer, 0 );
+						if( protectFlag!=0 )
 							return((int)XlsError.Protect);
 						else
 							return((int)XlsError.Succeed);
