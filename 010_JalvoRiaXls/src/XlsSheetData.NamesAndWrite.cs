@@ -298,7 +298,7 @@ namespace JalvoRia.Xls {
         //=======================
         internal Rectangle[] GetAreaAddress(string name)
         {
-            List<Rectangle> array = new List<Rectangle>();
+            List<Rectangle> areas = new List<Rectangle>();
             bool isPrintArea = (string.Compare(name, "Print_Area", true) == 0);
             bool isPrintTitle = (string.Compare(name, "Print_Titles", true) == 0);
             for (int i = 0, max = xlsBookData.nameInfo.nameAreas.Count; i < max; i++) {
@@ -345,11 +345,11 @@ namespace JalvoRia.Xls {
                             height = oa.ey;
                         }
                         Rectangle rect = new Rectangle(sx, sy, (int)width, (int)height);
-                        array.Add(rect);
+                        areas.Add(rect);
                     }
                 }
             }
-            return array.ToArray();
+            return areas.ToArray();
         }
         //=======================
         //   SetAreaAddress()
@@ -487,7 +487,7 @@ namespace JalvoRia.Xls {
             XLSF.NAME NAMERecord = new XLSF.NAME();
             for (int i = 0; i < len; i++) {
                 NameArea na = xlsBookData.nameInfo.nameAreas[i];
-                string str = na.name;
+                string displayName = na.name;
                 NAMERecord.SetBytes(na.record);
                 // A built-in name has a one-character name whose code is in rgch[1]. Hidden
                 // built-ins (grbit bit 0) are left out, and codes 0x06 and 0x07 are shown by their
@@ -497,10 +497,10 @@ namespace JalvoRia.Xls {
                         continue;
                     }
                     if (NAMERecord.rgch[1] == 0x06) {
-                        str = "Print_Area";
+                        displayName = "Print_Area";
                     }
                     if (NAMERecord.rgch[1] == 0x07) {
-                        str = "Print_Titles";
+                        displayName = "Print_Titles";
                     }
                 }
                 for (int j = 0, len2 = na.oneAreaList.Count; j < len2; j++) {
@@ -511,7 +511,7 @@ namespace JalvoRia.Xls {
                         idx = oa.sheetNo;
                     }
                     if (idx == xlsBookData.currentSheetNo) {
-                        list.Add(str);
+                        list.Add(displayName);
                         // Each name is listed only once, even if several of its areas lie on this
                         // sheet.
                         break;
