@@ -996,14 +996,14 @@ namespace JalvoRia.Xls
             string sr = null;
 
             //  Get Header/footer string if string = null.
-            byte[] b = (mode == 1) ? header : footer;
+            byte[] headerFooter = (mode == 1) ? header : footer;
             string s = null;
-            if (b != null && b.Length != 0)
+            if (headerFooter != null && headerFooter.Length != 0)
             {
                 // The stored bytes hold a two-byte length prefix followed by the string. The
                 // current string is split into its &L, &C and &R sections so that untouched
                 // sections survive.
-                s = XlsShared.GetUniString(b, 2, 1);
+                s = XlsShared.GetUniString(headerFooter, 2, 1);
             }
 
             if (!string.IsNullOrEmpty(s))
