@@ -116,13 +116,13 @@ namespace JalvoRia.Xls
 				stream.Write(BitConverter.GetBytes(this.itab), 0, 2);
 				
 				//Four byte miscellaneous information
-				foreach (byte b1 in etcs)
-					stream.Write(BitConverter.GetBytes((Int16)b1), 0, 1);
+				foreach (byte miscByte in etcs)
+					stream.Write(BitConverter.GetBytes((Int16)miscByte), 0, 1);
 				
 				//Name label (only if fBuiltIn = 0)
 				if ( rgch != null )
-				foreach (byte b2 in rgch)
-					stream.Write(BitConverter.GetBytes((Int16)b2), 0, 1);
+				foreach (byte nameByte in rgch)
+					stream.Write(BitConverter.GetBytes((Int16)nameByte), 0, 1);
 
 				return stream.GetBuffer();
 			}
