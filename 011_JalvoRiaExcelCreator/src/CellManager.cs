@@ -142,11 +142,11 @@ namespace JalvoRia.ExcelCreator
 			{
 				if (fieldString.IndexOf(".") != -1)
 				{
-					string[] array = fieldString.Split(new string[]
+					string[] parts = fieldString.Split(new string[]
 					{
 						"."
 					}, StringSplitOptions.RemoveEmptyEntries);
-					result = array[array.Length - 1];
+					result = parts[parts.Length - 1];
 				}
 			}
 			catch
@@ -161,31 +161,31 @@ namespace JalvoRia.ExcelCreator
 		/// </summary>
 		internal string GetLongFieldName(string fieldString)
 		{
-			string text = fieldString;
+			string result = fieldString;
 			try
 			{
 				if (fieldString.IndexOf(".") != -1)
 				{
-					string[] array = fieldString.Split(new string[]
+					string[] parts = fieldString.Split(new string[]
 					{
 						"."
 					}, StringSplitOptions.RemoveEmptyEntries);
-					if (array.Length > 2)
+					if (parts.Length > 2)
 					{
-						text = array[array.Length - 2];
-						text = text + "." + array[array.Length - 1];
+						result = parts[parts.Length - 2];
+						result = result + "." + parts[parts.Length - 1];
 					}
 					else
 					{
-						text = array[array.Length - 1];
+						result = parts[parts.Length - 1];
 					}
 				}
 			}
 			catch
 			{
-				text = fieldString;
+				result = fieldString;
 			}
-			return text;
+			return result;
 		}
 
 		/// <summary>
@@ -195,7 +195,7 @@ namespace JalvoRia.ExcelCreator
 		private static bool IsNumeric(string str)
 		{
 			int parsed;
-			return int.TryParse(str, NumberStyles.Any, (IFormatProvider)null, out parsed);
+			return int.TryParse(str, NumberStyles.Any, null, out parsed);
 		}
 
 		private static bool IsNumeric(object obj)
@@ -206,7 +206,7 @@ namespace JalvoRia.ExcelCreator
 		private static bool IsDouble(string str)
 		{
 			double parsed;
-			return double.TryParse(str, NumberStyles.Any, (IFormatProvider)null, out parsed);
+			return double.TryParse(str, NumberStyles.Any, null, out parsed);
 		}
 
 		private static bool IsDouble(object obj)
