@@ -623,7 +623,7 @@ namespace PRJ_SeisekiSuiiSheet
                 {
                     // Compares by reference with the item selected in the on-screen list. This
                     // only matches because both lists come from the same L_ZN_JIDO objects.
-                    if ((object)objZN_JIDO != lstJido.Items[lstJido.SelectedIndex])
+                    if (objZN_JIDO != lstJido.Items[lstJido.SelectedIndex])
                     {
                         continue;
                     }
@@ -811,7 +811,7 @@ namespace PRJ_SeisekiSuiiSheet
             {
                 if (objFrm.SelectedJidoOnly)
                 {
-                    if ((object)objZN_JIDO != lstJido.Items[lstJido.SelectedIndex])
+                    if (objZN_JIDO != lstJido.Items[lstJido.SelectedIndex])
                     {
                         continue;
                     }
