@@ -498,7 +498,7 @@ namespace PRJ_Tokuten
                             if (hojo == null || string.IsNullOrEmpty(hojo.JidoId) || hojo.DelFlg == 1)
                                 sheet.Cells[row, col].Value = null;
                             else
-                                sheet.Cells[row, col].Value = blnTen ? (hojo.Tokuten < 0 ? null : (object)hojo.Tokuten.ToString()) : hojo.Hyoka;
+                                sheet.Cells[row, col].Value = blnTen ? (hojo.Tokuten < 0 ? null : hojo.Tokuten.ToString()) : hojo.Hyoka;
                             continue;
                         }
                         var kanten = (TC_KANTEN)sheet.Cells[ROW_Title1, col].Tag;
@@ -511,7 +511,7 @@ namespace PRJ_Tokuten
                             blnKetsu = true;
                         }
                         else
-                            sheet.Cells[row, col].Value = test.Tokuten < 0 ? null : (object)test.Tokuten.ToString();
+                            sheet.Cells[row, col].Value = test.Tokuten < 0 ? null : test.Tokuten.ToString();
                     }
                     sheet.Cells[row, COL_Ketsu].Value = blnKetsu ? "1" : "0";
                     SetGengo(spd, row);
@@ -684,7 +684,7 @@ namespace PRJ_Tokuten
                     foreach (int col in cols)
                     {
                         if (col == COL_Taido)
-                            sheet.Cells[row, col].Value = saiyo.NyuryokuKbn == 1 ? (object)saiyo.Manten.ToString() : "A";
+                            sheet.Cells[row, col].Value = saiyo.NyuryokuKbn == 1 ? saiyo.Manten.ToString() : "A";
                         else
                             sheet.Cells[row, col].Value = ((TC_KANTEN)sheet.Cells[ROW_Title1, col].Tag).Haiten.ToString();
                     }
