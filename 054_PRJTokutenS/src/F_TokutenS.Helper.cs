@@ -358,14 +358,14 @@ namespace PRJ_TokutenS
                 var t = C_CL.L_JD_TEST.FindData(GL.clsGlobal.G_Gaki, jd.JidoId, GL.clsGlobal.G_SubjectCd, info.TC_TANGEN.TangenCd, C_Status, info.TC_KANTEN.Nyujun, info.TC_KANTEN.KantenCd);
                 if (string.IsNullOrEmpty(t.JidoId) || t.DelFlg == 1) return null;
                 if (t.Ketsu == 1) return TEXT_欠席;
-                return t.Tokuten < 0 ? null : (object)t.Tokuten.ToString();
+                return t.Tokuten < 0 ? null : t.Tokuten.ToString();
             }
             if (info.ColType == ColInfo.Enum列種類.態度)
             {
                 var h = C_CL.L_JD_TOKUTEN_HOJO.FindData(GL.clsGlobal.G_Gaki, jd.JidoId, GL.clsGlobal.G_SubjectCd, info.TC_TANGEN.TangenCd, 1);
                 if (h == null || string.IsNullOrEmpty(h.JidoId) || h.DelFlg == 1) return null;
                 if (C_TCN.L_TC_SAIYO.FindData(GL.clsGlobal.G_Gaki, GL.clsGlobal.G_SubjectCd).NyuryokuKbn == 1)
-                    return h.Tokuten < 0 ? null : (object)h.Tokuten.ToString();
+                    return h.Tokuten < 0 ? null : h.Tokuten.ToString();
                 return h.Hyoka;
             }
             return null;
