@@ -447,10 +447,9 @@ namespace PRJ_Tel
             try
             {
                 {
-                    var withBlock = this;
                     for (i = 1; i <= JIDO_LABEL_COUNT; i++)
                     {
-                        lbl = (clsTel.Label)withBlock.Controls.Find("lblSeitoName" + i.ToString().PadLeft(2, '0'), true)[0];
+                        lbl = (clsTel.Label)Controls.Find("lblSeitoName" + i.ToString().PadLeft(2, '0'), true)[0];
                         lbl.ItemVal = "";
                         lbl.ItemTxt = "";
                         lbl.Text = "";
@@ -499,14 +498,13 @@ namespace PRJ_Tel
 
             var frm = new F_WHERE();
             {
-                var withBlock = frm;
-                withBlock.SelectRptKbn = printResult;
-                if (withBlock.ShowDialog() == DialogResult.Cancel)
+                frm.SelectRptKbn = printResult;
+                if (frm.ShowDialog() == DialogResult.Cancel)
                 {
                     return;
                 }
 
-                printResult = withBlock.SelectRptKbn;
+                printResult = frm.SelectRptKbn;
             }
 
             Cursor.Current = Cursors.WaitCursor;
@@ -777,7 +775,7 @@ namespace PRJ_Tel
                     j = intNo - k;
                     // Sixth-row slots sit two columns apart starting at column 8: the first slot
                     // of a row lands in column 8 and the sixth in column 18 (8 + 5 × 2).
-                    intC = checked(EU_Col_3St_Jido + j * 2);
+                    intC = EU_Col_3St_Jido + j * 2;
 
                     if (intFlg == 1)
                     {
@@ -844,9 +842,9 @@ namespace PRJ_Tel
                     DBGlobal.G_TC.D_TC_INFO.updateM_SENSEI(DBGlobal.G_DB);
 
                     {
-                        var withBlock = C_CL.L_CL_INFO.FindData(ComShare.GL.clsGlobal.G_ClassId);
-                        withBlock.Biko = txtBiko.Text;
-                        C_CL.L_CL_INFO.SetData(withBlock);
+                        var classInfo = C_CL.L_CL_INFO.FindData(ComShare.GL.clsGlobal.G_ClassId);
+                        classInfo.Biko = txtBiko.Text;
+                        C_CL.L_CL_INFO.SetData(classInfo);
                         C_CL.L_CL_INFO.updateM_CLASS(DBGlobal.G_TC.D_TC_INFO);
                     }
 
@@ -902,10 +900,9 @@ namespace PRJ_Tel
         {
             var info = DBGlobal.G_TC.L_TC_PRINT_DEFAULT.FindData(Name);
             {
-                var withBlock = info;
-                withBlock.TeacherId = ComShare.GL.clsGlobal.G_TeacherId;
-                withBlock.Title = Name;
-                withBlock.S01 = Conversions.ToString((int)printResult);
+                info.TeacherId = ComShare.GL.clsGlobal.G_TeacherId;
+                info.Title = Name;
+                info.S01 = Conversions.ToString((int)printResult);
             }
             return info;
         }
