@@ -186,26 +186,26 @@ namespace PRJ_Sido
             strCsvId = ((FpSpread1_Sheet1.Cells[intRow, COL_SeisikiNm].Tag).ToString());
 
             {
-                var withBlock = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
-                withBlock.TeacherId = G_TeacherId;
-                withBlock.Nen = G_Nen;
-                withBlock.CsvId = int.Parse(strCsvId);
+                var csvItem = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
+                csvItem.TeacherId = G_TeacherId;
+                csvItem.Nen = G_Nen;
+                csvItem.CsvId = int.Parse(strCsvId);
                 // Retsu here comes from GetMaxRetsu(true). btnBack_Click passes false for the
                 // opposite move.
-                withBlock.Retsu = C_TCN.L_TC_SIDO_CSV.GetMaxRetsu(true);
-                withBlock.SeisikiNm = FpSpread1_Sheet1.Cells[intRow, COL_SeisikiNm].Text;
-                withBlock.HenshuNm = FpSpread1_Sheet1.Cells[intRow, COL_HenshuNm].Text;
-                withBlock.HoryuFlg = 1;
+                csvItem.Retsu = C_TCN.L_TC_SIDO_CSV.GetMaxRetsu(true);
+                csvItem.SeisikiNm = FpSpread1_Sheet1.Cells[intRow, COL_SeisikiNm].Text;
+                csvItem.HenshuNm = FpSpread1_Sheet1.Cells[intRow, COL_HenshuNm].Text;
+                csvItem.HoryuFlg = 1;
                 if (chkCsvKakidasi.Checked == true)
                 {
-                    withBlock.CsvKakidasi = 1;
+                    csvItem.CsvKakidasi = 1;
                 }
                 else
                 {
-                    withBlock.CsvKakidasi = 0;
+                    csvItem.CsvKakidasi = 0;
                 }
 
-                C_TCN.L_TC_SIDO_CSV.SetData(withBlock);
+                C_TCN.L_TC_SIDO_CSV.SetData(csvItem);
             }
 
             #endregion
@@ -246,22 +246,22 @@ namespace PRJ_Sido
             strCsvId = ((FpSpread2_Sheet1.Cells[intRow, COL_HoryuFlg].Tag).ToString());
 
             {
-                var withBlock = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
-                withBlock.TeacherId = G_TeacherId;
-                withBlock.Nen = G_Nen;
-                withBlock.CsvId = int.Parse(strCsvId);
-                withBlock.Retsu = C_TCN.L_TC_SIDO_CSV.GetMaxRetsu(false);
-                withBlock.HoryuFlg = 0;
+                var csvItem = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
+                csvItem.TeacherId = G_TeacherId;
+                csvItem.Nen = G_Nen;
+                csvItem.CsvId = int.Parse(strCsvId);
+                csvItem.Retsu = C_TCN.L_TC_SIDO_CSV.GetMaxRetsu(false);
+                csvItem.HoryuFlg = 0;
                 if (chkCsvKakidasi.Checked == true)
                 {
-                    withBlock.CsvKakidasi = 1;
+                    csvItem.CsvKakidasi = 1;
                 }
                 else
                 {
-                    withBlock.CsvKakidasi = 0;
+                    csvItem.CsvKakidasi = 0;
                 }
 
-                C_TCN.L_TC_SIDO_CSV.SetData(withBlock);
+                C_TCN.L_TC_SIDO_CSV.SetData(csvItem);
             }
 
             #endregion
@@ -857,27 +857,27 @@ namespace PRJ_Sido
                 strCsvId = ((FpSpread1_Sheet1.Cells[intRow, COL_SeisikiNm].Tag).ToString());
 
                 {
-                    var withBlock = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
-                    withBlock.TeacherId = G_TeacherId;
-                    withBlock.Nen = G_Nen;
-                    withBlock.CsvId = int.Parse(strCsvId);
+                    var csvItem = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
+                    csvItem.TeacherId = G_TeacherId;
+                    csvItem.Nen = G_Nen;
+                    csvItem.CsvId = int.Parse(strCsvId);
                     // The column order is taken straight from the row position. Row 1 becomes
                     // Retsu 1, so moving rows with the arrow buttons is what reorders the CSV
                     // columns.
-                    withBlock.Retsu = intRow;
-                    withBlock.SeisikiNm = FpSpread1_Sheet1.Cells[intRow, COL_SeisikiNm].Text;
-                    withBlock.HenshuNm = FpSpread1_Sheet1.Cells[intRow, COL_HenshuNm].Text;
-                    withBlock.HoryuFlg = 0;
+                    csvItem.Retsu = intRow;
+                    csvItem.SeisikiNm = FpSpread1_Sheet1.Cells[intRow, COL_SeisikiNm].Text;
+                    csvItem.HenshuNm = FpSpread1_Sheet1.Cells[intRow, COL_HenshuNm].Text;
+                    csvItem.HoryuFlg = 0;
                     if (chkCsvKakidasi.Checked == true)
                     {
-                        withBlock.CsvKakidasi = 1;
+                        csvItem.CsvKakidasi = 1;
                     }
                     else
                     {
-                        withBlock.CsvKakidasi = 0;
+                        csvItem.CsvKakidasi = 0;
                     }
 
-                    C_TCN.L_TC_SIDO_CSV.SetData(withBlock);
+                    C_TCN.L_TC_SIDO_CSV.SetData(csvItem);
                 }
             }
 
@@ -887,24 +887,24 @@ namespace PRJ_Sido
                 strCsvId = ((FpSpread2_Sheet1.Cells[intRow, COL_HoryuFlg].Tag).ToString());
 
                 {
-                    var withBlock = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
-                    withBlock.TeacherId = G_TeacherId;
-                    withBlock.Nen = G_Nen;
-                    withBlock.CsvId = int.Parse(strCsvId);
+                    var csvItem = C_TCN.L_TC_SIDO_CSV.FindData(int.Parse(strCsvId));
+                    csvItem.TeacherId = G_TeacherId;
+                    csvItem.Nen = G_Nen;
+                    csvItem.CsvId = int.Parse(strCsvId);
                     // For held items, Retsu is their row in the holding list, not a CSV column
                     // position.
-                    withBlock.Retsu = intRow;
-                    withBlock.HoryuFlg = 1;
+                    csvItem.Retsu = intRow;
+                    csvItem.HoryuFlg = 1;
                     if (chkCsvKakidasi.Checked == true)
                     {
-                        withBlock.CsvKakidasi = 1;
+                        csvItem.CsvKakidasi = 1;
                     }
                     else
                     {
-                        withBlock.CsvKakidasi = 0;
+                        csvItem.CsvKakidasi = 0;
                     }
 
-                    C_TCN.L_TC_SIDO_CSV.SetData(withBlock);
+                    C_TCN.L_TC_SIDO_CSV.SetData(csvItem);
                 }
             }
         }
