@@ -223,10 +223,9 @@ namespace PRJ_Sido
             // enough to allow printing.
             foreach (ComClass.JD_BASE JD_BASE in C_CL.L_JD_BASE.FindList(ComShare.GL.clsGlobal.G_ClassId))
             {
-                bool switchExpr = rdbJido1.Checked;
                 switch (true)
                 {
-                    case true when switchExpr == true:
+                    case true when rdbJido1.Checked == true:
                         {
                             if (JD_BASE.JidoId != _JidoId)
                             {
@@ -442,12 +441,11 @@ namespace PRJ_Sido
             ControlUse();
 
             // 前回どちらのオプションボタンが選ばれたかによって、次回から初期フォーカスのコントロールを変更
-            bool switchExpr = rdbJido1.Checked;
             // Focus goes to the radio button restored from the previous run. This must come after
             // ControlUse, because that call enables the number boxes.
             switch (true)
             {
-                case true when switchExpr == true:
+                case true when rdbJido1.Checked == true:
                     {
                         rdbJido1.Focus();
                         break;
@@ -547,50 +545,48 @@ namespace PRJ_Sido
             {
                 // Fields are set directly on the object held in TC_PRINT_DEFAULT, and that same
                 // object is then passed to SetData.
-                var withBlock = TC_PRINT_DEFAULT;
                 // 教師ID
-                withBlock.TeacherId = ComShare.GL.clsGlobal.G_TeacherId;
+                TC_PRINT_DEFAULT.TeacherId = ComShare.GL.clsGlobal.G_TeacherId;
 
                 // メニュー名
-                withBlock.Title = TC_PRINT_DEFAULT_NAME;
+                TC_PRINT_DEFAULT.Title = TC_PRINT_DEFAULT_NAME;
                 // 出席番号登録情報をセット
-                bool switchExpr = rdbJido1.Checked;
                 switch (true)
                 {
-                    case true when switchExpr == true:
+                    case true when rdbJido1.Checked == true:
                         {
-                            withBlock.S01 = "1";
+                            TC_PRINT_DEFAULT.S01 = "1";
                             break;
                         }
 
                     case true when rdbJido2.Checked == true:
                         {
-                            withBlock.S01 = "2";
+                            TC_PRINT_DEFAULT.S01 = "2";
                             break;
                         }
                 }
 
                 // The box texts are saved even when the boxes are disabled, so the range is
                 // restored the next time the dialog opens.
-                withBlock.S02 = txtMeiboNo1.Text;
-                withBlock.S03 = txtMeiboNo2.Text;
+                TC_PRINT_DEFAULT.S02 = txtMeiboNo1.Text;
+                TC_PRINT_DEFAULT.S03 = txtMeiboNo2.Text;
 
                 if (chkPage1.Checked)
                 {
-                    withBlock.S04 = "1";
+                    TC_PRINT_DEFAULT.S04 = "1";
                 }
                 else
                 {
-                    withBlock.S04 = "0";
+                    TC_PRINT_DEFAULT.S04 = "0";
                 }
 
                 if (chkPage2.Checked)
                 {
-                    withBlock.S05 = "1";
+                    TC_PRINT_DEFAULT.S05 = "1";
                 }
                 else
                 {
-                    withBlock.S05 = "0";
+                    TC_PRINT_DEFAULT.S05 = "0";
                 }
             }
 
