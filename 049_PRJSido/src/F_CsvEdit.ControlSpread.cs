@@ -9,7 +9,7 @@ namespace PRJ_Sido
         private void ControlSpread()
         {
             bool blnLock = chkCsvKakidasi.Checked;
-            for (int i = ROW_Title + 1, loopTo = FpSpread1_Sheet1.RowCount - 1; i <= loopTo; i++)
+            for (int i = ROW_Title + 1; i <= FpSpread1_Sheet1.RowCount - 1; i++)
             {
                 FpSpread1_Sheet1.Cells[i, COL_HenshuNm].Locked = blnLock;
                 FpSpread1_Sheet1.Cells[i, COL_HenshuNm].BackColor = blnLock ? CLR_Disabled : CLR_Enabled;

@@ -287,7 +287,7 @@ namespace PRJ_Sido
                 return;
             }
 
-            for (int r = ROW_Title + 1, loopTo = FpSpread1_Sheet1.RowCount - 1; r <= loopTo; r++)
+            for (int r = ROW_Title + 1; r <= FpSpread1_Sheet1.RowCount - 1; r++)
                 FpSpread1_Sheet1.Cells[r, COL_HenshuNm].Value = string.Empty;
         }
 
@@ -651,9 +651,9 @@ namespace PRJ_Sido
         {
             #region　Spread①
 
-            for (int i = ROW_Title, loopTo = ROW_Title; i <= loopTo; i++)
+            for (int i = ROW_Title; i <= ROW_Title; i++)
             {
-                for (int j = 0, loopTo1 = FpSpread1_Sheet1.ColumnCount - 1; j <= loopTo1; j++)
+                for (int j = 0; j <= FpSpread1_Sheet1.ColumnCount - 1; j++)
                 {
                     FpSpread1.CustomCellSetText(i, j, FarPoint.Win.Spread.CellHorizontalAlignment.Center, FarPoint.Win.Spread.CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, true, true, "ＭＳ ゴシック", 9.75f, FontStyle.Regular, ImeMode.Hiragana, true, false);
                     FpSpread1_Sheet1.Cells[i, j].BackColor = CLR_Header;
@@ -664,9 +664,9 @@ namespace PRJ_Sido
 
             #region　Spread②
 
-            for (int i = ROW_Title, loopTo2 = ROW_Title; i <= loopTo2; i++)
+            for (int i = ROW_Title; i <= ROW_Title; i++)
             {
-                for (int j = 0, loopTo3 = FpSpread2_Sheet1.ColumnCount - 1; j <= loopTo3; j++)
+                for (int j = 0; j <= FpSpread2_Sheet1.ColumnCount - 1; j++)
                 {
                     FpSpread2.CustomCellSetText(i, j, FarPoint.Win.Spread.CellHorizontalAlignment.Center, FarPoint.Win.Spread.CellVerticalAlignment.Center, FarPoint.Win.TextOrientation.TextHorizontal, true, true, "ＭＳ ゴシック", 9.75f, FontStyle.Regular, ImeMode.Hiragana, true, false);
                     FpSpread2_Sheet1.Cells[i, j].BackColor = CLR_Header;
@@ -703,9 +703,9 @@ namespace PRJ_Sido
 
             #region　明細行作成
 
-            for (int i = ROW_Title + 1, loopTo4 = FpSpread1_Sheet1.RowCount - 1; i <= loopTo4; i++)
+            for (int i = ROW_Title + 1; i <= FpSpread1_Sheet1.RowCount - 1; i++)
             {
-                for (int j = 0, loopTo5 = FpSpread1_Sheet1.ColumnCount - 1; j <= loopTo5; j++)
+                for (int j = 0; j <= FpSpread1_Sheet1.ColumnCount - 1; j++)
                 {
                     switch (j)
                     {
@@ -760,9 +760,9 @@ namespace PRJ_Sido
 
             #region　明細行作成
 
-            for (int i = ROW_Title + 1, loopTo6 = FpSpread2_Sheet1.RowCount - 1; i <= loopTo6; i++)
+            for (int i = ROW_Title + 1; i <= FpSpread2_Sheet1.RowCount - 1; i++)
             {
-                for (int j = 0, loopTo7 = FpSpread2_Sheet1.ColumnCount - 1; j <= loopTo7; j++)
+                for (int j = 0; j <= FpSpread2_Sheet1.ColumnCount - 1; j++)
                 {
                     switch (j)
                     {
@@ -849,7 +849,7 @@ namespace PRJ_Sido
             string strCsvId;
 
             //■　SPREAD1
-            for (int intRow = ROW_Title + 1, loopTo = FpSpread1_Sheet1.RowCount - 1; intRow <= loopTo; intRow++)
+            for (int intRow = ROW_Title + 1; intRow <= FpSpread1_Sheet1.RowCount - 1; intRow++)
             {
                 // The CsvId is carried only in the Tag of the official-name cell. Any code that
                 // moves a row's text must move this Tag with it, or the saved record gets the
@@ -882,7 +882,7 @@ namespace PRJ_Sido
             }
 
             //■　SPREAD2
-            for (int intRow = ROW_Title + 1, loopTo1 = FpSpread2_Sheet1.RowCount - 1; intRow <= loopTo1; intRow++)
+            for (int intRow = ROW_Title + 1; intRow <= FpSpread2_Sheet1.RowCount - 1; intRow++)
             {
                 strCsvId = ((FpSpread2_Sheet1.Cells[intRow, COL_HoryuFlg].Tag).ToString());
 
