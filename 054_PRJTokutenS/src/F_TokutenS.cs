@@ -270,9 +270,9 @@ namespace PRJ_TokutenS
             {
                 // Both cursor searches act only in the unit layout. In the viewpoint layout they
                 // return false and leave the cursor where it is.
-                for (int intRow = _HeaderRows, loopTo = FpSpread1_Sheet1.RowCount - 1; intRow <= loopTo; intRow++)
+                for (int intRow = _HeaderRows; intRow <= FpSpread1_Sheet1.RowCount - 1; intRow++)
                 {
-                    for (int intCol = _HeaderCols, loopTo1 = FpSpread1_Sheet1.ColumnCount - 1; intCol <= loopTo1; intCol++)
+                    for (int intCol = _HeaderCols; intCol <= FpSpread1_Sheet1.ColumnCount - 1; intCol++)
                     {
                         // The search moves row by row, left to right, for the first visible,
                         // unlocked cell. If every cell is locked and DefaultSet is true, the
@@ -309,9 +309,9 @@ namespace PRJ_TokutenS
             var SetFlg = false;
             if (true == rdbTangen.Checked)
             {
-                for (int intRow = FpSpread1_Sheet1.RowCount - 1, loopTo = _HeaderRows; intRow >= loopTo; intRow += -1)
+                for (int intRow = FpSpread1_Sheet1.RowCount - 1; intRow >= _HeaderRows; intRow += -1)
                 {
-                    for (int intCol = FpSpread1_Sheet1.ColumnCount - 1, loopTo1 = _HeaderCols; intCol >= loopTo1; intCol += -1)
+                    for (int intCol = FpSpread1_Sheet1.ColumnCount - 1; intCol >= _HeaderCols; intCol += -1)
                     {
                         // Unlike SetFirstCursol, this backward search does not check column
                         // visibility.
@@ -385,7 +385,7 @@ namespace PRJ_TokutenS
 
         private void SetClassAvg()
         {
-            for (int intRow = _HeaderRows, loopTo = _FpSpread.ActiveSheet.RowCount - 1; intRow <= loopTo; intRow++)
+            for (int intRow = _HeaderRows; intRow <= _FpSpread.ActiveSheet.RowCount - 1; intRow++)
             {
                 foreach (ColInfo info in _ColList)
                     SetClassAvg(info.ColIndex);
@@ -413,7 +413,7 @@ namespace PRJ_TokutenS
 
             Total = 0;
             JinzuAvg = 0;
-            for (int intRow = _HeaderRows, loopTo = _FpSpread.ActiveSheet.RowCount - 1; intRow <= loopTo; intRow++)
+            for (int intRow = _HeaderRows; intRow <= _FpSpread.ActiveSheet.RowCount - 1; intRow++)
             {
                 // Blank cells are skipped, so pupils with no score do not count toward the
                 // divisor.
@@ -477,7 +477,7 @@ namespace PRJ_TokutenS
                 {
                     // In the viewpoint layout, every unit-viewpoint column that shares this
                     // column's unit code is refreshed, not only prmCol.
-                    for (int intCol = 0, loopTo = _ColList.Count - 1; intCol <= loopTo; intCol++)
+                    for (int intCol = 0; intCol <= _ColList.Count - 1; intCol++)
                     {
                         if (_ColList[intCol].ColType == ColInfo.Enum列種類.単元観点)
                         {
@@ -527,7 +527,7 @@ namespace PRJ_TokutenS
             }
             else
             {
-                for (int intCol = 0, loopTo1 = _ColList.Count - 1; intCol <= loopTo1; intCol++)
+                for (int intCol = 0; intCol <= _ColList.Count - 1; intCol++)
                 {
                     if (_ColList[intCol].ColType == ColInfo.Enum列種類.合計)
                     {
@@ -569,7 +569,7 @@ namespace PRJ_TokutenS
             ret[1] = null;
             ret[2] = null;
             col = GetColInfo(prmCol);
-            for (int Idx = col.StartIndex, loopTo = col.StartIndex + col.ColSpan - 1; Idx <= loopTo; Idx++)
+            for (int Idx = col.StartIndex; Idx <= col.StartIndex + col.ColSpan - 1; Idx++)
             {
                 switch (_ColList[Idx].ColType)
                 {
@@ -598,7 +598,7 @@ namespace PRJ_TokutenS
 
         private void SetGoukei()
         {
-            for (int Row = _HeaderRows, loopTo = _FpSpread.ActiveSheet.RowCount - 1; Row <= loopTo; Row++)
+            for (int Row = _HeaderRows; Row <= _FpSpread.ActiveSheet.RowCount - 1; Row++)
             {
                 foreach (ColInfo col in _ColList)
                 {
