@@ -34,7 +34,7 @@ namespace PRJ_Sido
             {
                 DataTable dtPrint;
                 DataRow dr;
-                int TestSubjectCd, KantenCd;
+                int KantenCd;
                 // The print data has one row per pupil, in the order the sheets will be added.
                 dtPrint = GetPrintData3(true);
                 // This opens the workbook at the chosen path. It must already contain the template
@@ -61,9 +61,8 @@ namespace PRJ_Sido
                     XlsCreator1.Cell("Y9").Value = dr["SotsugyoDate"].ToString();
                     XlsCreator1.Cell("CP175").Value = dr["ShohonDate"].ToString();
                     XlsCreator1.Cell("BZ180").Value = dr["KochoNm"].ToString();
-                    foreach (int TestSubjectCd_loopVariable in ComShare.clsUtil.GetTestSubject())
+                    foreach (int TestSubjectCd in ComShare.clsUtil.GetTestSubject())
                     {
-                        TestSubjectCd = TestSubjectCd_loopVariable;
                         // Each subject has three viewpoints (0 to 2) and expects columns
                         // Hyoka{subject}_0 to Hyoka{subject}_2 in the print data.
                         for (KantenCd = 0; KantenCd <= 2; KantenCd++)
