@@ -334,7 +334,7 @@ namespace JalvoRia.Xls
 		/// <summary>
 		/// SHEET,0017テーブル全体
 		/// </summary>
-		internal XlsList list0017;
+		internal XlsList xtiList;
 		/// <summary>
 		/// 単独NAMEテーブル
 		/// </summary>
@@ -345,13 +345,13 @@ namespace JalvoRia.Xls
 		/// 対象物の設定
 		/// </summary>
 		/// <param name="nameList"></param>
-		/// <param name="list0017"></param>
-		internal void Attach(XlsList nameList, XlsList list0017)
+		/// <param name="xtiList"></param>
+		internal void Attach(XlsList nameList, XlsList xtiList)
 		{
 			// Any earlier areas are dropped, and the list is rebuilt from NAME records only.
 			this.nameAreas.Clear();
 			this.nameList = nameList;
-			this.list0017 = list0017;
+			this.xtiList = xtiList;
 
 			//NAMEレコードリストに対してループ
 			short id = -1;
@@ -373,10 +373,10 @@ namespace JalvoRia.Xls
 		/// <returns></returns>
 		internal int IndexToSheetNo(int sheetIndexNo)
 		{
-			if(list0017 == null)
+			if(xtiList == null)
 				return -1;
 			// The position in the reference list is zero-based; out-of-range values give -1.
-			if(sheetIndexNo < 0 || sheetIndexNo >= list0017.dataCount)
+			if(sheetIndexNo < 0 || sheetIndexNo >= xtiList.dataCount)
 				return -1;
 
 
@@ -385,8 +385,8 @@ namespace JalvoRia.Xls
 			short subId = -1;
 			byte[] data = null;
 			int count = 0;
-			list0017.Top();
-			while(list0017.SortedRead(ref id, ref subId, ref data, 0) == XlsConst.ERR_NONE)
+			xtiList.Top();
+			while(xtiList.SortedRead(ref id, ref subId, ref data, 0) == XlsConst.ERR_NONE)
 			{
 				if(count == sheetIndexNo)
 				{
@@ -407,7 +407,7 @@ namespace JalvoRia.Xls
 		/// <returns></returns>
 		internal int SheetNoToIndex(int sheetNo)
 		{
-			if(list0017 == null)
+			if(xtiList == null)
 				return -1;
 			if(sheetNo < 0)
 				return -1;
@@ -418,10 +418,10 @@ namespace JalvoRia.Xls
 			byte[] data = null;
 			XTI xti = new XTI();
 			int count = 0;
-			list0017.Top();
+			xtiList.Top();
 			// The first entry whose sheet span covers sheetNo wins, so its position is returned as
 			// is.
-			while(list0017.Read(ref id, ref subId, ref data) == XlsConst.ERR_NONE)
+			while(xtiList.Read(ref id, ref subId, ref data) == XlsConst.ERR_NONE)
 			{
 				// Struct XTI の初期化
 				xti.SetBytes(data);
@@ -441,7 +441,7 @@ namespace JalvoRia.Xls
 			xti.itabFirst = (ushort)sheetNo;
 			xti.itabLast = (ushort)sheetNo;
 			data = xti.GetBytes();
-			list0017.Append((short)XlsConst.RECORDTYPE.XTI, (short)data.Length, data);
+			xtiList.Append((short)XlsConst.RECORDTYPE.XTI, (short)data.Length, data);
 
 			return count;
 		}
@@ -455,9 +455,9 @@ namespace JalvoRia.Xls
 		/// <returns></returns>
 		internal bool CheckSheetNoFromIndex(int sheetIndexNo, int sheetNo)
 		{
-			if(list0017 == null)
+			if(xtiList == null)
 				return false;
-			if(sheetIndexNo < 0 || sheetIndexNo >= list0017.dataCount)
+			if(sheetIndexNo < 0 || sheetIndexNo >= xtiList.dataCount)
 				return false;
 
 
@@ -466,8 +466,8 @@ namespace JalvoRia.Xls
 			short subId = -1;
 			byte[] data = null;
 			int count = 0;
-			list0017.Top();
-			while(list0017.Read(ref id, ref subId, ref data) == XlsConst.ERR_NONE)
+			xtiList.Top();
+			while(xtiList.Read(ref id, ref subId, ref data) == XlsConst.ERR_NONE)
 			{
 				if(count == sheetIndexNo)
 				{	

@@ -562,11 +562,11 @@ namespace JalvoRia.Xls
         /// <param name="ss"></param>
         /// <param name="es"></param>
         /// <param name="xtiCount"></param>
-        /// <param name="list0017"></param>
+        /// <param name="xtiList"></param>
         /// <param name="rs"></param>
         /// <returns></returns>
         internal int StringToFormula(string formulaString, byte[] data, int copyPos, int size, string refSheets
-            , string[] sheetNameList, ref int[] ss, ref int[] es, ref int xtiCount, XlsList list0017, List<String> rs)
+            , string[] sheetNameList, ref int[] ss, ref int[] es, ref int xtiCount, XlsList xtiList, List<String> rs)
         {
             // The text must be 1 to 1024 characters long (_MAX_FORMULALENGTH). Null, empty and
             // longer text set ERROR_FORMULAPARAMOVER and return -1.
@@ -1163,14 +1163,13 @@ namespace JalvoRia.Xls
                 }
             }
 
-            XlsList data0017 = null;
             int iXtiTop = 0;
             int ixti = 0;
-            short temp0017, temp0017_2;
+            short itabFirst, itabLast;
             buffer = new byte[ParseFormula._MAX_PARAMSTRING];
             int bufferpos = 0;
-            short cchExternName = 0;
-            short cch0017 = 0;
+            short xtiId = 0;
+            short xtiLength = 0;
             for (int i = 0; i < formulaCount; i++)
             {
                 if (IsType(formulaDataList[i].type) == 0x40000 || IsType(formulaDataList[i].type) == 0x00)
@@ -1328,20 +1327,19 @@ namespace JalvoRia.Xls
                         case ParseFormula.ptgRef3d:
                         case ParseFormula.ptgRef3dV:
                             {
-                                iXtiTop = list0017.dataCount;
-                                data0017 = list0017;
+                                iXtiTop = xtiList.dataCount;
                                 ixti = 0;
                                 inByte = null;
-                                data0017.Top();
+                                xtiList.Top();
                                 // Searches the existing XTI entries for the same first and last
                                 // sheet. If none matches, the index stays at dataCount, which is
                                 // the next free slot.
-                                while (data0017.Read(ref cchExternName, ref cch0017, ref inByte) == 0)
+                                while (xtiList.Read(ref xtiId, ref xtiLength, ref inByte) == 0)
                                 {
                                     XTI xti = new XTI(inByte);
-                                    temp0017 = (short)xti.itabFirst;
-                                    temp0017_2 = (short)xti.itabLast;
-                                    if ((temp0017 == formulaDataList[i].ss) && (temp0017_2 == formulaDataList[i].se))
+                                    itabFirst = (short)xti.itabFirst;
+                                    itabLast = (short)xti.itabLast;
+                                    if ((itabFirst == formulaDataList[i].ss) && (itabLast == formulaDataList[i].se))
                                     {
                                         iXtiTop = ixti;
                                         break;
@@ -1361,31 +1359,30 @@ namespace JalvoRia.Xls
                                 // so that the caller sees the new size.
                                 if (xtiCount < iXtiTop)
                                 {
-                                    byte[] buffer0017;
+                                    byte[] xtiBytes;
                                     xtiCount = iXtiTop;
-                                    XTI xti0017 = new XTI();
-                                    xti0017.iSUPBOOK = 0;
-                                    xti0017.itabFirst = (UInt16)(ss[iXtiTop - 1]);
-                                    xti0017.itabLast = (UInt16)(es[iXtiTop - 1]);
-                                    buffer0017 = xti0017.GetBytes();
-                                    list0017.Append((short)ParseFormula.ptgStr, (short)buffer0017.Length, buffer0017);
+                                    XTI newXti = new XTI();
+                                    newXti.iSUPBOOK = 0;
+                                    newXti.itabFirst = (UInt16)(ss[iXtiTop - 1]);
+                                    newXti.itabLast = (UInt16)(es[iXtiTop - 1]);
+                                    xtiBytes = newXti.GetBytes();
+                                    xtiList.Append((short)ParseFormula.ptgStr, (short)xtiBytes.Length, xtiBytes);
                                 }
                             }
                             break;
                         case ParseFormula.ptgArea3d:
                         case ParseFormula.ptgArea3dA:
                             {
-                                iXtiTop = list0017.dataCount;
-                                data0017 = list0017;
+                                iXtiTop = xtiList.dataCount;
                                 ixti = 0;
                                 inByte = null;
-                                data0017.Top();
-                                while (data0017.Read(ref cchExternName, ref cch0017, ref inByte) == 0)
+                                xtiList.Top();
+                                while (xtiList.Read(ref xtiId, ref xtiLength, ref inByte) == 0)
                                 {
                                     XTI xti = new XTI(inByte);
-                                    temp0017 = (short)xti.itabFirst;
-                                    temp0017_2 = (short)xti.itabLast;
-                                    if ((temp0017 == formulaDataList[i].ss) && (temp0017_2 == formulaDataList[i].se))
+                                    itabFirst = (short)xti.itabFirst;
+                                    itabLast = (short)xti.itabLast;
+                                    if ((itabFirst == formulaDataList[i].ss) && (itabLast == formulaDataList[i].se))
                                     {
                                         iXtiTop = ixti;
                                         break;
@@ -1404,14 +1401,14 @@ namespace JalvoRia.Xls
                                 iXtiTop++;
                                 if (xtiCount < iXtiTop)
                                 {
-                                    byte[] buffer0017;
+                                    byte[] xtiBytes;
                                     xtiCount = iXtiTop;
-                                    XTI xti0017 = new XTI();
-                                    xti0017.iSUPBOOK = 0;
-                                    xti0017.itabFirst = (UInt16)(ss[iXtiTop - 1]);
-                                    xti0017.itabLast = (UInt16)(es[iXtiTop - 1]);
-                                    buffer0017 = xti0017.GetBytes();
-                                    list0017.Append((short)ParseFormula.ptgStr, (short)buffer0017.Length, buffer0017);
+                                    XTI newXti = new XTI();
+                                    newXti.iSUPBOOK = 0;
+                                    newXti.itabFirst = (UInt16)(ss[iXtiTop - 1]);
+                                    newXti.itabLast = (UInt16)(es[iXtiTop - 1]);
+                                    xtiBytes = newXti.GetBytes();
+                                    xtiList.Append((short)ParseFormula.ptgStr, (short)xtiBytes.Length, xtiBytes);
                                 }
                             }
                             break;
