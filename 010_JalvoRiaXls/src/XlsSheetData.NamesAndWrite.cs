@@ -611,7 +611,7 @@ namespace JalvoRia.Xls {
             // the variable. The loop ends when no occurrence is left, so every placeholder gets
             // written.
             do {
-                if ((ret = SetAttr((Int32)(sx + x), (Int32)(sy + y), xfno)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = SetAttr(sx + x, sy + y, xfno)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -665,7 +665,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = SetAttr((Int32)(sx + x), (Int32)(sy + y), cellAttr)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = SetAttr(sx + x, sy + y, cellAttr)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -859,7 +859,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteString((Int32)(sx + x), (Int32)(sy + y), s)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteString(sx + x, sy + y, s)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -886,7 +886,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteString((Int32)(sx + x), (Int32)(sy + y), s, xfno)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteString(sx + x, sy + y, s, xfno)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -951,7 +951,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteNumber((Int32)(sx + x), (Int32)(sy + y), num)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteNumber(sx + x, sy + y, num)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -978,7 +978,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteNumber((Int32)(sx + x), (Int32)(sy + y), num, xfno)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteNumber(sx + x, sy + y, num, xfno)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -1040,7 +1040,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteDouble((Int32)(sx + x), (Int32)(sy + y), num)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteDouble(sx + x, sy + y, num)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -1066,7 +1066,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteDouble((Int32)(sx + x), (Int32)(sy + y), num, xfno)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteDouble(sx + x, sy + y, num, xfno)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -1251,7 +1251,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteFormula((Int32)(sx + x), (Int32)(sy + y), s, 0x0F, null)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteFormula(sx + x, sy + y, s, 0x0F, null)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
@@ -1279,7 +1279,7 @@ namespace JalvoRia.Xls {
                 return ret;
             }
             do {
-                if ((ret = WriteFormula((Int32)(sx + x), (Int32)(sy + y), s, xfno, null)) != (int)XlsExcelErr.XEE_OK) {
+                if ((ret = WriteFormula(sx + x, sy + y, s, xfno, null)) != (int)XlsExcelErr.XEE_OK) {
                     return ret;
                 }
             } while (GetVarNameInfo(varName, ref sx, ref sy, ref ex, ref ey) == (int)XlsExcelErr.XEE_OK);
