@@ -20,7 +20,7 @@ namespace PRJ_Sido
             FormClosing += new FormClosingEventHandler(Form_Closing);
             // Set before InitializeComponent so that anything raised during designer setup sees
             // the form as not loading.
-            _LoadFlg = false;          // ##1211 Add
+            _LoadFlg = false;
             InitializeComponent();
         }
 
