@@ -42,6 +42,7 @@ Public Class BarGraph
     Public Property DpiX As Integer = 200
     ''' <summary>イメージの解像度（Y）</summary>
     Public Property DpiY As Integer = 200
+    Private _reportScaled As Boolean = False
 
     ''' <summary>帳票に印刷する画像のサイズを設定します</summary>
     Public WriteOnly Property ReportPictureSize As SizeF
@@ -82,7 +83,8 @@ Public Class BarGraph
         Dim p3 As Point
         Dim path As GraphicsPath
 
-        If ReportMode = True Then
+        If ReportMode = True AndAlso Not _reportScaled Then
+            _reportScaled = True
             MarkSize *= 2
             FrameWidth *= 2
         End If

@@ -192,6 +192,9 @@ Public Class ComChartTests
         Assert.Equal(Color.Black.ToArgb, img.GetPixel(319, 64).ToArgb)
         Assert.Equal(0, img.GetPixel(330, 64).A)
         Assert.Equal(0, img.GetPixel(160, 20).A)
+        ' 同じ部品で2枚目を作っても、帳票用に太らせた中心線の太さは1枚目と同じ
+        Dim img2 As Bitmap = graph.CreateImage()
+        Assert.Equal(CountColor(img, graph.CenterLineColor, 0), CountColor(img2, graph.CenterLineColor, 0))
     End Sub
 
     <Fact>
