@@ -87,6 +87,7 @@ Public Class BarGraph
             _reportScaled = True
             MarkSize *= 2
             FrameWidth *= 2
+            TaidoWidth *= 2
         End If
 
         'Graphicsオブジェクトを作成（描画先をBitmapに）
@@ -186,7 +187,8 @@ Public Class BarGraph
         Dim p3 As Point
         Dim path As GraphicsPath
 
-        If ReportMode = True Then
+        If ReportMode = True AndAlso Not _reportScaled Then
+            _reportScaled = True
             MarkSize *= 2
             FrameWidth *= 2
             TaidoWidth *= 2

@@ -198,6 +198,24 @@ Public Class ComChartTests
     End Sub
 
     <Fact>
+    Public Sub 観点別の棒グラフは帳票で同じ部品から何枚作っても達成目標の線と平均のマークが同じ大きさ()
+        ' 算数の観点11・12 を 80%・60%（平均 70%・50%）、達成目標 40% で1行 60 px に描く
+        Dim graph As New ComChart.BarGraph With {.Size = New Size(400, 130), .ReportMode = True, .FrameColor = Color.Black}
+        Dim taido As Color = _SY.L_SY_GRAPH_COLOR.GetColor(算数, 13, 1)
+        Dim imgs As New List(Of Bitmap)
+        For n As Integer = 1 To 2
+            imgs.Add(graph.CreateImageEx(_SY, 算数, New List(Of Integer) From {11, 12}, New List(Of Integer) From {80, 60},
+                                         New List(Of Integer) From {70, 50}, 40, "A", 60, 5))
+        Next
+
+        Assert.True(CountColor(imgs(0), taido, 0) > 0)
+        Assert.True(CountColor(imgs(0), graph.AverageColor, 0) > 0)
+        Assert.Equal(CountColor(imgs(0), taido, 0), CountColor(imgs(1), taido, 0))
+        Assert.Equal(CountColor(imgs(0), graph.AverageColor, 0), CountColor(imgs(1), graph.AverageColor, 0))
+        Assert.Equal(CountColor(imgs(0), Color.Black, 0), CountColor(imgs(1), Color.Black, 0))
+    End Sub
+
+    <Fact>
     Public Sub レーダーチャートは頂点数によらずタイトルの下で画像の内側に収まる()
         For Each titles In {({"あ", "い", "う"}), ({"あ", "い", "う", "え"}), ({"知識・技能", "思考・判断", "技能", "知識", "態度"})}
             Dim chart As New ComChart.ChartCreatror With {.Size = New Size(200, 200), .DataColor = Color.Green}
