@@ -887,7 +887,7 @@ namespace JalvoRia.Xls
                             }
                             return true;
                         }
-                        switch (boolerr.fError)
+                        switch (boolerr.bBoolErr)
                         {
                             case 7:
                                 s = "#DIV/0!";

@@ -918,7 +918,7 @@ namespace JalvoRia.Xls
 								} 
 								else 
 								{
-									switch(boolerr.fError)
+									switch(boolerr.bBoolErr)
 									{
 										case 0x07:
 											s = "#DIV/0!";
@@ -1261,7 +1261,7 @@ namespace JalvoRia.Xls
 							} 
 							else 
 							{
-								switch(boolerr.fError)
+								switch(boolerr.bBoolErr)
 								{
 									case 0x07:
 										s = "#DIV/0!";
