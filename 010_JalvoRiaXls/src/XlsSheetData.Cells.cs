@@ -92,7 +92,7 @@ namespace JalvoRia.Xls
                             rule.dxf.icvLeft = (short) (bits & 0x7f);
                             rule.dxf.icvRight = (short) ((bits >> 7) & 0x7f);
                             rule.dxf.grbitDiag = (short) ((bits >> 14) & 3);
-                            borderBits = XlsBitConverter.ToInt32(buffer2, offset + 2);
+                            borderBits = XlsBitConverter.ToInt32(buffer2, offset + 4);
                             rule.dxf.icvTop = (short) (borderBits & 0x7f);
                             rule.dxf.icvBottom = (short) ((borderBits >> 7) & 0x7f);
                             rule.dxf.icvDiag = (short) ((borderBits >> 14) & 0x7f);

@@ -1,4 +1,6 @@
 using System;
+using System.Collections;
+using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Reflection;
@@ -67,6 +69,45 @@ namespace CsTests
 			Call(storage, "GetReadBin", bin);
 			Assert.Equal("#DIV/0!", bin[4]);
 			Call(storage, "CloseStorage", new object[0]);
+		}
+
+		/// <summary>
+		/// A CONDFMT (0x01B0) over B2:C4 with one CF rule (0x01B1) "cell value = 1" whose DXFN holds <paramref name="blocks"/>
+		/// ([MS-XLS] 2.4.42 CF, 2.5.95 DXFN: the font (118 bytes), alignment (8), border (8), pattern (4) and protection (2)
+		/// blocks in that order, each present when its ibitAtr bit of the flags is set), read back by SetConditionalFormatting.
+		/// </summary>
+		private static object ReadRuleFormatting(int flags, params byte[][] blocks)
+		{
+			object sheet = NewSheet(), end = Get(sheet, "end");
+			byte[] condfmt = { 1, 0, 0, 0, 1, 0, 3, 0, 1, 0, 2, 0, 1, 0, 1, 0, 3, 0, 1, 0, 2, 0 };
+			byte[] rgce = { 0x1E, 1, 0 };   // ptgInt 1
+			var cf = new List<byte> { 1, 3, (byte)rgce.Length, 0, 0, 0 };   // ct = cell value, cp = equal, cce1, cce2
+			cf.AddRange(BitConverter.GetBytes(flags));
+			cf.AddRange(new byte[2]);
+			foreach (byte[] block in blocks) cf.AddRange(block);
+			cf.AddRange(rgce);
+			Call(end, "Append", new object[] { (short)0x01B0, (short)condfmt.Length, condfmt });
+			Call(end, "Append", new object[] { (short)0x01B1, (short)cf.Count, cf.ToArray() });
+			Call(sheet, "SetConditionalFormatting", new object[0]);
+			var formattings = (IList)Get(sheet, "conditionalFormattings");
+			Assert.Equal(1, formattings.Count);
+			object rule = ((IList)Get(formattings[0], "cfRules"))[0];
+			Assert.Equal("1", ((string[])Get(rule, "formula"))[0]);
+			return Get(rule, "dxf");
+		}
+
+		private static byte[] Dwords(params int[] values) { return values.SelectMany(BitConverter.GetBytes).ToArray(); }
+
+		[Fact]
+		public void ConditionalFormatRuleReadsItsBlocks()
+		{
+			// Border block (DXFBdr): left thin/colour 8, right medium/12, top thick, bottom double, diagonal down;
+			// second dword: top colour 10, bottom 17, diagonal 20, diagonal style thin.
+			byte[] border = Dwords(1 | 2 << 4 | 5 << 8 | 6 << 12 | 8 << 16 | 12 << 23 | 1 << 30, 10 | 17 << 7 | 20 << 14 | 1 << 21);
+			object dxf = ReadRuleFormatting(0x10000000, border);
+			Assert.Equal(new short[] { 1, 2, 5, 6, 8, 12, 1 },
+				new[] { "dgLeft", "dgRight", "dgTop", "dgBottom", "icvLeft", "icvRight", "grbitDiag" }.Select(n => (short)Get(dxf, n)));
+			Assert.Equal(new short[] { 10, 17, 20, 1 }, new[] { "icvTop", "icvBottom", "icvDiag", "dgDiag" }.Select(n => (short)Get(dxf, n)));
 		}
 	}
 }
