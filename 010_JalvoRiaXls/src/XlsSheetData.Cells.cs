@@ -126,7 +126,6 @@ namespace JalvoRia.Xls
                             rule.dxf.fWrap = (short) ((bits >> 3) & 1);
                             rule.dxf.alcV = (short) ((bits >> 4) & 7);
                             rule.dxf.trot = (short) ((bits >> 8) & 0xff);
-                            offset += 2;
                             bits = XlsBitConverter.ToInt16(buffer2, offset + 2);
                             rule.dxf.cIndent = (short) (bits & 15);
                         }

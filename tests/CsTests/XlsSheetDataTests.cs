@@ -104,7 +104,17 @@ namespace CsTests
 			// Border block (DXFBdr): left thin/colour 8, right medium/12, top thick, bottom double, diagonal down;
 			// second dword: top colour 10, bottom 17, diagonal 20, diagonal style thin.
 			byte[] border = Dwords(1 | 2 << 4 | 5 << 8 | 6 << 12 | 8 << 16 | 12 << 23 | 1 << 30, 10 | 17 << 7 | 20 << 14 | 1 << 21);
-			object dxf = ReadRuleFormatting(0x10000000, border);
+			// Font block (DXFFntD): no name, height unchanged, italic, bold, single underline, colour 10.
+			byte[] font = new byte[118];
+			Dwords(-1, 0x02, 700, 1, 10).CopyTo(font, 64);   // twpHeight, ts (italic), bls + sss 0, uls + bFamily/bCharSet 0, icvFore
+			BitConverter.GetBytes(1).CopyTo(font, 92);       // fSssNinch: superscript not set
+			BitConverter.GetBytes((short)1).CopyTo(font, 116);   // iFnt
+			// Alignment block (DXFALC): left, wrap, centred vertically, absolute indent 3 (iIndent 255).
+			byte[] alignment = Dwords(1 | 1 << 3 | 1 << 4 | 3 << 16, 255);
+			object dxf = ReadRuleFormatting(0x04000000 | 0x08000000 | 0x10000000, font, alignment, border);
+			Assert.Equal(new short[] { 1, 1, 1, 0, 3 }, new[] { "alc", "fWrap", "alcV", "trot", "cIndent" }.Select(n => (short)Get(dxf, n)));
+			Assert.Equal(new[] { 1, 0, 1, 1 }, new[] { "i", "strike", "b", "u" }.Select(n => (int)Get(dxf, n)));
+			Assert.Equal(10u, (uint)Get(dxf, "indexed"));
 			Assert.Equal(new short[] { 1, 2, 5, 6, 8, 12, 1 },
 				new[] { "dgLeft", "dgRight", "dgTop", "dgBottom", "icvLeft", "icvRight", "grbitDiag" }.Select(n => (short)Get(dxf, n)));
 			Assert.Equal(new short[] { 10, 17, 20, 1 }, new[] { "icvTop", "icvBottom", "icvDiag", "dgDiag" }.Select(n => (short)Get(dxf, n)));
