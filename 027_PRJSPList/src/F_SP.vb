@@ -898,7 +898,8 @@ Public Class F_SP
                             ' 児童小設問得点データを取得してからチェック
                             Dim W_JD_TOKUTEN_SYO As JD_TOKUTEN_SYO = C_CL.L_JD_TOKUTEN_SYO.FindData(JD_BASE.JidoId, 1, GL.clsGlobal.G_SubjectCd, _TangenCd, CType(Row.bytRen.ToString, Integer))
                             If Not String.IsNullOrEmpty(W_JD_TOKUTEN_SYO.JidoId) Then
-                                If W_JD_TOKUTEN_SYO.DelFlg <> 1 Then
+                                ' A Tokuten of -1 (unscored) is left out, as in the student totals.
+                                If W_JD_TOKUTEN_SYO.DelFlg <> 1 AndAlso W_JD_TOKUTEN_SYO.Tokuten <> -1 Then
                                     bytSeininCnt += 1
                                     ' A question counts as correct only when Tokuten equals its
                                     ' Haiten exactly. Partial scores count as wrong.
@@ -911,7 +912,7 @@ Public Class F_SP
                         End If
                     Next
 
-                    ' When no non-absent student has a record, the three statistics stay null and
+                    ' When no non-absent student has a scored record, the three statistics stay null and
                     ' their footer cells stay blank.
                     If bytSeininCnt <> 0 Then
                         ' Example: 17 correct out of 30 is 56.67, which rounds to 57.
