@@ -409,6 +409,8 @@ Public Class F_Crt
         If JD_BASE Is Nothing Then Exit Sub
         Dim intKetsu As Integer = 0
         For idx1 As Integer = 0 To 3
+            ' An unused viewpoint (no tag) is skipped, so it does not unlock an absent row.
+            If FpSpread.ActiveSheet.Cells(intRow, COL_TOKUTEN1 + (idx1 * 2)).Tag Is Nothing Then Continue For
             Dim JD_CRT As ComClass.JD_CRT = CType(FpSpread.ActiveSheet.Cells(intRow, COL_HYOUKA1 + (idx1 * 2)).Tag, ComClass.JD_CRT)
             If JD_CRT IsNot Nothing Then
                 If JD_CRT.Ketsu <> 1 Then
@@ -462,6 +464,8 @@ Public Class F_Crt
         End If
         Dim JD_CRT As ComClass.JD_CRT
         For i As Integer = 0 To 3
+            ' A score cell without a tag is a viewpoint the subject does not use: no record for it.
+            If FpSpread.ActiveSheet.Cells(intRow, COL_TOKUTEN1 + (i * 2)).Tag Is Nothing Then Continue For
             JD_CRT = CType(FpSpread.ActiveSheet.Cells(intRow, COL_HYOUKA1 + (i * 2)).Tag, ComClass.JD_CRT)
             If JD_CRT Is Nothing Then
                 JD_CRT = New ComClass.JD_CRT

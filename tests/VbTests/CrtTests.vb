@@ -84,6 +84,11 @@ Public Class CrtTests
             f.SelectSubject(3)
             Assert.Equal("関心・意欲・態度,思考・判断・表現,技能,", Row(f.FpSpread1, 0, 2, 4, 6, 8))
             Assert.Null(f.FpSpread1_Sheet1.Cells(2, 8).Tag)
+            ' 3観点の教科で欠を入れても、使わない4列目に欠は出ず観点コード0の記録もできない
+            Enter(f, f.FpSpread1, 4, 2, "欠")
+            Assert.Equal("欠,欠,欠,,欠", Row(f.FpSpread1, 4, 2, 4, 6, 8, 10))
+            Assert.True(String.IsNullOrEmpty(Crt(f, "J2026000003", 0).JidoId))
+            Assert.True(f.FpSpread1_Sheet1.Cells(4, 3).Locked)
         End Using
     End Sub
 
