@@ -325,7 +325,7 @@ Partial Public Class F_SETTEISYO
             FpSpread1_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.RowMode
 
             '選択範囲設定
-            FpSpread1_Sheet1.AddSelection(e.Row, COL_RenNo, e.Row, COL_Haiten)
+            FpSpread1_Sheet1.AddSelection(e.Row, COL_RenNo, 1, COL_Haiten - COL_RenNo + 1)
 
         Else
             If FpSpread1_Sheet1.Cells(e.Row, e.Column).Locked = True Then
@@ -337,7 +337,7 @@ Partial Public Class F_SETTEISYO
                 FpSpread1_Sheet1.OperationMode = FarPoint.Win.Spread.OperationMode.RowMode
 
                 '選択範囲設定
-                FpSpread1_Sheet1.AddSelection(e.Row, COL_RenNo, e.Row, COL_Haiten)
+                FpSpread1_Sheet1.AddSelection(e.Row, COL_RenNo, 1, COL_Haiten - COL_RenNo + 1)
             Else
                 ' Unlocked cells clicked with the left button go back to Normal mode so they can
                 ' be edited.

@@ -138,6 +138,15 @@ Public Class SetteiSyoTests
     End Sub
 
     <Fact>
+    Public Sub 右クリックし直すとその行だけを連番から配点まで選ぶ()
+        Dim f = OpenForm(自作)
+        For Each r In {1, 2}
+            Run(f, "FpSpread1_CellClick", f.FpSpread1, New FarPoint.Win.Spread.CellClickEventArgs(Nothing, r, COL_Haiten, 0, 0, MouseButtons.Right, False, False))
+        Next
+        Assert.Equal({"2,1,0,6"}, f.FpSpread1_Sheet1.GetSelections().Select(Function(s) String.Join(",", s.Row, s.RowCount, s.Column, s.ColumnCount)).ToArray)
+    End Sub
+
+    <Fact>
     Public Sub 行の削除は最後の行を上げて空にする()
         Dim f = OpenForm(自作)
         Dim last As Integer = f.FpSpread1_Sheet1.RowCount - 1
