@@ -92,7 +92,7 @@ namespace JalvoRia.ExcelCreator
 						return errorNo;
 					}
 				}
-				currentRecord = recordIndex;
+				currentRecord = recordIndex + i;
 				switch (cellInfo.InfoKind)
 				{
 					// Only InfoKind 2 nodes write a cell; other kinds act purely as containers for

@@ -49,6 +49,41 @@ namespace CsTests
 		}
 
 		[Fact]
+		public void DataRecordRepeatWritesSuccessiveRecords()
+		{
+			string template = Path.Combine(dir, "t.xlsx"), output = Path.Combine(dir, "o.xlsx");
+			var wb = new XSSFWorkbook();
+			wb.CreateSheet("雛形");
+			using (var fs = File.Create(template)) wb.Write(fs, false);
+			var table = new System.Data.DataTable();
+			table.Columns.Add("name");
+			table.Rows.Add("山田");
+			table.Rows.Add("佐藤");
+			table.Rows.Add("鈴木");
+			var data = new System.Data.DataSet();
+			data.Tables.Add(table);
+
+			using (var creator = new Creator())
+			{
+				Assert.Equal(0, creator.OpenBook(output, template));
+				var child = new DesignCellInfo { ID = "B2", InfoKind = 2 };
+				child.CellValue.DisplayMember = "name";
+				child.RepeatInfo.RepeatType = JalvoRia.ExcelCreator.Design.RepeatType.VerticalRepeat;
+				child.RepeatInfo.RepeatCondition = JalvoRia.ExcelCreator.Design.RepeatCondition.DataRecord;
+				var root = new DesignCellInfo();
+				root.CellValue.DataSource = data;
+				root.CellInfoes.Add(child);
+				Assert.Equal(ErrorNo.NoError, creator.SetCellInfo(root));
+				creator.CloseBook(true);
+			}
+
+			ISheet sh = new XSSFWorkbook(output).GetSheet("雛形");
+			Assert.Equal("山田", sh.GetRow(1).GetCell(1).StringCellValue);
+			Assert.Equal("佐藤", sh.GetRow(2).GetCell(1).StringCellValue);
+			Assert.Equal("鈴木", sh.GetRow(3).GetCell(1).StringCellValue);
+		}
+
+		[Fact]
 		public void DesignerCodeEscapesQuotesInFormat()
 		{
 			var cells = new creator::JalvoRia.ExcelCreator.Design.Cells();
