@@ -49,9 +49,9 @@ namespace JalvoRia.ExcelCreator
 				}
 				catch
 				{
-					// Any exception ends the run with the last error code, which is still 0 if the
-					// first call throws.
-					return errorNo;
+					// Any exception ends the run and is reported as an internal error, never as
+					// success.
+					return ErrorNo.Internal;
 				}
 				// Cell writes report failures through the creator's ErrorNo rather than by return
 				// value, so it is checked after each record.

@@ -84,6 +84,28 @@ namespace CsTests
 		}
 
 		[Fact]
+		public void DataRecordRepeatWithoutDataSetIsAnError()
+		{
+			string template = Path.Combine(dir, "t.xlsx"), output = Path.Combine(dir, "o.xlsx");
+			var wb = new XSSFWorkbook();
+			wb.CreateSheet("雛形");
+			using (var fs = File.Create(template)) wb.Write(fs, false);
+
+			using (var creator = new Creator())
+			{
+				Assert.Equal(0, creator.OpenBook(output, template));
+				var child = new DesignCellInfo { ID = "B2", InfoKind = 2 };
+				child.CellValue.DisplayMember = "name";
+				child.RepeatInfo.RepeatType = JalvoRia.ExcelCreator.Design.RepeatType.VerticalRepeat;
+				child.RepeatInfo.RepeatCondition = JalvoRia.ExcelCreator.Design.RepeatCondition.DataRecord;
+				var root = new DesignCellInfo();
+				root.CellInfoes.Add(child);
+				Assert.Equal(ErrorNo.Internal, creator.SetCellInfo(root));
+				creator.CloseBook(false);
+			}
+		}
+
+		[Fact]
 		public void DesignerCodeEscapesQuotesInFormat()
 		{
 			var cells = new creator::JalvoRia.ExcelCreator.Design.Cells();
