@@ -198,8 +198,8 @@ namespace JalvoRia.ExcelCreator.Xls
 						break;
 				}
 				// When zeros are hidden, a numeric or date value equal to 0 shows as empty, while
-				// strings are always shown.
-				if (!this.parentComponent.XlsCore.IsDspZeros && kind != 1 && Convert.ToDouble(value) == 0.0)
+				// strings are always shown. A date is compared by its OA serial number.
+				if (!this.parentComponent.XlsCore.IsDspZeros && kind != 1 && (kind == 4 ? Convert.ToDateTime(value).ToOADate() : Convert.ToDouble(value)) == 0.0)
 				{
 					return "";
 				}
