@@ -418,8 +418,9 @@ Public Class F_DotokuInput
     Private Sub FpSpread_LeaveCell(ByVal sender As Object, e As LeaveCellEventArgs) Handles FpSpread1.LeaveCell
         Dim introw As Integer = FpSpread1_Sheet1.ActiveRowIndex
         Dim intCol As Integer = FpSpread1_Sheet1.ActiveColumnIndex
-        If intCol = FpSpread1_Sheet1.ColumnCount - 1 AndAlso introw >= FIXED_ROWS Then
-            ' This copies the memo text into its record whenever the memo cell is left.
+        If intCol = FpSpread1_Sheet1.ColumnCount - 1 AndAlso introw >= FIXED_ROWS AndAlso _TC_TANGEN IsNot Nothing Then
+            ' This copies the memo text into its record whenever the memo cell is left. Without a
+            ' lesson the rows hold no memo record, as in UpdateHojobo.
             Dim jd_memo As JD_DOTOKU_MEMO = CType(FpSpread1_Sheet1.Cells(introw, COL_JIDO).Tag, JD_DOTOKU_MEMO)
             jd_memo.Memo = FpSpread1_Sheet1.Cells(introw, intCol).Value
         End If
@@ -432,7 +433,7 @@ Public Class F_DotokuInput
         Dim introw As Integer = FpSpread1_Sheet1.ActiveRowIndex
         Dim intCol As Integer = FpSpread1_Sheet1.ActiveColumnIndex
         ' This does the same when focus leaves the grid.
-        If intCol = FpSpread1_Sheet1.ColumnCount - 1 AndAlso introw >= FIXED_ROWS Then
+        If intCol = FpSpread1_Sheet1.ColumnCount - 1 AndAlso introw >= FIXED_ROWS AndAlso _TC_TANGEN IsNot Nothing Then
             Dim jd_memo As JD_DOTOKU_MEMO = CType(FpSpread1_Sheet1.Cells(introw, COL_JIDO).Tag, JD_DOTOKU_MEMO)
             jd_memo.Memo = FpSpread1_Sheet1.Cells(introw, intCol).Value
         End If

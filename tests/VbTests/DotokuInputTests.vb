@@ -240,6 +240,17 @@ Public Class DotokuInputTests
     End Sub
 
     <Fact>
+    Public Sub 教材を選ぶ前に児童のメモのセルからほかへ移っても落ちない()
+        教材を設定()
+        Dim f = Open(Of F_DotokuInput)("道徳補助簿入力")
+        Assert.Null(f.cmbTangen.SelectedItem)
+        Dim sh = f.FpSpread1_Sheet1, memo = sh.ColumnCount - 1
+        sh.SetActiveCell(3, memo)
+        Invoke(f, "FpSpread_LeaveCell", f.FpSpread1, New FarPoint.Win.Spread.LeaveCellEventArgs(Nothing, 3, memo, 4, memo))
+        Invoke(f, "FpSpread_Validating", f.FpSpread1, New System.ComponentModel.CancelEventArgs)
+    End Sub
+
+    <Fact>
     Public Sub 成長の記録のチェックポイントフィルターは選んだチェックポイントの付いた教材だけを残す()
         教材を設定()
         Dim f = Open(Of F_DotokuAyumi)("成長の記録【道徳】")
