@@ -60,8 +60,9 @@ Public Class F_KomokuInput
     End Sub
 
     ''' <summary>
-    ''' Acts only on changes in the category column, keeping the row's checkpoint tag and colour tag
-    ''' in step with the chosen category.
+    ''' Acts only on changes in the category column, keeping the row's colour tag in step with the
+    ''' chosen category. A stored checkpoint keeps its category until OnOkButton compares it with
+    ''' the cell.
     ''' </summary>
     Private Sub FpSpread1_CustomCellSelectedIndexChanged(sender As Object, e As EventArgs) Handles FpSpread1.CustomCellSelectedIndexChanged
         Dim intRow As Integer = FpSpread1_Sheet1.ActiveRowIndex
@@ -77,12 +78,12 @@ Public Class F_KomokuInput
                 ' A new checkpoint takes its row as RenNo, matching the placement in ResetSpread.
                 checkPoint.RenNo = intRow
                 checkPoint.CPNm = FpSpread1_Sheet1.Cells(intRow, COL_CPNm).Value
+                checkPoint.KeitouNo = CType(FpSpread1_Sheet1.Cells(intRow, COL_KeitouNm).Value, Integer)
             Else
                 ' Only a row that already had a checkpoint can hold an earlier colour, and that
                 ' colour's use flag is cleared before one is picked for the new category.
                 If keitouColor IsNot Nothing Then L_FX_DOTOKU_KEITOU_COLOR.ClearUseFlg(keitouColor.KeitouNo, keitouColor.SortNo)
             End If
-            checkPoint.KeitouNo = CType(FpSpread1_Sheet1.Cells(intRow, COL_KeitouNm).Value, Integer)
             FpSpread1_Sheet1.Cells(intRow, COL_CPNm).Tag = checkPoint
 
             ' Choosing the empty entry clears both the colour and its tag.
@@ -90,7 +91,7 @@ Public Class F_KomokuInput
                 FpSpread1_Sheet1.Cells(intRow, COL_KeitouColor).BackColor = Color.Empty
                 FpSpread1_Sheet1.Cells(intRow, COL_KeitouNm).Tag = Nothing
             Else
-                Dim lstKeitouColor = L_FX_DOTOKU_KEITOU_COLOR.PickupColor(checkPoint.KeitouNo)
+                Dim lstKeitouColor = L_FX_DOTOKU_KEITOU_COLOR.PickupColor(CType(FpSpread1_Sheet1.Cells(intRow, COL_KeitouNm).Value, Integer))
                 ' When PickupColor returns no colour for the category, the tag stays Nothing, and
                 ' OnOkButton reports this as an error.
                 If lstKeitouColor.Count > 0 Then
@@ -120,7 +121,7 @@ Public Class F_KomokuInput
                         FpSpread1_Sheet1.Cells(intTopFR, COL_KeitouColor).BackColor = Color.Empty
                         FpSpread1_Sheet1.Cells(intTopFR, COL_KeitouNm).Tag = Nothing
                     Else
-                        Dim lstKeitouColor = L_FX_DOTOKU_KEITOU_COLOR.PickupColor(checkPoint.KeitouNo)
+                        Dim lstKeitouColor = L_FX_DOTOKU_KEITOU_COLOR.PickupColor(CType(FpSpread1_Sheet1.Cells(intTopFR, COL_KeitouNm).Value, Integer))
                         If lstKeitouColor.Count > 0 Then
                             keitouColor = lstKeitouColor(0)
                             FpSpread1_Sheet1.Cells(intTopFR, COL_KeitouColor).BackColor = Color.FromArgb(keitouColor.R, keitouColor.G, keitouColor.B)

@@ -338,6 +338,34 @@ Public Class DotokuInputTests
         Assert.Equal("2", Scalar("SELECT KeitouNo FROM M_DOTOKU_CHECKPOINT WHERE TeacherId='T0001' AND CPNm='友達と仲よくする'"))
     End Sub
 
+    ''' <summary>道徳設定のあと、5 行目に系統Ａのチェックポイントを置き、児童の記録にそれを付けて書いておく</summary>
+    Private Shared Function 記録の付いたチェックポイント() As F_DotokuInput
+        教材を設定()
+        Dim f = OpenInput()
+        Scalar("INSERT INTO M_DOTOKU_CHECKPOINT SELECT TeacherId, Nen, 5, 1, '友達と仲よくする' FROM M_DOTOKU_CHECKPOINT WHERE RenNo = 1")
+        f.C_TCN.L_TC_DOTOKU_CHECKPOINT.Reload("T0001")
+        CType(f.FpSpread1_Sheet1.Cells(3, 2).Tag, ComClass.JD_DOTOKU_HOJOBO).SetCheckPointValue(5, True)
+        Assert.True(CBool(Invoke(f, "UpdateHojobo")))
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub 記録の付いたチェックポイントの系統だけを変えてOKを押すと尋ねて記録から外す()
+        Dim f = 記録の付いたチェックポイント()
+        Using k As New F_KomokuInput With {.C_TCN = f.C_TCN}
+            k.Show()
+            Application.DoEvents()
+            k.FpSpread1_Sheet1.SetActiveCell(5, 1)
+            k.FpSpread1.EditMode = True
+            Dim cb = CType(k.FpSpread1.EditingControl, ComboBox)
+            cb.SelectedIndex = cb.FindString("Ｂ")
+            Assert.True(CBool(Invoke(k, "OnOkButton")))
+        End Using
+        Assert.Equal({clsMsg.GetText(clsMsg.メッセージID.確認_チェックポイント削除)}, _Texts)
+        Assert.Equal("2", Scalar("SELECT KeitouNo FROM M_DOTOKU_CHECKPOINT WHERE TeacherId='T0001' AND RenNo = 5"))
+        Assert.Equal("0", Scalar("SELECT COUNT(*) FROM D_DOTOKU_HOJOBO WHERE CheckPoint LIKE '____1%'"))
+    End Sub
+
     <Fact>
     Public Sub クリアは教材の見取りとメモを消して閉じると書く()
         教材を設定()
