@@ -200,7 +200,9 @@ Public Class F_KomokuInput
                 Continue For
             End If
             ' A blank row that still holds a stored checkpoint is a deletion. It gets DelFlg 1 and
-            ' its RenNo joins the list checked for recorded data.
+            ' its RenNo joins the list checked for recorded data. A row filled again after a
+            ' declined deletion is kept.
+            CheckPoint.DelFlg = 0
             If IsEmptyLine(intRow) Then
                 CheckPoint.DelFlg = 1
                 DelPointList.Add(CheckPoint.RenNo)

@@ -367,6 +367,27 @@ Public Class DotokuInputTests
     End Sub
 
     <Fact>
+    Public Sub 記録の付いたチェックポイントの行を消して削除を断り書き戻してOKを押すとチェックポイントは残る()
+        Dim f = 記録の付いたチェックポイント()
+        Dim answers As New Queue(Of DialogResult)({DialogResult.No, DialogResult.Yes})
+        clsMsg.MessageBoxHandler = Function(o, t, c, b, i) answers.Dequeue()
+        Using k As New F_KomokuInput With {.C_TCN = f.C_TCN}
+            k.Show()
+            Application.DoEvents()
+            For Each v In {New With {.Name = "", .Keitou = ""}, New With {.Name = "友達と仲よくする", .Keitou = "Ａ"}}
+                k.FpSpread1.EditMode = False
+                k.FpSpread1_Sheet1.Cells(5, 0).Value = v.Name
+                k.FpSpread1_Sheet1.SetActiveCell(5, 1)
+                k.FpSpread1.EditMode = True
+                Dim cb = CType(k.FpSpread1.EditingControl, ComboBox)
+                cb.SelectedIndex = If(v.Keitou = "", 0, cb.FindString(v.Keitou))
+                Assert.Equal(v.Name <> "", CBool(Invoke(k, "OnOkButton")))
+            Next
+        End Using
+        Assert.Equal("1:友達と仲よくする", Scalar("SELECT KeitouNo || ':' || CPNm FROM M_DOTOKU_CHECKPOINT WHERE TeacherId='T0001' AND RenNo = 5"))
+    End Sub
+
+    <Fact>
     Public Sub クリアは教材の見取りとメモを消して閉じると書く()
         教材を設定()
         Dim f = OpenInput()
