@@ -295,13 +295,13 @@ namespace PRJ_Sido
                     XlsCreator1.SheetNo = XlsCreator1.SheetCount - 1;
                     string Nitiji;
                     // The output date is taken per sheet, so a run that crosses midnight can stamp
-                    // different dates on different pupils. It is written to both FB4 and FB0, each
-                    // right-aligned.
+                    // different dates on different pupils. It is written to both FB4 and FB80 (the
+                    // head of the second page), each right-aligned.
                     Nitiji = "出力日：" + DateTime.Now.ToString("yyyy/MM/dd");
                     XlsCreator1.Cell("FB4").Value = Nitiji;
                     XlsCreator1.Cell("FB4").Attr.HorizontalAlignment = JalvoRia.ExcelCreator.HorizontalAlignment.Right;
-                    XlsCreator1.Cell("FB0").Value = Nitiji;
-                    XlsCreator1.Cell("FB0").Attr.HorizontalAlignment = JalvoRia.ExcelCreator.HorizontalAlignment.Right;
+                    XlsCreator1.Cell("FB80").Value = Nitiji;
+                    XlsCreator1.Cell("FB80").Attr.HorizontalAlignment = JalvoRia.ExcelCreator.HorizontalAlignment.Right;
                     // In layout "1" the name and school cells sit at row 7 and the name repeats at
                     // row 86. The other layout uses rows 9 and 85.
                     if (Operators.CompareString(tcDef.S01, "1", false) == 0)

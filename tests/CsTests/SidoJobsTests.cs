@@ -224,6 +224,38 @@ namespace CsTests
             finally { f.Close(); f.Dispose(); }
         }
 
+        /// <summary>Excel 様式4：出力日を表の頭（FB4）と裏の頭（FB80）の両方に書く</summary>
+        [Fact]
+        public void Excel_様式4は出力日を表と裏に書く()
+        {
+            var f = OpenSido(4);
+            var path = Path.Combine(_Dir, "sido4date.xlsx");
+            try
+            {
+                Watch(w =>
+                {
+                    if (!(w is F_Where)) return false;
+                    Ctl<WinForms.RadioButton>(w, "rdbJido2").Checked = true;
+                    Ctl<WinForms.Control>(w, "txtMeiboNo1").Text = "1";
+                    Ctl<WinForms.Control>(w, "txtMeiboNo2").Text = "1";
+                    Click(Ctl<WinForms.Control>(w, "btnOK"));
+                    return true;
+                }, path, () => Call(f, "OnExcelButton"));
+                Assert.True(File.Exists(path), string.Join("/", _Msgs));
+                var x = new JalvoRia.ExcelCreator.Xls.XlsCreator();
+                x.OpenBook(path, "");
+                try
+                {
+                    x.SheetNo = 0;
+                    var date = "出力日：" + DateTime.Now.ToString("yyyy/MM/dd");
+                    Assert.Equal(date, Convert.ToString(x.Cell("FB4").Value));
+                    Assert.Equal(date, Convert.ToString(x.Cell("FB80").Value));
+                }
+                finally { x.CloseBook(false); }
+            }
+            finally { f.Close(); f.Dispose(); }
+        }
+
         /// <summary>GetPrintData1～4：画面用は選択中の児童 1 行、印刷用は S01 = 2 なら出席番号 S02～S03 の児童</summary>
         [Theory]
         [InlineData(1)]
