@@ -25,7 +25,9 @@ Public Class R_TokutenClass
         Next
     End Sub
 
-    Private Sub R_TokutenClass_ReportEnd(sender As Object, e As EventArgs) Handles Me.ReportEnd
+    ' The rows are laid out at report start, after R_TokutenClass_ReportStart above has made the
+    ' detail reports and before Detail is printed; at ReportEnd the pages are already made.
+    Private Sub R_TokutenClass_Layout(sender As Object, e As EventArgs) Handles Me.ReportStart
         Dim fltHeight As Single() = GetReportsMaxHeight()
 
         SubReport1.Location = New System.Drawing.PointF(SubReport1.Location.X, SubReport1.Location.Y)

@@ -17,7 +17,7 @@ Public Class R_TokutenClass9
     End Sub
 
     ''' <summary>
-    ''' All eight detail reports are built up front because Detail_Format and ReportEnd both index
+    ''' All eight detail reports are built up front because Detail_Format and the layout both index
     ''' them by class number.
     ''' </summary>
     Sub R_TokutenClass_ReportStart(sender As Object, e As System.EventArgs) Handles Me.ReportStart
@@ -27,7 +27,8 @@ Public Class R_TokutenClass9
         Next
     End Sub
 
-    Sub R_TokutenClass_ReportEnd(sender As Object, e As System.EventArgs) Handles Me.ReportEnd
+    ' As in R_TokutenClass: laid out at report start, after the handler above, before Detail prints.
+    Sub R_TokutenClass_Layout(sender As Object, e As System.EventArgs) Handles Me.ReportStart
 
         Dim HeigthArray() As Single = GetReportsMaxHeight()
 

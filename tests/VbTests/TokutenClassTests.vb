@@ -194,6 +194,39 @@ Public Class TokutenClassTests
     End Sub
 
     <Fact>
+    Public Sub 印刷の学級の表は明細を出す前に1行目の一番多い学級の高さに伸ばし2行目をその下に置く()
+        Using f = OpenForm()
+            Dim r4 = Print(f)
+            f.chkKanitai.Checked = True
+            f.rdbTaido2.Checked = True
+            Dim r9 = Print(f)
+            ' 同じ中身の帳票を作り直して Run し、明細を出すときの表の位置と高さを見る（1組 5名・2組 3名はどちらも1行目）
+            For Each p In {Tuple.Create(r4, "SubReport4", CType(New R_TokutenClassMeisai, Object)), Tuple.Create(r9, "SubReport3", CType(New R_TokutenClassMeisai9, Object))}
+                Dim t As Type = p.Item1.GetType
+                Dim r = CType(Activator.CreateInstance(t), GrapeCity.ActiveReports.SectionReport)
+                For Each strProp In {"C_SY", "TangenNm", "CountOfClass", "Ninzu", "DataList", "PrintInfo"}
+                    t.GetProperty(strProp).SetValue(r, t.GetProperty(strProp).GetValue(p.Item1))
+                Next
+                Dim dt As New DataTable
+                dt.Rows.Add(dt.NewRow)
+                r.DataSource = dt
+                Dim detail = r.Sections.OfType(Of GrapeCity.ActiveReports.SectionReportModel.Detail).First
+                Dim sub1 = detail.Controls("SubReport1"), sub2 = detail.Controls(p.Item2)
+                Dim sngHeight As Single = -1, sngTop As Single = -1
+                AddHandler detail.Format, Sub()
+                                              sngHeight = sub1.Height
+                                              sngTop = sub2.Top
+                                          End Sub
+                r.Run()
+                Dim meisai As Object = p.Item3
+                Dim sngExpected As Single = CSng(meisai.GroupHeaderHeight) + CSng(meisai.DetailHeight) * 5
+                Assert.Equal(sngExpected, sngHeight, 3)
+                Assert.True(sngTop >= sub1.Top + sngExpected, t.Name & ": " & sngTop)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 児童のいる学級が無くても印刷で落ちない()
         ' 新しい年度の始め：名簿をまだ入れていない
         Dim db = ComDB.DBGlobal.G_DB
