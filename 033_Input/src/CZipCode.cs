@@ -90,17 +90,15 @@ public class CZipCode
     {
         this.m_colResult = new ArrayList();
         CCityInfo objCityInfo = null;
-        // The fourth argument is false here but true in GetCitiesFromPhoneNumberAndPrefecture, and
-        // the two methods also index their results differently.
+        // The fourth argument is false here but true in GetCitiesFromPhoneNumberAndPrefecture.
         int intCount = this.m_objZip.FindCity(phoneNumber, true, prefectureCode, false);
         if (intCount > 0)
         {
-            // This loop passes indices 1 to intCount to CityGetInfo, whereas
-            // GetCitiesFromPhoneNumberAndPrefecture passes 0 to intCount-1.
+            // As in GetCitiesFromPhoneNumberAndPrefecture, CityGetInfo reads entries 0 to intCount-1.
             for (int intNo = 1; intNo <= intCount; intNo++)
             {
                 objCityInfo = new CCityInfo();
-                this.m_objZip.CityGetInfo(intNo, out objCityInfo.JisCode, out objCityInfo.Name, out objCityInfo.Read);
+                this.m_objZip.CityGetInfo(intNo - 1, out objCityInfo.JisCode, out objCityInfo.Name, out objCityInfo.Read);
                 this.m_colResult.Add(objCityInfo);
             }
         }
