@@ -1195,7 +1195,7 @@ Public Class F_TokutenMini1
                     ' checked.
                     If JD_TOKUTEN_MINI.Ketsu <> 1 AndAlso JD_TOKUTEN_MINI.Tokuten > TC_KANTEN_MINI.Haiten Then
                         ShowMessage(Me, メッセージID.入力エラー, "配点")
-                        FpSpread1.CustomSetActiveCell(intRow, COL_KANTEN_1 + i, True)
+                        FpSpread.CustomSetActiveCell(intRow, COL_KANTEN_1 + i, True)
                         Return False
                     End If
                 End If

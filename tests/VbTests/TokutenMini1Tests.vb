@@ -229,6 +229,30 @@ Public Class TokutenMini1Tests
     End Sub
 
     <Fact>
+    Public Sub 得点入力_配点を超えた得点は後ろの表の児童でもその児童のセルに移して閉じない()
+        ' 小野 翔を名簿30番（後ろの表の6行目）にし、算数プリントの2つ目の観点の配点を 8 に下げる（小野の得点 9 だけが超える）
+        ComDB.DBGlobal.G_DB.Execute("UPDATE D_JIDO_CLASS SET MeiboNo = 30 WHERE JidoId = 'J2026000005'")
+        ComDB.DBGlobal.G_DB.Execute("UPDATE M_KANTEN_MINI SET Haiten = 8 WHERE TangenCd = 'S1' AND KantenCd = 2")
+        Menu.Start.SelectTeacher("T0001", 2026, 4, 1)
+        Menu.Start.SelectClass(ComDB.DBGlobal.G_TC.L_TC_CLASS.LIST(0))
+        clsGlobal.G_SubjectCd = 3
+        Dim f = Open(New F_TokutenMini1())
+        Try
+            f.cmbTangen.SelectedIndex = 0
+            Assert.Equal("小野 翔,5,9,2", Row(f.FpSpread2_Sheet1, 6, {1, 2, 3, 4}))
+            f.FpSpread1_Sheet1.SetActiveCell(2, 2)
+            Assert.False(CBool(Invoke(f, "OnCloseButton")))
+            Assert.Equal({"6,3", "2,2"}, {f.FpSpread2_Sheet1.ActiveRowIndex & "," & f.FpSpread2_Sheet1.ActiveColumnIndex,
+                                          f.FpSpread1_Sheet1.ActiveRowIndex & "," & f.FpSpread1_Sheet1.ActiveColumnIndex})
+            Assert.Single(_Msgs)
+        Finally
+            f.FpSpread2_Sheet1.Cells(6, 3).Value = 8 ' 閉じるときの検証で配点超えの入力エラーを出さない
+            f.Close()
+            f.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 得点入力_入れかけの得点はCtrlZで取り消せる()
         clsGlobal.G_SubjectCd = 3
         Dim f = Open(New F_TokutenMini1())
