@@ -93,6 +93,56 @@ Public Class DatabaseTests
         End Try
     End Sub
 
+    ''' <summary>データベースの横の鍵ファイル（X.db なら X.lck）を誰も持っていないか</summary>
+    Private Function 鍵が空いている(ByVal strDB As String) As Boolean
+        Dim strLck As String = System.IO.Path.Combine(_Dir, System.IO.Path.GetFileNameWithoutExtension(strDB) & ".lck")
+        Try
+            Using New System.IO.FileStream(strLck, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write, System.IO.FileShare.None)
+            End Using
+            Return True
+        Catch ex As System.IO.IOException
+            Return False
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub ExchangeDatabaseはどちら向きでも写し終えると_写す途中で失敗しても鍵ファイルを放す()
+        Dim Local As clsDB = NewDB("local.db")
+        Try
+            Local.Execute("CREATE TABLE M_X (TeacherId TEXT, Nen INTEGER)")
+            Local.Execute("INSERT INTO M_X VALUES ('T1', 4)")
+        Finally
+            Local.DisConnect()
+        End Try
+        Dim strLocal As String = System.IO.Path.Combine(_Dir, "local.db")
+        Dim strServer As String = System.IO.Path.Combine(_Dir, "server.sdf")
+        Dim strBack As String = System.IO.Path.Combine(_Dir, "back.db")
+
+        ' 着脱サーバーに表が無い：消して写す途中で失敗する
+        NewDB("server.sdf").DisConnect()
+        Assert.ThrowsAny(Of Exception)(Function() clsDB.ExchangeDatabase(strLocal, strServer))
+        Assert.True(鍵が空いている(strServer))
+
+        ' ローカル⇒着脱サーバー（写し先に鍵）、着脱サーバー⇒新しいローカル（写し元に鍵）
+        Dim Server As clsDB = NewDB("server.sdf")
+        Try
+            Server.Execute("CREATE TABLE M_X (TeacherId TEXT, Nen INTEGER)")
+        Finally
+            Server.DisConnect()
+        End Try
+        Assert.True(clsDB.ExchangeDatabase(strLocal, strServer))
+        Assert.True(鍵が空いている(strServer))
+        Assert.True(clsDB.ExchangeDatabase(strServer, strBack))
+        Assert.True(鍵が空いている(strServer))
+        Dim Back As New clsDB
+        Back.Connect(strBack, False)
+        Try
+            Assert.Equal(1, Count(Back, "M_X"))
+        Finally
+            Back.DisConnect()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub CheckDBは正常と破損を返し無いファイルは例外()
         Dim strGood As String = System.IO.Path.Combine(_Dir, "good.db")

@@ -808,14 +808,19 @@ Public Class clsDB
             Dim DB1 As New clsDB
             Dim DB2 As New clsDB
 
-            ' The source is locked in this direction; the destination is not.
+            ' The source is locked in this direction; the destination is not. DisConnect keeps the
+            ' lock, so it is released here, also when the copy fails.
             DB1.Connect(prmSrcDB, True, True)
-            DB2.Connect(prmDstDB, False, False)
-            DB2.BeginTransaction()
-            CopyAllTable(DB1, DB2, blnNewFlg)
-            DB2.Commit()
-            DB1.DisConnect()
-            DB2.DisConnect()
+            Try
+                DB2.Connect(prmDstDB, False, False)
+                DB2.BeginTransaction()
+                CopyAllTable(DB1, DB2, blnNewFlg)
+                DB2.Commit()
+                DB1.DisConnect()
+                DB2.DisConnect()
+            Finally
+                DB1.Unlock()
+            End Try
 
             Dim dtmCopyTime As DateTime = System.IO.File.GetLastWriteTime(prmSrcDB)
             ' The destination's times become the source's last write plus one second, e.g.
@@ -835,13 +840,18 @@ Public Class clsDB
             Dim DB2 As New clsDB
 
             DB1.Connect(prmSrcDB, False, False)
-            ' The destination stays locked while it is emptied and refilled.
+            ' The destination stays locked while it is emptied and refilled, and is unlocked after,
+            ' also when the copy fails.
             DB2.Connect(prmDstDB, True, True)
-            DB2.BeginTransaction()
-            CopyAllTable(DB1, DB2, False)
-            DB2.Commit()
-            DB1.DisConnect()
-            DB2.DisConnect()
+            Try
+                DB2.BeginTransaction()
+                CopyAllTable(DB1, DB2, False)
+                DB2.Commit()
+                DB1.DisConnect()
+                DB2.DisConnect()
+            Finally
+                DB2.Unlock()
+            End Try
         End If
 
         Return True
