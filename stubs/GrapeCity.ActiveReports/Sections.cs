@@ -42,12 +42,13 @@ namespace GrapeCity.ActiveReports.SectionReportModel
 
         /// <summary>
         /// Height the section prints at (inches): a SubReport with CanGrow grows to its report's content (a TextBox with CanGrow to its text) and moves the
-        /// controls below it down by as much; with CanGrow the section grows with them. Call after Format, before Render.
+        /// controls below it down by as much; with CanGrow the section grows with them, with CanShrink it shrinks to the bottom of its
+        /// controls. Call after Format, before Render.
         /// </summary>
         internal float Layout()
         {
             _grow.Clear(); _shift.Clear();
-            float bottom = Height;
+            float bottom = Height, content = 0;
             foreach (ARControl c in Controls.FindAll(x => x.Visible).OrderBy(x => x.Top))
             {
                 float by = 0;
@@ -58,8 +59,9 @@ namespace GrapeCity.ActiveReports.SectionReportModel
                 float grow = sr != null && sr.CanGrow && sr.Report != null ? Math.Max(0, sr.Report.ContentHeight() - c.Height) : tb != null && tb.CanGrow ? Math.Max(0, tb.TextHeight() - c.Height) : 0;
                 if (grow > 0) _grow[c] = grow;
                 if (CanGrow && by + grow > 0) bottom = Math.Max(bottom, c.Top + by + c.Height + grow);
+                content = Math.Max(content, c.Top + by + c.Height + grow);
             }
-            return bottom;
+            return CanShrink ? Math.Min(bottom, content) : bottom;
         }
 
         /// <summary>Draws the section's visible controls with its top-left at origin (pixels).</summary>

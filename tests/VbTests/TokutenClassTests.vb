@@ -227,6 +227,18 @@ Public Class TokutenClassTests
     End Sub
 
     <Fact>
+    Public Sub 印刷は30人の学級でも表の下に白紙のページを足さない()
+        Dim cl As New CL(ComDB.DBGlobal.G_DB, Nothing, Nothing, Nothing, 先生, 組1, CType(0, ComShare.CS.clsCst.メニューNO))
+        For i As Integer = 6 To 30
+            cl.L_JD_BASE.SetData(New JD_BASE With {.Name = "児童 " & i, .ClassIdJido = 組1, .MeiboNo = i})
+        Next
+        cl.L_JD_BASE.updateD_JIDO(New TC_INFO With {.TeacherId = 先生})
+        Using f = OpenForm()
+            Assert.Equal(1, Print(f).Document.Pages.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 児童のいる学級が無くても印刷で落ちない()
         ' 新しい年度の始め：名簿をまだ入れていない
         Dim db = ComDB.DBGlobal.G_DB
