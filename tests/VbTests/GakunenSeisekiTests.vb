@@ -162,6 +162,7 @@ Public Class GakunenSeisekiTests
             Dim t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    For Each w In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
+                                       If w.Viewer.Document Is Nothing OrElse w.Viewer.Document.Pages.Count = 0 Then Continue For ' 帳票を Run する前（題名もまだ）：次の刻みで
                                        viewers.Add(w.Text) : w.Close()
                                    Next
                                End Sub

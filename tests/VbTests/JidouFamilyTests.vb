@@ -185,6 +185,7 @@ Public Class JidouFamilyTests
                                            w.DialogResult = DialogResult.OK
                                        Next
                                        For Each v In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
+                                           If v.Viewer.Document Is Nothing OrElse v.Viewer.Document.Pages.Count = 0 Then Continue For ' 帳票を Run する前（題名もまだ）：次の刻みで
                                            titles.Add(v.Text) : v.Close()
                                        Next
                                    End Sub

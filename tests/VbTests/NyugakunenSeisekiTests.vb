@@ -149,6 +149,7 @@ Public Class NyugakunenSeisekiTests
             Dim t As New Timer With {.Interval = 200}
             AddHandler t.Tick, Sub()
                                    For Each v In Application.OpenForms.OfType(Of ComReport.ComViewer).ToList
+                                       If v.Viewer.Document Is Nothing OrElse v.Viewer.Document.Pages.Count = 0 Then Continue For ' 帳票を Run する前（題名もまだ）：次の刻みで
                                        viewers.Add(v.Text) : v.Close()
                                    Next
                                End Sub
