@@ -93,6 +93,56 @@ Public Class DatabaseTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 先生のデータを既にあるデータベースへ写すと_その先生の行だけを入れ替えほかの行と既定の表は残す()
+        Dim strSrc As String = System.IO.Path.Combine(_Dir, "src.db")
+        Dim strDst As String = System.IO.Path.Combine(_Dir, "dst.db")
+        ComDB.DBGlobal.CreateDatabase(strSrc, "CURRENT")
+        ComDB.DBGlobal.CreateDatabase(strDst, "CURRENT")
+        Dim Src As New clsDB
+        Dim Dst As New clsDB
+        Src.Connect(strSrc, False)
+        Dst.Connect(strDst, False)
+        Dim strOld As String = ComShare.GL.clsGlobal.G_TeacherId
+        ComShare.GL.clsGlobal.G_TeacherId = "T7"
+        Try
+            For Each DB As clsDB In {Src, Dst}
+                ' 写す表の一覧にあってこのスキーマに無い表
+                DB.Execute("CREATE TABLE D_SIDO_HENKAN (JidoId TEXT)")
+                DB.Execute("CREATE TABLE M_GAKUSYU_YOSU_SUBJECT_SAVE (SyoshikiMei TEXT)")
+                DB.Execute("CREATE TABLE S_DEFAULT_SUBJECT (SubjectCd INTEGER PRIMARY KEY)")
+                DB.Execute("INSERT INTO S_DEFAULT_SUBJECT VALUES (1)")
+                DB.Execute("INSERT INTO M_GAKUSYU_YOSU_SAVE (SyoshikiMei, Nen, Gaki, SubjectCd, KantenCd) VALUES ('標準', 4, 1, 1, 11)")
+            Next
+            Src.Execute("INSERT INTO M_GAKUSYU_YOSU_SAVE (SyoshikiMei, Nen, Gaki, SubjectCd, KantenCd) VALUES ('T7', 4, 1, 1, 11)")
+            Dst.Execute("INSERT INTO M_GAKUSYU_YOSU_SAVE (SyoshikiMei, Nen, Gaki, SubjectCd, KantenCd, Komoku) VALUES ('T7', 4, 1, 1, 11, '古い')")
+
+            clsDB.CopyTable(Src, Dst, False)
+
+            Assert.Equal({"T7", "標準"}, Dst.Fill("SELECT SyoshikiMei FROM M_GAKUSYU_YOSU_SAVE ORDER BY SyoshikiMei").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+            Assert.True(Dst.Fill("SELECT Komoku FROM M_GAKUSYU_YOSU_SAVE WHERE SyoshikiMei = 'T7'").Rows(0)(0) Is DBNull.Value)
+            Assert.Equal(1, Count(Dst, "S_DEFAULT_SUBJECT"))
+        Finally
+            ComShare.GL.clsGlobal.G_TeacherId = strOld
+            Src.DisConnect()
+            Dst.DisConnect()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 空の小数の列は先生の表の行へマイナス1で読む()
+        Dim strPath As String = System.IO.Path.Combine(_Dir, "kanten.db")
+        ComDB.DBGlobal.CreateDatabase(strPath, "CURRENT")
+        Dim DB As New clsDB
+        DB.Connect(strPath, False)
+        Try
+            DB.Execute("INSERT INTO M_TANGEN_KANTEN (TeacherId, Nen, Gaki, SubjectCd, TangenCd, Nyujun, KantenCd, Haiten, HaitenEx) VALUES ('T9', 4, 1, 3, 'U1', 1, 11, 50, NULL)")
+            Assert.Equal(-1D, New ComTeacher.LIST_TC_KANTEN(DB, "T9", 4).FindList()(0).HaitenEx)
+        Finally
+            DB.DisConnect()
+        End Try
+    End Sub
+
     ''' <summary>データベースの横の鍵ファイル（X.db なら X.lck）を誰も持っていないか</summary>
     Private Function 鍵が空いている(ByVal strDB As String) As Boolean
         Dim strLck As String = System.IO.Path.Combine(_Dir, System.IO.Path.GetFileNameWithoutExtension(strDB) & ".lck")

@@ -885,7 +885,8 @@ Public Class clsDB
         For Each strTableName In clsCst.C_Tables_Sensei
             Dim TableName As String = strTableName
             If strTableName = "M_GAKUSYU_YOSU_SAVE" OrElse strTableName = "M_GAKUSYU_YOSU_SUBJECT_SAVE" Then
-                prmSrcDB.CopyTable(prmDstDB, TableName, String.Empty, prmCreateTable)
+                ' An existing destination lost only this teacher's rows (DeleteData), so only they are copied.
+                prmSrcDB.CopyTable(prmDstDB, TableName, If(prmCreateTable, String.Empty, "SyoshikiMei = " & gfncNullCnvStr(ComShare.GL.clsGlobal.G_TeacherId)), prmCreateTable)
             Else
                 prmSrcDB.CopyTable(prmDstDB, TableName, "TeacherId = " & gfncNullCnvStr(ComShare.GL.clsGlobal.G_TeacherId), prmCreateTable)
             End If
@@ -909,8 +910,9 @@ Public Class clsDB
             prmSrcDB.CopyTable(prmDstDB, TableName, "JidoId IN (" & JidoIdSql() & ")", prmCreateTable)
         Next
 
-        ' CREATE is always run for these tables, whatever prmCreateTable is, and their rows are
-        ' copied in full.
+        ' A new destination gets these tables created and their rows copied in full; an existing
+        ' one already has them and keeps its own.
+        If prmCreateTable = False Then Return
         prmSrcDB.CopyTable(prmDstDB, "S_DEFAULT_SUBJECT", String.Empty, True)
         prmSrcDB.CopyTable(prmDstDB, "S_DEFAULT_JISUU", String.Empty, True)
 
@@ -1927,9 +1929,12 @@ Public Class clsDB
                 If dtRow(dc.ColumnName) Is DBNull.Value Then
                     If p.PropertyType Is GetType(String) Then
                         p.SetValue(o, "")
+                    ElseIf p.PropertyType Is GetType(Boolean) OrElse p.PropertyType Is GetType(Date) Then
+                        ' A Boolean or Date takes no -1; it keeps its type's default.
+                        p.SetValue(o, Nothing)
                     Else
-                        ' -1 marks a missing value for every non-string property.
-                        p.SetValue(o, -1) ' 数値にNothing = NULLは問題有り。
+                        ' -1 marks a missing value for every other property, as a Decimal where it is one.
+                        p.SetValue(o, If(p.PropertyType Is GetType(Decimal), CObj(-1D), -1)) ' 数値にNothing = NULLは問題有り。
                     End If
                 Else
                     If TypeOf (dtRow(dc.ColumnName)) Is Long Then
