@@ -19,13 +19,30 @@ namespace CsTests
 		public CreatorTests() { Directory.CreateDirectory(dir); }
 		public void Dispose() { try { Directory.Delete(dir, true); } catch (IOException) { } }
 
-		[Fact]
-		public void CreatorWritesCellsAndCellInfoIntoTemplateCopy()
+		/// <summary>A template book with the one sheet 雛形; returns its path.</summary>
+		private string NewTemplate()
 		{
-			string template = Path.Combine(dir, "t.xlsx"), output = Path.Combine(dir, "o.xlsx");
+			string template = Path.Combine(dir, "t.xlsx");
 			var wb = new XSSFWorkbook();
 			wb.CreateSheet("雛形");
 			using (var fs = File.Create(template)) wb.Write(fs, false);
+			return template;
+		}
+
+		/// <summary>B2, repeated down once per data record, showing the column "name".</summary>
+		private static DesignCellInfo NameRepeatCell()
+		{
+			var child = new DesignCellInfo { ID = "B2", InfoKind = 2 };
+			child.CellValue.DisplayMember = "name";
+			child.RepeatInfo.RepeatType = JalvoRia.ExcelCreator.Design.RepeatType.VerticalRepeat;
+			child.RepeatInfo.RepeatCondition = JalvoRia.ExcelCreator.Design.RepeatCondition.DataRecord;
+			return child;
+		}
+
+		[Fact]
+		public void CreatorWritesCellsAndCellInfoIntoTemplateCopy()
+		{
+			string template = NewTemplate(), output = Path.Combine(dir, "o.xlsx");
 
 			using (var creator = new Creator())
 			{
@@ -51,10 +68,7 @@ namespace CsTests
 		[Fact]
 		public void DataRecordRepeatWritesSuccessiveRecords()
 		{
-			string template = Path.Combine(dir, "t.xlsx"), output = Path.Combine(dir, "o.xlsx");
-			var wb = new XSSFWorkbook();
-			wb.CreateSheet("雛形");
-			using (var fs = File.Create(template)) wb.Write(fs, false);
+			string template = NewTemplate(), output = Path.Combine(dir, "o.xlsx");
 			var table = new System.Data.DataTable();
 			table.Columns.Add("name");
 			table.Rows.Add("山田");
@@ -66,10 +80,7 @@ namespace CsTests
 			using (var creator = new Creator())
 			{
 				Assert.Equal(0, creator.OpenBook(output, template));
-				var child = new DesignCellInfo { ID = "B2", InfoKind = 2 };
-				child.CellValue.DisplayMember = "name";
-				child.RepeatInfo.RepeatType = JalvoRia.ExcelCreator.Design.RepeatType.VerticalRepeat;
-				child.RepeatInfo.RepeatCondition = JalvoRia.ExcelCreator.Design.RepeatCondition.DataRecord;
+				var child = NameRepeatCell();
 				var root = new DesignCellInfo();
 				root.CellValue.DataSource = data;
 				root.CellInfoes.Add(child);
@@ -86,18 +97,12 @@ namespace CsTests
 		[Fact]
 		public void DataRecordRepeatWithoutDataSetIsAnError()
 		{
-			string template = Path.Combine(dir, "t.xlsx"), output = Path.Combine(dir, "o.xlsx");
-			var wb = new XSSFWorkbook();
-			wb.CreateSheet("雛形");
-			using (var fs = File.Create(template)) wb.Write(fs, false);
+			string template = NewTemplate(), output = Path.Combine(dir, "o.xlsx");
 
 			using (var creator = new Creator())
 			{
 				Assert.Equal(0, creator.OpenBook(output, template));
-				var child = new DesignCellInfo { ID = "B2", InfoKind = 2 };
-				child.CellValue.DisplayMember = "name";
-				child.RepeatInfo.RepeatType = JalvoRia.ExcelCreator.Design.RepeatType.VerticalRepeat;
-				child.RepeatInfo.RepeatCondition = JalvoRia.ExcelCreator.Design.RepeatCondition.DataRecord;
+				var child = NameRepeatCell();
 				var root = new DesignCellInfo();
 				root.CellInfoes.Add(child);
 				Assert.Equal(ErrorNo.Internal, creator.SetCellInfo(root));

@@ -85,6 +85,21 @@ namespace CsTests
             return f;
         }
 
+        /// <summary>Excel ボタンで出席番号 1～last の児童を path へ書き出す（F_Where で番号の範囲を選ぶ）</summary>
+        private void ExportExcel(F_Sido f, string path, int last)
+        {
+            Watch(w =>
+            {
+                if (!(w is F_Where)) return false;
+                Ctl<WinForms.RadioButton>(w, "rdbJido2").Checked = true;
+                Ctl<WinForms.Control>(w, "txtMeiboNo1").Text = "1";
+                Ctl<WinForms.Control>(w, "txtMeiboNo2").Text = last.ToString();
+                Click(Ctl<WinForms.Control>(w, "btnOK"));
+                return true;
+            }, path, () => Call(f, "OnExcelButton"));
+            Assert.True(File.Exists(path), string.Join("/", _Msgs));
+        }
+
         /// <summary>
         /// act の間、開いた画面を一度ずつ answer に渡す（answer が true を返した画面は済み）。Mono のファイルの画面には path を入れて保存する
         /// </summary>
@@ -201,16 +216,7 @@ namespace CsTests
             var path = Path.Combine(_Dir, "sido" + yousiki + ".xlsx");
             try
             {
-                Watch(w =>
-                {
-                    if (!(w is F_Where)) return false;
-                    Ctl<WinForms.RadioButton>(w, "rdbJido2").Checked = true;
-                    Ctl<WinForms.Control>(w, "txtMeiboNo1").Text = "1";
-                    Ctl<WinForms.Control>(w, "txtMeiboNo2").Text = "5";
-                    Click(Ctl<WinForms.Control>(w, "btnOK"));
-                    return true;
-                }, path, () => Call(f, "OnExcelButton"));
-                Assert.True(File.Exists(path), string.Join("/", _Msgs));
+                ExportExcel(f, path, 5);
                 var x = new JalvoRia.ExcelCreator.Xls.XlsCreator();
                 x.OpenBook(path, "");
                 try
@@ -232,16 +238,7 @@ namespace CsTests
             var path = Path.Combine(_Dir, "sido4date.xlsx");
             try
             {
-                Watch(w =>
-                {
-                    if (!(w is F_Where)) return false;
-                    Ctl<WinForms.RadioButton>(w, "rdbJido2").Checked = true;
-                    Ctl<WinForms.Control>(w, "txtMeiboNo1").Text = "1";
-                    Ctl<WinForms.Control>(w, "txtMeiboNo2").Text = "1";
-                    Click(Ctl<WinForms.Control>(w, "btnOK"));
-                    return true;
-                }, path, () => Call(f, "OnExcelButton"));
-                Assert.True(File.Exists(path), string.Join("/", _Msgs));
+                ExportExcel(f, path, 1);
                 var x = new JalvoRia.ExcelCreator.Xls.XlsCreator();
                 x.OpenBook(path, "");
                 try
